@@ -1,0 +1,53 @@
+Partial Class frmAccidentRecord
+    Inherits GarraRia.frmDrarovikMaint
+
+    Public WithEvents txtEAN_TELE_TIME As System.Windows.Forms.MaskedTextBox
+    Public WithEvents lblF2508_SENT As System.Windows.Forms.Label
+    Public WithEvents lblean_tele_date As System.Windows.Forms.Label
+    Public WithEvents lblENF_AUTH_NOT_FRAME As System.Windows.Forms.Label
+    Friend WithEvents cboins_claim_id As System.Windows.Forms.ComboBox
+    Friend WithEvents cboinc_cat_id As System.Windows.Forms.ComboBox
+    Friend WithEvents cboSEVERITY_ID As System.Windows.Forms.ComboBox
+    Public WithEvents cmdDIS_NOTE_ID As System.Windows.Forms.Button
+    Public WithEvents lblALT_ADD_ID As System.Windows.Forms.Label
+    Public WithEvents lblWORK_PCODE As System.Windows.Forms.Label
+    Public WithEvents lblALT_BUS_TYPE As System.Windows.Forms.Label
+    Public WithEvents lblSEX_ID As System.Windows.Forms.Label
+    Public WithEvents lblDIS_ID As System.Windows.Forms.Label
+    Public WithEvents lblDIS_DATE_DIAG As System.Windows.Forms.Label
+    Public WithEvents lblDIS_DOC_NAME As System.Windows.Forms.Label
+    Public WithEvents lblDIS_DOC_ADD_ID As System.Windows.Forms.Label
+    Public WithEvents lblDOC_PCODE As System.Windows.Forms.Label
+    Public WithEvents lblDIS_NOTE_ID As System.Windows.Forms.Label
+    Public WithEvents lblCAP_1 As System.Windows.Forms.Label
+    Public WithEvents lblCAP_2 As System.Windows.Forms.Label
+    Public WithEvents lblEMP_TYPE As System.Windows.Forms.Label
+    Friend WithEvents ddlSEX_ID As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDIS_ID As GarraRia.DrarovikXref
+    Public WithEvents lblreported_date As System.Windows.Forms.Label
+    Public WithEvents lblreported_by As System.Windows.Forms.Label
+    Public WithEvents lblACC_ADD_ID As System.Windows.Forms.Label
+    Public WithEvents lblPOST_CODE As System.Windows.Forms.Label
+    Public WithEvents lblPHONE_HOME As System.Windows.Forms.Label
+    Public WithEvents lblreported_emp_id As System.Windows.Forms.Label
+    Public WithEvents lblREP_ALT_TEL_NO As System.Windows.Forms.Label
+    Public WithEvents lblREP_EMAIL As System.Windows.Forms.Label
+    Friend WithEvents txtREPORTED_EMP_ID As GarraRia.DrarovikXref
+    Friend WithEvents txtSTUDENT_ID As GarraRia.DrarovikXref
+    Friend WithEvents ddlEMP_TYPE As System.Windows.Forms.ComboBox
+    Friend WithEvents gexCost As Janus.Windows.GridEX.GridEX
+    Friend WithEvents gexAction As Janus.Windows.GridEX.GridEX
+    Friend WithEvents gexWitness As Janus.Windows.GridEX.GridEX
+    Friend WithEvents dtpDATE_BIRTH As GarraRia.DrarovikDate
+    Friend WithEvents dtpINC_DATE As GarraRia.DrarovikDate
+    Friend WithEvents dtpREVIEW_DATE As GarraRia.DrarovikDate
+    Friend WithEvents dtphosp_treated_date As GarraRia.DrarovikDate
+    Friend WithEvents dtphosp_att_date As GarraRia.DrarovikDate
+    Friend WithEvents dtphosp_referred_date As GarraRia.DrarovikDate
+    Friend WithEvents dtpreturn_to_work As GarraRia.DrarovikDate
+    Friend WithEvents dtpf2508_sent As GarraRia.DrarovikDate
+    Friend WithEvents dtpean_tele_date As GarraRia.DrarovikDate
+    Friend WithEvents dtpDIS_DATE_DIAG As GarraRia.DrarovikDate
+    Friend WithEvents dtpreported_date As GarraRia.DrarovikDate
+    Friend WithEvents CostGridButtons As GarraRia.DrarovikGridButtons
+End Class

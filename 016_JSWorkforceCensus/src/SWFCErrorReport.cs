@@ -1,0 +1,104 @@
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using System;
+using System.Collections.Generic;
+using System.Xml;
+
+namespace JSWorkforceCensus
+{
+    public partial class SWFCErrorReport
+    {
+        private bool CheckPayRange(XmlNodeList payments, Dictionary<string, string> Status, string currentempid, string post, XmlElement staff)
+        {
+            bool CheckPayRange;
+            try
+            {
+                string currentdate = "";
+                string SWFCitem = "";
+                bool PayDetails = false;
+                var enumerator = payments.GetEnumerator();
+                try
+                {
+                    while (enumerator.MoveNext())
+                    {
+                        var payment = enumerator.Current;
+                        string basepayvalue = (Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("BasePay"))) ?? "").Replace("'", "''");
+                        if (DateTime.TryParse(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("ContractStart"))), out DateTime datevalue))
+                        {
+                            currentdate = "isnull(pnlemphst.salary, '') = '" + basepayvalue + "' and isnull(pnlemphst.start_date, '') = '" + Conversions.ToDate(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("ContractStart"))).ToString("yyyy-MM-dd") + "'";
+                        }
+                        else
+                        {
+                            currentdate = "IsNull(pnlemphst.salary, '') = '" + basepayvalue + "'";
+                        }
+
+                        bool offleave = false;
+                        if ("True true TRUE 1.".Contains(Status["QTS"]))
+                        {
+                            offleave = true;
+                        }
+                        else if ("True true TRUE 1.".Contains(Status["EYTS"]))
+                        {
+                            offleave = true;
+                        }
+                        else if ("True true TRUE 1.".Contains(Status["QTLS"]))
+                        {
+                            offleave = true;
+                        }
+                        else
+                        {
+                            offleave = false;
+                        }
+
+                        if ("LD TE TU LP".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))) && !offleave)
+                        {
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractErrorID++;
+                        }
+
+                        if (Operators.ConditionalCompareObjectEqual(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")), "", false))
+                        {
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4460", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractErrorID++;
+                        }
+
+                        if ("SUP LNT OSP TAS SBP".Contains(post) && "LD TE TU LP UT".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))))
+                        {
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractErrorID++;
+                        }
+
+                        string basepay = Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("BasePay")));
+                        SWFCitem = Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")));
+                        if (Operators.CompareString(basepay, "", false) != 0)
+                        {
+                            if (Operators.CompareString(SWFCitem, "", false) == 0 || !"LD TE TU LP UT SO NJ OT".Contains(SWFCitem.ToUpper()))
+                            {
+                                ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                                ContractErrorID++;
+                            }
+                        }
+
+                        if ("LD OT".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))))
+                        {
+                            PayDetails = true;
+                        }
+                    }
+                }
+                finally
+                {
+                    (enumerator as IDisposable)?.Dispose();
+                }
+
+                CheckPayRange = PayDetails;
+            }
+            catch (Exception ex)
+            {
+                Interaction.MsgBox("Error occurred processing payrange data.  Employee: " + currentempid + ".  Error message: \r\n" + ex.Message);
+                CheckPayRange = false;
+            }
+
+            return CheckPayRange;
+        }
+    }
+}
