@@ -31,8 +31,7 @@ Public Class EmployeeQualfications
         ' The bound 0 gives a one-element array.
         Dim filters(0) As EmployeeQualificationsService.EmployeeQualifications_Filter
         filters(0) = New EmployeeQualificationsService.EmployeeQualifications_Filter
-        ' The employee value is matched against the Type field.
-        filters(0).Field = EmployeeQualificationsService.EmployeeQualifications_Fields.Type
+        filters(0).Field = EmployeeQualificationsService.EmployeeQualifications_Fields.Employee_No
         filters(0).Criteria = empId
         Return service.ReadMultiple(filters, String.Empty, 0)
     End Function

@@ -21,6 +21,8 @@ Public Class DrarovikAddRemButtons
         cmdAdd
         cmdRemove
         cmdRemoveAll
+        ' The names frmVacancy uses for the same four buttons.
+        ButtonAddAll = cmdAddAll : ButtonAdd = cmdAdd : ButtonRemove = cmdRemove : ButtonRemoveAll = cmdRemoveAll
     End Enum
     'When this button is clicked, simply Raise the Event and send this page's parent 
     'the 'AddAll' value, so it is clear what action it shoud perform

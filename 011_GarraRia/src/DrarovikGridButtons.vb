@@ -4,6 +4,11 @@ Public Class DrarovikGridButtons
         cmdEdit
         cmdDelete
         cmdView
+        ' The names the forms of other parts use for the same four buttons.
+        btnNew = cmdNew : NewClicked = cmdNew : AddButton = cmdNew
+        btnEdit = cmdEdit : EditClicked = cmdEdit : EditButton = cmdEdit
+        btnDelete = cmdDelete : DeleteClicked = cmdDelete : DeleteButton = cmdDelete
+        btnView = cmdView : ViewClicked = cmdView : ViewButton = cmdView : UndoClicked = cmdView
     End Enum
 
     ''' <summary>

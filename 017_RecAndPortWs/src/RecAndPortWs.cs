@@ -88,6 +88,7 @@ namespace RecAndPortWs
             P60PeriodBl = new P60PeriodBl();
             GetCandidateVacancyStatusBl = new GetCandidateVacancyStatusBl();
             SetCandidateStageBl = new SetCandidateStageBl();
+            WorkingPatternsBl = new WorkingPatternsBl();
             AppointCandidateBl = new AppointCandidateBl();
         }
 
@@ -100,7 +101,7 @@ namespace RecAndPortWs
         IReportsBl reportsBl, IUpdateBl updateBl, IApplyForVacancyBl applyForVacancyBl, IGetLeaveBalanceBl getLeaveBalanceBl,
             IGetAttachmentsBl getAttachmentsBl, IP60PeriodBl p60PeriodBl,
             IGetCandidateVacancyStatusBl getCandidateVacancyStatusBl, ISetCandidateStageBl setCandidateStageBl,
-            IAppointCandidateBl setAppointCandidateBl)
+            IAppointCandidateBl setAppointCandidateBl, IWorkingPatternsBl workingPatternsBl)
         {
             Logger = logger;
             VerifyUserBl = verifyUserBusinessService;
@@ -133,6 +134,7 @@ namespace RecAndPortWs
             GetCandidateVacancyStatusBl = getCandidateVacancyStatusBl;
             SetCandidateStageBl = setCandidateStageBl;
             AppointCandidateBl = setAppointCandidateBl;
+            WorkingPatternsBl = workingPatternsBl;
         }
 
         public string CallFormBusinessService(string xmlData)

@@ -670,4 +670,201 @@ Namespace COAService
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="Chart_of_Accounts_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/chart_of_accounts")>  _
+    Public Class Chart_of_Accounts_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.GeneralLedger_COAService_ChartOfAccounts_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/chart_of_accounts:Read", RequestNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", ResponseElementName:="Read_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Read(ByVal No As String) As <System.Xml.Serialization.XmlElementAttribute("Chart_of_Accounts")> Chart_of_Accounts
+            Dim results() As Object = Me.Invoke("Read", New Object() {No})
+            Return CType(results(0),Chart_of_Accounts)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/chart_of_accounts:ReadMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", ResponseElementName:="ReadMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ReadMultiple(<System.Xml.Serialization.XmlElementAttribute("filter")> ByVal filter() As Chart_of_Accounts_Filter, ByVal bookmarkKey As String, ByVal setSize As Integer) As <System.Xml.Serialization.XmlArrayAttribute("ReadMultiple_Result"), System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> Chart_of_Accounts()
+            Dim results() As Object = Me.Invoke("ReadMultiple", New Object() {filter, bookmarkKey, setSize})
+            Return CType(results(0),Chart_of_Accounts())
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/chart_of_accounts:Create", RequestNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", ResponseElementName:="Create_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Create(ByRef Chart_of_Accounts As Chart_of_Accounts)
+            Dim results() As Object = Me.Invoke("Create", New Object() {Chart_of_Accounts})
+            Chart_of_Accounts = CType(results(0),Chart_of_Accounts)
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/chart_of_accounts:Update", RequestNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", ResponseElementName:="Update_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Update(ByRef Chart_of_Accounts As Chart_of_Accounts)
+            Dim results() As Object = Me.Invoke("Update", New Object() {Chart_of_Accounts})
+            Chart_of_Accounts = CType(results(0),Chart_of_Accounts)
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/chart_of_accounts:Delete", RequestNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", ResponseElementName:="Delete_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/chart_of_accounts", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Delete(ByVal Key As String) As <System.Xml.Serialization.XmlElementAttribute("Delete_Result")> Boolean
+            Dim results() As Object = Me.Invoke("Delete", New Object() {Key})
+            Return CType(results(0),Boolean)
+        End Function
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/chart_of_accounts")>  _
+    Public Enum Income_Balance
+        
+        '''<remarks/>
+        Income_Statement
+        
+        '''<remarks/>
+        Balance_Sheet
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/chart_of_accounts")>  _
+    Public Enum Account_Type
+        
+        '''<remarks/>
+        Posting
+        
+        '''<remarks/>
+        Heading
+        
+        '''<remarks/>
+        Total
+        
+        '''<remarks/>
+        Begin_Total
+        
+        '''<remarks/>
+        End_Total
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/chart_of_accounts")>  _
+    Public Enum Gen_Posting_Type
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Purchase
+        
+        '''<remarks/>
+        Sale
+        
+        '''<remarks/>
+        Settlement
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/chart_of_accounts")>  _
+    Public Enum Consol_Translation_Method
+        
+        '''<remarks/>
+        Average_Rate_Manual
+        
+        '''<remarks/>
+        Closing_Rate
+        
+        '''<remarks/>
+        Historical_Rate
+        
+        '''<remarks/>
+        Composite_Rate
+        
+        '''<remarks/>
+        Equity_Rate
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/chart_of_accounts")>  _
+    Public Enum Chart_of_Accounts_Fields
+        
+        '''<remarks/>
+        No
+        
+        '''<remarks/>
+        Name
+        
+        '''<remarks/>
+        Income_Balance
+        
+        '''<remarks/>
+        Account_Type
+        
+        '''<remarks/>
+        Direct_Posting
+        
+        '''<remarks/>
+        Totaling
+        
+        '''<remarks/>
+        Gen_Posting_Type
+        
+        '''<remarks/>
+        Gen_Bus_Posting_Group
+        
+        '''<remarks/>
+        Gen_Prod_Posting_Group
+        
+        '''<remarks/>
+        VAT_Bus_Posting_Group
+        
+        '''<remarks/>
+        VAT_Prod_Posting_Group
+        
+        '''<remarks/>
+        Net_Change
+        
+        '''<remarks/>
+        Balance_at_Date
+        
+        '''<remarks/>
+        Balance
+        
+        '''<remarks/>
+        Additional_Currency_Net_Change
+        
+        '''<remarks/>
+        Add_Currency_Balance_at_Date
+        
+        '''<remarks/>
+        Additional_Currency_Balance
+        
+        '''<remarks/>
+        Consol_Debit_Acc
+        
+        '''<remarks/>
+        Consol_Credit_Acc
+        
+        '''<remarks/>
+        Consol_Translation_Method
+        
+        '''<remarks/>
+        Default_IC_Partner_G_L_Acc_No
+    End Enum
+    
 End Namespace

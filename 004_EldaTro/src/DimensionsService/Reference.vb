@@ -431,4 +431,36 @@ Namespace DimensionsService
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/dimensions")>  _
+    Public Enum Dimensions_Fields
+        
+        '''<remarks/>
+        Code
+        
+        '''<remarks/>
+        Name
+        
+        '''<remarks/>
+        Code_Caption
+        
+        '''<remarks/>
+        Filter_Caption
+        
+        '''<remarks/>
+        Description
+        
+        '''<remarks/>
+        Blocked
+        
+        '''<remarks/>
+        Map_to_IC_Dimension_Code
+        
+        '''<remarks/>
+        Consolidation_Code
+    End Enum
+    
 End Namespace

@@ -912,4 +912,191 @@ Namespace EmployeeCardService
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="EmployeeCard_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/employeecard")>  _
+    Public Class EmployeeCard_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.EldaTro_EmployeeCard_EmployeeCard_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/employeecard:Read", RequestNamespace:="urn:microsoft-dynamics-schemas/page/employeecard", ResponseElementName:="Read_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/employeecard", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Read(ByVal No As String) As <System.Xml.Serialization.XmlElementAttribute("EmployeeCard")> EmployeeCard
+            Dim results() As Object = Me.Invoke("Read", New Object() {No})
+            Return CType(results(0),EmployeeCard)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/employeecard:ReadMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/employeecard", ResponseElementName:="ReadMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/employeecard", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ReadMultiple(<System.Xml.Serialization.XmlElementAttribute("filter")> ByVal filter() As EmployeeCard_Filter, ByVal bookmarkKey As String, ByVal setSize As Integer) As <System.Xml.Serialization.XmlArrayAttribute("ReadMultiple_Result"), System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> EmployeeCard()
+            Dim results() As Object = Me.Invoke("ReadMultiple", New Object() {filter, bookmarkKey, setSize})
+            Return CType(results(0),EmployeeCard())
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/employeecard:Create", RequestNamespace:="urn:microsoft-dynamics-schemas/page/employeecard", ResponseElementName:="Create_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/employeecard", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Create(ByRef EmployeeCard As EmployeeCard)
+            Dim results() As Object = Me.Invoke("Create", New Object() {EmployeeCard})
+            EmployeeCard = CType(results(0),EmployeeCard)
+        End Sub
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/employeecard")>  _
+    Public Enum Gender
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Female
+        
+        '''<remarks/>
+        Male
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/employeecard")>  _
+    Public Enum Status
+        
+        '''<remarks/>
+        Active
+        
+        '''<remarks/>
+        Inactive
+        
+        '''<remarks/>
+        Terminated
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/employeecard")>  _
+    Public Enum EmployeeCard_Fields
+        
+        '''<remarks/>
+        No
+        
+        '''<remarks/>
+        Job_Title
+        
+        '''<remarks/>
+        First_Name
+        
+        '''<remarks/>
+        Last_Name
+        
+        '''<remarks/>
+        Middle_Name
+        
+        '''<remarks/>
+        Initials
+        
+        '''<remarks/>
+        Address
+        
+        '''<remarks/>
+        Address_2
+        
+        '''<remarks/>
+        Post_Code
+        
+        '''<remarks/>
+        City
+        
+        '''<remarks/>
+        Country_Region_Code
+        
+        '''<remarks/>
+        Phone_No
+        
+        '''<remarks/>
+        Search_Name
+        
+        '''<remarks/>
+        Gender
+        
+        '''<remarks/>
+        Last_Date_Modified
+        
+        '''<remarks/>
+        Extension
+        
+        '''<remarks/>
+        Mobile_Phone_No
+        
+        '''<remarks/>
+        Pager
+        
+        '''<remarks/>
+        E_Mail
+        
+        '''<remarks/>
+        Company_E_Mail
+        
+        '''<remarks/>
+        Alt_Address_Code
+        
+        '''<remarks/>
+        Alt_Address_Start_Date
+        
+        '''<remarks/>
+        Alt_Address_End_Date
+        
+        '''<remarks/>
+        Employment_Date
+        
+        '''<remarks/>
+        Status
+        
+        '''<remarks/>
+        Inactive_Date
+        
+        '''<remarks/>
+        Cause_of_Inactivity_Code
+        
+        '''<remarks/>
+        Termination_Date
+        
+        '''<remarks/>
+        Grounds_for_Term_Code
+        
+        '''<remarks/>
+        Emplymt_Contract_Code
+        
+        '''<remarks/>
+        Statistics_Group_Code
+        
+        '''<remarks/>
+        Resource_No
+        
+        '''<remarks/>
+        Salespers_Purch_Code
+        
+        '''<remarks/>
+        Birth_Date
+        
+        '''<remarks/>
+        Social_Security_No
+        
+        '''<remarks/>
+        Union_Code
+        
+        '''<remarks/>
+        Union_Membership_No
+    End Enum
+    
 End Namespace

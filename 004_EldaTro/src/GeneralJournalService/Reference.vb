@@ -958,4 +958,187 @@ Namespace GeneralJournalService
         End Property
     End Class
     
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="GeneralJournal_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Class GeneralJournal_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.GeneralLedger_WebService_GeneralJournal_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/generaljournal:CreateMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/generaljournal", ResponseElementName:="CreateMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/generaljournal", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub CreateMultiple(ByVal CurrentJnlBatchName As String, <System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> ByRef GeneralJournal_List() As GeneralJournal)
+            Dim results() As Object = Me.Invoke("CreateMultiple", New Object() {CurrentJnlBatchName, GeneralJournal_List})
+            GeneralJournal_List = CType(results(0),GeneralJournal())
+        End Sub
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Document_Type
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Payment
+        
+        '''<remarks/>
+        Invoice
+        
+        '''<remarks/>
+        Credit_Memo
+        
+        '''<remarks/>
+        Finance_Charge_Memo
+        
+        '''<remarks/>
+        Reminder
+        
+        '''<remarks/>
+        Refund
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Account_Type
+        
+        '''<remarks/>
+        G_L_Account
+        
+        '''<remarks/>
+        Customer
+        
+        '''<remarks/>
+        Vendor
+        
+        '''<remarks/>
+        Bank_Account
+        
+        '''<remarks/>
+        Fixed_Asset
+        
+        '''<remarks/>
+        IC_Partner
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Gen_Posting_Type
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Purchase
+        
+        '''<remarks/>
+        Sale
+        
+        '''<remarks/>
+        Settlement
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Bal_Account_Type
+        
+        '''<remarks/>
+        G_L_Account
+        
+        '''<remarks/>
+        Customer
+        
+        '''<remarks/>
+        Vendor
+        
+        '''<remarks/>
+        Bank_Account
+        
+        '''<remarks/>
+        Fixed_Asset
+        
+        '''<remarks/>
+        IC_Partner
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Bal_Gen_Posting_Type
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Purchase
+        
+        '''<remarks/>
+        Sale
+        
+        '''<remarks/>
+        Settlement
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Applies_to_Doc_Type
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Payment
+        
+        '''<remarks/>
+        Invoice
+        
+        '''<remarks/>
+        Credit_Memo
+        
+        '''<remarks/>
+        Finance_Charge_Memo
+        
+        '''<remarks/>
+        Reminder
+        
+        '''<remarks/>
+        Refund
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generaljournal")>  _
+    Public Enum Bank_Payment_Type
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Computer_Check
+        
+        '''<remarks/>
+        Manual_Check
+    End Enum
+    
 End Namespace

@@ -1115,4 +1115,282 @@ Namespace GeneralLedgerSetup
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="GeneralLedgerSetup_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Class GeneralLedgerSetup_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.EldaTro_GeneralLedgerSetup_GeneralLedgerSetup_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/generalledgersetup:ReadMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/generalledgersetup", ResponseElementName:="ReadMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/generalledgersetup", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ReadMultiple(<System.Xml.Serialization.XmlElementAttribute("filter")> ByVal filter() As GeneralLedgerSetup_Filter, ByVal bookmarkKey As String, ByVal setSize As Integer) As <System.Xml.Serialization.XmlArrayAttribute("ReadMultiple_Result"), System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> GeneralLedgerSetup()
+            Dim results() As Object = Me.Invoke("ReadMultiple", New Object() {filter, bookmarkKey, setSize})
+            Return CType(results(0),GeneralLedgerSetup())
+        End Function
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum Local_Address_Format
+        
+        '''<remarks/>
+        Post_Code_City
+        
+        '''<remarks/>
+        City_Post_Code
+        
+        '''<remarks/>
+        City_County_Post_Code
+        
+        '''<remarks/>
+        Blank_Line_Post_Code_City
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum Local_Cont_Addr_Format
+        
+        '''<remarks/>
+        First
+        
+        '''<remarks/>
+        After_Company_Name
+        
+        '''<remarks/>
+        Last
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum Inv_Rounding_Type_LCY
+        
+        '''<remarks/>
+        Nearest
+        
+        '''<remarks/>
+        Up
+        
+        '''<remarks/>
+        Down
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum VAT_Rounding_Type
+        
+        '''<remarks/>
+        Nearest
+        
+        '''<remarks/>
+        Up
+        
+        '''<remarks/>
+        Down
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum Bill_to_Sell_to_VAT_Calc
+        
+        '''<remarks/>
+        Bill_to_Pay_to_No
+        
+        '''<remarks/>
+        Sell_to_Buy_from_No
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum VAT_Exchange_Rate_Adjustment
+        
+        '''<remarks/>
+        No_Adjustment
+        
+        '''<remarks/>
+        Adjust_Amount
+        
+        '''<remarks/>
+        Adjust_Additional_Currency_Amount
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum Pmt_Disc_Tolerance_Posting
+        
+        '''<remarks/>
+        Payment_Tolerance_Accounts
+        
+        '''<remarks/>
+        Payment_Discount_Accounts
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum Payment_Tolerance_Posting
+        
+        '''<remarks/>
+        Payment_Tolerance_Accounts
+        
+        '''<remarks/>
+        Payment_Discount_Accounts
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/generalledgersetup")>  _
+    Public Enum GeneralLedgerSetup_Fields
+        
+        '''<remarks/>
+        Allow_Posting_From
+        
+        '''<remarks/>
+        Allow_Posting_To
+        
+        '''<remarks/>
+        Register_Time
+        
+        '''<remarks/>
+        Local_Address_Format
+        
+        '''<remarks/>
+        Local_Cont_Addr_Format
+        
+        '''<remarks/>
+        Inv_Rounding_Precision_LCY
+        
+        '''<remarks/>
+        Inv_Rounding_Type_LCY
+        
+        '''<remarks/>
+        Allow_G_L_Acc_Deletion_Before
+        
+        '''<remarks/>
+        Check_G_L_Account_Usage
+        
+        '''<remarks/>
+        EMU_Currency
+        
+        '''<remarks/>
+        LCY_Code
+        
+        '''<remarks/>
+        Pmt_Disc_Excl_VAT
+        
+        '''<remarks/>
+        Adjust_for_Payment_Disc
+        
+        '''<remarks/>
+        Unrealized_VAT
+        
+        '''<remarks/>
+        Prepayment_Unrealized_VAT
+        
+        '''<remarks/>
+        Max_VAT_Difference_Allowed
+        
+        '''<remarks/>
+        VAT_Rounding_Type
+        
+        '''<remarks/>
+        Bill_to_Sell_to_VAT_Calc
+        
+        '''<remarks/>
+        Print_VAT_specification_in_LCY
+        
+        '''<remarks/>
+        Use_Legacy_G_L_Entry_Locking
+        
+        '''<remarks/>
+        Bank_Account_Nos
+        
+        '''<remarks/>
+        Global_Dimension_1_Code
+        
+        '''<remarks/>
+        Global_Dimension_2_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_1_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_2_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_3_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_4_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_5_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_6_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_7_Code
+        
+        '''<remarks/>
+        Shortcut_Dimension_8_Code
+        
+        '''<remarks/>
+        Additional_Reporting_Currency
+        
+        '''<remarks/>
+        VAT_Exchange_Rate_Adjustment
+        
+        '''<remarks/>
+        Appln_Rounding_Precision
+        
+        '''<remarks/>
+        Pmt_Disc_Tolerance_Warning
+        
+        '''<remarks/>
+        Pmt_Disc_Tolerance_Posting
+        
+        '''<remarks/>
+        Payment_Discount_Grace_Period
+        
+        '''<remarks/>
+        Payment_Tolerance_Warning
+        
+        '''<remarks/>
+        Payment_Tolerance_Posting
+        
+        '''<remarks/>
+        Payment_Tolerance_Percent
+        
+        '''<remarks/>
+        Max_Payment_Tolerance_Amount
+        
+        '''<remarks/>
+        Payroll_Trans_Import_Format
+    End Enum
+    
 End Namespace

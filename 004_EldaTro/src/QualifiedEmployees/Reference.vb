@@ -406,4 +406,77 @@ Namespace QualifiedEmployees
         End Property
     End Class
     
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="QualifiedEmployees_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/qualifiedemployees")>  _
+    Public Class QualifiedEmployees_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.EldaTro_QualifiedEmployees_QualifiedEmployees_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/qualifiedemployees:ReadMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/qualifiedemployees", ResponseElementName:="ReadMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/qualifiedemployees", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ReadMultiple(<System.Xml.Serialization.XmlElementAttribute("filter")> ByVal filter() As QualifiedEmployees_Filter, ByVal bookmarkKey As String, ByVal setSize As Integer) As <System.Xml.Serialization.XmlArrayAttribute("ReadMultiple_Result"), System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> QualifiedEmployees()
+            Dim results() As Object = Me.Invoke("ReadMultiple", New Object() {filter, bookmarkKey, setSize})
+            Return CType(results(0),QualifiedEmployees())
+        End Function
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/qualifiedemployees")>  _
+    Public Enum Type
+        
+        '''<remarks/>
+        Internal
+        
+        '''<remarks/>
+        External
+        
+        '''<remarks/>
+        Previous_Position
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/qualifiedemployees")>  _
+    Public Enum QualifiedEmployees_Fields
+        
+        '''<remarks/>
+        Employee_No
+        
+        '''<remarks/>
+        From_Date
+        
+        '''<remarks/>
+        To_Date
+        
+        '''<remarks/>
+        Type
+        
+        '''<remarks/>
+        Description
+        
+        '''<remarks/>
+        Institution_Company
+        
+        '''<remarks/>
+        Cost
+        
+        '''<remarks/>
+        Course_Grade
+        
+        '''<remarks/>
+        Comment
+    End Enum
+    
 End Namespace

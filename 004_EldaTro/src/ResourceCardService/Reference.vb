@@ -885,4 +885,153 @@ Namespace ResourceCardService
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="ResourceCard_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/resourcecard")>  _
+    Public Class ResourceCard_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.EldaTro_ResourceCardService_ResourceCard_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/resourcecard:Create", RequestNamespace:="urn:microsoft-dynamics-schemas/page/resourcecard", ResponseElementName:="Create_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/resourcecard", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Create(ByRef ResourceCard As ResourceCard)
+            Dim results() As Object = Me.Invoke("Create", New Object() {ResourceCard})
+            ResourceCard = CType(results(0),ResourceCard)
+        End Sub
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/resourcecard")>  _
+    Public Enum Type
+        
+        '''<remarks/>
+        Person
+        
+        '''<remarks/>
+        Machine
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/resourcecard")>  _
+    Public Enum Price_Profit_Calculation
+        
+        '''<remarks/>
+        Profit_Price_Cost
+        
+        '''<remarks/>
+        Price_Cost_Profit
+        
+        '''<remarks/>
+        No_Relationship
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/resourcecard")>  _
+    Public Enum ResourceCard_Fields
+        
+        '''<remarks/>
+        No
+        
+        '''<remarks/>
+        Name
+        
+        '''<remarks/>
+        Type
+        
+        '''<remarks/>
+        Base_Unit_of_Measure
+        
+        '''<remarks/>
+        Search_Name
+        
+        '''<remarks/>
+        Resource_Group_No
+        
+        '''<remarks/>
+        Blocked
+        
+        '''<remarks/>
+        Last_Date_Modified
+        
+        '''<remarks/>
+        Use_Time_Sheet
+        
+        '''<remarks/>
+        Time_Sheet_Owner_User_ID
+        
+        '''<remarks/>
+        Time_Sheet_Approver_User_ID
+        
+        '''<remarks/>
+        Direct_Unit_Cost
+        
+        '''<remarks/>
+        Indirect_Cost_Percent
+        
+        '''<remarks/>
+        Unit_Cost
+        
+        '''<remarks/>
+        Price_Profit_Calculation
+        
+        '''<remarks/>
+        Profit_Percent
+        
+        '''<remarks/>
+        Unit_Price
+        
+        '''<remarks/>
+        Gen_Prod_Posting_Group
+        
+        '''<remarks/>
+        VAT_Prod_Posting_Group
+        
+        '''<remarks/>
+        Automatic_Ext_Texts
+        
+        '''<remarks/>
+        IC_Partner_Purch_G_L_Acc_No
+        
+        '''<remarks/>
+        Job_Title
+        
+        '''<remarks/>
+        Address
+        
+        '''<remarks/>
+        Address_2
+        
+        '''<remarks/>
+        Post_Code
+        
+        '''<remarks/>
+        City
+        
+        '''<remarks/>
+        Social_Security_No
+        
+        '''<remarks/>
+        Education
+        
+        '''<remarks/>
+        Contract_Class
+        
+        '''<remarks/>
+        Employment_Date
+    End Enum
+    
 End Namespace

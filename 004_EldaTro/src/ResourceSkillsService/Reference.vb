@@ -399,4 +399,88 @@ Namespace ResourceSkillsService
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="ResourceSkills_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/resourceskills")>  _
+    Public Class ResourceSkills_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.EldaTro_ResourceSkillsService_ResourceSkills_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/resourceskills:ReadMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/resourceskills", ResponseElementName:="ReadMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/resourceskills", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ReadMultiple(<System.Xml.Serialization.XmlElementAttribute("filter")> ByVal filter() As ResourceSkills_Filter, ByVal bookmarkKey As String, ByVal setSize As Integer) As <System.Xml.Serialization.XmlArrayAttribute("ReadMultiple_Result"), System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> ResourceSkills()
+            Dim results() As Object = Me.Invoke("ReadMultiple", New Object() {filter, bookmarkKey, setSize})
+            Return CType(results(0),ResourceSkills())
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/resourceskills:Create", RequestNamespace:="urn:microsoft-dynamics-schemas/page/resourceskills", ResponseElementName:="Create_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/resourceskills", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Create(ByRef ResourceSkills As ResourceSkills)
+            Dim results() As Object = Me.Invoke("Create", New Object() {ResourceSkills})
+            ResourceSkills = CType(results(0),ResourceSkills)
+        End Sub
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/resourceskills")>  _
+    Public Enum Type
+        
+        '''<remarks/>
+        Resource
+        
+        '''<remarks/>
+        Service_Item_Group
+        
+        '''<remarks/>
+        Item
+        
+        '''<remarks/>
+        Service_Item
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/resourceskills")>  _
+    Public Enum Assigned_From
+        
+        '''<remarks/>
+        [_blank_]
+        
+        '''<remarks/>
+        Service_Item_Group
+        
+        '''<remarks/>
+        Item
+    End Enum
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/resourceskills")>  _
+    Public Enum ResourceSkills_Fields
+        
+        '''<remarks/>
+        Type
+        
+        '''<remarks/>
+        No
+        
+        '''<remarks/>
+        Skill_Code
+        
+        '''<remarks/>
+        Assigned_From
+    End Enum
+    
 End Namespace

@@ -356,4 +356,68 @@ Namespace SkillCodesService
             End Get
         End Property
     End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2556.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="SkillCodes_Binding", [Namespace]:="urn:microsoft-dynamics-schemas/page/skillcodes")>  _
+    Public Class SkillCodes_Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = My.MySettings.Default.EldaTro_SkillCodesService_SkillCodes_Service
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/skillcodes:Read", RequestNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", ResponseElementName:="Read_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Read(ByVal Code As String) As <System.Xml.Serialization.XmlElementAttribute("SkillCodes")> SkillCodes
+            Dim results() As Object = Me.Invoke("Read", New Object() {Code})
+            Return CType(results(0),SkillCodes)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/skillcodes:ReadMultiple", RequestNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", ResponseElementName:="ReadMultiple_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ReadMultiple(<System.Xml.Serialization.XmlElementAttribute("filter")> ByVal filter() As SkillCodes_Filter, ByVal bookmarkKey As String, ByVal setSize As Integer) As <System.Xml.Serialization.XmlArrayAttribute("ReadMultiple_Result"), System.Xml.Serialization.XmlArrayItemAttribute(IsNullable:=false)> SkillCodes()
+            Dim results() As Object = Me.Invoke("ReadMultiple", New Object() {filter, bookmarkKey, setSize})
+            Return CType(results(0),SkillCodes())
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/skillcodes:Create", RequestNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", ResponseElementName:="Create_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Create(ByRef SkillCodes As SkillCodes)
+            Dim results() As Object = Me.Invoke("Create", New Object() {SkillCodes})
+            SkillCodes = CType(results(0),SkillCodes)
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/skillcodes:Update", RequestNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", ResponseElementName:="Update_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Sub Update(ByRef SkillCodes As SkillCodes)
+            Dim results() As Object = Me.Invoke("Update", New Object() {SkillCodes})
+            SkillCodes = CType(results(0),SkillCodes)
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:microsoft-dynamics-schemas/page/skillcodes:Delete", RequestNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", ResponseElementName:="Delete_Result", ResponseNamespace:="urn:microsoft-dynamics-schemas/page/skillcodes", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function Delete(ByVal Key As String) As <System.Xml.Serialization.XmlElementAttribute("Delete_Result")> Boolean
+            Dim results() As Object = Me.Invoke("Delete", New Object() {Key})
+            Return CType(results(0),Boolean)
+        End Function
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.2612.0"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="urn:microsoft-dynamics-schemas/page/skillcodes")>  _
+    Public Enum SkillCodes_Fields
+        
+        '''<remarks/>
+        Code
+        
+        '''<remarks/>
+        Description
+    End Enum
+    
 End Namespace

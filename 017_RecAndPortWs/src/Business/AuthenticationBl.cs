@@ -206,10 +206,11 @@ namespace RecAndPortWs.Business
             NameValueCollection _headers = new NameValueCollection();
             _headers = WebOperationContext.Current.IncomingRequest.Headers;
 
-            var stsDiscoveryEndpoint = "https://login.microsoftonline.com/common/v2.0/.well-known/openid-configuration";
+            var stsDiscoveryEndpoint = System.Configuration.ConfigurationManager.AppSettings["StsDiscoveryEndpoint"] ?? "https://login.microsoftonline.com/common/v2.0/.well-known/openid-configuration";
 
 
-
+            try
+            {
             // Setup caching of config signingkeys etc.....
             IConfigurationManager<OpenIdConnectConfiguration> configManager = new ConfigurationManager<OpenIdConnectConfiguration>(stsDiscoveryEndpoint, new OpenIdConnectConfigurationRetriever());
             OpenIdConnectConfiguration config = configManager.GetConfigurationAsync(CancellationToken.None).GetAwaiter().GetResult();
@@ -221,8 +222,6 @@ namespace RecAndPortWs.Business
                 IssuerSigningKeys = config.SigningKeys,
                 ValidateLifetime = true
             };
-            try
-            {
                 JwtSecurityTokenHandler tokenHandler = new JwtSecurityTokenHandler();
                 SecurityToken validatedToken;
                 ClaimsPrincipal claimsPrincipal = tokenHandler.ValidateToken(token, tokenValidationParameters, out validatedToken);

@@ -17,7 +17,7 @@ namespace RecAndPortWs.Business
 
         public MobileUpdatesBl()
         {
-            JsonToXmlConverter = new RecAndPortWs.Helpers.JsonToXmlConverter();
+            JsonToXmlConverter = new global::RecAndPortWs.Helpers.JsonToXmlConverter();
         }
         public MobileUpdatesBl(ILog logger, IComWrapper comWrapper, IXmlReader xmlReader, IXmlWriter xmlWriter, IXmlBuilder xmlBuilder, IJsJsonWriter jsonWriter, IAuthenticationBl authenticationBusServ, IErrorHandler errorHandler, IJsonToXmlConverter jsonToXmlConverter)
                     : base(logger, comWrapper, xmlReader, xmlWriter, xmlBuilder, jsonWriter, authenticationBusServ, errorHandler)

@@ -15,7 +15,7 @@ namespace RecAndPortWs.Business
 
         public SetAttachmentsBl()
         {
-            JsonToXmlConverter = new RecAndPortWs.Helpers.JsonToXmlConverter();
+            JsonToXmlConverter = new global::RecAndPortWs.Helpers.JsonToXmlConverter();
         }
 
         public SetAttachmentsBl(log4net.ILog logger, IComWrapper comWrapper, IXmlReader xmlReader, IXmlWriter xmlWriter, IXmlBuilder xmlBuilder, IJsJsonWriter jsonWriter, IAuthenticationBl authenticationBusServ, IErrorHandler errorHandler, IJsonToXmlConverter jsonToXmlConverter)

@@ -23,7 +23,7 @@ namespace RecAndPortWs.Business
             string xmlRequest = string.Empty;
 
             //Add Standard Tags
-            XmlBuilder.AddStandardTags(xmlDocument, " UPDATE_NOTES", emailAddress, ref xmlRequest);
+            XmlBuilder.AddStandardTags(xmlDocument, "UPDATE_NOTES", emailAddress, ref xmlRequest);
 
             //Add XML fields
             XmlBuilder.ExtractAndAddElement(xmlDocument, "NOTE_ID", ref xmlRequest);

@@ -29,7 +29,7 @@ namespace RecAndPortWs.Business
         {
             var xmlRequest = string.Empty;
 
-            var request = XmlReader.GetElement(xmlDocument, "REQUEST");
+            var request = XmlReader.GetElementValue(xmlDocument, "REQUEST");
             if (request.ToUpper() == "UPDATE_WP")
             {
                 // Only for updates, every "@" in the whole document is removed before it is
@@ -50,7 +50,7 @@ namespace RecAndPortWs.Business
         {
             var jsonResponse = string.Empty;
 
-            var request = XmlReader.GetElement(xmlDocument, "REQUEST");
+            var request = XmlReader.GetElementValue(xmlDocument, "REQUEST");
 
             // The response is wrapped in one root element so that it can be read as a single XML
             // document.
@@ -58,7 +58,7 @@ namespace RecAndPortWs.Business
 
             if (request.ToUpper() == "GET_WP")
             {
-                jsonResponse = GetWorkingPatterns(xmlData, xmlDocument);
+                jsonResponse = GetWorkingPatterns(xmlDocument, xmlData);
             }
             else if (request.ToUpper() == "UPDATE_WP")
             {

@@ -12,7 +12,7 @@ namespace RecAndPortWs.Constants
     {
         public const string GET_PRIVATE_KEY = "GET_PRIVATE_KEY";
         public const string VERIFY_USER = "VERIFY_USER";
-        public const string VERIFY_WEB_USER = "VERIFY_WEB_USER ";
+        public const string VERIFY_WEB_USER = "VERIFY_WEB_USER";
         public const string DIARY = "DIARY";
         public const string QUERY = "QUERY";
         public const string GET_CAPTURE_DEF = "GET_CAPTURE_DEF";
@@ -27,7 +27,7 @@ namespace RecAndPortWs.Constants
         public const string DLL_VERSION = "DLL_VERSION";
         public const string GET_VACANCY = "GET_VACANCY";
         public const string GET_VACANCY_APPLICATION = "GET_VACANCY_APPLICATION";
-        public const string UPDATE_NOTES = " UPDATE_NOTES";
+        public const string UPDATE_NOTES = "UPDATE_NOTES";
         public const string GET_NOTES = "GET_NOTES";
         public const string GET_REPORT_NAMES = "GET_REPORT_NAMES";
         public const string APPLY_FOR_VACANCY = "APPLY_FOR_VACANCY";

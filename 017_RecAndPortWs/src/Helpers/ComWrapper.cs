@@ -1,5 +1,6 @@
 using log4net;
 using System;
+using System.Linq;
 using System.Reflection;
 using System.Runtime.InteropServices;
 using RecAndPortWs.Interfaces.Helpers;
@@ -32,6 +33,19 @@ namespace RecAndPortWs.Helpers
             return maskedData;
         }
 
+        // Without a COM registry (Mono) the class is found by its ProgId in the assembly named after its library.
+        private static Type GetTypeFromProgID(string progId)
+        {
+            try
+            {
+                var type = Type.GetTypeFromProgID(progId);
+                if (type != null)
+                    return type;
+            }
+            catch (NotImplementedException) { }
+            return Assembly.Load(progId.Split('.')[0]).GetTypes().FirstOrDefault(t => t.GetCustomAttribute<ProgIdAttribute>()?.Value == progId);
+        }
+
         public String StandardRequest(String xmlRequest, String method = "", bool sensitiveData = false)
         {
             String xmlResponse = xmlRequest;
@@ -53,7 +67,7 @@ namespace RecAndPortWs.Helpers
                 var maskedXmlData = MaskData(xmlRequest, sensitiveData);
                 Logger.Debug("StandardRequest:" + ProgIDA + ":XML request string:" + maskedXmlData);
 
-                Type objType = Type.GetTypeFromProgID(ProgIDA);
+                Type objType = GetTypeFromProgID(ProgIDA);
                 comObject = Activator.CreateInstance(objType);
 
                 // XMLRequest is the function in the COM object that is being called here
@@ -69,7 +83,7 @@ namespace RecAndPortWs.Helpers
             }
             finally
             {
-                if (comObject != null)
+                if (comObject != null && Marshal.IsComObject(comObject))
                     Marshal.ReleaseComObject(comObject);
             }
 

@@ -18,7 +18,7 @@ namespace RecAndPortWs.Interfaces.Helpers
         /// <summary>
         /// Returns pairs of strings as a list of tuples.
         /// </summary>
-        List<(string, string)> GetFieldsToReturn(string xmlString);
+        List<(string fieldName, string fieldValue)> GetFieldsToReturn(string xmlString);
         string GetFieldsToExtract(string xmlString);
         /// <summary>
         /// Builds a list from values, restricted by filterList.

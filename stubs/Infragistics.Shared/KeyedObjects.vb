@@ -1,0 +1,118 @@
+' Stand-in for the Infragistics.Shared assembly: keyed objects and the keyed collections the
+' other Infragistics stand-ins build on.
+Namespace Infragistics.Shared
+
+    Public Class KeyedSubObjectBase
+        Public Property Key As String = ""
+        Public Property Tag As Object
+        Public Overrides Function ToString() As String
+            Return Key
+        End Function
+    End Class
+
+    ' A list of keyed objects, reached by position or by key (keys compare without case).
+    Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
+        Implements IEnumerable(Of T)
+
+        Protected ReadOnly List As New List(Of T)
+        Public Event Changed As EventHandler
+
+        Default Public Overridable ReadOnly Property Item(ByVal index As Integer) As T
+            Get
+                Return List(index)
+            End Get
+        End Property
+
+        Default Public Overridable ReadOnly Property Item(ByVal key As String) As T
+            Get
+                Dim i As Integer = IndexOf(key)
+                If i < 0 Then Throw New ArgumentException("Key not found: " & key, "key")
+                Return List(i)
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+
+        Public Function IndexOf(ByVal key As String) As Integer
+            Return List.FindIndex(Function(o) String.Equals(o.Key, key, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        Public Function IndexOf(ByVal obj As T) As Integer
+            Return List.IndexOf(obj)
+        End Function
+
+        Public Function Exists(ByVal key As String) As Boolean
+            Return IndexOf(key) >= 0
+        End Function
+
+        Public Function Contains(ByVal obj As T) As Boolean
+            Return List.Contains(obj)
+        End Function
+
+        Public Overridable Function Add(ByVal obj As T) As T
+            Insert(List.Count, obj)
+            Return obj
+        End Function
+
+        Public Overridable Sub Insert(ByVal index As Integer, ByVal obj As T)
+            If obj.Key <> "" AndAlso Exists(obj.Key) Then Throw New ArgumentException("Key already exists: " & obj.Key, "key")
+            List.Insert(index, obj)
+            OnAdded(obj)
+            OnChanged()
+        End Sub
+
+        Public Sub AddRange(ByVal objs() As T)
+            For Each o As T In objs
+                Add(o)
+            Next
+        End Sub
+
+        Public Sub Remove(ByVal obj As T)
+            If List.Remove(obj) Then OnRemoved(obj) : OnChanged()
+        End Sub
+
+        Public Sub Remove(ByVal key As String)
+            Dim i As Integer = IndexOf(key)
+            If i >= 0 Then RemoveAt(i)
+        End Sub
+
+        Public Sub RemoveAt(ByVal index As Integer)
+            Dim o As T = List(index)
+            List.RemoveAt(index)
+            OnRemoved(o)
+            OnChanged()
+        End Sub
+
+        Public Sub Clear()
+            Dim old As New List(Of T)(List)
+            List.Clear()
+            For Each o As T In old
+                OnRemoved(o)
+            Next
+            OnChanged()
+        End Sub
+
+        Protected Overridable Sub OnAdded(ByVal obj As T)
+        End Sub
+
+        Protected Overridable Sub OnRemoved(ByVal obj As T)
+        End Sub
+
+        Protected Sub OnChanged()
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
+            Return List.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return List.GetEnumerator()
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinEditors
+    Friend Class Placeholder
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinExplorerBar
+    Friend Class Placeholder
+    End Class
+End Namespace

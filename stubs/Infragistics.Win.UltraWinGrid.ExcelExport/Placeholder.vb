@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinGrid.ExcelExport
+    Friend Class Placeholder
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinGrid
+    Friend Class Placeholder
+    End Class
+End Namespace

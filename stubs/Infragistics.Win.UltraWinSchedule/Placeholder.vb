@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinSchedule
+    Friend Class Placeholder
+    End Class
+End Namespace

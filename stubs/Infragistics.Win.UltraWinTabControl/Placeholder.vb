@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinTabControl
+    Friend Class Placeholder
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinToolbars
+    Friend Class Placeholder
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Infragistics.Win.UltraWinTree
+    Friend Class Placeholder
+    End Class
+End Namespace
