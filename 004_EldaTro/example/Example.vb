@@ -124,13 +124,11 @@ Public Module Example
         Return NewSkillCodes().GetAllAsADOXML()
     End Function
 
-#If ZENDA Then
     Public Function NewZendaRio() As ZendaRio
         Dim resources As New ZendaRio
         resources.Initialise(NavWebServices & "Codeunit/DrarovikSystems", NavUser, NavPassword, NavDomain)
         Return resources
     End Function
-#End If
 
     Public Function DescribeGLCode(ByVal analysisMapping As String, ByVal glCode As String) As String
         Dim verify As New VerifyAnalysis

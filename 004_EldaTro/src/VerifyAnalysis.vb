@@ -63,7 +63,7 @@ Public Class VerifyAnalysis
         Dim strArr() As String = strIn.Split("/"c)
         For Each Part In strArr
             If lngCounter <> 5 And lngCounter <> 0 Then strOut &= Part & "/"
-            If lngCounter = 0 Then strOut &= Part & "//"
+            If lngCounter = 0 Then strOut &= Part & "/"
             If lngCounter = 5 Then strOut &= "Company" & "('" & Part & "')" & "/"
             lngCounter += 1
         Next
