@@ -1,1 +1,98 @@
--- test
+-- Seed of the stand-in database (database/start.sh loads it after schema.sql): one company
+-- (variation) SELV, one administrator ADMIN whose password is Selvoza#2026 (BCrypt: PASSWORD_ID
+-- is BCrypt.HashPassword(password, PASSWORD_SALT), as EncodePassword makes it), and the ADMCNTRL
+-- parameters that start-up reads. Parts append their own rows under a header naming the part.
+
+-- ---------------------------------------------------------------------------------------------
+-- Core (issue 4)
+-- ---------------------------------------------------------------------------------------------
+
+INSERT INTO ADMCOMP (VARIATION_ID, DESCRIPTION, MAP_TO_COMPANY_ID, WEB_SERVICE_ID)
+VALUES ('SELV', 'Selvoza College', '', '');
+
+INSERT INTO ADMUSRGRP (CODE_ID, DESCRIPTION) VALUES ('ADMIN', 'Administrators');
+
+INSERT INTO ADMUSER (USER_ID, EXTERNAL_USER_ID, NAME, PASSWORD_ID, PASSWORD_SALT, GLOBAL_ACCESS,
+  DEFAULTS, VARIATION_ID, GROUP_ID, DATA_X, CUSTOM_SQL, MENU_ACCESS, HR_ACCESS, DATA_ACCESS, ACCESS_DRIVER)
+VALUES ('ADMIN', '', 'Administrator',
+  '$2a$11$Coj/0JuTt6zKcLLOW9MzpeVLR/9In4u16FMWdeFTwQf.ASqQ9ia9.', '$2a$11$Coj/0JuTt6zKcLLOW9Mzpe',
+  1, 'AU', 'SELV', 'ADMIN', '0', 'Y', 'F', 'F', 'F', '');
+
+INSERT INTO ADMUCOMP (USER_ID, VARIATION_ID, DEFAULT_YN) VALUES ('ADMIN', 'SELV', 1);
+
+-- System-wide (JSE) registration and data-vault version; the company's ADM counters.
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'JSE',  'UK', 'JSE', 'ORG_ID',     'Organisation id',    0, '', 'SELVOZA',         'S'),
+  ('P', 'JSE',  'UK', 'JSE', 'ORG_NAME',   'Organisation name',  0, '', 'Selvoza College', 'S'),
+  ('P', 'JSE',  'UK', 'JSE', 'CONFIG_XML', 'Configuration file', 0, '', 'config.xml',      'S'),
+  ('P', 'JSE',  'UK', 'JSE', 'DATAVAULT',  'Data vault version', 0, '', '1.0.0',           'S'),
+  ('P', 'SELV', 'UK', 'ADM', 'NOTE_ID',    'Note id',            0, '', '0',               'I'),
+  ('P', 'SELV', 'UK', 'ADM', 'ADRES_ID',   'Address id',         0, '', '0',               'I'),
+  ('P', 'SELV', 'UK', 'ADM', 'EVENT',      'Event',              0, '', '0',               'I'),
+  ('P', 'SELV', 'UK', 'ADM', 'UDF_ID',     'User-defined field', 0, '', '0',               'I');
+
+-- ---------------------------------------------------------------------------------------------
+-- 017_RecAndPortWs (issue 10)
+-- ---------------------------------------------------------------------------------------------
+-- A portal user (password Portal#2024), its diary, notes, holidays and pay periods; two external
+-- vacancies and one internal; a candidate with one application; the forms and queries they use.
+INSERT INTO WEBUSER VALUES ('jane.smith@example.org', 'E001', 'Jane', 'Smith', 'JSMITH', 'SS', 'N', 'NO', '$2a$11$TbO54DEMuExKBOyqJb7qU.ilh3S95mOw0NUca99aaNTjz0NBK9utu', 'pk-E001', 'sk-E001-7f3a9c', NULL);
+INSERT INTO WEBQUERY VALUES ('External Vacancies', 'PNLVACANT', 'SELECT VACANCY_ID, DESCRIPTION, LOCATION, CLOSING_DATE FROM WEBVACANCY WHERE EXTERNAL = ''Y'' AND CLOSING_DATE >= CURDATE() ORDER BY CLOSING_DATE', NULL, NULL, NULL);
+INSERT INTO WEBQUERY VALUES ('MY_DIARY', 'PNLEMPDAY', 'SELECT SEQ_ID, DIARY_DATE, DESCRIPTION FROM WEBDIARY WHERE EMP_ID = @EMP_ID ORDER BY DIARY_DATE', 'WEBDIARY', 'SEQ_ID', 'DESCRIPTION');
+INSERT INTO WEBFORM VALUES ('DIARY_ENTRY', 'PNLEMPDAY', 'WEBDIARY', 'U', 'SEQ_ID'), ('VAC_SUMMARY', 'PNLVACANT', 'WEBVACANCY', 'R', 'VACANCY_ID'), ('VAC_DETAILS', 'PNLVACANT', 'WEBVACANCY', 'R', 'VACANCY_ID'), ('PNLCAND', 'PNLCAND', 'WEBCANDIDATE', 'U', 'CANDIDATE_ID'), ('PNLCANQUA', 'PNLCANQUA', 'WEBCANQUA', 'U', 'SEQ_ID');
+INSERT INTO WEBFORMFIELD VALUES
+ ('DIARY_ENTRY', 1, 'Diary entry', 1, 'DIARY_DATE', 'Date', 'D', NULL, 'Y', NULL),
+ ('DIARY_ENTRY', 1, 'Diary entry', 2, 'DESCRIPTION', 'Description', 'S', 200, 'Y', NULL),
+ ('VAC_SUMMARY', 1, 'Vacancy', 1, 'DESCRIPTION', 'Job title', 'S', 100, 'N', NULL),
+ ('VAC_SUMMARY', 1, 'Vacancy', 2, 'LOCATION', 'Location', 'C', 10, 'N', 'HQ=Head Office;NC=North Campus'),
+ ('VAC_SUMMARY', 1, 'Vacancy', 3, 'CLOSING_DATE', 'Closing date', 'D', NULL, 'N', NULL),
+ ('VAC_DETAILS', 1, 'Details', 1, 'SALARY', 'Salary', 'S', 50, 'N', NULL),
+ ('PNLCAND', 1, 'Personal details', 1, 'USER_ID', 'E-mail', 'S', 100, 'Y', NULL),
+ ('PNLCAND', 1, 'Personal details', 2, 'CAN_FORENAME', 'Forename', 'S', 50, 'Y', NULL),
+ ('PNLCAND', 1, 'Personal details', 3, 'CAN_SURNAME', 'Surname', 'S', 50, 'Y', NULL),
+ ('PNLCAND', 1, 'Personal details', 4, 'CAN_PHONE', 'Telephone', 'S', 30, 'N', NULL),
+ ('PNLCANQUA', 1, 'Education', 1, 'INSTITUTION', 'Institution', 'S', 100, 'Y', NULL),
+ ('PNLCANQUA', 1, 'Education', 2, 'QUALIFICATION', 'Qualification', 'S', 100, 'Y', NULL),
+ ('PNLCANQUA', 1, 'Education', 3, 'YEAR_AWARDED', 'Year', 'N', NULL, 'N', NULL);
+INSERT INTO WEBDIARY (EMP_ID, DIARY_DATE, DESCRIPTION) VALUES ('E001', '2025-03-03 09:00:00', 'Induction'), ('E001', '2025-03-10 14:00:00', 'Appraisal meeting');
+INSERT INTO WEBNOTE (EMP_ID, NOTE_TITLE, NOTE_TEXT) VALUES ('E001', 'Parking', 'Permit renewed for the main car park.');
+INSERT INTO WEBHOLIDAY VALUES ('E001', 25, 8.5, 'D');
+INSERT INTO WEBPAYPERIOD (EMP_ID, YEAR_ID, MONTH_ID, NET_PAY) VALUES ('E001', 2024, 3, 1850), ('E001', 2024, 4, 1850), ('E001', 2025, 4, 1900);
+INSERT INTO WEBVACANCY VALUES ('V100', 'Science Teacher', 'NC', 'MPS 1-6', '2099-06-30', 'Teach physics and chemistry at KS3 and KS4.', 'Y'), ('V101', 'Caretaker', 'HQ', 'Grade 3', '2099-05-31', 'Site upkeep.', 'Y'), ('V900', 'Deputy Head', 'HQ', 'L12-L18', '2099-01-01', 'Internal post.', 'N');
+INSERT INTO WEBCANDIDATE VALUES (1, 'sam.jones@example.org', 'Sam', 'Jones', '01234 567890', NULL);
+INSERT INTO WEBCANQUA (CANDIDATE_ID, INSTITUTION, QUALIFICATION, YEAR_AWARDED) VALUES (1, 'City College', 'A level Physics', 2015);
+INSERT INTO WEBCANVAC VALUES (1, 'V101', '2025-02-01 10:00:00', 'APPLIED', 'NEW', NULL);
+INSERT INTO WEBDOCUMENT (OWNER, OWNER_ID, NAME, DESCRIPTION, DATA) VALUES ('VAC', 'V100', 'JobPack.txt', 'Job pack', 'Sm9iIHBhY2s=');
+INSERT INTO WEBPATTERN VALUES ('FT5', 'Full time, five days', 'N', '2024-09-01', NULL, 1, 'W1'), ('PT3', 'Part time, three days', 'Y', '2024-09-01', NULL, 1, 'W1');
+INSERT INTO WEBREPORT VALUES ('ABS01', 'SS', 'Absence', 'Absence summary'), ('PAY01', 'SS', 'Pay', 'Pay history'), ('REC01', 'REC', 'Recruitment', 'Applicants by vacancy');
+
+-- ---------------------------------------------------------------------------------------------
+-- 011_GarraRia screens (issue 6)
+-- ---------------------------------------------------------------------------------------------
+-- Employee E100 (no FE workforce record yet), two codes in each FE workforce list, a GL filter of
+-- ADMIN, one feature toggle and one working pattern.
+INSERT IGNORE INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME, DATE_BIRTH, SEX_ID, ETH_ORIG_ID) VALUES ('SELV', 'E100', 'Alex', 'Taylor', '1980-05-01', 'M', 'WBRI');
+INSERT INTO PNLFEWDFEPROG (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Dfeprog one'), ('SELV', '2', 'Dfeprog two');
+INSERT INTO PNLFEWGEN (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Gen one'), ('SELV', '2', 'Gen two');
+INSERT INTO PNLFEWETHN (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Ethn one'), ('SELV', '2', 'Ethn two');
+INSERT INTO PNLFEWROL (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Rol one'), ('SELV', '2', 'Rol two');
+INSERT INTO PNLFEWSUBROLE (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Subrole one'), ('SELV', '2', 'Subrole two');
+INSERT INTO PNLFEWSUBTAUGHT (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Subtaught one'), ('SELV', '2', 'Subtaught two');
+INSERT INTO PNLFEWHIGHQUAL (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Highqual one'), ('SELV', '2', 'Highqual two');
+INSERT INTO PNLFEWHIGHQUALMATHS (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Highqualmaths one'), ('SELV', '2', 'Highqualmaths two');
+INSERT INTO PNLFEWHIGHQUALENGLISH (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Highqualenglish one'), ('SELV', '2', 'Highqualenglish two');
+INSERT INTO PNLFEWHIGHTEACHQUAL (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Highteachqual one'), ('SELV', '2', 'Highteachqual two');
+INSERT INTO PNLFEWQUALFUND (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Qualfund one'), ('SELV', '2', 'Qualfund two');
+INSERT INTO PNLFEWTEACHSTATUS (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Teachstatus one'), ('SELV', '2', 'Teachstatus two');
+INSERT INTO PNLFEWEXPDURATION (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Expduration one'), ('SELV', '2', 'Expduration two');
+INSERT INTO PNLFEWPOSDUR (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Posdur one'), ('SELV', '2', 'Posdur two');
+INSERT INTO PNLFEWFEDUR (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Fedur one'), ('SELV', '2', 'Fedur two');
+INSERT INTO PNLFEWNUMCONTRACTS (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Numcontracts one'), ('SELV', '2', 'Numcontracts two');
+INSERT INTO PNLFEWCONTYPE (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Contype one'), ('SELV', '2', 'Contype two');
+INSERT INTO PNLFEWREASONLEAVE (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Reasonleave one'), ('SELV', '2', 'Reasonleave two');
+INSERT INTO PNLFEWEXP (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Exp one'), ('SELV', '2', 'Exp two');
+INSERT INTO PNLFEWDISAB (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', '1', 'Disab one'), ('SELV', '2', 'Disab two');
+INSERT INTO ADMGENFR (VARIATION_ID, SEQ_ID, USER_ID, GEN_CODE_FILTER) VALUES ('SELV', 1, 'ADMIN', '4000-4999');
+INSERT INTO ADMFEATURE (TOGGLE_ID, TOGGLE_CODE, TOGGLE_DESC, ACTIVATION_CODE, IS_ACTIVE) VALUES (1, 'NEWDESK', 'New desktop', 'A1B2C3', 1);
+INSERT INTO ADMFEATSTATUS (TOGGLE_ID, TEMPLATE_ID, STATUS, CREATEDE_DATE) VALUES (1, 'SELV', 0, '2025-01-01');
+INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, START_DATE, FWP, MON_WORK_DAY, TUE_WORK_DAY, WED_WORK_DAY, THU_WORK_DAY, FRI_WORK_DAY, SAT_WORK_DAY, SUN_WORK_DAY) VALUES ('SELV', '1', '!', 'Full time', '37', 'Y', '2024-09-01', 'N', 'Y', 'Y', 'Y', 'Y', 'Y', 'N', 'N');

@@ -31,6 +31,10 @@ Namespace ADODB
         adStateOpen = 1
     End Enum
 
+    Public Enum ParameterDirectionEnum
+        adParamInput = 1
+    End Enum
+
     Public Enum DataTypeEnum
         adSmallInt = 2
         adInteger = 3

@@ -1,0 +1,17 @@
+#!/usr/bin/env bash
+# Builds, starts the local MariaDB and starts one program under Xvfb (or on $DISPLAY when set):
+#   bash scripts/start.sh selvoza        the main program (login, then the desktop)
+#   bash scripts/start.sh connmgr        the connection manager
+#   bash scripts/start.sh recandportws   the RecAndPortWs web service host on 127.0.0.1
+set -euo pipefail
+cd "$(dirname "$0")/.."
+export MONO_IOMAP=all
+dotnet build SelvoZa.sln
+bash database/start.sh
+x=(xvfb-run -a)
+[ -n "${DISPLAY:-}" ] && x=()
+case "${1:-selvoza}" in
+  selvoza) exec "${x[@]}" mono run/System/SelvoZa.exe ;;
+  connmgr) exec "${x[@]}" mono run/System/connectionmanager.exe ;;
+  *) echo "usage: $0 [selvoza|connmgr|recandportws]" >&2; exit 2 ;;
+esac
