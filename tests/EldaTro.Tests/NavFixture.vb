@@ -12,6 +12,8 @@ Public Class NavFixture
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NavData.xml"), DataFile)
         server = New NavServer(DataFile, 19047, 19048)
         server.Start()
+        ' Employees.GetAllAsADOXML dumps its methods to c:\temp, which the code expects to exist.
+        Directory.CreateDirectory("c:/temp")
         EldaTroExample.Example.NavWebServices = "http://127.0.0.1:19047/DynamicsNAV71/WS/CRONUS%20International%20Ltd/"
     End Sub
 

@@ -1,5 +1,5 @@
 using System.Net;
-using System.ServiceModel.Web;
+using RecAndPortWs.Business;
 using RecAndPortWs.Constants;
 using RecAndPortWs.Interfaces.Helpers;
 using RecAndPortWs.Models;

@@ -66,6 +66,15 @@ namespace RecAndPortWs.Interfaces
         Stream GetVacancies();
 
         /// <summary>
+        /// The literal /vacancies/status sits beside /vacancies/{id}; templates are matched by the
+        /// framework, so keep both when renaming routes. Mono takes the first template that matches, so
+        /// the literal stands first.
+        /// </summary>
+        [OperationContract]
+        [WebGet(UriTemplate = "/vacancies/status", ResponseFormat = WebMessageFormat.Json)]
+        Stream GetCandidateVacancyStatus();
+
+        /// <summary>
         /// The id is taken from the path as a string; any parsing is left to the implementation.
         /// </summary>
         [OperationContract]
@@ -104,14 +113,6 @@ namespace RecAndPortWs.Interfaces
         [OperationContract]
         [WebInvoke(UriTemplate = "/setattachments/rec/", Method = "POST", ResponseFormat = WebMessageFormat.Json)]
         void SetRecruitmentAttachments(Stream streamData);
-
-        /// <summary>
-        /// The literal /vacancies/status sits beside /vacancies/{id}; templates are matched by the
-        /// framework, so keep both when renaming routes.
-        /// </summary>
-        [OperationContract]
-        [WebGet(UriTemplate = "/vacancies/status", ResponseFormat = WebMessageFormat.Json)]
-        Stream GetCandidateVacancyStatus();
 
         [OperationContract]
         [WebInvoke(UriTemplate = "/candidate/resetpasswordemail", Method = "POST", ResponseFormat = WebMessageFormat.Json)]

@@ -1,0 +1,72 @@
+' Stand-in for the VB6 library GPADMBO: capture formats (form definitions) built from the tables
+' WEBFORM and WEBFORMFIELD, in the tag form the web service reads.
+Imports System.Text
+
+Namespace GPADMBO
+
+    Friend Module Forms
+
+        Friend Function FormRow(formId As String) As DataRow
+            Return FirstRow("SELECT FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD FROM WEBFORM WHERE FORM_ID = @F", "@F", formId)
+        End Function
+
+        Friend Function FormFields(formId As String) As DataTable
+            Return Rows("SELECT GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY, CODE_LIST FROM WEBFORMFIELD WHERE FORM_ID = @F ORDER BY GROUP_NO, FIELD_NO", "@F", formId)
+        End Function
+
+        ''' <summary>CAPTURE_FORMAT of a form: entity, type, then GROUP_nn titles and GROUP_nn_FIELD_mm_* entries.</summary>
+        Friend Function CaptureFormat(formId As String) As String
+            Dim form = FormRow(formId)
+            If form Is Nothing Then Return ""
+            Dim sb As New StringBuilder("<ENTITY>" & Text(form("ENTITY")) & "</ENTITY><FORM_TYPE>" & Text(form("FORM_TYPE")) & "</FORM_TYPE>")
+            Dim lastGroup = 0
+            For Each f As DataRow In FormFields(formId).Rows
+                Dim group = "GROUP_" & CInt(f("GROUP_NO")).ToString("00")
+                If CInt(f("GROUP_NO")) <> lastGroup Then sb.Append("<" & group & ">" & Text(f("GROUP_TITLE")) & "</" & group & ">")
+                lastGroup = CInt(f("GROUP_NO"))
+                Dim prefix = group & "_FIELD_" & CInt(f("FIELD_NO")).ToString("00")
+                sb.Append("<" & prefix & "_NAME>" & Text(f("FIELD_NAME")) & "</" & prefix & "_NAME>")
+                sb.Append("<" & prefix & "_LABEL>" & Text(f("FIELD_LABEL")) & "</" & prefix & "_LABEL>")
+                sb.Append("<" & prefix & "_TYPE>" & Text(f("FIELD_TYPE")) & "</" & prefix & "_TYPE>")
+                sb.Append("<" & prefix & "_SIZE>" & Text(f("FIELD_SIZE")) & "</" & prefix & "_SIZE>")
+                sb.Append("<" & prefix & "_MANDATORY>" & Text(f("MANDATORY")) & "</" & prefix & "_MANDATORY>")
+                sb.Append("<" & prefix & "_UPDATE>Y</" & prefix & "_UPDATE>")
+            Next
+            Return "<CAPTURE_FORMAT>" & sb.ToString() & "</CAPTURE_FORMAT>"
+        End Function
+
+        ''' <summary>The code lists of a form's fields as FIELD_LIST tags.</summary>
+        Friend Function Features(formId As String) As String
+            Dim sb As New StringBuilder()
+            For Each f As DataRow In FormFields(formId).Rows
+                If Text(f("CODE_LIST")) <> "" Then sb.Append("<" & Text(f("FIELD_NAME")) & "_LIST>" & Text(f("CODE_LIST")) & "</" & Text(f("FIELD_NAME")) & "_LIST>")
+            Next
+            Return sb.ToString()
+        End Function
+
+        Friend Function FieldList(formId As String) As String
+            Return String.Join(",", FormFields(formId).Rows.Cast(Of DataRow).Select(Function(f) Text(f("FIELD_NAME"))))
+        End Function
+
+        ''' <summary>Saves the form's fields found in data to its entity: an update of the row keyed by key, or an insert.</summary>
+        Friend Function SaveForm(formId As String, data As Dictionary(Of String, String), key As String, owner As KeyValuePair(Of String, String)) As String
+            Dim form = FormRow(formId)
+            Dim names = FormFields(formId).Rows.Cast(Of DataRow).Select(Function(f) Text(f("FIELD_NAME"))).Where(Function(n) data.ContainsKey(n) AndAlso n <> owner.Key).ToList()
+            Dim entity = Text(form("TABLE_NAME")), keyField = Text(form("KEY_FIELD"))
+            Dim args As New List(Of Object) From {"@K", key, "@O", owner.Value}
+            For i = 0 To names.Count - 1
+                args.AddRange({"@P" & i, If(data(names(i)) = "", Nothing, data(names(i)))})
+            Next
+            If key <> "" Then
+                Dim sets = String.Join(", ", names.Select(Function(n, i) n & " = @P" & i))
+                If names.Count = 0 OrElse Execute("UPDATE " & entity & " SET " & sets & " WHERE " & keyField & " = @K AND " & owner.Key & " = @O", args.ToArray()) = 0 Then Return ""
+                Return key
+            End If
+            Dim columns = String.Join(", ", names.Concat({owner.Key}))
+            Dim values = String.Join(", ", names.Select(Function(n, i) "@P" & i).Concat({"@O"}))
+            Return Execute("INSERT INTO " & entity & " (" & columns & ") VALUES (" & values & ")", args.ToArray()).ToString()
+        End Function
+
+    End Module
+
+End Namespace
