@@ -775,6 +775,20 @@ Public Module DotNetFunctions
         'Buttons for application structure/infrastructure style maintenance forms
         Application = 32
         GetGot = 64
+
+        'The same buttons under the names the modules and the desktop use
+        Cancel = Close
+        Leaving = Close
+        SaveButton = Save
+        SaveButtonVisible = Save
+        Deleting = Save
+        Output = PDF
+        Attachments = Attachment
+        mfbAttachments = Attachment
+        mfbSubmit = ETeach
+        mfbPostGotVacancy = GetGot
+        KeySelection = Application
+        NewButtonVisible = 128
     End Enum
 
 End Module

@@ -1050,7 +1050,7 @@ Public Module HRSQLControl
 		End If
 		
 		If gfncQueryType(strQueryID) <> "V" Then
-			gsubAddSelection(gfncGridEntity(strQueryID), strAccess, gfncBuildWhere)
+			gsubAddSelection(gfncQueryEntity(strQueryID), strAccess, gfncBuildWhere)
 		End If
 		
 	End Function

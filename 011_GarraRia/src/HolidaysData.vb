@@ -45,7 +45,7 @@ Partial Public Class HolidaysData
     ' ----------------------------------------------------------------------
     Public Function ExtractData(list As Boolean) As List(Of HolidayBalance) Implements IHolidaysData.ExtractData
         ' ----------------------------------------------------------------------
-        Return ConvertRecordsetToList(ExtractData)
+        Return ConvertRecordsetToList(Me.ExtractData())
     End Function
     ' ----------------------------------------------------------------------
     Public Sub UpdateData(lstHolidayBalance As List(Of HolidayBalance)) Implements IHolidaysData.UpdateData

@@ -15,7 +15,8 @@ Public Class frmChangePassword
     Private mPasswordSalt As String
     Private mIsValidChange As Boolean = False
 
-    Public Function GetArguments() As Boolean
+    Public Function GetArguments(Optional ByVal strCompany As String = "", Optional ByVal strIcon As String = "") As Boolean
+        If strIcon <> String.Empty AndAlso IO.File.Exists(strIcon) Then Icon = New Icon(strIcon)
         ' Blocks until the dialog closes, so the result is whatever the buttons left in
         ' mIsValidChange.
         Me.ShowDialog()

@@ -19,7 +19,7 @@ Public Class frmChangeSchool
 
     Private Sub frmChangeSchool_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         SchoolChanged = False
-        _searchDebouncer = New Debouncer.c(TimeSpan.FromSeconds(0.75), AddressOf Search)
+        _searchDebouncer = New Debouncer(TimeSpan.FromSeconds(0.75), AddressOf Search)
 
         subIdentifyConfigs(arrConfigs)
         ' Both names share one list until Search assigns a new list to arrConfigs, so the
@@ -234,7 +234,7 @@ Public Class frmChangeSchool
         Me.Close()
     End Sub
 
-    Private _searchDebouncer As Debouncer.c
+    Private _searchDebouncer As Debouncer
 
     Private Sub btnOK_Click(sender As System.Object, e As System.EventArgs) Handles btnOK.Click
         ApplySelectedConfig(SelectedConfig)

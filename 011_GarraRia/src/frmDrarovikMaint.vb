@@ -136,7 +136,7 @@ Public Class frmDrarovikMaint
         If GridCallBack IsNot Nothing Then
             ' This runs on every close, whether after save or cancel, and passes the mode and the
             ' final FormChanged value.
-            GridCallBack(mMode, mFormChanged)
+            GridCallBack.Invoke(mMode, mFormChanged)
         End If
     End Sub
 

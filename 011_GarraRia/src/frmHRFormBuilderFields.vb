@@ -28,7 +28,7 @@ Public Class frmHRFormBuilderFields
 
     Private Sub cmdBack_Click(sender As Object, e As EventArgs) Handles cmdBack.Click
         Me.Close()
-        Dim frmHRFormDetails As New frmHRFormBuilderDetails
+        Dim frmHRFormDetails As New frmHRFormBuilder
         frmHRFormDetails.Show()
     End Sub
 
@@ -51,19 +51,19 @@ Public Class frmHRFormBuilderFields
         lstSelectedFields.Items.Add(listItem)
     End Sub
 
-    Private Sub cmdMultipleInclude_Click(sender As Object, e As EventArgs) Handles cmdSingleInclude.Click
+    Private Sub cmdMultipleInclude_Click(sender As Object, e As EventArgs) Handles cmdMultipleInclude.Click
         lstSelectedFields.Items.AddRange(lstAvailableFields.Items)
 
         lstAvailableFields.Items.Clear()
     End Sub
 
-    Private Sub cmdSingleRemove_Click(sender As Object, e As EventArgs) Handles cmdSingleInclude.Click
+    Private Sub cmdSingleRemove_Click(sender As Object, e As EventArgs) Handles cmdSingleRemove.Click
         Dim index = lstAvailableFields.SelectedIndex
         lstAvailableFields.Items.Add(lstSelectedFields.Items)
         lstSelectedFields.Items.RemoveAt(index)
     End Sub
 
-    Private Sub cmdMultipleRemove_Click(sender As Object, e As EventArgs) Handles cmdSingleInclude.Click
+    Private Sub cmdMultipleRemove_Click(sender As Object, e As EventArgs) Handles cmdMultipleRemove.Click
     End Sub
 
     Private Sub cmdEditFilter_Click(sender As Object, e As EventArgs) Handles cmdEditFilter.Click

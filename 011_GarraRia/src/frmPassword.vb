@@ -49,7 +49,7 @@ Public Class frmPassword
                 Me.Close()
                 ' The target form is named "module.formName", for example "Payroll" and "frmRates"
                 ' give "Payroll.frmRates".
-                gsubLaunchForm(mModules, mstrModule & "." & mstrFormName, Me.Parent, mobjEnvironment, Nothing, Nothing, Nothing, mobjToolbar, marrFormLoad, New Object() {}, False)
+                DotNetFunctions.gsubLaunchForm(mModules, mstrModule & "." & mstrFormName, Me.Parent, mobjEnvironment, Nothing, Nothing, Nothing, mobjToolbar, marrFormLoad, New Object() {}, False)
             Catch ex As Exception
                 ' Launch failures are shown as full exception text instead of propagating to the
                 ' caller.
