@@ -96,3 +96,43 @@ INSERT INTO ADMGENFR (VARIATION_ID, SEQ_ID, USER_ID, GEN_CODE_FILTER) VALUES ('S
 INSERT INTO ADMFEATURE (TOGGLE_ID, TOGGLE_CODE, TOGGLE_DESC, ACTIVATION_CODE, IS_ACTIVE) VALUES (1, 'NEWDESK', 'New desktop', 'A1B2C3', 1);
 INSERT INTO ADMFEATSTATUS (TOGGLE_ID, TEMPLATE_ID, STATUS, CREATEDE_DATE) VALUES (1, 'SELV', 0, '2025-01-01');
 INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, START_DATE, FWP, MON_WORK_DAY, TUE_WORK_DAY, WED_WORK_DAY, THU_WORK_DAY, FRI_WORK_DAY, SAT_WORK_DAY, SUN_WORK_DAY) VALUES ('SELV', '1', '!', 'Full time', '37', 'Y', '2024-09-01', 'N', 'Y', 'Y', 'Y', 'Y', 'Y', 'N', 'N');
+
+-- ---------------------------------------------------------------------------------------------
+-- 009_LanveRix (issue 7): employees with an HR record, user-defined fields, a saved query with
+-- its group and export, bureau organisations and workflow actions
+-- ---------------------------------------------------------------------------------------------
+INSERT IGNORE INTO PNLSTATUS (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'A', 'Active'), ('SELV', 'L', 'Leaver');
+INSERT IGNORE INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME) VALUES ('SELV', 'E100', 'Alex', 'Taylor'), ('SELV', 'E101', 'Sam', 'Jones');
+UPDATE PNLEMPMST SET KNOWNAS = 'Alex Taylor', STATUS_ID = 'A', TEMPLATE_ID = 'SELV', START_DATE = '2020-09-01', HOME_ADD_1 = '1 High Street', HOME_ADD_2 = 'Selby', HOME_POST_CODE = 'YO8 1AA' WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100';
+UPDATE PNLEMPMST SET KNOWNAS = 'Sam Jones', STATUS_ID = 'A', TEMPLATE_ID = 'SELV', START_DATE = '2022-01-04', HOME_ADD_1 = '2 Low Road', HOME_ADD_2 = 'York', HOME_POST_CODE = 'YO1 2BB' WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E101';
+INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, END_DATE) VALUES
+  ('SELV', 1, 'E100', 'Lecturer', '2020-09-01', NULL), ('SELV', 2, 'E101', 'Administrator', '2022-01-04', NULL);
+INSERT INTO PNLEMPDAY (VARIATION_ID, SEQ_ID, EMP_ID, DIARY_DATE, TYPE_ID, DESCRIPTION) VALUES
+  ('SELV', 1, 'E100', '2026-12-14', 'T', 'First aid course'), ('SELV', 2, 'E100', '2026-12-21', 'A', 'Annual leave');
+-- The employee's custom fields: one category, a mandatory and a warning field.
+INSERT INTO ADMUDCAT (VARIATION_ID, CAT_SEQ_ID, ENTITY_ID, MODULE_ID, DESCRIPTION) VALUES ('SELV', 1, 'PNLEMPMST', 'PNL', 'Staff Extras');
+INSERT INTO ADMUDDEF (CAT_SEQ_ID, UD_SEQ_ID, DESCRIPTION, TYPE_ID, MANDATORY, END_RANGE, THIRD_PARTY) VALUES
+  (1, 1, 'Locker number', 'S', 'M', '10', 'N'), (1, 2, 'Car registration', 'S', 'W', '10', 'N');
+-- A saved query of the administrator in the group STD, with its columns and one export.
+INSERT INTO ADMQGROUP (USER_ID, CODE_ID, DESCRIPTION) VALUES ('ADMIN', 'STD', 'Standard');
+INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE, ACCESS_BY_ALL, APPLY_ACCESS_FILTER, GROUP_CODE) VALUES
+  ('ADMIN', 'Q0001', 'PNLEMPMST', 'All staff', 'Q', 'N', 'N', 'STD');
+INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES
+  ('ADMIN', 'Q0001', 'PNLEMPMST.EMP_ID', 'Y', 1, '', ''), ('ADMIN', 'Q0001', 'PNLEMPMST.KNOWNAS', 'Y', 2, '', ''),
+  ('ADMIN', 'Q0001', 'PNLEMPMST.STATUS_ID', 'Y', 3, '=', 'A');
+INSERT INTO ADMQEXPORT (QUERY_ID, EXPORT_REFERENCE, DESCRIPTION, CREATE_FILE, DOCUMENT_NAME) VALUES ('Q0001', 'X0001', 'Staff list', '/tmp/staff.csv', '');
+-- Bureau: two payroll organisations and the workflow actions they can be given.
+INSERT INTO ADMWFACTIONS (VARIATION_ID, CODE_ID, DESCRIPTION, AF_ID) VALUES ('SELV', 'PAYRUN', 'Payroll run', 'PAYORGS'), ('SELV', 'CLOSE', 'Period closed', 'PAYORGS');
+INSERT INTO PAYORGS (VARIATION_ID, CODE_ID, DESCRIPTION, COMPANY_ID, RESP_USER_ID, PAY_DATE_DAY, PAY_LOCK_DAY, LAST_ACTION_ID) VALUES
+  ('SELV', 'ORG1', 'Selby Academy', 'SELV', 'ADMIN', 25, 20, ''), ('SELV', 'ORG2', 'York Primary', 'SELV', 'ADMIN', 28, 22, '');
+
+-- ---------------------------------------------------------------------------------------------
+-- 015_SelvoZa (issue 8)
+-- ---------------------------------------------------------------------------------------------
+-- The application password (Selvoza#App1), which the connection manager sets for the database
+-- login of the configuration (User selvoza): a blank user ID with it opens frmAdministrator.
+INSERT INTO ADMUSER (USER_ID, EXTERNAL_USER_ID, NAME, PASSWORD_ID, PASSWORD_SALT, GLOBAL_ACCESS,
+  DEFAULTS, VARIATION_ID, GROUP_ID, DATA_X, CUSTOM_SQL, MENU_ACCESS, HR_ACCESS, DATA_ACCESS, ACCESS_DRIVER)
+VALUES ('SELVOZA', '', 'Application password',
+  '$2a$11$S20ILBXpsIfQAJSSY0WTh.U2qtMjqY3q5h4lxbQEDLHzSFlCGbMre', '$2a$11$S20ILBXpsIfQAJSSY0WTh.',
+  0, 'NO', 'SELV', '', '0', 'N', 'F', 'F', 'F', '');

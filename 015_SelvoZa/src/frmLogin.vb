@@ -639,7 +639,7 @@ Public Class frmLogin
             ' Using SSO; 'automated' login
             ' Get the user and set the appropriate environment vars which will tell the app who
             ' the present user is
-            Dim windowsUserId As String = Environment.UserName
+            Dim windowsUserId As String = System.Environment.UserName
             Dim appUser As String = GetUserFromWindowsUserName(windowsUserId)
 
             If appUser = String.Empty Then
@@ -658,7 +658,7 @@ Public Class frmLogin
 
             Me.Visible = False
 
-            If Not SelectCompany() Then
+            If Not SelectCompany(String.Empty) Then
                 End
             Else
                 mobjEnvironment.HREnvironment.InitialiseModulus()
@@ -827,7 +827,7 @@ Public Class frmLogin
 
             Me.Visible = False
 
-            If Not SelectCompany() Then
+            If Not SelectCompany(String.Empty) Then
                 Close()
                 CloseEnvironment()
                 Exit Sub
@@ -1143,6 +1143,29 @@ Public Class frmLogin
         End If
 
         Return False
+
+    End Function
+
+    ''' <summary>
+    ''' Checks the application password (the password that the connection manager sets for the
+    ''' configuration's database user) given as the PASSWORD argument: 1 when it matches, -1 when
+    ''' none is set up, 0 otherwise.
+    ''' </summary>
+    Private Function VerifyApplicationPassword(ByVal strArguments As String) As Integer
+
+        Dim strPassword As String = gfncGetArgument(strArguments, "PASSWORD")
+        Dim rsTemp As ADODB.Recordset = gfncExecute("SELECT PASSWORD_ID AS PASSWORD, PASSWORD_SALT FROM ADMUSER WHERE rtrim(USER_ID) = ?", "", USER_ID())
+
+        Try
+            If rsTemp.EOF OrElse Trim(gfncGetValue(rsTemp.Fields("PASSWORD")).ToString) = String.Empty Then Return -1
+
+            Dim strSalt As String = Trim(gfncGetValue(rsTemp.Fields("PASSWORD_SALT")).ToString)
+            If strSalt <> String.Empty Then strPassword = EncodePassword(strPassword, strSalt)
+
+            Return If(Trim(rsTemp.Fields("PASSWORD").Value) = strPassword, 1, 0)
+        Finally
+            gsubCloseRecordSet(rsTemp)
+        End Try
 
     End Function
 

@@ -15,6 +15,7 @@ Namespace Infragistics.Shared
         Implements IEnumerable(Of T)
 
         Protected ReadOnly List As New List(Of T)
+        Private ReadOnly mByKey As New Dictionary(Of String, T)(StringComparer.OrdinalIgnoreCase)
         Public Event Changed As EventHandler
 
         Default Public Overridable ReadOnly Property Item(ByVal index As Integer) As T
@@ -25,9 +26,9 @@ Namespace Infragistics.Shared
 
         Default Public Overridable ReadOnly Property Item(ByVal key As String) As T
             Get
-                Dim i As Integer = IndexOf(key)
-                If i < 0 Then Throw New ArgumentException("Key not found: " & key, "key")
-                Return List(i)
+                Dim o As T = Find(key)
+                If o Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
+                Return o
             End Get
         End Property
 
@@ -46,7 +47,15 @@ Namespace Infragistics.Shared
         End Function
 
         Public Function Exists(ByVal key As String) As Boolean
-            Return IndexOf(key) >= 0
+            Return Find(key) IsNot Nothing
+        End Function
+
+        ' By the key index, or by a search when a key changed after the object was added.
+        Private Function Find(ByVal key As String) As T
+            Dim o As T = Nothing
+            If key IsNot Nothing AndAlso mByKey.TryGetValue(key, o) AndAlso String.Equals(o.Key, key, StringComparison.OrdinalIgnoreCase) AndAlso List.Contains(o) Then Return o
+            Dim i As Integer = IndexOf(key)
+            Return If(i < 0, Nothing, List(i))
         End Function
 
         Public Function Contains(ByVal obj As T) As Boolean
@@ -61,6 +70,7 @@ Namespace Infragistics.Shared
         Public Overridable Sub Insert(ByVal index As Integer, ByVal obj As T)
             If obj.Key <> "" AndAlso Exists(obj.Key) Then Throw New ArgumentException("Key already exists: " & obj.Key, "key")
             List.Insert(index, obj)
+            If obj.Key <> "" Then mByKey(obj.Key) = obj
             OnAdded(obj)
             OnChanged()
         End Sub
@@ -72,7 +82,7 @@ Namespace Infragistics.Shared
         End Sub
 
         Public Sub Remove(ByVal obj As T)
-            If List.Remove(obj) Then OnRemoved(obj) : OnChanged()
+            If List.Remove(obj) Then Unindex(obj) : OnRemoved(obj) : OnChanged()
         End Sub
 
         Public Sub Remove(ByVal key As String)
@@ -83,6 +93,7 @@ Namespace Infragistics.Shared
         Public Sub RemoveAt(ByVal index As Integer)
             Dim o As T = List(index)
             List.RemoveAt(index)
+            Unindex(o)
             OnRemoved(o)
             OnChanged()
         End Sub
@@ -90,10 +101,16 @@ Namespace Infragistics.Shared
         Public Sub Clear()
             Dim old As New List(Of T)(List)
             List.Clear()
+            mByKey.Clear()
             For Each o As T In old
                 OnRemoved(o)
             Next
             OnChanged()
+        End Sub
+
+        Private Sub Unindex(ByVal obj As T)
+            Dim o As T = Nothing
+            If obj.Key IsNot Nothing AndAlso mByKey.TryGetValue(obj.Key, o) AndAlso o Is obj Then mByKey.Remove(obj.Key)
         End Sub
 
         Protected Overridable Sub OnAdded(ByVal obj As T)

@@ -50,19 +50,6 @@ Namespace Infragistics.Win
 
     Public Class FontData
         Public Property Bold As DefaultableBoolean
-        Public Property Italic As DefaultableBoolean
-        Public Property Underline As DefaultableBoolean
-        Public Property Name As String
-        Public Property SizeInPoints As Single
-
-        ' The font these settings give when laid over the base font.
-        Public Function ToFont(ByVal baseFont As Font) As Font
-            Dim style As FontStyle = baseFont.Style
-            If Bold = DefaultableBoolean.True Then style = style Or FontStyle.Bold
-            If Italic = DefaultableBoolean.True Then style = style Or FontStyle.Italic
-            If Underline = DefaultableBoolean.True Then style = style Or FontStyle.Underline
-            Return New Font(If(String.IsNullOrEmpty(Name), baseFont.FontFamily.Name, Name), If(SizeInPoints > 0, SizeInPoints, baseFont.SizeInPoints), style)
-        End Function
     End Class
 
     Public MustInherit Class AppearanceBase
@@ -76,6 +63,8 @@ Namespace Infragistics.Win
         Public Property TextHAlign As HAlign
         Public Property TextVAlign As VAlign
         Public Property ThemedElementAlpha As Alpha
+        Public Property BorderAlpha As Alpha
+        Public Property ImageBackground As Image
         Public Property FontData As New FontData
 
         Public Property TextVAlignAsString As String
@@ -91,23 +80,7 @@ Namespace Infragistics.Win
             BackColor = Color.Empty : BackColor2 = Color.Empty : BackGradientStyle = GradientStyle.Default
             BorderColor = Color.Empty : BorderColor2 = Color.Empty : ForeColor = Color.Empty
             Image = Nothing : TextHAlign = HAlign.Default : TextVAlign = VAlign.Default
-            ThemedElementAlpha = Alpha.Default : FontData = New FontData
-        End Sub
-
-        ' The image as a picture: an Image, or a key/index into the given list.
-        Public Function GetImage(ByVal images As ImageList) As Image
-            If TypeOf Image Is Image Then Return CType(Image, Image)
-            If images Is Nothing OrElse Image Is Nothing Then Return Nothing
-            If TypeOf Image Is Integer AndAlso CInt(Image) >= 0 AndAlso CInt(Image) < images.Images.Count Then Return images.Images(CInt(Image))
-            If TypeOf Image Is String AndAlso images.Images.ContainsKey(CStr(Image)) Then Return images.Images(CStr(Image))
-            Return Nothing
-        End Function
-
-        ' Lays the colours and font that are set onto a control.
-        Public Sub ApplyTo(ByVal ctl As Control)
-            If Not BackColor.IsEmpty AndAlso BackColor <> Color.Transparent Then ctl.BackColor = BackColor
-            If Not ForeColor.IsEmpty Then ctl.ForeColor = ForeColor
-            If FontData.Bold <> DefaultableBoolean.Default OrElse FontData.Italic <> DefaultableBoolean.Default OrElse FontData.Underline <> DefaultableBoolean.Default Then ctl.Font = FontData.ToFont(ctl.Font)
+            ThemedElementAlpha = Alpha.Default : BorderAlpha = Alpha.Default : ImageBackground = Nothing : FontData = New FontData
         End Sub
     End Class
 
@@ -154,6 +127,7 @@ Namespace Infragistics.Win
     Public Class ValueList
         Public Property Key As String
         Public Property SelectedIndex As Integer = -1
+        Public Property PreferredDropDownSize As Size
         Public ReadOnly Property ValueListItems As New ValueListItemsCollection
 
         Public Sub New()
@@ -181,7 +155,7 @@ Namespace Infragistics.Win
     Public Class UIElement
         Public Property Rect As Rectangle
         Public Property Parent As UIElement
-        Public Property Enabled As Boolean = True
+        Private mEnabled As Boolean = True
         Public Property Context As Object
         Public Property SelectableItem As Object
         Public ReadOnly Property ChildElements As New List(Of UIElement)
@@ -194,6 +168,15 @@ Namespace Infragistics.Win
             Me.Rect = rect
             If parent IsNot Nothing Then parent.ChildElements.Add(Me)
         End Sub
+
+        Public Overridable Property Enabled As Boolean
+            Get
+                Return mEnabled
+            End Get
+            Set(ByVal value As Boolean)
+                mEnabled = value
+            End Set
+        End Property
 
         Public Function GetDescendant(ByVal type As Type) As UIElement
             For Each child As UIElement In ChildElements

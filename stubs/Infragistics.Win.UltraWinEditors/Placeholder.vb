@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinEditors
-    Friend Class Placeholder
-    End Class
-End Namespace

@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinExplorerBar
-    Friend Class Placeholder
-    End Class
-End Namespace

@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinGrid.ExcelExport
-    Friend Class Placeholder
-    End Class
-End Namespace

@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinGrid
-    Friend Class Placeholder
-    End Class
-End Namespace

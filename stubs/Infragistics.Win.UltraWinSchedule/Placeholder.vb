@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinSchedule
-    Friend Class Placeholder
-    End Class
-End Namespace

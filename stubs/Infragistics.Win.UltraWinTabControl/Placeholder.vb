@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinTabControl
-    Friend Class Placeholder
-    End Class
-End Namespace

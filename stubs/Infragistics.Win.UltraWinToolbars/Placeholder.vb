@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinToolbars
-    Friend Class Placeholder
-    End Class
-End Namespace

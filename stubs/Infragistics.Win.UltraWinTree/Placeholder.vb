@@ -1,4 +1,0 @@
-Namespace Infragistics.Win.UltraWinTree
-    Friend Class Placeholder
-    End Class
-End Namespace
