@@ -26,6 +26,7 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
   ('P', 'JSE',  'UK', 'JSE', 'ORG_NAME',   'Organisation name',  0, '', 'Selvoza College', 'S'),
   ('P', 'JSE',  'UK', 'JSE', 'CONFIG_XML', 'Configuration file', 0, '', 'config.xml',      'S'),
   ('P', 'JSE',  'UK', 'JSE', 'DATAVAULT',  'Data vault version', 0, '', '1.0.0',           'S'),
+  ('P', 'JSE',  'UK', 'JSE', 'HESAPASSWD', 'Connection manager password (selvoza, gfncEncrypt)', 0, '', '9J3VU9C55ZK1R3', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'NOTE_ID',    'Note id',            0, '', '0',               'I'),
   ('P', 'SELV', 'UK', 'ADM', 'ADRES_ID',   'Address id',         0, '', '0',               'I'),
   ('P', 'SELV', 'UK', 'ADM', 'EVENT',      'Event',              0, '', '0',               'I'),
@@ -136,3 +137,18 @@ INSERT INTO ADMUSER (USER_ID, EXTERNAL_USER_ID, NAME, PASSWORD_ID, PASSWORD_SALT
 VALUES ('SELVOZA', '', 'Application password',
   '$2a$11$S20ILBXpsIfQAJSSY0WTh.U2qtMjqY3q5h4lxbQEDLHzSFlCGbMre', '$2a$11$S20ILBXpsIfQAJSSY0WTh.',
   0, 'NO', 'SELV', '', '0', 'N', 'F', 'F', 'F', '');
+
+-- ---------------------------------------------------------------------------------------------
+-- 013_QuaneLia (Recruitment): one open vacancy at a location, with its stages, and the code lists
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO PNLVACSTA (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'V', 'Vacant'), ('SELV', 'F', 'Filled');
+INSERT INTO PNLSTAGES (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID) VALUES ('SELV', '01', 'Application received', 'A'), ('SELV', '02', 'Interview', 'A'), ('SELV', '03', 'Offer', 'A');
+INSERT INTO PNLTITLE (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'MR', 'Mr'), ('SELV', 'MS', 'Ms');
+INSERT INTO PNLRECRES (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'WEB', 'Website');
+INSERT IGNORE INTO PNLLOCS (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'YORK', 'York');
+INSERT INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION, REFERENCE_ID, RE_ADVERTISEMENT, LOC_ID, CURRENT_ID, HOURS, WEEKS_PER_YEAR) VALUES ('SELV', 'VAC001', 'Teacher of Mathematics', 'VAC001', 'N', 'YORK', 'V', 37.5, 39);
+INSERT INTO PNLVACST (VARIATION_ID, VACANCY_ID, SEQ_ID, STAGE_ID, U_VERSION) VALUES ('SELV', 'VAC001', 1, '01', '!'), ('SELV', 'VAC001', 2, '02', '!');
+INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_TITLE, CAN_FORENAME, CAN_SURNAME, STAGE_ID) VALUES ('SELV', 'VAC001', '0000000001', '!', 'MS', 'Ann', 'Walker', '01');
+-- The company has been defined (an empty EMPIDGEN makes the desktop open the company definition first).
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'PNL', 'EMPIDGEN', 'Employee id generation', 0, '', 'M', 'S');

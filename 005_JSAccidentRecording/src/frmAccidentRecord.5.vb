@@ -6,7 +6,7 @@ Imports GarraRia.HRScreenFunctions
 Partial Public Class frmAccidentRecord
     Inherits GarraRia.frmDrarovikMaint
 
-    Private Sub frmAccidentRecord_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmAccidentRecord_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Static locals here belong to this form instance, so the arguments are read only on the
         ' first Load even if Load fires again.

@@ -263,22 +263,22 @@ Partial Public Class frmAccidentRecord
 
     End Sub
 
-    Private Sub gexWitness_Click()
+    Private Sub gexWitness_Click() Handles gexWitness.Click
         ' Edit is enabled for visitor rows only when the user is not enquiry-only and Mode is
         ' neither "E" nor "D".
         If gexWitness.GetValue("WHO_ID") = "V" And _
             mbolUserEnquiryOnly = False And _
             Mode <> "E" And _
             Mode <> "D" Then
-            CostGridButtons.cmdEdit.Enabled = True
+            WitnessGridButtons.cmdEdit.Enabled = True
         Else
             ' For every other row the QLS flag decides: integrated forms disable Edit, otherwise
             ' Edit stays enabled even in modes "E" and "D".
             If mbolQLSIntegrated Then
                 ' Don't allow users to change information in the witness grid
-                CostGridButtons.cmdEdit.Enabled = False
+                WitnessGridButtons.cmdEdit.Enabled = False
             Else
-                CostGridButtons.cmdEdit.Enabled = True
+                WitnessGridButtons.cmdEdit.Enabled = True
             End If
         End If
     End Sub

@@ -213,7 +213,7 @@ Partial Public Class frmConnManager
 
         End If
 
-        frmChangePassword.GetArguments(txtWebClient.Text, myico)
+        Call New GarraRia.frmChangePassword().GetArguments(txtWebClient.Text, myico)
 
 
     End Sub
@@ -285,7 +285,7 @@ Partial Public Class frmConnManager
         gsubHighLight()
     End Sub
 
-    Private Sub txtWebClient_Enter(sender As Object, e As EventArgs)
+    Private Sub txtWebClient_Enter(sender As Object, e As EventArgs) Handles txtWebClient.Enter
         gsubHighLight()
     End Sub
 

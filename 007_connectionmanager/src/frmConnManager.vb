@@ -169,7 +169,7 @@ Partial Public Class frmConnManager
         nonEncryptedSettings = New Dictionary(Of String, String) From {
             {"WebRef", "WebRef"},            {"NavServicesURL", "NavServicesURL"},
             {"NavGenJournalURL", "NavGenJournalURL"},            {"NavCOAURL", "NavCOAURL"},
-            {"NavGLSetupURL", "NavGLSetupURL"},            {"NavProjectsURL", "NavProjectsURL"}
+            {"NavGLSetupURL", "NavGLSetupURL"},            {"NavProjectsURL", "NavProjectsURL"}, {"CompanyCode", "CompanyCode"}
         }
 
     End Sub

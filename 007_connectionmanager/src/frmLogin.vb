@@ -30,7 +30,7 @@ Public Class frmLogin
         For Each file As String In My.Computer.FileSystem.GetFiles( _
             gfncGetCommonAppDataPath())
             If file.EndsWith(".config") Then
-                Dim strDisplayName As String = file
+                Dim strDisplayName As String = IO.Path.GetFileName(file)
                 If file.Contains("\") Then
                     ' This keeps the text after the last backslash, e.g. "dir\SelvoZa.exe.config"
                     ' gives "SelvoZa.exe.config".

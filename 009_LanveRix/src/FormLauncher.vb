@@ -190,7 +190,7 @@ Public Class FormLauncher
         vb6.gsubLaunchDLLForm(xmlArguments, environment)
 
         ' The COM launcher is fully released before data access is reinitialised below.
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(vb6)
+        If System.Runtime.InteropServices.Marshal.IsComObject(vb6) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(vb6)
 
         Dim ModulusNotRequired As New Generic.List(Of String)
         With ModulusNotRequired
@@ -265,7 +265,7 @@ Public Class FormLauncher
         Dim vb6 As Object = CreateObject(fncDLLName(formName) & ".FormLauncher")
         Dim vb6Form As Object = vb6.fncGetForm(formName, environment)
         vb6Form.GetArguments(args)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(vb6)
+        If System.Runtime.InteropServices.Marshal.IsComObject(vb6) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(vb6)
 
         Return args
 

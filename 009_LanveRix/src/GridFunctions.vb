@@ -880,5 +880,38 @@ Module GridFunctions
         Return strBufferContainer.ToString()
     End Function
 
+    ''' <summary>
+    ''' The grid's visible columns of band 0 as CSV: a line of header captions, then one line per
+    ''' data row (only the selected rows when selectedRowsOnly), each line ending in a line break.
+    ''' </summary>
+    Public Function CreateCSVFromGrid(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal selectedRowsOnly As Boolean) As String
+        Dim columns As New List(Of Infragistics.Win.UltraWinGrid.UltraGridColumn)
+        Dim column As Infragistics.Win.UltraWinGrid.UltraGridColumn = grid.DisplayLayout.Bands(0).GetFirstVisibleCol
+        Do While column IsNot Nothing
+            columns.Add(column)
+            column = column.GetRelatedVisibleColumn(Infragistics.Win.UltraWinGrid.VisibleRelation.Next)
+        Loop
+
+        Dim csv As New StringBuilder
+        csv.AppendLine(String.Join(",", columns.Select(Function(c) CsvField(c.Header.Caption))))
+        Dim rows As IEnumerable = If(selectedRowsOnly, CType(grid.Selected.Rows, IEnumerable), grid.Rows.GetRowEnumerator(Infragistics.Win.UltraWinGrid.GridRowType.DataRow, Nothing, Nothing))
+        For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In rows
+            If row.IsGroupByRow Then Continue For
+            csv.AppendLine(String.Join(",", columns.Select(Function(c) CsvField(row.GetCellText(c)))))
+        Next
+        Return csv.ToString()
+    End Function
+
+    ''' <summary>Every data row of the grid as CSV, for a query export.</summary>
+    Public Function CreateCSVExportFromGrid(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid) As Object
+        Return CreateCSVFromGrid(grid, False)
+    End Function
+
+    ''' <summary>A CSV field, quoted when it holds a comma, quote or line break.</summary>
+    Private Function CsvField(ByVal value As String) As String
+        If value Is Nothing Then Return String.Empty
+        If value.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return value
+        Return """" & value.Replace("""", """""") & """"
+    End Function
 
 End Module

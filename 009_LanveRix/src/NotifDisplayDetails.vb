@@ -1,4 +1,5 @@
 Imports GarraRia
+Imports Environment = System.Environment
 Public Class NotifDisplayDetails
     'retrieves the tag of the listview item selected of notifi that the error details are about
     'receives a ListViewItem parameter which contains the exception that needs to be displayed

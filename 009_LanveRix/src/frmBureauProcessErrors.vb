@@ -28,7 +28,7 @@ Public Class frmBureauProcessErrors
         Export()
     End Sub
 
-    Private Sub dgvErrors_ColumnHeaderMouseClick(ByVal sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub dgvErrors_ColumnHeaderMouseClick(ByVal sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvErrors.ColumnHeaderMouseClick
 
         'Variable declaration.
         Dim columnIndex As Integer = e.ColumnIndex

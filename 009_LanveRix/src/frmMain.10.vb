@@ -264,7 +264,7 @@ Partial Public Class frmMain
                             ' An OLD_ATTACH setting of "YES" in the INI keeps the VB6 attachment
                             ' screen. Any other value uses the .NET form.
                             If GarraRia.HRGlobalFunctions.gfncINI("OLD_ATTACH", True) = "YES" Then
-                                drarovikEnv.Forms.LaunchVB6Form("frmEADM008", "A", "PNLEMPMST", String.Empty, empId)
+                                drarovikEnv.Forms.LaunchVB6Form("frmEADM008", {"A", "PNLEMPMST", String.Empty, empId})
                             Else
                                 drarovikEnv.Forms.LaunchDotNetForm("GarraRia", "frmAttachments", Nothing, Nothing, "A", "", "PNLEMPMST")
                             End If
@@ -277,7 +277,7 @@ Partial Public Class frmMain
                                 Dim attachLevel As String = IIf(cargs("entity") = "PAYAUDDET", "PAYINPDET", cargs("entity")).ToString()
 
                                 If GarraRia.HRGlobalFunctions.gfncINI("OLD_ATTACH", True) = "YES" Then
-                                    drarovikEnv.Forms.LaunchVB6Form("frmEADM008", "A", attachLevel, lineId)
+                                    drarovikEnv.Forms.LaunchVB6Form("frmEADM008", {"A", attachLevel, lineId})
                                 Else
                                     drarovikEnv.Forms.LaunchDotNetForm("GarraRia", "frmAttachments", Nothing, Nothing, "A", lineId, attachLevel)
                                 End If
@@ -292,7 +292,7 @@ Partial Public Class frmMain
                     Case "hrRecordWorkflow"
                         ' Workflow
                         If cargs Is Nothing Then
-                            drarovikEnv.Forms.LaunchVB6Form("frmEADM027", "PNLEMPMST", empId, "")
+                            drarovikEnv.Forms.LaunchVB6Form("frmEADM027", {"PNLEMPMST", empId, ""})
                         Else
                             Dim attachLevel As String = IIf(cargs("entity") = "PAYAUDDET", "PAYINPDET", cargs("entity")).ToString()
 

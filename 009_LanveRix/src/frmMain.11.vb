@@ -352,7 +352,7 @@ Partial Public Class frmMain
         Else
             groupId = e.Item.Group.Key
         End If
-        DrarovikEnv.Xml.QuerySaveDef(e.Item.Key, GetGroupId(groupId))
+        DrarovikEnv.Xml.QuerySaveDef(e.Item.Key, GetGroupId(groupId), "", "")
     End Sub
 #End Region
     Private Sub queriesGrid_AfterRowActivate(sender As Object, e As EventArgs) Handles queriesGrid.AfterRowActivate
@@ -360,7 +360,7 @@ Partial Public Class frmMain
         ' With no row or a group-by row, the details group tools are reset. Otherwise View and
         ' Edit follow the Boolean in each tool's SharedProps.Tag, and a Nothing tag gives False.
         If row Is Nothing OrElse row.IsGroupByRow = True Then
-            mQueriesRibbon.SetRibbonGroupToolsState("queriesDetailsGroup")
+            mQueriesRibbon.SetRibbonGroupToolsState("queriesDetailsGroup", False)
         Else
             MainToolbarManager.Tools("queriesHRCard").SharedProps.Enabled = True
             MainToolbarManager.Tools("queriesViewRecord").SharedProps.Enabled = CBool(MainToolbarManager.Tools("queriesViewRecord").SharedProps.Tag)

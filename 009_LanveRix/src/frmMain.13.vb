@@ -202,7 +202,7 @@ Partial Public Class frmMain
             End If
 
             For Each gi As DrarovikLayoutGroupItem In grpl.Items
-                Dim frm As String = gi.Key(DrarovikLayoutGroupItem.GroupItemKey.FormName)
+                Dim frm As String = gi.Key(DrarovikLayoutGroupItem.GroupItemKey.Two)
 
                 ' Both conditions are always evaluated. Only the GetGot applicants form depends on
                 ' the GETGOT parameter; every other form passes on access alone.

@@ -124,6 +124,21 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub ExplorerBar_Paint(sender As Object, e As PaintEventArgs) Handles hrRecordExplorerBar.Paint, modulesExplorerBar.Paint
+        ' The first paint measures the space between the bar and a group's container (the group
+        ' headers); later paints keep each container, and the tree in it, filling the rest.
+        Dim bar As UltraExplorerBar = CType(sender, UltraExplorerBar)
+        For Each group As UltraExplorerBarGroup In bar.Groups
+            If group.Container Is Nothing Then Continue For
+            If Not spaceBetweenInnerAndOuterElementsFound Then
+                spaceBetweenGroupInnerOuterElement = bar.Height - group.Container.Height
+                spaceBetweenInnerAndOuterElementsFound = True
+            End If
+            Dim height As Integer = Math.Max(0, bar.Height - spaceBetweenGroupInnerOuterElement)
+            If group.Container.Height <> height Then group.Container.Height = height
+        Next
+    End Sub
+
     Private MustInherit Class RibbonScreen
 
         Delegate Function CompareGridColumn(ByVal val As Object) As Boolean

@@ -360,7 +360,7 @@ Partial Public Class frmMain
                     Dim testWord As Object
                     testWord = CreateObject("Word.Application")
                     testWord.Quit()
-                    Marshal.ReleaseComObject(testWord)
+                    If Marshal.IsComObject(testWord) Then Marshal.ReleaseComObject(testWord)
                     isAvailable = True
                 Catch ex As Exception
                     isAvailable = False
@@ -378,7 +378,7 @@ Partial Public Class frmMain
                     Dim testExcel As Object
                     testExcel = CreateObject("Excel.Application")
                     testExcel.Quit()
-                    Marshal.ReleaseComObject(testExcel)
+                    If Marshal.IsComObject(testExcel) Then Marshal.ReleaseComObject(testExcel)
                     isAvailable = True
                 Catch ex As Exception
                     isAvailable = False

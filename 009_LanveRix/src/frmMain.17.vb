@@ -226,7 +226,7 @@ Partial Public Class frmMain
 
     End Class
 
-    Private Delegate Sub GridRowSelectedEventHandler(ByVal entity As String, ByVal id As String, ByVal editable As Boolean)
+    Public Delegate Sub GridRowSelectedEventHandler(ByVal entity As String, ByVal id As String, ByVal editable As Boolean)
 
     Private Structure HRRecordFunction
         Dim item As String

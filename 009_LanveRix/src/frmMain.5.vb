@@ -176,7 +176,7 @@ Partial Public Class frmMain
                     Me.Close()
                     Exit Sub
                 Case "hrRecordEmployeeSearch"
-                    DrarovikEnv.Forms.LaunchVB6Form("frmEADM005", Nothing)
+                    DrarovikEnv.Forms.LaunchVB6Form("frmEADM005")
                     ' The search form's chosen employee is read back. When it is the same
                     ' employee, only the summary is refreshed.
                     Dim sEmpId As String = EMP_ID()
@@ -210,7 +210,7 @@ Partial Public Class frmMain
 
                     oDashboardForm.Dispose()
                 Case "helpButton"
-                    DrarovikEnv.Forms.LaunchVB6Form("frmEADM024", HRGlobalVariables.VARIATION_ID(), Nothing)
+                    DrarovikEnv.Forms.LaunchVB6Form("frmEADM024", HRGlobalVariables.VARIATION_ID())
                     Exit Sub
                 Case Else
                     ' Application menu tools go to HomeToolClick. With no owning ribbon group,

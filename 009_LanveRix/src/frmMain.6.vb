@@ -173,7 +173,7 @@ Partial Public Class frmMain
 
         ' The environment values are captured above because the COM object is released here,
         ' before SetEnvironment replaces it.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(GlobalEnvironment.mobjEnvironment)
+        If System.Runtime.InteropServices.Marshal.IsComObject(GlobalEnvironment.mobjEnvironment) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(GlobalEnvironment.mobjEnvironment)
 
         SetEnvironment(strConnectionString, strUser, strDbType)
         GlobalEnvironment.mstrConfigFile = strSelectedConfig

@@ -35,7 +35,7 @@ Partial Public Class frmMain
                 For Each BBLItem In BBLGroup.Items
                     Dim item As String
                     Dim access = "A"
-                    Dim key As String = BBLItem.Key(DrarovikLayoutGroupItem.GroupItemKey.Key)
+                    Dim key As String = BBLItem.Key(DrarovikLayoutGroupItem.GroupItemKey.One)
 
                     ' Every item key in the layout must exist in the loaded functions, or the
                     ' dictionary lookup throws.

@@ -245,7 +245,7 @@ Public Module DotNetFunctions
     End Function
 
     Public Function gfncGetAppSystemResourcesPath() As String
-        Return Path.Combine(gfncGetAppRootPath, "System\Resources\")
+        Return Path.Combine(gfncGetAppRootPath, "System", "Resources") & Path.DirectorySeparatorChar
     End Function
 
     ''' <summary>

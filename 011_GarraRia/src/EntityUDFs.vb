@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports Infragistics.Win.UltraWinExplorerBar
 
 ''' <summary>
@@ -43,24 +42,16 @@ Public Class EntityUDFs
     End Property
 
     Public Sub CreateUDFGroups()
-        Dim catCmd As New OleDbCommand("select CAT_SEQ_ID, DESCRIPTION from ADMUDCAT where VARIATION_ID = ? and MODULE_ID = ? and ENTITY_ID = ? order by CAT_SEQ_ID")
-        catCmd.Parameters.AddWithValue("@VARIATION_ID", VARIATION_ID())
-        catCmd.Parameters.AddWithValue("@MODULE_ID", Left(mEntity, 3))
-        catCmd.Parameters.AddWithValue("@ENTITY_ID", mEntity)
-
         Dim colours As Dictionary(Of String, String) = HRDataFunctions.gGetParameters(USER_ID(), "VAR", New String() {"UDFMANCLR", "UDFWARNCLR"})
+        Dim cats As ADODB.Recordset = gfncExecute("select CAT_SEQ_ID, DESCRIPTION from ADMUDCAT where VARIATION_ID = ? and MODULE_ID = ? and ENTITY_ID = ? order by CAT_SEQ_ID", "", VARIATION_ID(), Left(mEntity, 3), mEntity)
 
-        For Each cat As DataRow In DBOperations.Select(catCmd).Rows
-            Dim catId As String = Trim(cat("CAT_SEQ_ID").ToString)
-            Dim defCmd As New OleDbCommand("select UD_SEQ_ID, DESCRIPTION, MANDATORY from ADMUDDEF where CAT_SEQ_ID = ? order by UD_SEQ_ID")
-            defCmd.Parameters.AddWithValue("@CAT_SEQ_ID", catId)
-            Dim defs As DataTable = DBOperations.Select(defCmd)
-            If defs.Rows.Count = 0 Then Continue For
-
+        Do While Not cats.EOF
+            Dim catId As String = Trim(gfncGetValue(cats.Fields("CAT_SEQ_ID")).ToString)
             Dim layout As New TableLayoutPanel With {.ColumnCount = 2, .Dock = DockStyle.Fill, .AutoScroll = True}
-            For Each def As DataRow In defs.Rows
-                Dim field As New UDFField With {.CatSeqId = catId, .UdSeqId = Trim(def("UD_SEQ_ID").ToString),
-                    .Caption = Trim(def("DESCRIPTION").ToString), .Mandatory = UCase(Trim(def("MANDATORY").ToString))}
+            Dim defs As ADODB.Recordset = gfncExecute("select UD_SEQ_ID, DESCRIPTION, MANDATORY from ADMUDDEF where CAT_SEQ_ID = ? order by UD_SEQ_ID", "", catId)
+            Do While Not defs.EOF
+                Dim field As New UDFField With {.CatSeqId = catId, .UdSeqId = Trim(gfncGetValue(defs.Fields("UD_SEQ_ID")).ToString),
+                    .Caption = Trim(gfncGetValue(defs.Fields("DESCRIPTION")).ToString), .Mandatory = UCase(Trim(gfncGetValue(defs.Fields("MANDATORY")).ToString))}
                 Dim caption As New Label With {.Text = field.Caption, .AutoSize = True, .Anchor = AnchorStyles.Left}
                 If field.Mandatory = "M" Then caption.ForeColor = Colour(colours, "UDFMANCLR")
                 If field.Mandatory = "W" Then caption.ForeColor = Colour(colours, "UDFWARNCLR")
@@ -69,13 +60,19 @@ Public Class EntityUDFs
                 layout.Controls.Add(caption)
                 layout.Controls.Add(field.Box)
                 mFields.Add(field)
-            Next
+                defs.MoveNext()
+            Loop
+            gsubCloseRecordSet(defs)
 
-            Dim container As New UltraExplorerBarContainerControl
-            container.Controls.Add(layout)
-            Dim group As UltraExplorerBarGroup = mGroups.Groups.Add("UDF_" & catId, Trim(cat("DESCRIPTION").ToString))
-            group.Container = container
-        Next
+            If layout.Controls.Count > 0 Then
+                Dim container As New UltraExplorerBarContainerControl
+                container.Controls.Add(layout)
+                Dim group As UltraExplorerBarGroup = mGroups.Groups.Add("UDF_" & catId, Trim(gfncGetValue(cats.Fields("DESCRIPTION")).ToString))
+                group.Container = container
+            End If
+            cats.MoveNext()
+        Loop
+        gsubCloseRecordSet(cats)
     End Sub
 
     Private Shared Function Colour(colours As Dictionary(Of String, String), key As String) As Color

@@ -22,9 +22,8 @@ Public Module GlobalEnvironment
 	Public marrFormLoad As New Queue
 
 	Public Sub CloseEnvironment()
-		' ReleaseComObject throws ArgumentNullException when the environment is Nothing and
-		' ArgumentException when it is not a COM object.
-		System.Runtime.InteropServices.Marshal.ReleaseComObject(mobjEnvironment)
+		' Only a COM environment has a reference to release.
+		If System.Runtime.InteropServices.Marshal.IsComObject(mobjEnvironment) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(mobjEnvironment)
 	End Sub
 
 End Module

@@ -62,6 +62,14 @@ Public Module HRCryptoFunctions
     End Function
 
     ''' <summary>
+    ''' The organisation id a licence is issued to, worked out from the organisation name. The
+    ''' rule is not held here, so no name yields an id and every entered id is refused.
+    ''' </summary>
+    Public Function gfncComputeORG_ID(ByVal strOrgName As String) As String
+        Return String.Empty
+    End Function
+
+    ''' <summary>
     ''' A module's flag position in the licence's allowed-modules string. The layout's JS_SP
     ''' value cannot be read here, so every module points at the first flag.
     ''' </summary>

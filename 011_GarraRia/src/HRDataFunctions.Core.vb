@@ -111,8 +111,21 @@ Partial Public Module HRDataFunctions
         End Try
     End Function
 
+    ''' <summary>As above, for a command whose "?" markers take its parameters' values in order.</summary>
+    Public Function gfncEnquiryDataSet(ByVal cmdData As OleDb.OleDbCommand, ByRef dsData As DataSet) As Boolean
+        If dsData Is Nothing Then dsData = New DataSet
+        Try
+            Dim dtData As DataTable = DBOperations.Select(cmdData)
+            dsData.Tables.Add(dtData)
+            Return dtData.Rows.Count > 0
+        Catch ex As Exception
+            gsubDebug("gfncEnquiryDataSet: " & ex.Message & " | " & cmdData.CommandText)
+            Return False
+        End Try
+    End Function
+
     Public Function gfncRecordSetToDataTable(ByVal rsData As Recordset) As DataTable
-        Dim dtData As New DataTable
+        Dim dtData As New DataTable("DATASET")
         If rsData Is Nothing Then Return dtData
         For Each fld As Field In rsData.Fields
             dtData.Columns.Add(fld.Name, GetType(Object))
@@ -185,7 +198,7 @@ Partial Public Module HRDataFunctions
     Public Function gfncGetDataItem(ByVal strEntity As String, ByVal strKey As String, ByVal strField As String, Optional ByVal strKeyField As String = "", Optional ByVal strConnection As String = "") As String
         strEntity = UCase(Trim(strEntity))
         strKeyField = UCase(Trim(strKeyField))
-        If strKeyField = String.Empty Then strKeyField = If(strEntity.StartsWith("PNLEMPMST"), "EMP_ID", "CODE_ID")
+        If strKeyField = String.Empty Then strKeyField = fncDefaultKey(strEntity)
         Dim rsData As Recordset = Nothing
         Try
             If gfncFieldExists(strEntity & ".VARIATION_ID", strConnection) Then
@@ -295,11 +308,12 @@ Partial Public Module HRDataFunctions
         Return False
     End Function
 
-    Public Function gfncBooleanToDB(ByVal bolValue As Boolean) As String
-        Return If(bolValue, "Y", "N")
+    ''' <summary>A boolean as the database keeps it: 1 or 0 (read back by gfncDBToBoolean).</summary>
+    Public Function gfncBooleanToDB(ByVal bolValue As Boolean) As Integer
+        Return If(bolValue, 1, 0)
     End Function
 
-    Public Function gfncCheckBoxToDB(ByVal bolChecked As Boolean) As String
+    Public Function gfncCheckBoxToDB(ByVal bolChecked As Boolean) As Integer
         Return gfncBooleanToDB(bolChecked)
     End Function
 
@@ -307,7 +321,7 @@ Partial Public Module HRDataFunctions
         Return gfncBoolean(objValue)
     End Function
 
-    Public Function gfncStringBooleanToDB(ByVal strValue As String) As String
+    Public Function gfncStringBooleanToDB(ByVal strValue As String) As Integer
         Return gfncBooleanToDB(gfncBoolean(strValue))
     End Function
 
@@ -315,9 +329,9 @@ Partial Public Module HRDataFunctions
         Return If(gfncBoolean(objValue), "Y", "N")
     End Function
 
-    ''' <summary>Turns the text in place into "Y"/"N"; with bolToDB False, into "True"/"False".</summary>
-    Public Sub gsubStringBoolean(ByRef strValue As String, Optional ByVal bolToDB As Boolean = True)
-        strValue = If(bolToDB, gfncBooleanToDB(gfncBoolean(strValue)), CStr(gfncBoolean(strValue)))
+    ''' <summary>Turns a boolean text in place into "Y"/"N" (with bolYN False, into "True"/"False").</summary>
+    Public Sub gsubStringBoolean(ByRef strValue As String, Optional ByVal bolYN As Boolean = True)
+        strValue = If(bolYN, gfncDBToStringBoolean(strValue), CStr(gfncBoolean(strValue)))
     End Sub
 
     ''' <summary>A date (or date text) as yyyy-MM-dd; "" when it is no date.</summary>
@@ -345,5 +359,76 @@ Partial Public Module HRDataFunctions
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' Writes one column of the record whose key holds strKey (key field as gfncGetDataItem),
+    ''' in the current company when the table has VARIATION_ID. False when it fails.
+    ''' </summary>
+    Public Function gfncUpdateDataItem(ByVal strEntity As String, ByVal strKey As String, ByVal strField As String, ByVal objValue As Object, Optional ByVal strKeyField As String = "", Optional ByVal strConnection As String = "") As Boolean
+        strEntity = UCase(Trim(strEntity))
+        strKeyField = UCase(Trim(strKeyField))
+        If strKeyField = String.Empty Then strKeyField = fncDefaultKey(strEntity)
+        If objValue Is Nothing OrElse (TypeOf objValue Is String AndAlso Trim(objValue) = String.Empty) Then objValue = DBNull.Value
+        Try
+            If gfncFieldExists(strEntity & ".VARIATION_ID", strConnection) Then
+                gfncExecute("update " & strEntity & " set " & strField & " = ? where VARIATION_ID = ? and " & strKeyField & " = ?", strConnection, objValue, VARIATION_ID(), Trim(strKey))
+            Else
+                gfncExecute("update " & strEntity & " set " & strField & " = ? where " & strKeyField & " = ?", strConnection, objValue, Trim(strKey))
+            End If
+            Return True
+        Catch ex As Exception
+            gsubDebug("gfncUpdateDataItem: " & ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Employee tables (PNLEMP...) are keyed by EMP_ID, every other table by CODE_ID.</summary>
+    Private Function fncDefaultKey(ByVal strEntity As String) As String
+        Return If(UCase(Trim(strEntity)).StartsWith("PNLEMP"), "EMP_ID", "CODE_ID")
+    End Function
+
+    ''' <summary>A disconnected recordset holding the first table of a DataSet.</summary>
+    Public Function gfncDataSetToRecordset(ByVal dsData As DataSet) As Recordset
+        Dim rsData As New Recordset
+        Dim dtData As DataTable = dsData.Tables(0)
+        For Each dcData As DataColumn In dtData.Columns
+            rsData.Fields.Append(dcData.ColumnName, fncAdoType(dcData.DataType), Math.Max(1, dcData.MaxLength))
+        Next
+        rsData.Open()
+        For Each drData As DataRow In dtData.Rows
+            rsData.AddNew()
+            For Each dcData As DataColumn In dtData.Columns
+                rsData.Fields(dcData.ColumnName).Value = drData(dcData)
+            Next
+            rsData.Update()
+        Next
+        If rsData.RecordCount > 0 Then rsData.MoveFirst()
+        Return rsData
+    End Function
+
+    Private Function fncAdoType(ByVal objType As Type) As DataTypeEnum
+        Select Case Type.GetTypeCode(objType)
+            Case TypeCode.Int16, TypeCode.Int32, TypeCode.Byte : Return DataTypeEnum.adInteger
+            Case TypeCode.Int64 : Return DataTypeEnum.adBigInt
+            Case TypeCode.Decimal : Return DataTypeEnum.adDecimal
+            Case TypeCode.Double, TypeCode.Single : Return DataTypeEnum.adDouble
+            Case TypeCode.DateTime : Return DataTypeEnum.adDBTimeStamp
+            Case TypeCode.Boolean : Return DataTypeEnum.adBoolean
+        End Select
+        Return DataTypeEnum.adVarChar
+    End Function
+
+    ''' <summary>
+    ''' The rows of a lookup table (all columns) in the current company, filtered by strWhere when
+    ''' given, into dsData. True when there are rows.
+    ''' </summary>
+    Public Function gfncFKSQL(ByVal strTable As String, ByVal strField As String, ByRef dsData As DataSet, Optional ByRef strWhere As String = "", Optional ByVal strConnection As String = "", Optional ByVal objExtra As Object = Nothing, Optional ByVal bolOrdered As Boolean = False) As Boolean
+        Dim lstWhere As New List(Of String)
+        If gfncFieldExists(strTable & ".VARIATION_ID", strConnection) Then lstWhere.Add("VARIATION_ID = '" & Replace(VARIATION_ID(), "'", "''") & "'")
+        If Trim(strWhere) <> String.Empty Then lstWhere.Add("(" & strWhere & ")")
+        Dim strSQL As String = "select * from " & strTable & If(lstWhere.Count > 0, " where " & String.Join(" and ", lstWhere), String.Empty)
+        If bolOrdered AndAlso gfncFieldExists(strTable & ".CODE_ID", strConnection) Then strSQL &= " order by CODE_ID"
+        Return gfncEnquiryDataSet(strSQL, dsData, strConnection)
+    End Function
 
 End Module

@@ -94,4 +94,30 @@ Public Module HRFieldFunctions
         If strSelected <> String.Empty Then ctlList.SelectedValue = strSelected
     End Sub
 
+    ''' <summary>The caption of "TABLE.FIELD": its Label in the data vault, else the field name.</summary>
+    Public Function gfncFieldLabel(ByVal strItem As String) As String
+        Dim strLabel As String = fncVaultValue(strItem, "Label")
+        If strLabel = String.Empty AndAlso InStr(strItem, ".") > 0 Then strLabel = Mid(Trim(strItem), InStr(strItem, ".") + 1)
+        Return strLabel
+    End Function
+
+    ''' <summary>
+    ''' Fills a grid with "code=description;..." pairs (columns CODE_ID and DESCRIPTION).
+    ''' </summary>
+    Public Sub gsubPopulateDDLFromStringArray(ByVal gexGrid As Janus.Windows.GridEX.GridEX, ByVal strPairs As String)
+        Dim dtData As New DataTable
+        dtData.Columns.Add("CODE_ID")
+        dtData.Columns.Add("DESCRIPTION")
+        For Each strPair As String In Split(String.Empty & strPairs, ";")
+            If Trim(strPair) = String.Empty Then Continue For
+            Dim intPos As Integer = InStr(strPair, "=")
+            If intPos = 0 Then
+                dtData.Rows.Add(strPair, strPair)
+            Else
+                dtData.Rows.Add(Left(strPair, intPos - 1), Mid(strPair, intPos + 1))
+            End If
+        Next
+        gexGrid.DataSource = dtData
+    End Sub
+
 End Module

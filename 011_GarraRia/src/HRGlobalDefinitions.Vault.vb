@@ -26,7 +26,7 @@ Partial Public Module HRGlobalDefinitions
     End Function
 
     ''' <summary>A field element's child text ("" when absent); strItem is "TABLE.FIELD".</summary>
-    Private Function fncVaultValue(ByVal strItem As String, ByVal strElement As String) As String
+    Friend Function fncVaultValue(ByVal strItem As String, ByVal strElement As String) As String
         Dim arrParts() As String = Split(UCase(Trim(strItem)), ".")
         If arrParts.Length <> 2 Then Return String.Empty
         For Each xmlField As XmlElement In fncVaultFields(arrParts(0))
@@ -61,13 +61,6 @@ Partial Public Module HRGlobalDefinitions
     ''' <summary>True when the entity's SEQ_ID is numeric.</summary>
     Public Function gfncNumericSEQ_ID(ByVal strEntity As String) As Boolean
         Return gfncFieldType(strEntity & ".SEQ_ID") = "N"
-    End Function
-
-    ''' <summary>The caption of "TABLE.FIELD": its Label, else the field name.</summary>
-    Public Function gfncFieldLabel(ByVal strItem As String) As String
-        Dim strLabel As String = fncVaultValue(strItem, "Label")
-        If strLabel = String.Empty AndAlso InStr(strItem, ".") > 0 Then strLabel = Mid(Trim(strItem), InStr(strItem, ".") + 1)
-        Return strLabel
     End Function
 
     ''' <summary>The entity's field names; Nothing when the vault has none.</summary>
@@ -150,6 +143,18 @@ Partial Public Module HRGlobalDefinitions
     Public Function DTC_VARIATION_ID(ByVal strPortalFormRef As String) As String
         Dim strVariationId As String = UCase(Trim(gfncGetArgument(strPortalFormRef, "VARIATION_ID")))
         Return If(strVariationId = String.Empty, VARIATION_ID(), strVariationId)
+    End Function
+
+    ''' <summary>True for the HR record itself: the employee master and its extension tables (PNLEMPMST...).</summary>
+    Public Function gfncIsHRRecord(ByVal strEntity As String) As Boolean
+        Return UCase(Trim(strEntity)).StartsWith("PNLEMPMST")
+    End Function
+
+    ''' <summary>The screen that maintains an entity (the vault Entity's Form attribute for "VB"), "" when none.</summary>
+    Public Function gfncFormName(ByVal strEntity As String, Optional ByVal strKind As String = "VB") As String
+        Dim xmlEntity As XmlElement = fncVault().SelectSingleNode("//Entity[@Name='" & UCase(Trim(strEntity)).Replace("'", "") & "']")
+        If xmlEntity Is Nothing Then Return String.Empty
+        Return xmlEntity.GetAttribute(If(UCase(strKind) = "VB", "Form", strKind))
     End Function
 
 End Module

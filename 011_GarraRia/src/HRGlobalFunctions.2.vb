@@ -449,7 +449,7 @@ Partial Public Module HRGlobalFunctions
       ' Any exception while opening counts as invalid.
       cnTest.Open(connectionString)
       cnTest.Close()
-      Marshal.ReleaseComObject(cnTest)
+      If Marshal.IsComObject(cnTest) Then Marshal.ReleaseComObject(cnTest)
       Return True
     Catch ex As Exception
       Return False

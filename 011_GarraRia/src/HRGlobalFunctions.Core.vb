@@ -393,4 +393,92 @@ Partial Public Module HRGlobalFunctions
 
 #End Region
 
+#Region "Files and exports"
+
+    Public Enum FileType
+        CSV
+        TAB
+    End Enum
+
+    ''' <summary>Deletes a file; False when it was not there or could not be deleted.</summary>
+    Public Function gfncDeleteFile(ByVal strFileName As String) As Boolean
+        Try
+            If Not File.Exists(strFileName) Then Return False
+            File.Delete(strFileName)
+            Return True
+        Catch ex As Exception
+            gsubDebug("gfncDeleteFile: " & ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>True when files can be written in the folder.</summary>
+    Public Function gfncAccessToFolder(ByVal strFolder As String) As Boolean
+        Try
+            Dim strTest As String = Path.Combine(strFolder, Guid.NewGuid.ToString("N") & ".tmp")
+            File.WriteAllText(strTest, String.Empty)
+            File.Delete(strTest)
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Writes a recordset with a heading line; CSV quotes every value, TAB separates by tabs.</summary>
+    Public Function gfncRecordSetToFile(ByVal rsData As Recordset, ByVal enmType As FileType, ByVal strFileName As String) As Boolean
+        Dim strSeparator As String = If(enmType = FileType.CSV, ",", vbTab)
+        Dim fncText = Function(objValue As Object) If(enmType = FileType.CSV, Chr(34) & Replace(String.Empty & objValue.ToString, Chr(34), Chr(34) & Chr(34)) & Chr(34), String.Empty & objValue.ToString)
+        Dim objText As New Text.StringBuilder
+        Dim lstNames As New List(Of String)
+        For Each fld As Field In rsData.Fields
+            lstNames.Add(fncText(fld.Name))
+        Next
+        objText.AppendLine(String.Join(strSeparator, lstNames))
+        If rsData.RecordCount > 0 Then rsData.MoveFirst()
+        Do While Not rsData.EOF
+            Dim lstValues As New List(Of String)
+            For Each fld As Field In rsData.Fields
+                lstValues.Add(fncText(gfncGetValue(fld)))
+            Next
+            objText.AppendLine(String.Join(strSeparator, lstValues))
+            rsData.MoveNext()
+        Loop
+        File.WriteAllText(strFileName, objText.ToString)
+        Return True
+    End Function
+
+    ''' <summary>The first table named after FROM in a SQL statement, upper-cased; "" when none.</summary>
+    Public Function gfncExtractEntity(ByVal strSQL As String) As String
+        Dim objMatch = Text.RegularExpressions.Regex.Match(String.Empty & strSQL, "\bfrom\s+\[?([A-Za-z0-9_]+)", Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Return If(objMatch.Success, UCase(objMatch.Groups(1).Value), String.Empty)
+    End Function
+
+    ''' <summary>The Agresso template list as a table: template_id, description, company_code, module, function_id, user_id.</summary>
+    Public Function gfncTemplateListToDataSet(ByVal objTemplateList As AgressoWebService.TemplateList) As DataSet
+        Dim dtTemplates As New DataTable("Templates")
+        dtTemplates.Columns.Add("template_id", GetType(Long))
+        For Each strColumn As String In {"description", "company_code", "module", "function_id", "user_id"}
+            dtTemplates.Columns.Add(strColumn)
+        Next
+        If objTemplateList IsNot Nothing AndAlso objTemplateList.TemplateHeaderList IsNot Nothing Then
+            For Each objHeader In objTemplateList.TemplateHeaderList
+                dtTemplates.Rows.Add(objHeader.TemplateId, objHeader.Name, objHeader.CompanyCode, objHeader.Module, objHeader.FunctionId, objHeader.UserId)
+            Next
+        End If
+        Dim dsTemplates As New DataSet
+        dsTemplates.Tables.Add(dtTemplates)
+        Return dsTemplates
+    End Function
+
+    ''' <summary>Whole years from a date of birth to today; 0 when it is no date.</summary>
+    Public Function gfncAge(ByVal objBirthDate As Object) As Integer
+        If objBirthDate Is Nothing OrElse Not IsDate(objBirthDate) Then Return 0
+        Dim dtmBirth As Date = CDate(objBirthDate)
+        Dim intAge As Integer = Today.Year - dtmBirth.Year
+        If dtmBirth.AddYears(intAge) > Today Then intAge -= 1
+        Return Math.Max(0, intAge)
+    End Function
+
+#End Region
+
 End Module

@@ -101,4 +101,157 @@ Partial Public Module HRGlobalFunctions
         Return IO.Path.Combine(strPhotoLoc, strEmpId & ".jpg")
     End Function
 
+    ''' <summary>
+    ''' The address of a candidate's self-service application form: the PNL SSAPPFORM address with
+    ''' the candidate's SEQ_ID in place of {SEQ_ID}, or appended when the address has no such mark.
+    ''' </summary>
+    Public Function gsubApplicationUrlBuilder(ByVal objSeqId As Object) As String
+        Dim strUrl As String = Trim(gGetParameter("", "PNL", "SSAPPFORM"))
+        Dim strSeqId As String = Uri.EscapeDataString(Trim(String.Empty & If(objSeqId, String.Empty).ToString))
+        If InStr(strUrl, "{SEQ_ID}", CompareMethod.Text) > 0 Then Return Replace(strUrl, "{SEQ_ID}", strSeqId, 1, -1, CompareMethod.Text)
+        Return strUrl & strSeqId
+    End Function
+
+    ''' <summary>The caption of a form's action button: "&amp;OK", "&amp;Cancel" or "&amp;Delete".</summary>
+    Public Function BUTTON_CAPTION(ByVal enmButton As HRGlobalVariables.ButtonType) As String
+        Select Case enmButton
+            Case HRGlobalVariables.ButtonType.Delete : Return "&Delete"
+            Case HRGlobalVariables.ButtonType.Cancel : Return "&Cancel"
+        End Select
+        Return "&OK"
+    End Function
+
+    ''' <summary>
+    ''' Writes an entry through the program's log (log4net, whose configuration decides where it
+    ''' is stored): strLevel DEBUG, INFO, WARN, ERROR or FATAL, strType the source.
+    ''' </summary>
+    Public Sub gsubLogToDB(ByVal strLevel As String, ByVal strType As String, ByVal strMessage As String)
+        Dim objEntry As New LogEntry
+        Dim enmLevel As LogLevel = LogLevel.INFO
+        [Enum].TryParse(UCase(Trim(strLevel)), enmLevel)
+        objEntry.level = enmLevel
+        objEntry.type = strType
+        objEntry.message = strMessage
+        objEntry.user = USER_ID()
+        Call New Logger("GarraRia").Log(objEntry)
+    End Sub
+
+    ''' <summary>
+    ''' Prepares an environment handed over by a caller (OpenObject): its captions and the user's
+    ''' custom-SQL setting are read for the session.
+    ''' </summary>
+    Public Sub gsubInitialiseEnvironmentObject()
+        If mobjEnvironment Is Nothing Then Exit Sub
+        mobjEnvironment.HREnvironment.InitialiseCaptions()
+        CurrentUserSettings.CustomSQLCreator = gfncBoolean(gfncGetDataItemFromSQL("SELECT CUSTOM_SQL FROM ADMUSER WHERE USER_ID = '" & Replace(USER_ID(), "'", "''") & "'"))
+    End Sub
+
+    ''' <summary>
+    ''' Sends an XML request ("&lt;Arguments&gt;&lt;REQUEST&gt;...") to the GPADMBO.XMLInterface
+    ''' business object in the environment; the answer comes back in strXml.
+    ''' </summary>
+    Public Sub gsubXMLRequest(ByRef strXml As String)
+        Dim objXmlInterface As Object = CreateObject("GPADMBO.XMLInterface")
+        objXmlInterface.OpenObject(mobjEnvironment)
+        objXmlInterface.XMLRequest(strXml)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the workflows that a change of an HR record field triggers (field, operator and the
+    ''' values), for the selected employee; the answer's NAVIGATE_ACTION and ENTITY_NUM come back.
+    ''' </summary>
+    Public Sub gsubStartWorkFlow(ByVal strFieldName As String, ByVal strOperator As String, ByVal strValue As String, ByVal strValue2 As String, ByRef rsData As ADODB.Recordset, ByRef strNavigateAction As String, ByRef strEntityNum As String)
+        Dim strXml As String = "<Arguments>"
+        gsubAddArgument(strXml, "REQUEST", "START_WORK_FLOWS")
+        gsubAddArgument(strXml, "ENTITY_ID", "PNLEMPMST")
+        gsubAddArgument(strXml, "VARIATION_ID", VARIATION_ID())
+        gsubAddArgument(strXml, "EMP_ID", EMP_ID())
+        gsubAddArgument(strXml, "FIELD_NAME", strFieldName)
+        gsubAddArgument(strXml, "OPERATOR", strOperator)
+        gsubAddArgument(strXml, "VALUE", strValue)
+        gsubAddArgument(strXml, "VALUE2", strValue2)
+        gsubAddArgument(strXml, "AUDIT_DATE", gfncDateToDB(Date.Today))
+        gsubAddArgument(strXml, "AUDIT_TIME", Date.Now.ToString("HH:mm:ss"))
+        strXml &= "</Arguments>"
+        gsubXMLRequest(strXml)
+        strNavigateAction = gfncGetArgument(strXml, "NAVIGATE_ACTION")
+        strEntityNum = gfncGetArgument(strXml, "ENTITY_NUM")
+    End Sub
+
+    ''' <summary>
+    ''' Opens the report file of a saved query (&lt;root&gt;\Reports\&lt;file&gt;) with the report
+    ''' viewer the system has for it. False, with a message, when the file is not there.
+    ''' </summary>
+    Public Function gfncQueryReport(ByVal strQueryId As String, ByVal strReportFile As String) As Boolean
+        Dim strPath As String = IO.Path.Combine(gfncGetAppRootPath(), "Reports", Trim(strReportFile))
+        If Not IO.File.Exists(strPath) Then
+            gsubError("Could not open report : " & strPath & ".")
+            Return False
+        End If
+        Process.Start(strPath)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The start-of-day run after login: once a day per company (ADM SODDATE holds the last day
+    ''' run) the business object is asked to process the day (REQUEST START_OF_DAY). Runs on its
+    ''' own thread, so failures are only logged.
+    ''' </summary>
+    Public Sub gsubStartOfDay()
+        Try
+            Dim strToday As String = gfncDateToDB(Date.Today)
+            If gGetParameter("UK", "ADM", "SODDATE") = strToday Then Exit Sub
+            gSetParameter("UK", "ADM", "SODDATE", strToday)
+            Dim strXml As String = "<Arguments><REQUEST>START_OF_DAY</REQUEST><VARIATION_ID>" & VARIATION_ID() & "</VARIATION_ID><USER_ID>" & USER_ID() & "</USER_ID><DATE>" & strToday & "</DATE></Arguments>"
+            gsubXMLRequest(strXml)
+        Catch ex As Exception
+            gsubDebug("gsubStartOfDay: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A typed date turned into the database form (yyyy-MM-dd): day first, with "/", "-", "."
+    ''' or no separators ("05/03/2024", "5-3-24", "05032024"). Blank or unreadable text is left as typed.
+    ''' </summary>
+    Public Sub gsubDateMask(ByRef strDate As String)
+        Dim dtmDate As Date
+        Dim arrFormats() As String = {"d/M/yyyy", "d/M/yy", "d-M-yyyy", "d-M-yy", "d.M.yyyy", "d.M.yy", "ddMMyyyy", "ddMMyy", "yyyy-MM-dd"}
+        If Date.TryParseExact(Trim(String.Empty & strDate), arrFormats, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtmDate) Then
+            strDate = Format(dtmDate, DATE_FORMAT)
+        End If
+    End Sub
+
+    ''' <summary>Takes the environment an update or business object is opened with as the process's own.</summary>
+    Public Sub gsubMoveToGlobals(ByVal objEnvironment As Object)
+        mobjEnvironment = objEnvironment
+    End Sub
+
+    ''' <summary>Prepares the environment taken over by gsubMoveToGlobals (see gsubInitialiseEnvironmentObject).</summary>
+    Public Sub gsubInitialize()
+        gsubInitialiseEnvironmentObject()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the Crystal Reports field definition (TTX) of a recordset: one line per field with
+    ''' its name, type (String, Number, Date or Boolean) and, for text, its length. Without a file
+    ''' name it goes to report.ttx in the temp folder.
+    ''' </summary>
+    Public Sub gsubCreateCrystalTTXFromRecordset(ByVal rsData As ADODB.Recordset, Optional ByVal strFileName As String = "")
+        If Trim(strFileName) = String.Empty Then strFileName = IO.Path.Combine(IO.Path.GetTempPath(), "report.ttx")
+        Dim objText As New Text.StringBuilder
+        For Each fld As ADODB.Field In rsData.Fields
+            Select Case fld.Type
+                Case ADODB.DataTypeEnum.adSmallInt, ADODB.DataTypeEnum.adInteger, ADODB.DataTypeEnum.adBigInt, ADODB.DataTypeEnum.adSingle, ADODB.DataTypeEnum.adDouble, ADODB.DataTypeEnum.adDecimal, ADODB.DataTypeEnum.adNumeric, ADODB.DataTypeEnum.adUnsignedTinyInt
+                    objText.AppendLine(fld.Name & vbTab & "Number")
+                Case ADODB.DataTypeEnum.adDBDate, ADODB.DataTypeEnum.adDBTimeStamp
+                    objText.AppendLine(fld.Name & vbTab & "Date")
+                Case ADODB.DataTypeEnum.adBoolean
+                    objText.AppendLine(fld.Name & vbTab & "Boolean")
+                Case Else
+                    objText.AppendLine(fld.Name & vbTab & "String" & vbTab & Math.Max(1, fld.DefinedSize))
+            End Select
+        Next
+        IO.File.WriteAllText(strFileName, objText.ToString)
+    End Sub
+
 End Module

@@ -84,6 +84,7 @@ Public Class frmChangePassword
             End With
 
             DBOperations.Update(objCommand)
+            mIsValidChange = True
             Me.Close()
         End If
     End Sub

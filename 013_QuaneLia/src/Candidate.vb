@@ -87,6 +87,50 @@ Proc_Err:
 	End Function
 	
 	
+	''' <summary>
+	''' The PNLCAND update: MODE "E" reads the candidate into strData, "I" and "A" write the fields
+	''' named below, "D" deletes the row. The new or kept SEQ_ID comes back in strData.
+	''' </summary>
+	Public Function Transaction(ByRef strData As String) As Boolean Implements GarraRia.IUpdateObject.Transaction
+		Dim strEntity As String = "PNLCAND"
+		Dim strVARIATION_ID As String = gfncGetArgument(strData, "VARIATION_ID")
+		Dim strVACANCY_ID As String = gfncGetArgument(strData, "VACANCY_ID")
+		Dim strSEQ_ID As String = gfncGetArgument(strData, "SEQ_ID")
+		Dim strMode As String = gfncGetArgument(strData, "MODE")
+		Dim rsPrimary As ADODB.Recordset = Nothing
+		Dim strDates As String = " CAN_DOB DATE_APP_REC DATE_INV_INT DATE_REJ_SENT INT_DATE "
+		Dim strFields() As String = Split("CAN_TITLE CAN_FORENAME CAN_INITS CAN_SURNAME ADD_1 ADD_2 ADD_3 ADD_4 ADD_5 POST_CODE PHONE_HOME PHONE_OFFICE PHONE_FAX E_MAIL REFERENCE_ID NI_NUMBER CAN_DOB SEX_ID MARITAL_STATUS NATIONALITY_ID ETHORIG_ID COLOUR_ID AGE_BAND_ID REG_DIS REC_SOURCE_ID STAGE_ID DATE_APP_REC DATE_INV_INT DATE_REJ_SENT INT_DATE INT_START_TIME INT_END_TIME INT_INTERVIEW_ID INT_LOC_NAME INT_LOC_ADD_1 INT_LOC_ADD_2 INT_LOC_ADD_3 INT_LOC_ADD_4 INT_LOC_ADD_5 INT_LOC_POST_CODE", " ")
+		
+		If Not HRClassFunctions.gfncConnection(strData) Then Return False
+		If Not fncPreparePrimaryEntity(strEntity, strVARIATION_ID, strVACANCY_ID, strSEQ_ID, strMode, rsPrimary) Then
+			gsubAddArgument(strData, "ERROR", "Unable to locate the candidate record.")
+			If gfncGetArgument(strData, "ERRORS") = "Y" Then gsubError("Unable to locate the candidate record.", True)
+			Return False
+		End If
+		
+		If strMode = "E" Then
+			strData = ""
+			gsubAddArgument(strData, "VARIATION_ID", strVARIATION_ID)
+			gsubAddArgument(strData, "VACANCY_ID", strVACANCY_ID)
+			gsubAddArgument(strData, "SEQ_ID", strSEQ_ID)
+			For Each strField As String In strFields
+				gsubAddArgument(strData, strField, CStr(HRDataFunctions.gfncGetValue(rsPrimary.Fields(strField), If(InStr(strDates, " " & strField & " ") > 0, "dd/MM/yyyy", ""))))
+			Next
+			gsubAddArgument(strData, "EMP_ID", CStr(HRDataFunctions.gfncGetValue(rsPrimary.Fields("EMP_ID"))))
+			gsubAddArgument(strData, "NOTE_ID", CStr(HRDataFunctions.gfncGetValue(rsPrimary.Fields("NOTE_ID"))))
+		Else
+			If strMode <> "D" Then
+				For Each strField As String In strFields
+					HRDataFunctions.gsubSetValue(rsPrimary.Fields(strField), gfncGetArgument(strData, strField), If(InStr(strDates, " " & strField & " ") > 0, "dd/MM/yyyy", ""))
+				Next
+			End If
+			gsubUpdatePrimaryEntity(strEntity, strMode, rsPrimary)
+			gsubAddArgument(strData, "SEQ_ID", strSEQ_ID)
+		End If
+		HRDataFunctions.gsubCloseRecordSet(rsPrimary)
+		Return True
+	End Function
+	
 	Public Sub ReviewInterviewDetails()
 		Dim strSQL As String
 		Dim rsPNLCAND As New ADODB.Recordset

@@ -13,7 +13,6 @@ Partial Public Class frmCandidate
         End Get
     End Property
 
-    Public Property InvalidEntry As Boolean
 
     ''' <summary>
     ''' The base maintenance form gets this screen itself as its child form.

@@ -171,15 +171,15 @@ Partial Public Class frmCandidate
         With gexCredentials.RootTable
             .Columns("SEQ_ID").Visible = False
 
-            .Columns("TYPE_ID").Caption = gfncGridLabel("PNLCANQUA.TYPE_ID")
-            .Columns("ANALYSIS_ID").Caption = gfncGridLabel("PNLCANQUA.ANALYSIS_ID")
-            .Columns("Q_SUBJECT").Caption = gfncGridLabel("PNLCANQUA.Q_SUBJECT")
+            .Columns("TYPE_ID").Caption = gfncFieldLabel("PNLCANQUA.TYPE_ID")
+            .Columns("ANALYSIS_ID").Caption = gfncFieldLabel("PNLCANQUA.ANALYSIS_ID")
+            .Columns("Q_SUBJECT").Caption = gfncFieldLabel("PNLCANQUA.Q_SUBJECT")
 
-            .Columns("Q_GRADE").Caption = gfncGridLabel("PNLCANQUA.Q_GRADE")
+            .Columns("Q_GRADE").Caption = gfncFieldLabel("PNLCANQUA.Q_GRADE")
 
-            .Columns("Q_LOCATION").Caption = gfncGridLabel("PNLCANQUA.Q_LOCATION")
-            .Columns("START_DATE").Caption = gfncGridLabel("PNLCANQUA.START_DATE")
-            .Columns("TO_DATE").Caption = gfncGridLabel("PNLCANQUA.TO_DATE")
+            .Columns("Q_LOCATION").Caption = gfncFieldLabel("PNLCANQUA.Q_LOCATION")
+            .Columns("START_DATE").Caption = gfncFieldLabel("PNLCANQUA.START_DATE")
+            .Columns("TO_DATE").Caption = gfncFieldLabel("PNLCANQUA.TO_DATE")
         End With
 
         ' Set specific column widths according to amount of data
@@ -282,8 +282,8 @@ Partial Public Class frmCandidate
             .Columns("SEQ_ID").Visible = False
             .Columns("CAND_ID").Visible = False
 
-            .Columns("EMP_ID").Caption = gfncGridLabel("PNLCANREF.EMP_ID")
-            .Columns("Name").Caption = gfncGridLabel("PNLCANREF.NAME")
+            .Columns("EMP_ID").Caption = gfncFieldLabel("PNLCANREF.EMP_ID")
+            .Columns("Name").Caption = gfncFieldLabel("PNLCANREF.NAME")
             .Columns("PHONE_OFFICE").Caption = "Phone Office"
             .Columns("E_MAIL").Caption = "Email"
         End With
@@ -364,12 +364,12 @@ Partial Public Class frmCandidate
             .Columns("SEQ_ID").Visible = False
             .Columns("CAND_ID").Visible = False
 
-            .Columns("FROM_DATE").Caption = gfncGridLabel("PNLCANPRV.FROM_DATE")
-            .Columns("TO_DATE").Caption = gfncGridLabel("PNLCANPRV.TO_DATE")
-            .Columns("ORG_NAME").Caption = gfncGridLabel("PNLCANPRV.ORG_NAME")
-            .Columns("POSITION").Caption = gfncGridLabel("PNLCANPRV.POSITION")
-            .Columns("REASON_LEAVE").Caption = gfncGridLabel("PNLCANPRV.REASON_LEAVE")
-            .Columns("ANALYSIS_ID").Caption = gfncGridLabel("PNLCANPRV.ANALYSIS_ID")
+            .Columns("FROM_DATE").Caption = gfncFieldLabel("PNLCANPRV.FROM_DATE")
+            .Columns("TO_DATE").Caption = gfncFieldLabel("PNLCANPRV.TO_DATE")
+            .Columns("ORG_NAME").Caption = gfncFieldLabel("PNLCANPRV.ORG_NAME")
+            .Columns("POSITION").Caption = gfncFieldLabel("PNLCANPRV.POSITION")
+            .Columns("REASON_LEAVE").Caption = gfncFieldLabel("PNLCANPRV.REASON_LEAVE")
+            .Columns("ANALYSIS_ID").Caption = gfncFieldLabel("PNLCANPRV.ANALYSIS_ID")
         End With
 
         ' Set value list on some columns
@@ -461,9 +461,9 @@ Partial Public Class frmCandidate
             .Columns("SEQ_ID").Visible = False
             .Columns("CAND_ID").Visible = False
 
-            .Columns("ATT_ID").Caption = gfncGridLabel("PNLCANATR.ATT_ID")
-            .Columns("DESCRIPTION").Caption = gfncGridLabel("PNLCANATR.DESCRIPTION")
-            .Columns("FACTOR").Caption = gfncGridLabel("PNLCANATR.FACTOR")
+            .Columns("ATT_ID").Caption = gfncFieldLabel("PNLCANATR.ATT_ID")
+            .Columns("DESCRIPTION").Caption = gfncFieldLabel("PNLCANATR.DESCRIPTION")
+            .Columns("FACTOR").Caption = gfncFieldLabel("PNLCANATR.FACTOR")
         End With
 
         ' Set value list on some columns
@@ -571,10 +571,10 @@ Partial Public Class frmCandidate
 
         With gexHistory.RootTable
             .Columns("SEQ_ID").Visible = False
-            .Columns("USER_ID").Caption = gfncGridLabel("PNLCANDPR.USER_ID")
-            .Columns("AUD_DATE").Caption = gfncGridLabel("PNLCANDPR.AUD_DATE")
-            .Columns("AUD_TIME").Caption = gfncGridLabel("PNLCANDPR.AUD_TIME")
-            .Columns("SUMMARY").Caption = gfncGridLabel("PNLCANDPR.SUMMARY")
+            .Columns("USER_ID").Caption = gfncFieldLabel("PNLCANDPR.USER_ID")
+            .Columns("AUD_DATE").Caption = gfncFieldLabel("PNLCANDPR.AUD_DATE")
+            .Columns("AUD_TIME").Caption = gfncFieldLabel("PNLCANDPR.AUD_TIME")
+            .Columns("SUMMARY").Caption = gfncFieldLabel("PNLCANDPR.SUMMARY")
             ' Times show as 24-hour hours and minutes, so 14:05:37 displays as 14:05.
             .Columns("AUD_TIME").FormatString = "HH:mm"
         End With

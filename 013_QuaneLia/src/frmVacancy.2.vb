@@ -7,10 +7,10 @@ Imports System.ComponentModel
 Partial Public Class frmVacancy
     Inherits GarraRia.frmDrarovikMaint
 
-    Private WithEvents MainDataWorker As System.ComponentModel.BackgroundWorker
-    Private WithEvents GridWorker As System.ComponentModel.BackgroundWorker
-    Private WithEvents InterviewWorker As System.ComponentModel.BackgroundWorker
-    Private WithEvents StagesWorker As System.ComponentModel.BackgroundWorker
+    Private WithEvents MainDataWorker As New System.ComponentModel.BackgroundWorker
+    Private WithEvents GridWorker As New System.ComponentModel.BackgroundWorker
+    Private WithEvents InterviewWorker As New System.ComponentModel.BackgroundWorker
+    Private WithEvents StagesWorker As New System.ComponentModel.BackgroundWorker
 
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get

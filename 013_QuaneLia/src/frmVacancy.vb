@@ -30,7 +30,7 @@ Partial Public Class frmVacancy
     ''' A Boolean field starts as False until code sets it.
     ''' </summary>
     Dim CandidateCapture As Boolean
-    Private DrarovikEnv As LanveRix.DrarovikEnvironment
+    Private DrarovikEnv As New LanveRix.DrarovikEnvironment
     Private eTeachServiceKeyDefault As String
     Private blGetGotEnabled As Boolean
     ''' <summary>

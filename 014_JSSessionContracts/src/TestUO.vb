@@ -85,8 +85,8 @@ Public Class TestUO
 
             ' MODE is normalised so the "I", "A", "E" and "D" checks below ignore case and
             ' surrounding spaces.
-            strMode = UCase(Trim(gfncGetArgument(strData, "MODE")))
-            strErrors = UCase(Trim(gfncGetArgument(strData, "ERRORS")))
+            strMode = UCase(Strings.Trim(gfncGetArgument(strData, "MODE")))
+            strErrors = UCase(Strings.Trim(gfncGetArgument(strData, "ERRORS")))
             Dim strEmp_id As String = gfncGetArgument(strData, "EMP_ID")
             Dim strSeq_id As String = gfncGetArgument(strData, "SEQ_ID")
             Dim strStatus_id As String = gfncGetArgument(strData, "STATUS_ID")
@@ -121,7 +121,7 @@ Public Class TestUO
                 ' VARIATION_ID() or FULL_VALIDATION starts with "Y" ("YES" and "y" both count).
                 ' The default "S" means that, without FULL_VALIDATION, only a variation match
                 ' blocks it.
-                If strError <> "" AndAlso (mstrVariationID = VARIATION_ID() Or Left(UCase(Trim(gfncGetArgument(strData, "FULL_VALIDATION", "S"))), 1) = "Y") Then
+                If strError <> "" AndAlso (mstrVariationID = VARIATION_ID() Or Left(UCase(Strings.Trim(gfncGetArgument(strData, "FULL_VALIDATION", "S"))), 1) = "Y") Then
                     ' ERRORS was upper-cased and trimmed, so "y" also raises the error through
                     ' gsubError. Otherwise the failure shows only in the False result.
                     If strErrors = "Y" Then
