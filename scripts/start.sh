@@ -11,7 +11,12 @@ bash database/start.sh
 x=(xvfb-run -a)
 [ -n "${DISPLAY:-}" ] && x=()
 case "${1:-selvoza}" in
-  selvoza) exec "${x[@]}" mono run/System/SelvoZa.exe ;;
-  connmgr) exec "${x[@]}" mono run/System/connectionmanager.exe ;;
+  selvoza) cd run/System && exec "${x[@]}" mono SelvoZa.exe ;;
+  connmgr)
+    # the connection manager lists the configurations of the shared app-data folder
+    d=/usr/share/DrarovikSystems/SelvoZa
+    mkdir -p "$d" && [ -f "$d/SelvoZa.exe.config" ] || cp run/System/SelvoZa.exe.config "$d/"
+    cd run/System && exec "${x[@]}" mono connectionmanager.exe ;;
+  recandportws) exec mono 017_RecAndPortWs/host/bin/Debug/RecAndPortWsHost.exe ;;
   *) echo "usage: $0 [selvoza|connmgr|recandportws]" >&2; exit 2 ;;
 esac
