@@ -145,11 +145,14 @@ Partial Public Module HRDataFunctions
 
 #Region "Values"
 
-    ''' <summary>A field's value; Null gives "", and a date is formatted when a format is given.</summary>
+    ''' <summary>
+    ''' A field's value; Null gives "". A date is formatted with a date format ("dd/MM/yyyy"); a
+    ''' one-letter type code ("S", "N", ...) formats nothing.
+    ''' </summary>
     Public Function gfncGetValue(ByVal fld As Field, Optional ByVal strFormat As String = "") As Object
         Dim objValue As Object = fld.Value
         If objValue Is Nothing OrElse IsDBNull(objValue) Then Return String.Empty
-        If strFormat <> String.Empty AndAlso (TypeOf objValue Is Date OrElse IsDate(objValue)) Then
+        If Len(strFormat) > 1 AndAlso TypeOf objValue Is Date Then
             Return Format(CDate(objValue), strFormat)
         End If
         Return objValue

@@ -254,4 +254,25 @@ Partial Public Module HRGlobalFunctions
         IO.File.WriteAllText(strFileName, objText.ToString)
     End Sub
 
+    ''' <summary>
+    ''' Resolves a report parameter that names a variable: EMP_ID, TEMPLATE_ID, VARIATION_ID,
+    ''' DATE_FROM, DATE_TO, FILTER_TYPE (bare or in angle brackets) give the values passed in, and
+    ''' a system date variable (gfncSystemDateVariables, e.g. MONTH_START) gives its date. Any
+    ''' other value is left as it is.
+    ''' </summary>
+    Public Sub gsubFilterVariables(ByRef strFilterType As String, ByRef strEmpId As String, ByRef strTemplate As String, ByRef strDateFrom As String, ByRef strDateTo As String, ByRef strParameter As String, ByVal strVariationId As String)
+        Dim strName As String = UCase(Trim(String.Empty & strParameter))
+        If strName.StartsWith("<") AndAlso strName.EndsWith(">") Then strName = Mid(strName, 2, Len(strName) - 2)
+        Select Case strName
+            Case "EMP_ID" : strParameter = strEmpId
+            Case "TEMPLATE_ID" : strParameter = strTemplate
+            Case "VARIATION_ID" : strParameter = strVariationId
+            Case "DATE_FROM" : strParameter = strDateFrom
+            Case "DATE_TO" : strParameter = strDateTo
+            Case "FILTER_TYPE" : strParameter = strFilterType
+            Case Else
+                If gfncSystemDateVariables().ContainsKey(strName) Then strParameter = gfncParseDate(strName)
+        End Select
+    End Sub
+
 End Module

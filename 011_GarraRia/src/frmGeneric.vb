@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The generic list screen FormLauncher.LaunchDotNetGenericForm opens: the rows of one entity,
 ''' with New, Edit, Delete and View opening the entity's maintenance form in mode I, A, D or E.
-''' A maintenance form with no module is a VB6 screen.
+''' A maintenance form named like a VB6 screen (frmXXXX999) opens through gsubLaunch; any other is
+''' a .NET form of its module, GarraRia when none is given.
 ''' </summary>
 Public Class frmGeneric
     Inherits System.Windows.Forms.Form
@@ -51,16 +52,16 @@ Public Class frmGeneric
         Dim strKey As String = If(strMode = "I", String.Empty, fncSelectedKey())
         If strMode <> "I" And strKey = "" Then Exit Sub
 
-        If mstrModule = String.Empty Then
+        If gfncISVB6Form(mstrMaintForm) Then
             gsubLaunch(mstrMaintForm, 2, strMode, strKey, "", "", "", "", "", "", "")
         Else
             Dim objAssembly As Reflection.Assembly
-            If mstrModule = "GarraRia" Then
+            If mstrModule = String.Empty Or mstrModule = "GarraRia" Then
                 objAssembly = Reflection.Assembly.GetExecutingAssembly()
             Else
                 objAssembly = Modules.DrarovikModule.GetModuleByNameSpace(mdicModules, mstrModule).GetAssembly
             End If
-            Dim frmMaint As Object = objAssembly.CreateInstance(mstrModule & "." & mstrMaintForm)
+            Dim frmMaint As Object = objAssembly.CreateInstance(If(mstrModule = String.Empty, "GarraRia", mstrModule) & "." & mstrMaintForm)
             gsubSetFormIcon(frmMaint)
             frmMaint.GetArguments(strMode, strKey)
             frmMaint.ShowDialog()

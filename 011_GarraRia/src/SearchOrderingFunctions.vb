@@ -1,0 +1,9 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' Ordering of the desktop's employee search. The desktop imports this module (frmMain.3) but
+''' calls none of its members, so it holds none.
+''' </summary>
+Public Module SearchOrderingFunctions
+End Module
