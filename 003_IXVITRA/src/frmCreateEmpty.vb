@@ -190,8 +190,6 @@ Public Class frmCreateEmpty
 
         frmChild.GetArguments(mstrNOTE_ID)
 
-        ' Show the SQL form as a dialog
-        frmChild.ShowDialog()
 
         ' Ok pressed to get the details
         mstrNOTE_ID = frmChild.Id

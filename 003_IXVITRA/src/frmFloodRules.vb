@@ -171,11 +171,11 @@ Partial Public Class frmFloodRules
 		
 	End Function
 	
-	Private Sub txtFROM_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtFROM_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFROM.Enter
 		Call HRFieldFunctions.gsubHighLight()
 	End Sub
 	
-	Private Sub txtTO_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub txtTO_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTO.Enter
 		Call HRFieldFunctions.gsubHighLight()
 	End Sub
 End Class

@@ -254,8 +254,8 @@ Public Class frmFloodTemplates
         txtDEFALULT_DATA_ITEM.Text = mrsPrimary.Fields("DEFAULT_DATA_ITEM").Value.ToString()
 
 
-        ' Only "T" counts as checked; any other value, including empty, leaves the box unchecked.
-        If mrsPrimary.Fields("DIRECT_TRANSFER").Value.ToString() = "T" Then
+        ' Read back as AmendRecord writes it (gfncBooleanToDB); empty leaves the box unchecked.
+        If gfncDBToBoolean(mrsPrimary.Fields("DIRECT_TRANSFER").Value) Then
             cbxDIRECT_TRANSFER.Checked = True
         Else
             cbxDIRECT_TRANSFER.Checked = False
@@ -692,7 +692,7 @@ Public Class frmFloodTemplates
         mstrCODE_ID = txtCODE_ID.Text
 
     End Sub
-    Private Sub txtDESCRIPTION_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtDESCRIPTION_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtDESCRIPTION.Enter
         Call gsubHighLight()
     End Sub
     ''' <summary>
