@@ -152,3 +152,12 @@ INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_TITLE, CAN
 -- The company has been defined (an empty EMPIDGEN makes the desktop open the company definition first).
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'PNL', 'EMPIDGEN', 'Employee id generation', 0, '', 'M', 'S');
+
+-- ---------------------------------------------------------------------------------------------
+-- 002_JSNetConversion: a non-working day that the diary shows with SHOW_NON_WORKING_DAYS
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '2026-12-25');
+-- 001_VelveTix: the SSRS report server that report packs render on (a local address; none runs here)
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');

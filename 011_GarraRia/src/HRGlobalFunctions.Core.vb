@@ -374,17 +374,23 @@ Partial Public Module HRGlobalFunctions
 #Region "XML"
 
     ''' <summary>
-    ''' The rows of an ADO XML answer (rs:data, xmlns:z rows). Nothing when the answer is an
-    ''' error or empty; with bolMoveToFirstRow the navigator stands on the first row.
+    ''' The rows of an ADO XML rowset (xml/rs:data/z:row) held in a request's answer, raw or
+    ''' escaped: the navigator stands on the first row, ready for MoveToNext. Nothing when the
+    ''' answer is an error or has no row; with bolDisplayError the error is shown.
     ''' </summary>
-    Public Function GetADODBXMLData(ByVal strXml As String, Optional ByVal bolMoveToFirstRow As Boolean = False) As XPathNavigator
-        If String.IsNullOrEmpty(strXml) OrElse gfncGetArgument(strXml, "ERROR") <> String.Empty Then Return Nothing
+    Public Function GetADODBXMLData(ByVal strXml As String, Optional ByVal bolDisplayError As Boolean = False) As XPathNavigator
+        If String.IsNullOrEmpty(strXml) Then Return Nothing
+        Dim strError As String = gfncGetArgument(strXml, "ERROR")
+        If strError <> String.Empty Then
+            If bolDisplayError Then gsubError(strError)
+            Return Nothing
+        End If
+        If InStr(strXml, "<xml", CompareMethod.Text) = 0 Then strXml = Net.WebUtility.HtmlDecode(strXml)
+        Dim objMatch = Text.RegularExpressions.Regex.Match(strXml, "<xml[\s>].*?</xml>", Text.RegularExpressions.RegexOptions.Singleline Or Text.RegularExpressions.RegexOptions.IgnoreCase)
+        If Not objMatch.Success Then Return Nothing
         Try
-            Dim objNav As XPathNavigator = New XPathDocument(New StringReader(strXml)).CreateNavigator
-            Dim objData As XPathNavigator = objNav.SelectSingleNode("//*[local-name()='data']")
-            If objData Is Nothing Then Return Nothing
-            If bolMoveToFirstRow AndAlso Not objData.MoveToFirstChild Then Return Nothing
-            Return objData
+            Dim objNav As XPathNavigator = New XPathDocument(New StringReader(objMatch.Value)).CreateNavigator
+            Return objNav.SelectSingleNode("//*[local-name()='data']/*[local-name()='row']")
         Catch ex As XmlException
             gsubDebug("GetADODBXMLData: " & ex.Message)
             Return Nothing

@@ -275,4 +275,20 @@ Partial Public Module HRGlobalFunctions
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Prints a report through its business class (gfncOpenClass): the class's ExtractData fills
+    ''' the report data for the keys (element 1 onwards) with the given method, then the report
+    ''' file &lt;root&gt;\Reports\&lt;report&gt;.RPT is opened. False when the class or data fails.
+    ''' </summary>
+    Public Function gfncPrintReport(ByVal strReportId As String, ByVal strMethod As String, ByVal varKeys As Object, ByVal varDescriptions As Object) As Boolean
+        Dim objReport As Object = Nothing
+        If Not gfncOpenClass(strReportId, objReport) Then
+            gsubError("009")
+            Return False
+        End If
+        Dim rsData As New ADODB.Recordset
+        If Not objReport.ExtractData(mobjEnvironment, strMethod, varKeys, rsData) Then Return False
+        Return gfncQueryReport(strReportId, Trim(strReportId) & ".RPT")
+    End Function
+
 End Module

@@ -22,6 +22,8 @@ Public Module HRScreenFunctions
         For Each ctl As Control In frm.Controls
             If TypeOf ctl Is TextBoxBase Then
                 DirectCast(ctl, TextBoxBase).ReadOnly = bolReadOnly
+            ElseIf TypeOf ctl Is DrarovikXref Then
+                DirectCast(ctl, DrarovikXref).ReadOnly = bolReadOnly
             ElseIf TypeOf ctl Is ComboBox OrElse TypeOf ctl Is CheckBox OrElse TypeOf ctl Is RadioButton OrElse TypeOf ctl Is DateTimePicker OrElse TypeOf ctl Is ListBox Then
                 ctl.Enabled = Not bolReadOnly
             ElseIf ctl.HasChildren AndAlso Not TypeOf ctl Is UserControl Then

@@ -38,7 +38,7 @@ Public Class frmAttachmentsEdit
             Me.Size = New Size(405, 140)
         End If
 
-        ' Blocks until Save or Close disposes the form.
+        ' Blocks until Save or Close closes the form.
         Me.ShowDialog()
 
     End Sub
@@ -68,11 +68,11 @@ Public Class frmAttachmentsEdit
 
         MsgBox("Your amendment has been successfully saved.", MsgBoxStyle.Information, "Edit Attachment")
 
-        Me.Dispose()
+        MyBase.Close()
     End Sub
 
     Private Sub Close_Click(sender As Object, e As EventArgs) Handles Close.Click
-        Me.Dispose()
+        MyBase.Close()
     End Sub
 
     ''' <summary>

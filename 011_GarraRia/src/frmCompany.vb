@@ -83,19 +83,19 @@ Public Class frmCompany
     Private Sub cmdCLOSE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCLOSE.Click
         cboCompany.SelectedValue = String.Empty
         cancelled = True
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub btnLogin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLogin.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub cboCompany_KeyDown(ByVal send As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboCompany.KeyPress
         If e.KeyChar = ChrW(Keys.Escape) Then
             ' Cancel LoginDialog
             cboCompany.SelectedValue = String.Empty
             cancelled = True
-            Me.Dispose()
+            Me.Close()
         ElseIf e.KeyChar = ChrW(Keys.LineFeed) OrElse e.KeyChar = ChrW(Keys.Return) Then
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 End Class

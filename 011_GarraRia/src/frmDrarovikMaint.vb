@@ -173,11 +173,11 @@ Public Class frmDrarovikMaint
             ' Close the child form
             FormChanged = True
             ChildForm().Close()
-            ChildForm().Dispose()
+            If Not Modal Then ChildForm().Dispose()
 
-            'Close the parent form
+            'Close the parent form (a dialog is disposed by whoever showed it: Mono cannot dispose it inside its own modal loop)
             Me.Close()
-            Me.Dispose()
+            If Not Modal Then Me.Dispose()
         End If
     End Sub
 
@@ -197,11 +197,11 @@ Public Class frmDrarovikMaint
 
         ' Close the child form
         ChildForm().Close()
-        ChildForm().Dispose()
+        If Not Modal Then ChildForm().Dispose()
 
         'Causes the form closing event to trigger
         Me.Close()
-        Me.Dispose()
+        If Not Modal Then Me.Dispose()
     End Sub
 
     Private Sub frmDrarovikMaint_Load(sender As Object, e As EventArgs) Handles Me.Load
