@@ -10,6 +10,8 @@ Namespace GPADMBO
     Public Class XMLInterface
 
         Public Function XMLRequest(ByRef xml As String) As Boolean
+            ' The desktop opens the object on its environment first (XMLInterface.Shell.vb).
+            If mEnvironment IsNot Nothing Then Return ShellRequest(xml)
             Dim reply = xml
             Try
                 Dim empId = Scalar("SELECT EMP_ID FROM WEBUSER WHERE USER_EMAIL = @E", "@E", GetTag(xml, "WINDOWS_ID"))

@@ -1,0 +1,123 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Diagnostics
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The jobs of the desktop shell (issue 7) on the seeded database (database/start.sh). Each runs
+''' in the test driver (Driver/), which opens the desktop behind the licence check from a folder
+''' laid out like run/, and reports what the job left as name=value lines.
+''' </summary>
+Public Class DesktopTests
+
+    Private Shared Function Drive(ByVal job As String) As Dictionary(Of String, String)
+        Dim driver As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(DesktopTests).Assembly.CodeBase).LocalPath), "..", "..", "Driver", "bin", "Debug", "LanveRix.TestDriver.exe"))
+        Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim results As New Dictionary(Of String, String)
+        Using run As Process = Process.Start(start)
+            Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
+            Dim output As String = run.StandardOutput.ReadToEnd()
+            Assert.True(run.WaitForExit(120000), job & " did not finish")
+            Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
+            For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                Dim at As Integer = line.IndexOf("="c)
+                If at > 0 Then results(line.Substring(0, at)) = line.Substring(at + 1).TrimEnd(ControlChars.Cr)
+            Next
+        End Using
+        Assert.False(results.ContainsKey("error"), If(results.ContainsKey("error"), results("error"), ""))
+        Return results
+    End Function
+
+    <Fact>
+    Public Sub ModulesLoadFromTheirLayoutsAndATreeNodeOpensItsForm()
+        Dim results = Drive("ModuleTree")
+        Assert.Equal("True", results("recruitmentEnabled"))
+        Assert.Equal("System Setup", results("systemName"))
+        Assert.Equal("Data Import Check", results("node"))
+        Assert.Contains("frmDataImportCheck", results("docked"))
+        Assert.Equal("Record Locks: tick the locks to release", results("vb6Screen"))
+        ' HR record items without a resource group are always offered; Personal Details needs the
+        ' personnel module (ADM APPMODPNL), which the seed leaves off.
+        Assert.Equal("True", results("hrRecordNotes"))
+        Assert.Equal("False", results("hrRecordPersonal"))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeDiaryShowsTheMonthsEntries()
+        Assert.Equal("2", Drive("Diary")("appointments"))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeSummaryShowsTheSelectedEmployee()
+        Dim results = Drive("Summary")
+        Assert.Equal("1", results("rows"))
+        Assert.Equal("E100", results("employee"))
+    End Sub
+
+    <Fact>
+    Public Sub CustomFieldsAreSavedUnlessAMandatoryOneIsMissing()
+        Dim results = Drive("CustomFields")
+        Assert.Equal("L12", results("locker"))
+        Assert.Equal("YO12 ABC", results("car"))
+        Assert.Equal("True", results("refused"))
+        Assert.Equal("YO12 ABC", results("carAfterRefusal"))
+    End Sub
+
+    <Fact>
+    Public Sub SavedQueriesAreListedAndRunIntoTheGrid()
+        Dim results = Drive("Queries")
+        Assert.Equal("All staff", results("query"))
+        Assert.Equal("HasRecords", results("state"))
+        Assert.Equal("2", results("rows"))
+        Assert.Equal("1", results("searchStaff"))
+        Assert.Equal("0", results("searchPayroll"))
+        Assert.Equal("frmAdvancedQueryOptions", results("advancedOptions"))
+    End Sub
+
+    <Fact>
+    Public Sub QueryExportsAreListed()
+        Assert.Equal("Staff list", Drive("Exports")("exports"))
+    End Sub
+
+    <Fact>
+    Public Sub DashboardShowsTheChosenSavedQuery()
+        Dim results = Drive("Dashboard")
+        Assert.Equal("All staff", results("item"))
+        Assert.Equal("2", results("rows"))
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesAreSavedAndReapplied()
+        Assert.Equal("280", Drive("Preferences")("width"))
+    End Sub
+
+    <Fact>
+    Public Sub NotificationCentreShowsErrorsWithTheirDetailsAndMarksThemSeen()
+        Dim results = Drive("Notifications")
+        Assert.Equal("NotifDisplay", results("shown"))
+        Assert.Equal("Grid could not be loaded", results("listed"))
+        Assert.Equal("NotifDisplayDetails", results("details"))
+        Assert.Equal("True", results("summary"))
+        Assert.Equal("SEEN", results("status"))
+    End Sub
+
+    <Fact>
+    Public Sub FeatureToggleGateRefusesAWrongPassword()
+        Dim results = Drive("FeatureToggle")
+        Assert.Equal("Password mismatch!", results("message"))
+        Assert.Equal("True", results("open"))
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesPreferencesAndLogsTheUserOut()
+        Dim results = Drive("ExitDesktop")
+        Assert.Equal("1", results("loggedInBefore"))
+        Assert.Equal("260", results("width"))
+        Assert.Equal("0", results("loggedIn"))
+    End Sub
+
+End Class

@@ -1,0 +1,292 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports GarraRia
+Imports GarraRia.Modules
+Imports Infragistics.Win.UltraWinExplorerBar
+Imports Infragistics.Win.UltraWinTree
+
+''' <summary>
+''' Opens the desktop as SelvoZa does after login, without the login and its licence check (the
+''' seeded administrator ADMIN of company SELV, database/start.sh), runs one job of the desktop
+''' named on the command line through the desktop's own code, and writes what came of it as
+''' name=value lines. The licence allows no module, so the modules job allows them by its own call.
+''' </summary>
+Module Driver
+
+    Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private desktop As LanveRix.frmMain
+
+    Function Main(ByVal args() As String) As Integer
+        Try
+            Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+            Dim objEnvironment As New JSEnvironmentObject.objEnvironment
+            objEnvironment.ConnectionString(HRGlobalFunctions.BuildConnectionString("2", "127.0.0.1", "SELVOZA", "selvoza", "selvoza", "SQLOLEDB"), True)
+            objEnvironment.CompanyCode = "SELV"
+            objEnvironment.UserCode = "ADMIN"
+            objEnvironment.HREnvironment.CompanyCode = "SELV"
+            objEnvironment.HREnvironment.UserCode = "ADMIN"
+            GlobalEnvironment.mobjEnvironment = objEnvironment
+            Cache.Add("HESAONLY", False)
+            HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", String.Empty)
+
+            desktop = New LanveRix.frmMain
+            desktop.Show()
+            Application.DoEvents()
+            GetType(Driver).GetMethod(args(0), BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+            If Not desktop.IsDisposed Then desktop.Dispose()
+            Return 0
+        Catch ex As Exception
+            Console.WriteLine("error=" & ex.ToString().Replace(vbLf, " "))
+            Return 1
+        End Try
+    End Function
+
+    Private Sub Result(ByVal name As String, ByVal value As Object)
+        Console.WriteLine(name & "=" & CStr(value))
+    End Sub
+
+#Region "Reaching the desktop's private members the way its own handlers call them"
+
+    Private Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim field As FieldInfo = target.GetType().GetField(name, Any)
+        If field IsNot Nothing Then Return field.GetValue(target)
+        Return target.GetType().GetProperty(name, Any).GetValue(target, Nothing)
+    End Function
+
+    Private Sub SetMember(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, Any).SetValue(target, value)
+    End Sub
+
+    Private Function Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Dim method As MethodInfo = target.GetType().GetMethods(Any).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length)
+        Return method.Invoke(target, args)
+    End Function
+
+    ''' <summary>Runs open; the first modal window it shows is handed to action and closed. Returns its name (or caption).</summary>
+    Private Function OnDialog(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing) As String
+        Dim shown As String = Nothing
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If frm.Modal AndAlso Not before.Contains(frm) Then
+                                           timer.Stop()
+                                           shown = If(frm.Name = String.Empty, frm.Text, frm.Name)
+                                           If action IsNot Nothing Then action(frm)
+                                           frm.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        open()
+        timer.Stop()
+        Return shown
+    End Function
+
+    Private Function FindControl(ByVal parent As Control, ByVal name As String) As Control
+        Dim found As Control() = parent.Controls.Find(name, True)
+        Return If(found.Length = 0, Nothing, found(0))
+    End Function
+
+    Private Function FindNode(ByVal nodes As IEnumerable(Of UltraTreeNode), ByVal key As String) As UltraTreeNode
+        For Each node As UltraTreeNode In nodes
+            If node.Key = key Then Return node
+            Dim child As UltraTreeNode = FindNode(node.Nodes, key)
+            If child IsNot Nothing Then Return child
+        Next
+        Return Nothing
+    End Function
+
+    Private ReadOnly Property Xml As LanveRix.XmlQueries
+        Get
+            Return Member(Member(desktop, "DrarovikEnv"), "Xml")
+        End Get
+    End Property
+
+#End Region
+
+#Region "Jobs"
+
+    ''' <summary>Modules from their layout files; a System tree node opens its screen docked.</summary>
+    Private Sub ModuleTree()
+        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        Result("recruitmentEnabled", list("Recruitment").BBL.IsEnabled)
+        Result("systemName", list("SYSTEM").BBL.Name)
+        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
+        SetMember(desktop, "moduleList", list)
+
+        Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", list("SYSTEM").BBL, bar)
+        Dim tree As UltraTree = bar.Groups(0).Container.Controls(0)
+        Dim node As UltraTreeNode = FindNode(tree.Nodes, "GarraRia.frmDataImportCheck")
+        Result("node", node.Text)
+
+        Dim ribbon As Object = Member(desktop, "ribbonScreenFactory")("Modules")
+        Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, ribbon)
+        Dim container As Control = ribbon.FormContainer
+        Result("docked", String.Join(",", container.Controls.Cast(Of Control).Select(Function(c) c.GetType().Name)))
+        ' A VB6 screen of the tree opens through its library's FormLauncher (GPADMFO).
+        Dim locks As UltraTreeNode = FindNode(tree.Nodes, ".frmEADM012")
+        Result("vb6Screen", OnDialog(Sub() Run(desktop, "LoadOption", locks.Key, locks.Tag, locks.Text, ribbon)))
+
+        ' The HR record tree: HRRecord.bbl's items, each available through HRRecordFunctions.xml.
+        Run(desktop, "PopulateHRRecordExplorerBar")
+        Dim hrTree As UltraTree = Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0)
+        Result("hrRecordNotes", FindNode(hrTree.Nodes, ".frmMADM010.A") IsNot Nothing)
+        Result("hrRecordPersonal", FindNode(hrTree.Nodes, ".frmMPNL010.A") IsNot Nothing)
+    End Sub
+
+    ''' <summary>The selected employee's diary entries of a month fill the HR record calendar.</summary>
+    Private Sub Diary()
+        desktop.empId = "E100"
+        Run(desktop, "PopulateEmployeeDiary", New Date(2026, 12, 1), New Date(2026, 12, 31))
+        Result("appointments", Member(desktop, "selectedEmployeeDiary").CalendarInfo.Appointments.Count)
+    End Sub
+
+    ''' <summary>The HR record summary card of the selected employee.</summary>
+    Private Sub Summary()
+        desktop.empId = "E100"
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
+        Member(desktop, "MainToolbarManager").Tools("hrRecordShowEmployeeSummary").Checked = True
+        Run(desktop, "UpdateEmployeeSummary")
+        Dim card As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "empCard")
+        Result("rows", card.Rows.Count)
+        Result("employee", card.Rows(0).GetCellValue("EMP_ID"))
+    End Sub
+
+    ''' <summary>The custom fields of a selected record are saved; a missing mandatory one stops the save.</summary>
+    Private Sub CustomFields()
+        Run(desktop, "HRRecordClearUDFs")
+        Run(desktop, "HRRecordGridRowSelected", "PNLEMPMST", "E101", True)
+        Dim groups As UltraExplorerBar = Member(desktop, "hrRecordUDFGroups")
+        Dim locker As TextBox = FindControl(groups, "UDF_1_1")
+        Dim car As TextBox = FindControl(groups, "UDF_1_2")
+        locker.Text = "L12"
+        car.Text = "YO12 ABC"
+        Run(desktop, "btnSave_Click", Nothing, EventArgs.Empty)
+        Result("locker", HRUDFFunctions.gfncGetUDFData("1", "1", "E101"))
+        Result("car", HRUDFFunctions.gfncGetUDFData("1", "2", "E101"))
+
+        locker.Text = String.Empty
+        car.Text = "CHANGED"
+        Result("refused", OnDialog(Sub() Run(desktop, "btnSave_Click", Nothing, EventArgs.Empty)) IsNot Nothing)
+        Result("carAfterRefusal", HRUDFFunctions.gfncGetUDFData("1", "2", "E101"))
+    End Sub
+
+    ''' <summary>The user's saved queries listed in the Queries bar, and one run into the grid.</summary>
+    Private Sub Queries()
+        Dim list As String = Xml.QueryList("ME", "Q")
+        Run(desktop, "PopulateQueriesExplorerBar", list)
+        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+        Result("query", bar.Groups("STD ADMIN").Items("1001").Text)
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
+        grid.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}
+        Result("state", Run(desktop, "LoadDataIntoGrid", grid).ToString())
+        Result("rows", grid.Rows.Count)
+
+        ' The query search lists the same queries and filters them on the typed text.
+        Using search As New LanveRix.frmQueriesSearch
+            search.GetArguments(list, Nothing)
+            search.Show()
+            Dim table As DataTable = CType(FindControl(search, "queriesGrid"), Object).DataSource
+            FindControl(search, "txtSearch").Text = "All staff"
+            Result("searchStaff", table.DefaultView.Count)
+            FindControl(search, "txtSearch").Text = "payroll"
+            Result("searchPayroll", table.DefaultView.Count)
+        End Using
+
+        ' Advanced options open as a dialog on the query through FormLauncher.
+        Dim forms As LanveRix.FormLauncher = Member(Member(desktop, "DrarovikEnv"), "Forms")
+        Result("advancedOptions", OnDialog(Sub() forms.LaunchDotNetForm("GarraRia", "frmAdvancedQueryOptions", Nothing, Nothing, "A", "ADMIN", "1001")))
+    End Sub
+
+    ''' <summary>A query's saved exports listed in the export screen.</summary>
+    Private Sub Exports()
+        Using frm As New LanveRix.frmQueryExportList
+            frm.GetArguments("1001", "All staff", "EMP_ID" & vbCrLf & "E100" & vbCrLf, Xml)
+            frm.Show()
+            Application.DoEvents()
+            Dim list As ListView = FindControl(frm, "lstExportList")
+            Result("exports", String.Join(",", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+        End Using
+    End Sub
+
+    ''' <summary>A panel width saved as a preference is applied again from the saved preferences.</summary>
+    Private Sub Preferences()
+        Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
+        Application.DoEvents()
+        Dim split As SplitContainer = Member(desktop, "ModuleSplitContainer")
+        Result("splitWidth", split.Width)
+        split.SplitterDistance = 280
+        Run(desktop, "SavePreferences")
+        split.SplitterDistance = 120
+        SetMember(desktop, "userPrefs", New LanveRix.Preferences("ADMIN"))
+        Run(desktop, "SetLayoutPreferences")
+        Result("width", split.SplitterDistance)
+    End Sub
+
+    ''' <summary>Ctrl+F9 shows the recorded errors in the notification centre, then marks them seen.</summary>
+    Private Sub Notifications()
+        Dim problem As Exception = Nothing
+        Try
+            Throw New InvalidOperationException("Grid could not be loaded")
+        Catch ex As InvalidOperationException
+            problem = ex
+        End Try
+        desktop.ErrorList = New Dictionary(Of Exception, String) From {{problem, "NEW"}}
+        Result("shown", OnDialog(Sub() Run(desktop, "ProcessCmdKey", New Message, Keys.Control Or Keys.F9),
+            Sub(centre)
+                Dim list As ListView = FindControl(centre, "LstErrorList")
+                Result("listed", list.Items(0).SubItems(1).Text)
+                list.Items(0).Selected = True
+                ' A double click on an error shows its details.
+                Result("details", OnDialog(Sub() Run(centre, "LstErrorList_DoubleClick", list, EventArgs.Empty),
+                    Sub(details) Result("summary", FindControl(details, "rtxtSummary").Text.Contains("Main Error Message: Grid could not be loaded"))))
+            End Sub))
+        Result("status", desktop.ErrorList(problem))
+    End Sub
+
+    ''' <summary>The feature toggles stay closed to a wrong validation password.</summary>
+    Private Sub FeatureToggle()
+        Using frm As New LanveRix.frmFeatureToggleValidate
+            frm.Show()
+            FindControl(frm, "txtPassword").Text = "not the key"
+            Run(frm, "btnOk_Click", Nothing, EventArgs.Empty)
+            Result("message", FindControl(frm, "lblError").Text)
+            Result("open", frm.Visible)
+        End Using
+    End Sub
+
+    ''' <summary>Closing the desktop saves the preferences and marks the user logged out.</summary>
+    Private Sub ExitDesktop()
+        DotNetFunctions.gsubMarkUserLoggedInStatus(True)
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "MOD_OPT_W", "0")
+        Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
+        Application.DoEvents()
+        Dim split As SplitContainer = Member(desktop, "ModuleSplitContainer")
+        split.SplitterDistance = 260
+        Result("loggedInBefore", HRDataFunctions.gfncGetDataItemFromSQL("select DATA_X from ADMUSER where USER_ID = 'ADMIN'", "", ""))
+        desktop.Close()
+        Result("width", HRDataFunctions.gGetParameter("ADMIN", "VAR", "MOD_OPT_W"))
+        Result("loggedIn", HRDataFunctions.gfncGetDataItemFromSQL("select DATA_X from ADMUSER where USER_ID = 'ADMIN'", "", ""))
+    End Sub
+
+    ''' <summary>A saved query chosen as a dashboard item is shown on the dashboard with its rows.</summary>
+    Private Sub Dashboard()
+        Dim prefs As LanveRix.Preferences = Member(desktop, "userPrefs")
+        prefs.DashboardItems("KPI1") = New LanveRix.DashboardItem("KPI1", "1001", True, True)
+        Run(desktop, "LoadDashboard")
+        Dim bar As UltraExplorerBar = Member(desktop, "dashboard0")
+        Result("item", bar.Groups("KPI1").Text)
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = bar.Groups("KPI1").Container.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
+        Result("rows", grid.Rows.Count)
+    End Sub
+
+#End Region
+
+End Module
