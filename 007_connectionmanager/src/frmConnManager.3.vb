@@ -374,7 +374,7 @@ Partial Public Class frmConnManager
 
             ' This releases the COM object and then restores the status text saved before
             ' generation.
-            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(objProcess)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objProcess) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(objProcess)
             objStatusLabel.Text = strLastStatus
             Cursor.Current = System.Windows.Forms.Cursors.Default
         End If

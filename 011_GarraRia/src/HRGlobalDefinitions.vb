@@ -62,6 +62,10 @@ Partial Public Module HRGlobalDefinitions
                     strModule = "PAY"
                 End If
 
+            Case "CREATE_DATABASE"
+                strBusClassName = "CreateDatabase"
+                strModule = "ADM"
+
             Case "XMLINTERFACE", "XML", "INTERFACE"
                 strBusClassName = "XMLInterface"
                 strModule = "ADM"

@@ -29,7 +29,7 @@ Class UpdateDatabase
 
             ' Releases every runtime reference to the COM object at once, so objTrx must not be
             ' used afterwards.
-            Runtime.InteropServices.Marshal _
+            If Runtime.InteropServices.Marshal.IsComObject(objTrx) Then Runtime.InteropServices.Marshal _
                 .FinalReleaseComObject(objTrx)
 
         End If

@@ -46,7 +46,7 @@ Namespace GPADMBO
                     Case "RESET_QUERY_SELECT"
                         ShellQuery(reply, Nothing, GetTag(xml, "ENTITY_ID"), GetTag(xml, "QUERYTYPE"), GetTag(xml, "FIELD_ID"), GetTag(xml, "QUERY_FUNCTION"), GetTag(xml, "QUERY_VALUE"))
                     Case "QUERYLIST", "QUERYLISTNOTME"
-                        QueryList(reply, GetTag(xml, "REQUEST") = "QUERYLIST", GetTag(xml, "MODE"))
+                        QueryList(reply, GetTag(xml, "REQUEST") = "QUERYLIST", If(GetTag(xml, "MODE") = "", "Q", GetTag(xml, "MODE")))
                     Case "QUERY_GROUPS"
                         QueryGroups(xml, reply)
                     Case "GET_QUERY_DEF"

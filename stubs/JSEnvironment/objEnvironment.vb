@@ -111,6 +111,13 @@ Namespace JSEnvironmentObject
             Return If(xmlNode Is Nothing, String.Empty, xmlNode.InnerText.Trim)
         End Function
 
+        ''' <summary>The data vault loaded by InitialiseDataVault (Nothing before).</summary>
+        Public ReadOnly Property DataVault As XmlDocument
+            Get
+                Return mxmlVault
+            End Get
+        End Property
+
         Public Sub InitialiseDataVault(ByVal strFile As String)
             mxmlVault = New XmlDocument
             mxmlVault.Load(strFile)

@@ -54,4 +54,22 @@ Public Class LoginTests
         frmAdmin.Close()
     End Sub
 
+    <Fact>
+    Public Sub NewerDataVaultUpdatesTheDatabaseWhenTheAdministratorAgrees()
+        Dim strVault As String = IO.Path.Combine(IO.Path.GetTempPath(), "SelvoZaTests.DataVault.xml")
+        IO.File.WriteAllText(strVault, "<DataBaseVault Version=""1.0.2""><Body>" &
+            "<Entity Name=""PAYORGS""><Field Name=""CODE_ID""><Type>C</Type><Length>20</Length></Field><Field Name=""PAY_WEEK""><Type>N</Type><Length>2</Length></Field></Entity>" &
+            "<Entity Name=""TSTGEN""><Field Name=""CODE_ID""><Type>C</Type><Length>10</Length><PrimaryKey>Y</PrimaryKey></Field><Field Name=""STARTED""><Type>D</Type></Field></Entity></Body></DataBaseVault>")
+        GlobalEnvironment.mobjEnvironment.HREnvironment.InitialiseDataVault(strVault)
+        Dim frm As SelvoZa.frmLogin = Login("ADMIN", "Selvoza#2026")
+        Assert.True(Invoke(frm, "RequiresDBUpdate"))
+        Answer(Sub(f) f.DialogResult = DialogResult.Yes)
+        Invoke(frm, "CheckDataVault")
+        Assert.Equal({"Option Selection", "Drarovik HR"}, Captions)
+        Assert.Equal("1.0.2", Data("SELECT PARAM_VALUE FROM ADMCNTRL WHERE VARIATION_ID = 'JSE' AND PARAM_ID = 'DATAVAULT'"))
+        Assert.Equal("CODE_ID,STARTED", Data("SELECT GROUP_CONCAT(COLUMN_NAME ORDER BY ORDINAL_POSITION) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = 'TSTGEN'"))
+        Assert.Equal("PAY_WEEK", Data("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = 'PAYORGS' AND COLUMN_NAME = 'PAY_WEEK'"))
+        Assert.False(Invoke(frm, "RequiresDBUpdate"))
+    End Sub
+
 End Class

@@ -7,6 +7,11 @@ Imports JSMessage
 
 ''' <summary>JSMessage's dialogs as JSMsg and the unhandled-error handler open them, and JSDesktopV1's menu (issue 8).</summary>
 Public Class MessageAndMenuTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Public Sub New(ByVal objFixture As DatabaseFixture)
+        GarraRia.GlobalEnvironment.mobjEnvironment.UserCode = "ADMIN"
+    End Sub
 
     <Fact>
     Public Sub EachKindOfMessageHasItsButtonsAndTexts()
@@ -37,15 +42,14 @@ Public Class MessageAndMenuTests
     End Sub
 
     <Fact>
-    Public Sub MenuIsBuiltFromTheQueryList()
-        Dim bbr As New Janus.Windows.ButtonBar.ButtonBar
-        Dim strXML As String = "<QUERY_GROUPS><xml xmlns:rs=""urn:schemas-microsoft-com:rowset"" xmlns:z=""#RowsetSchema""><rs:data><z:row GROUP_CODE=""STD"" GROUP_NAME=""Standard""/></rs:data></xml></QUERY_GROUPS>" &
-            "<QUERY_ITEMS><xml xmlns:rs=""urn:schemas-microsoft-com:rowset"" xmlns:z=""#RowsetSchema""><rs:data><z:row GROUP_CODE=""STD"" QUERY_CODE=""Q0001"" QUERY_NAME=""All staff""/></rs:data></xml></QUERY_ITEMS>"
-        Dim builder As Reflection.MethodInfo = GetType(JSDesktopV1.frmMain).Assembly.GetType("JSDesktopV1.JSDesktopV1").GetMethod("gfncBuildMenu")
-        Assert.True(builder.Invoke(Nothing, {bbr, strXML, "", False, Nothing}))
-        Assert.Equal("Standard", bbr.Groups("STD").Text)
-        Assert.Equal("All staff", bbr.Groups("STD").Items(0).Text)
-        Assert.Equal("GarraRia.frmGrid.Q0001...X", bbr.Groups("STD").Items(0).Key)
+    Public Sub MenuIsBuiltFromTheUsersQueryList()
+        Using frm As New JSDesktopV1.frmMain
+            frm.Show()
+            Dim bbr As Janus.Windows.ButtonBar.ButtonBar = Member(frm, "bbrMenu")
+            Assert.Equal("Standard", bbr.Groups("STD").Text)
+            Assert.Equal("All staff", bbr.Groups("STD").Items(0).Text)
+            Assert.Equal("GarraRia.frmGrid.1001...X", bbr.Groups("STD").Items(0).Key)
+        End Using
     End Sub
 
 End Class
