@@ -60,6 +60,9 @@ Public Class LoginTests
         IO.File.WriteAllText(strVault, "<DataBaseVault Version=""1.0.2""><Body>" &
             "<Entity Name=""PAYORGS""><Field Name=""CODE_ID""><Type>C</Type><Length>20</Length></Field><Field Name=""PAY_WEEK""><Type>N</Type><Length>2</Length></Field></Entity>" &
             "<Entity Name=""TSTGEN""><Field Name=""CODE_ID""><Type>C</Type><Length>10</Length><PrimaryKey>Y</PrimaryKey></Field><Field Name=""STARTED""><Type>D</Type></Field></Entity></Body></DataBaseVault>")
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMCNTRL WHERE VARIATION_ID = 'JSE' AND PARAM_ID = 'DATAVAULT'")
+        HRDataFunctions.gDataUpdate("DROP TABLE IF EXISTS TSTGEN")
+        HRDataFunctions.gDataUpdate("ALTER TABLE PAYORGS DROP COLUMN IF EXISTS PAY_WEEK")
         GlobalEnvironment.mobjEnvironment.HREnvironment.InitialiseDataVault(strVault)
         Dim frm As SelvoZa.frmLogin = Login("ADMIN", "Selvoza#2026")
         Assert.True(Invoke(frm, "RequiresDBUpdate"))
