@@ -23,6 +23,7 @@ Namespace GPADMBO
         Public Function GenerateTables(ByRef args As String) As Boolean
             Dim vault As XmlDocument = mEnvironment.HREnvironment.DataVault
             If vault Is Nothing Then Return False
+            Dim primary = GetTag(args, "PRIMARY") = "Y", deepSynch = GetTag(args, "DEEP_SYNCH") = "Y"
             SetVersion("UPDATING")
             For Each entity As XmlElement In vault.SelectNodes("//Entity")
                 Dim table = Name(entity.GetAttribute("Name"))
@@ -34,10 +35,10 @@ Namespace GPADMBO
                     If field.SelectSingleNode("PrimaryKey[.='Y']") IsNot Nothing Then keys.Add(column)
                     If Not columns.Contains(UCase(column)) Then definitions.Add(column & " " & ColumnType(field))
                 Next
-                If columns.Count = 0 AndAlso GetTag(args, "PRIMARY") = "Y" AndAlso definitions.Count > 0 Then
+                If columns.Count = 0 AndAlso primary AndAlso definitions.Count > 0 Then
                     If keys.Count > 0 Then definitions.Add("PRIMARY KEY (" & String.Join(", ", keys) & ")")
                     Execute("CREATE TABLE " & table & " (" & String.Join(", ", definitions) & ")")
-                ElseIf columns.Count > 0 AndAlso GetTag(args, "DEEP_SYNCH") = "Y" Then
+                ElseIf columns.Count > 0 AndAlso deepSynch Then
                     For Each definition In definitions
                         Execute("ALTER TABLE " & table & " ADD " & definition)
                     Next
