@@ -6,6 +6,21 @@
 ' plain window that shows what it was opened with.
 Imports System.Windows.Forms
 
+''' <summary>What each library's FormLauncher does; the libraries differ only in their ProgId.</summary>
+Public MustInherit Class FormLauncherBase
+
+    ''' <summary>Opens the screen named in the arguments (FORM_NAME, ARG_n, NO_ARGS).</summary>
+    Public Sub gsubLaunchDLLForm(ByVal xmlArguments As String, ByVal environment As Object)
+        Screens.Launch(xmlArguments, environment)
+    End Sub
+
+    ''' <summary>The screen formName, to be opened through its GetArguments.</summary>
+    Public Function fncGetForm(ByVal formName As String, ByVal environment As Object) As Object
+        Return New Screen(formName, environment)
+    End Function
+
+End Class
+
 Friend Module Screens
 
     Friend Function Arg(xml As String, tag As String) As String

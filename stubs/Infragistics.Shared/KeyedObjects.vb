@@ -1,4 +1,4 @@
-' Stand-in for the Infragistics.Shared assembly: keyed objects and the keyed collections the
+' Stand-in for the Infragistics.Shared assembly: keyed objects, the keyed collections and the event managers the
 ' other Infragistics stand-ins build on.
 Namespace Infragistics.Shared
 
@@ -11,6 +11,20 @@ Namespace Infragistics.Shared
     End Class
 
     ' A list of keyed objects, reached by position or by key (keys compare without case).
+    ''' <summary>Which of a control's events are raised: all unless turned off, one by one or together.</summary>
+    Public Class EventManagerBase(Of TEventId)
+        Private ReadOnly mDisabled As New HashSet(Of TEventId)
+        Public Property AllEventsEnabled As Boolean = True
+
+        Public Sub SetEnabled(ByVal id As TEventId, ByVal enabled As Boolean)
+            If enabled Then mDisabled.Remove(id) Else mDisabled.Add(id)
+        End Sub
+
+        Public Function IsEnabled(ByVal id As TEventId) As Boolean
+            Return AllEventsEnabled AndAlso Not mDisabled.Contains(id)
+        End Function
+    End Class
+
     Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
         Implements IEnumerable(Of T)
 

@@ -345,20 +345,10 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Class UltraExplorerBarGroupHeaderUIElement
         Inherits UIElement
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal parent As UIElement, ByVal rect As Rectangle)
-            MyBase.New(parent, rect)
-        End Sub
     End Class
 
     Public Class ExpansionButtonUIElement
         Inherits UIElement
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal parent As UIElement, ByVal rect As Rectangle)
             MyBase.New(parent, rect)
@@ -367,24 +357,10 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Class NavigationOverflowButtonAreaUIElement
         Inherits UIElement
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal parent As UIElement, ByVal rect As Rectangle)
-            MyBase.New(parent, rect)
-        End Sub
     End Class
 
     Public Class NavigationOverflowQuickCustomizeButtonUIElement
         Inherits UIElement
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal parent As UIElement, ByVal rect As Rectangle)
-            MyBase.New(parent, rect)
-        End Sub
     End Class
 
     Public Class GroupEventArgs

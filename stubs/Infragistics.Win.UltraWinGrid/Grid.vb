@@ -225,36 +225,10 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class RowEnumerator
-        Implements IEnumerator(Of UltraGridRow)
-        Private ReadOnly mRows As List(Of UltraGridRow)
-        Private mIndex As Integer = -1
+        Inherits ListEnumerator(Of UltraGridRow)
 
         Friend Sub New(ByVal rows As List(Of UltraGridRow))
-            mRows = rows
-        End Sub
-
-        Public ReadOnly Property Current As UltraGridRow Implements IEnumerator(Of UltraGridRow).Current
-            Get
-                Return mRows(mIndex)
-            End Get
-        End Property
-
-        Private ReadOnly Property Current1 As Object Implements IEnumerator.Current
-            Get
-                Return Current
-            End Get
-        End Property
-
-        Public Function MoveNext() As Boolean Implements IEnumerator.MoveNext
-            mIndex += 1
-            Return mIndex < mRows.Count
-        End Function
-
-        Public Sub Reset() Implements IEnumerator.Reset
-            mIndex = -1
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
+            MyBase.New(rows)
         End Sub
     End Class
 
@@ -402,16 +376,7 @@ Namespace Infragistics.Win.UltraWinGrid
     End Enum
 
     Public Class GridEventManager
-        Private ReadOnly mDisabled As New HashSet(Of GridEventIds)
-        Public Property AllEventsEnabled As Boolean = True
-
-        Public Sub SetEnabled(ByVal id As GridEventIds, ByVal enabled As Boolean)
-            If enabled Then mDisabled.Remove(id) Else mDisabled.Add(id)
-        End Sub
-
-        Public Function IsEnabled(ByVal id As GridEventIds) As Boolean
-            Return AllEventsEnabled AndAlso Not mDisabled.Contains(id)
-        End Function
+        Inherits Infragistics.Shared.EventManagerBase(Of GridEventIds)
     End Class
 
     ' The grid's surface: the element under a point shows the cell and row there.

@@ -321,17 +321,17 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
     End Class
 
-    Public Class ColumnEnumerator
-        Implements IEnumerator
-
-        Private ReadOnly mList As List(Of UltraGridColumn)
+    ''' <summary>Walks a list from before its first item; the grid's row and column enumerators.</summary>
+    Public Class ListEnumerator(Of T)
+        Implements IEnumerator(Of T)
+        Private ReadOnly mList As List(Of T)
         Private mIndex As Integer = -1
 
-        Friend Sub New(ByVal list As List(Of UltraGridColumn))
+        Friend Sub New(ByVal list As List(Of T))
             mList = list
         End Sub
 
-        Public ReadOnly Property Current As UltraGridColumn
+        Public ReadOnly Property Current As T Implements IEnumerator(Of T).Current
             Get
                 Return mList(mIndex)
             End Get
@@ -350,6 +350,17 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Sub Reset() Implements IEnumerator.Reset
             mIndex = -1
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    Public Class ColumnEnumerator
+        Inherits ListEnumerator(Of UltraGridColumn)
+
+        Friend Sub New(ByVal list As List(Of UltraGridColumn))
+            MyBase.New(list)
         End Sub
     End Class
 

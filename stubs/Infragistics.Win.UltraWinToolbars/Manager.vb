@@ -52,16 +52,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Enum
 
     Public Class EventManager
-        Private ReadOnly mDisabled As New HashSet(Of ToolbarEventIds)
-        Public Property AllEventsEnabled As Boolean = True
-
-        Public Sub SetEnabled(ByVal id As ToolbarEventIds, ByVal enabled As Boolean)
-            If enabled Then mDisabled.Remove(id) Else mDisabled.Add(id)
-        End Sub
-
-        Public Function IsEnabled(ByVal id As ToolbarEventIds) As Boolean
-            Return AllEventsEnabled AndAlso Not mDisabled.Contains(id)
-        End Function
+        Inherits Infragistics.Shared.EventManagerBase(Of ToolbarEventIds)
     End Class
 
     Public Class RibbonTabGroupSettings
