@@ -1,39 +1,12 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports GarraRia
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
-''' <summary>
-''' Connects as frmLogin does before anyone has logged in: the settings written encrypted (as the
-''' connection manager writes them) are read by ReadAppConfig, and the environment's user is the
-''' configuration's database user.
-''' </summary>
-Public Class DatabaseFixture
-
-    Public Sub New()
-        Dim strConfig As String = Path.Combine(Path.GetTempPath(), "SelvoZaTests.SelvoZa.exe.config")
-        Dim strSettings As String = String.Empty
-        For Each arrSetting As String() In {New String() {"DBType", "2"}, New String() {"Server", "127.0.0.1"}, New String() {"Database", "SELVOZA"}, New String() {"User", "selvoza"}, New String() {"Password", "selvoza"}, New String() {"Provider", "SQLOLEDB"}}
-            strSettings &= "<add key=""" & arrSetting(0) & """ value=""" & Security.SecurityElement.Escape(HRCryptoFunctions.EncryptSettings(arrSetting(1))) & """ />"
-        Next
-        File.WriteAllText(strConfig, "<?xml version=""1.0""?><configuration><appSettings>" & strSettings & "</appSettings></configuration>")
-
-        Dim appConfig As New Dictionary(Of String, String)
-        HRGlobalFunctions.ReadAppConfig(strConfig, appConfig)
-        Dim objEnvironment As New JSEnvironmentObject.objEnvironment
-        objEnvironment.ConnectionString(HRGlobalFunctions.BuildConnectionString(appConfig("DBType"), appConfig("Server"), appConfig("Database"), appConfig("User"), appConfig("Password"), appConfig("Provider")), True)
-        objEnvironment.CompanyCode = "SELV"
-        objEnvironment.HREnvironment.UserCode = appConfig("User")
-        GlobalEnvironment.mobjEnvironment = objEnvironment
-    End Sub
-
-End Class
 
 ''' <summary>Reaches the forms' own members and answers the dialogs they open.</summary>
 Public Module Ui
