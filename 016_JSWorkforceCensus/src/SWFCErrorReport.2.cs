@@ -29,6 +29,33 @@ namespace JSWorkforceCensus
             return item == null ? "" : item.InnerText;
         }
 
+        /// <summary>
+        /// Checks the pay of each staff member of a School Workforce Census file: every
+        /// SchoolWorkforceMember's StaffDetails (StaffMemberID, the employee; StaffMemberName; QTStatus,
+        /// EYTStatus and QTLStatus) and its contracts (Contracts/ContractOrServiceAgreement: Post and the
+        /// Payment records, each with ContractStart, BasePay and PayRange). Issues go to ContractDetails.
+        /// </summary>
+        public void CheckStaff(string fileName)
+        {
+            XmlDocument census = new XmlDocument();
+            census.Load(fileName);
+            foreach (XmlElement member in census.GetElementsByTagName("SchoolWorkforceMember"))
+            {
+                XmlElement staff = (XmlElement)member.SelectSingleNode("StaffDetails");
+                Dictionary<string, string> status = new Dictionary<string, string>
+                {
+                    { "QTS", (string)nullCheck((XmlElement)staff.SelectSingleNode("QTStatus")) },
+                    { "EYTS", (string)nullCheck((XmlElement)staff.SelectSingleNode("EYTStatus")) },
+                    { "QTLS", (string)nullCheck((XmlElement)staff.SelectSingleNode("QTLStatus")) }
+                };
+                string empid = (string)nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberID"));
+                foreach (XmlElement contract in member.SelectNodes("Contracts/ContractOrServiceAgreement"))
+                {
+                    CheckPayRange(contract.SelectNodes("Payment"), status, empid, (string)nullCheck((XmlElement)contract.SelectSingleNode("Post")), staff);
+                }
+            }
+        }
+
         /// <summary>The field of the employee's record in table that meets the condition, or "".</summary>
         private string GetID(string field, string table, string empid, string condition)
         {

@@ -50,7 +50,7 @@ namespace JSWorkforceCensus
                             offleave = false;
                         }
 
-                        if ("LD TE TU LP".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))) && !offleave)
+                        if (" LD TE TU LP ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " ") && !offleave)
                         {
                             ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
@@ -62,7 +62,7 @@ namespace JSWorkforceCensus
                             ContractErrorID++;
                         }
 
-                        if ("SUP LNT OSP TAS SBP".Contains(post) && "LD TE TU LP UT".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))))
+                        if ("SUP LNT OSP TAS SBP".Contains(post) && " LD TE TU LP UT ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " "))
                         {
                             ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
@@ -79,7 +79,7 @@ namespace JSWorkforceCensus
                             }
                         }
 
-                        if ("LD OT".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))))
+                        if (" LD OT ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " "))
                         {
                             PayDetails = true;
                         }

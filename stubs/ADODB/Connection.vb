@@ -4,6 +4,7 @@
 ' Provider=MSPersist reads saved recordset files; the Jet/ACE text driver reads a folder of
 ' text files as tables.
 Imports System.Data.Common
+Imports System.Text.RegularExpressions
 Imports MySqlConnector
 
 Namespace ADODB
@@ -72,6 +73,22 @@ Namespace ADODB
         Public Sub Close()
             mState = ObjectStateEnum.adStateClosed
         End Sub
+
+        ' The type of the column name (table.column, or column of a table the SQL names), "" if none.
+        Friend Function ColumnType(name As String, sql As String) As String
+            Dim m = Regex.Match(name, "^(?:\[?(\w+)\]?\.)?\[?(\w+)\]?$")
+            If Not m.Success Then Return ""
+            Using db = Session(), cmd As New MySqlCommand("select TABLE_NAME, DATA_TYPE from information_schema.COLUMNS where TABLE_SCHEMA = DATABASE() and COLUMN_NAME = @c", db)
+                cmd.Parameters.AddWithValue("@c", m.Groups(2).Value)
+                Using rd = cmd.ExecuteReader()
+                    While rd.Read()
+                        Dim table = rd.GetString(0)
+                        If If(m.Groups(1).Success, String.Equals(table, m.Groups(1).Value, StringComparison.OrdinalIgnoreCase), Regex.IsMatch(sql, "\b" & table & "\b", RegexOptions.IgnoreCase)) Then Return rd.GetString(1)
+                    End While
+                End Using
+            End Using
+            Return ""
+        End Function
 
         ' A MariaDB session from the pool for one statement, so that recordsets, writes and
         ' background readers never share one session (a recordset also writes back after its

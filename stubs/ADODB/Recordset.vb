@@ -95,7 +95,7 @@ Namespace ADODB
         Friend Function Load(conn As Connection, sql As String, Optional params As List(Of Parameter) = Nothing) As Integer
             mConn = conn
             If conn Is Nothing OrElse conn.State <> ObjectStateEnum.adStateOpen Then Throw New InvalidOperationException("Operation is not allowed when the object is closed.")
-            Using db = conn.Session(), cmd As New MySqlCommand(TSql.Translate(sql), db)
+            Using db = conn.Session(), cmd As New MySqlCommand(TSql.Translate(sql, Function(name) conn.ColumnType(name, sql)), db)
                 cmd.CommandTimeout = conn.CommandTimeout
                 For Each p In If(params, New List(Of Parameter))
                     cmd.Parameters.Add(New MySqlParameter With {.Value = If(p.Value, DBNull.Value)})

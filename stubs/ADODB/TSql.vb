@@ -1,8 +1,8 @@
 ' Stand-in for the ADODB COM library: before the SQL goes to MariaDB, the T-SQL forms that the
 ' parts' SQL uses and MariaDB lacks are rewritten (MSSQL sql_mode already takes [names]):
-' backslashes in literals, [dbo]./dbo. prefixes, N'..' literals, SELECT TOP n, ISNULL(a, b),
-' ISNUMERIC(x), STR(x), CONVERT(type, x[, style]), CAST(x AS numeric/money/...), and + between
-' strings (CONCAT).
+' backslashes in literals, [dbo]./dbo. prefixes, N'..' literals, SELECT TOP n, ISNULL(a, b) (of
+' a date column a date, as in T-SQL), ISNUMERIC(x), STR(x), CONVERT(type, x[, style]),
+' CAST(x AS numeric/money/...), and + between strings (CONCAT).
 Imports System.Text.RegularExpressions
 
 Namespace ADODB
@@ -14,7 +14,8 @@ Namespace ADODB
             Public Kind As Char     ' ' literal, w name, n number, space, x rewritten expression, else the punctuation itself
         End Class
 
-        Friend Function Translate(sql As String) As String
+        ' columnType gives the type of a column the SQL names (table.column or column), "" if unknown.
+        Friend Function Translate(sql As String, Optional columnType As Func(Of String, String) = Nothing) As String
             Dim t = Tokens(sql)
             For i = 0 To t.Count - 1
                 If t(i).Kind = "'"c Then t(i).Text = t(i).Text.Replace("\", "\\")     ' a backslash is plain text in T-SQL
@@ -40,6 +41,11 @@ Namespace ADODB
                 Select Case t(i).Text.ToUpperInvariant()
                     Case "ISNULL"
                         If callArgs.Count = 2 Then t(i).Text = "IFNULL"
+                        ' T-SQL's result has the first argument's type: of a date column, a date ('' is 1900-01-01).
+                        Dim first = Text(t, callArgs(0)(0), callArgs(0)(1))
+                        If callArgs.Count = 2 AndAlso columnType IsNot Nothing AndAlso Regex.IsMatch(columnType(first), "^(datetime|date|timestamp)$", RegexOptions.IgnoreCase) Then
+                            Put(t, i, close, "COALESCE(" & first & ", CAST(" & Text(t, callArgs(1)(0), callArgs(1)(1)) & " AS DATETIME), TIMESTAMP '1900-01-01 00:00:00')")
+                        End If
                     Case "STR"
                         Dim length = If(callArgs.Count > 1, Text(t, callArgs(1)(0), callArgs(1)(1)), "10")
                         Dim places = If(callArgs.Count > 2, Text(t, callArgs(2)(0), callArgs(2)(1)), "0")
