@@ -161,3 +161,14 @@ INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '202
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
+
+-- ---------------------------------------------------------------------------------------------
+-- 010_JSFEWorkforce and 016_JSWorkforceCensus checks (issue 21): E210 for the staff data screen
+-- (no FE record), E211 whose FE record breaks FE006 and FE009, E212 whose record is clean; their
+-- history records that the census pay checks look up by salary and start date.
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME) VALUES ('SELV', 'E210', 'Robin', 'Hale'), ('SELV', 'E211', 'Kim', 'Lowe'), ('SELV', 'E212', 'Pat', 'Reed');
+INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, U_VERSION, CAMPUS_ID, FTE, SALARY, WEEK_CON_HOURS, WEEKS_YEAR_CON_WORK, EMP_START_DATE) VALUES
+  ('SELV', 'E211', '!', 'MAIN', '1.5', 28000, '37', NULL, '2021-09-01'), ('SELV', 'E212', '!', 'MAIN', '1', 38000, '37', '52', '2021-09-01');
+INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, SALARY) VALUES
+  ('SELV', 211, 'E211', 'Teacher', '2021-09-01', '28000'), ('SELV', 212, 'E212', 'Teacher', '2021-09-01', '38000'), ('SELV', 213, 'E211', 'Tutor', '2022-09-01', NULL);

@@ -1,0 +1,148 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Windows.Forms
+Imports GarraRia
+Imports GarraRia.Modules
+Imports Infragistics.Win.UltraWinExplorerBar
+Imports Infragistics.Win.UltraWinTree
+
+''' <summary>
+''' The jobs of FE Workforce and Workforce Census (issue 21): each screen opened from its module's
+''' layout as a click on its tree node opens it. Seeded employees: E210 (HR record only), E211 (FE
+''' record with errors), E212 (clean FE record).
+''' </summary>
+Partial Module Driver
+
+    ''' <summary>Opens the item key of the module's layout through the desktop's LoadOption; returns the screens' container.</summary>
+    Private Function OpenItem(ByVal moduleId As String, ByVal key As String) As Control
+        Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
+        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
+        SetMember(desktop, "moduleList", list)
+        Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", list(moduleId).BBL, bar)
+        Dim node As UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), UltraTree).Nodes, key)
+        Dim ribbon As Object = Member(desktop, "ribbonScreenFactory")("Modules")
+        Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, ribbon)
+        Return ribbon.FormContainer
+    End Function
+
+    ''' <summary>Opens E210's staff data screen from the FE Workforce layout and hands it to action.</summary>
+    Private Sub OpenStaffData(ByVal action As Action(Of Object))
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E210")
+        Result("screen", OnDialog(Sub() OpenItem("FEW", "JSFEWorkforce.frmStaffData"), Sub(frm) action(frm)))
+    End Sub
+
+    Private Function Db(ByVal sql As String) As String
+        Return HRDataFunctions.gfncGetDataItemFromSQL(sql, "", "")
+    End Function
+
+    ''' <summary>Answers the message box that the click shows.</summary>
+    Private Function Answer(ByVal click As Action, Optional ByVal button As DialogResult = DialogResult.OK) As String
+        Return OnDialog(click, Sub(box) box.DialogResult = button)
+    End Function
+
+    ''' <summary>E210's FE details amended and saved (an FTE over 1 flagged on its field), then loaded again.</summary>
+    Private Sub FEWSave()
+        OpenStaffData(Sub(frm)
+                      Member(frm, "txtCampusIdentifier").Text = "NORTH"
+                      Member(frm, "txtAnnualSalary").Text = "30000"
+                      Member(frm, "txtFullTimeEquivalent").Text = "1.5"
+                      Member(frm, "txtWeekContractedHours").Text = "37"
+                      Member(frm, "txtWeeksAYearContractedToWork").Text = "52"
+                      Member(frm, "dtEmploymentStartDate").Checked = True
+                      Result("message", Answer(Sub() Member(frm, "btnUpdate").PerformClick()))
+                      Result("fteError", Member(frm, "ErrProvider").GetError(Member(frm, "txtFullTimeEquivalent")))
+                      Result("campusError", Member(frm, "ErrProvider").GetError(Member(frm, "txtCampusIdentifier")))
+                  End Sub)
+        Result("savedCampus", Db("select CAMPUS_ID from PNLEMPFEW where EMP_ID = 'E210'"))
+        OpenStaffData(Sub(frm)
+                      Result("loadedCampus", Member(frm, "txtCampusIdentifier").Text)
+                      Result("loadedFte", Member(frm, "txtFullTimeEquivalent").Text)
+                  End Sub)
+    End Sub
+
+    ''' <summary>A DfE programme added to E210 (stored at once), then removed.</summary>
+    Private Sub FEWDfeProgramme()
+        OpenStaffData(Sub(frm)
+                      Member(frm, "tcFEWEmployeeDetails").SelectedTab = Member(frm, "tpDFEProgrammes")
+                      Member(frm, "cmbDFEProgramme").SelectedIndex = 1
+                      Member(frm, "btnAddDFEProgramme").PerformClick()
+                      Result("added", Db("select DFE_PROG_ID from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
+                      Member(frm, "lstDFEProgrammes").SelectedIndex = 0
+                      Answer(Sub() Member(frm, "btnRemoveDFEProgramme").PerformClick(), DialogResult.Yes)
+                      Result("listed", Member(frm, "lstDFEProgrammes").Items.Count)
+                  End Sub)
+        Result("stored", Db("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
+    End Sub
+
+    ''' <summary>A job role saved for E210, loaded again, then removed and saved.</summary>
+    Private Sub FEWJobRole()
+        OpenStaffData(Sub(frm)
+                      Member(frm, "cmbRole1").SelectedIndex = 1
+                      Answer(Sub() Member(frm, "btnUpdate").PerformClick())
+                  End Sub)
+        Result("savedRole", Db("select ROLE_ID from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
+        OpenStaffData(Sub(frm)
+                      Result("loadedRole", Member(frm, "cmbRole1").Text)
+                      Member(frm, "tcFEWEmployeeDetails").SelectedTab = Member(frm, "tpJobRoles")
+                      Member(frm, "btnRemoveJobRole1").PerformClick()
+                      Answer(Sub() Member(frm, "btnUpdate").PerformClick())
+                  End Sub)
+        Result("roles", Db("select count(*) from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
+    End Sub
+
+    ''' <summary>E210's FE record saved, then deleted with its roles and programmes.</summary>
+    Private Sub FEWDelete()
+        OpenStaffData(Sub(frm)
+                      Member(frm, "txtCampusIdentifier").Text = "EAST"
+                      Answer(Sub() Member(frm, "btnUpdate").PerformClick())
+                      Result("before", Db("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
+                      Answer(Sub() Member(frm, "btnDelete").PerformClick(), DialogResult.Yes)
+                      Result("closed", Not frm.Visible)
+                  End Sub)
+        Result("after", Db("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
+    End Sub
+
+    ''' <summary>The staff checks list each FE employee's errors; a row opens that employee's staff data.</summary>
+    Private Sub FEWStaffChecks()
+        Dim checks As Form = OpenItem("FEW", "JSFEWorkforce.frmStaffChecks").Controls.OfType(Of Form).First()
+        Application.DoEvents()
+        Result("docked", checks.GetType().Name)
+        Dim list As ListView = FindControl(checks, "lvwErrors")
+        For Each empId As String In {"E211", "E212"}
+            Result(empId, String.Join(",", list.Items.Cast(Of ListViewItem).Where(Function(i) i.Text = empId).Select(Function(i) i.SubItems(2).Text)))
+        Next
+        list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "E211").Selected = True
+        Result("opened", OnDialog(Sub() Run(checks, "lvwErrors_ItemActivate", list, EventArgs.Empty), Sub(frm) Result("openedName", Member(frm, "txtFirstName").Text)))
+    End Sub
+
+    ''' <summary>The census checks of a census file: its issues with their contracts' SEQ_IDs; a row opens its update screen.</summary>
+    Private Sub CensusChecks()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "census-h21.xml")
+        IO.File.WriteAllText(file, "<Message><SchoolWorkforceMembers>" &
+            CensusMember("E212", "Pat", "Reed", "true", "<Payment><ContractStart>2021-09-01</ContractStart><BasePay>38000</BasePay><PayRange>TU</PayRange></Payment>") &
+            CensusMember("E211", "Kim", "Lowe", "false", "<Payment><ContractStart>2021-09-01</ContractStart><BasePay>28000</BasePay><PayRange>TE</PayRange></Payment>" &
+                   "<Payment><ContractStart>2022-09-01</ContractStart><BasePay></BasePay><PayRange></PayRange></Payment>") &
+            "</SchoolWorkforceMembers></Message>")
+        Dim checks As Form = OpenItem("WFC", "JSWorkforceCensus.frmCheckData").Controls.OfType(Of Form).First()
+        Application.DoEvents()
+        Result("docked", checks.GetType().Name)
+        FindControl(checks, "txtFile").Text = file
+        Run(checks, "btnCheck_Click", Nothing, EventArgs.Empty)
+        Dim list As ListView = FindControl(checks, "lvwIssues")
+        Result("issues", String.Join(";", list.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.Text, i.SubItems(1).Text, i.SubItems(2).Text, i.SubItems(3).Text, i.Tag.SeqID))))
+        list.Items(0).Selected = True
+        Result("opened", OnDialog(Sub() Run(checks, "lvwIssues_ItemActivate", list, EventArgs.Empty)))
+    End Sub
+
+    Private Function CensusMember(ByVal empId As String, ByVal forename As String, ByVal surname As String, ByVal qualified As String, ByVal payments As String) As String
+        Return "<SchoolWorkforceMember><StaffDetails><StaffMemberID>" & empId & "</StaffMemberID><StaffMemberName><PersonFamilyName>" & surname &
+            "</PersonFamilyName><GivenNames><GivenName><PersonGivenName>" & forename & "</PersonGivenName></GivenName></GivenNames></StaffMemberName><QTStatus>" &
+            qualified & "</QTStatus><EYTStatus>false</EYTStatus><QTLStatus>false</QTLStatus></StaffDetails><Contracts><ContractOrServiceAgreement><Post>TCH</Post>" &
+            payments & "</ContractOrServiceAgreement></Contracts></SchoolWorkforceMember>"
+    End Function
+
+End Module
