@@ -72,7 +72,7 @@ namespace JSWorkforceCensus
                         SWFCitem = Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")));
                         if (Operators.CompareString(basepay, "", false) != 0)
                         {
-                            if (Operators.CompareString(SWFCitem, "", false) == 0 || !"LD TE TU LP UT SO NJ OT".Contains(SWFCitem.ToUpper()))
+                            if (Operators.CompareString(SWFCitem, "", false) == 0 || !" LD TE TU LP UT SO NJ OT ".Contains(" " + SWFCitem.ToUpper() + " "))
                             {
                                 ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                                 ContractErrorID++;
