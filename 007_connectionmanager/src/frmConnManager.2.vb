@@ -68,13 +68,13 @@ Partial Public Class frmConnManager
         End With
         With cboProviderDyn
             .Items.Clear()
-            .DataSource = alProvider
+            .DataSource = alProvider.Clone()
             .DisplayMember = "Value"
             .ValueMember = "Key"
         End With
         With cboProviderQLS
             .Items.Clear()
-            .DataSource = alProvider
+            .DataSource = alProvider.Clone()
             .DisplayMember = "Value"
             .ValueMember = "Key"
         End With

@@ -91,7 +91,8 @@ DataError_Handler:
 
     Sub gsubCloseEnvironment()
         If (GarraRia.GlobalEnvironment.mobjEnvironment Is Nothing) = False Then
-            Runtime.InteropServices.Marshal.FinalReleaseComObject(GarraRia.GlobalEnvironment.mobjEnvironment)
+            If Runtime.InteropServices.Marshal.IsComObject(GarraRia.GlobalEnvironment.mobjEnvironment) Then Runtime.InteropServices.Marshal _
+                .FinalReleaseComObject(GarraRia.GlobalEnvironment.mobjEnvironment)
         End If
     End Sub
 

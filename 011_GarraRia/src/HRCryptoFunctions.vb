@@ -97,9 +97,10 @@ Public Module HRCryptoFunctions
             End Get
         End Property
 
+        ''' <summary>One flag per module position (the 17 modules of GarraRia/Modules), each "0".</summary>
         Public Shared ReadOnly Property AllowedModules As String
             Get
-                Return "0"
+                Return New String("0"c, 17)
             End Get
         End Property
 

@@ -1,5 +1,6 @@
 ''' <summary>
-''' A label that wraps its text at its width and grows in height to fit it, up to MaximumSize.
+''' A label that wraps its text at its width and grows in height to fit it; a MaximumSize height
+''' that would clip its last line (a font taller than designed, as Mono's stand-in for Tahoma) gives way.
 ''' </summary>
 Public Class GrowLabel
     Inherits Label
@@ -10,7 +11,8 @@ Public Class GrowLabel
 
     Public Sub forceresize()
         Dim fit As Size = TextRenderer.MeasureText(Text, Font, New Size(Width, Integer.MaxValue), TextFormatFlags.WordBreak)
-        Height = If(MaximumSize.Height > 0, Math.Min(fit.Height, MaximumSize.Height), fit.Height)
+        If MaximumSize.Height > 0 AndAlso MaximumSize.Height < fit.Height Then MaximumSize = New Size(MaximumSize.Width, fit.Height)
+        Height = fit.Height
     End Sub
 
     Protected Overrides Sub OnTextChanged(e As EventArgs)

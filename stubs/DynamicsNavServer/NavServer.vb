@@ -1,6 +1,7 @@
 ' Stand-in for a Dynamics NAV server (not the real product). It answers, on 127.0.0.1, the SOAP page
 ' services (Read, ReadMultiple, Create, CreateMultiple, Update, Delete), the DrarovikSystems codeunit
-' and the OData feeds that EldaTro calls. Each page holds its records as elements named after the
+' and the OData feeds that EldaTro calls, and the list of its services (GET .../Services) that the
+' connection manager reads. Each page holds its records as elements named after the
 ' record; what is created, updated and deleted is kept in memory and written to the data file.
 Imports System.Net
 Imports System.Text
@@ -13,6 +14,8 @@ Public Class NavServer
     Private Shared ReadOnly Atom As XNamespace = "http://www.w3.org/2005/Atom"
     Private Shared ReadOnly D As XNamespace = "http://schemas.microsoft.com/ado/2007/08/dataservices"
     Private Shared ReadOnly M As XNamespace = "http://schemas.microsoft.com/ado/2007/08/dataservices/metadata"
+    Private Shared ReadOnly Disco As XNamespace = "http://schemas.xmlsoap.org/disco/"
+    Private Shared ReadOnly Scl As XNamespace = "http://schemas.xmlsoap.org/disco/scl/"
 
     Private ReadOnly listener As New HttpListener
     Private ReadOnly dataFile As String
@@ -62,6 +65,10 @@ Public Class NavServer
         Dim name As String = segments(segments.Length - 1)
         If segments.Contains("OData") Then
             Reply(ctx, 200, "application/atom+xml;charset=utf-8", Feed(name, ctx.Request.Url.ToString()))
+            Return
+        End If
+        If name = "Services" AndAlso ctx.Request.HttpMethod = "GET" Then
+            Reply(ctx, 200, "text/xml; charset=utf-8", Services(ctx.Request.Url.ToString()).ToString())
             Return
         End If
         Dim envelope As XDocument = XDocument.Load(ctx.Request.InputStream)
@@ -225,6 +232,13 @@ Public Class NavServer
                 Throw New Exception("Method " & op.Name.LocalName & " is not served.")
         End Select
         Return New XElement(ns + (op.Name.LocalName & "_Result"), New XElement(ns + "return_value", ok), New XElement(ns + op.Elements().Last().Name.LocalName, message))
+    End Function
+
+    ''' <summary>The discovery list that a GET of .../Services answers: each page held and the DrarovikSystems codeunit.</summary>
+    Private Function Services(ByVal url As String) As XElement
+        Dim base As String = url.Substring(0, url.LastIndexOf("/Services") + 1)
+        Dim refs As IEnumerable(Of String) = data.Elements("Page").Select(Function(p) base & "Page/" & p.@name).Concat({base & "Codeunit/DrarovikSystems"})
+        Return New XElement(Disco + "discovery", refs.Select(Function(r) New XElement(Scl + "contractRef", New XAttribute("ref", r), New XAttribute("docRef", r))))
     End Function
 
     ''' <summary>An OData (Atom) feed of a page's records.</summary>

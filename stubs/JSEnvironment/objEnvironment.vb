@@ -131,12 +131,12 @@ Namespace JSEnvironmentObject
             End Get
         End Property
 
-        ''' <summary>The entities of the data vault, separated by ";".</summary>
+        ''' <summary>The entities of the data vault as "name=name" items separated by ";" (as gfncCreateArray reads them).</summary>
         Public Function EntitiyList(ByVal strKind As String) As String
             If mxmlVault Is Nothing Then Return String.Empty
             Dim lstNames As New List(Of String)
             For Each xmlEntity As XmlElement In mxmlVault.SelectNodes("//Entity")
-                lstNames.Add(xmlEntity.GetAttribute("Name"))
+                lstNames.Add(xmlEntity.GetAttribute("Name") & "=" & xmlEntity.GetAttribute("Name"))
             Next
             Return String.Join(";", lstNames)
         End Function

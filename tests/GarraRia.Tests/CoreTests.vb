@@ -114,7 +114,7 @@ Public Class DatabaseTests
     Public Sub UnreadableLicenceKeyIsRefused()
         HRDataFunctions.gSetParameter(String.Empty, "JSE", "ORG_SEK", "PMBACMGOAHMKFIHB")
         Assert.False(HRCryptoFunctions.gfncAccRec())
-        Assert.Equal("0", HRCryptoFunctions.SEK.AllowedModules)
+        Assert.Equal(New String("0"c, 17), HRCryptoFunctions.SEK.AllowedModules)
         Assert.True(HRCryptoFunctions.SEK.ExpiryDate < Date.Now)
         Assert.NotEqual("SELVOZA", HRCryptoFunctions.gfncComputeORG_ID("Selvoza College"))
     End Sub

@@ -69,4 +69,22 @@ Public Class AdministratorTests
         Assert.Equal(String.Empty, Data("SELECT VARIATION_ID FROM ADMCOMP WHERE VARIATION_ID = 'TCO'"))
     End Sub
 
+    <Fact>
+    Public Sub AccessDriverListsTheDataVaultEntities()
+        Dim strVault As String = IO.Path.Combine(IO.Path.GetTempPath(), "SelvoZaTests.Entities.xml")
+        IO.File.WriteAllText(strVault, "<DataBaseVault><Body><Entity Name=""PNLEMPMST""/><Entity Name=""PAYORGS""/></Body></DataBaseVault>")
+        GlobalEnvironment.mobjEnvironment.HREnvironment.InitialiseDataVault(strVault)
+        Dim frm As New SelvoZa.frmUserMaintenance
+        Invoke(frm, "subPopulateCombos")
+        Dim cbo As ComboBox = Member(frm, "cboACCESS_DRIVER")
+        Assert.Equal({"", "PAYORGS", "PNLEMPMST"}, cbo.Items.Cast(Of EvriMex).Select(Function(i) CStr(i.Key)))
+    End Sub
+
+    <Fact>
+    Public Sub AccessLevelsGridTakesItsLayoutFromTheFormResources()
+        Dim gex As Janus.Windows.GridEX.GridEX = Member(New SelvoZa.frmAccessLevels, "grdAccessLevels")
+        Assert.Equal({"USER_ID", "U_VERSION", "ACCESS_LEVEL", "ALT_USER_ID"}, gex.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Select(Function(c) c.Key))
+        Assert.Same(gex.DropDowns("USER_ID"), gex.RootTable.Columns("ALT_USER_ID").DropDown)
+    End Sub
+
 End Class

@@ -75,4 +75,33 @@ Public Class LoginTests
         Assert.False(Invoke(frm, "RequiresDBUpdate"))
     End Sub
 
+    <Fact>
+    Public Sub DesktopSetupWithNoReadableKeyAllowsNoModule()
+        HRDataFunctions.gSetParameter(String.Empty, "ADM", "HESAONLY", "Yes")
+        Invoke(New SelvoZa.frmLogin, "SetSEKParameters")
+        Assert.Equal("No", HRDataFunctions.gGetParameter(String.Empty, "ADM", "HESAONLY"))
+    End Sub
+
+    ''' <summary>Calls gfncINI in an application domain based in the laid-out run/System, as SelvoZa.exe runs.</summary>
+    Public Class IniReader
+        Inherits MarshalByRefObject
+        Public Function Read(ByVal strKey As String) As String
+            Return HRGlobalFunctions.gfncINI(strKey)
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ProgramSettingsAreReadFromTheLaidOutConfigFile()
+        Dim strSystem As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../run/System"))
+        Dim domRun As AppDomain = AppDomain.CreateDomain("run", Nothing, New AppDomainSetup With {.ApplicationBase = strSystem})
+        Try
+            Dim objReader As IniReader = domRun.CreateInstanceFromAndUnwrap(GetType(IniReader).Assembly.Location, GetType(IniReader).FullName)
+            Dim strDBType As String = HRGlobalFunctions.gfncExtractValue(IO.File.ReadAllText(IO.Path.Combine(strSystem, "SelvoZa.exe.config")), "DBType")
+            Assert.NotEqual(String.Empty, strDBType)
+            Assert.Equal(strDBType, objReader.Read("DBType"))
+        Finally
+            AppDomain.Unload(domRun)
+        End Try
+    End Sub
+
 End Class

@@ -52,4 +52,11 @@ Public Class MessageAndMenuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub QuestionHeadingGrowsToItsText()
+        Answer(Click("btnControl2"))
+        Dim lbl As Label = Member(JSMsg(ErrorCode.ErrorCodes.ConfirmChanges), "lblHeading")
+        Assert.True(lbl.Height >= TextRenderer.MeasureText(lbl.Text, lbl.Font, New Drawing.Size(lbl.Width, Integer.MaxValue), TextFormatFlags.WordBreak).Height)
+    End Sub
+
 End Class
