@@ -42,4 +42,75 @@ Public Class ConnectionManagerTests
                      CallApp("gfncBuildConnection", "0", "SELVOZA", "127.0.0.1", "selvoza", "selvoza"))
     End Sub
 
+    ''' <summary>Writes a saved configuration (plain settings as given, the rest encrypted), then loads the form from it as after login.</summary>
+    Private Function LoadSaved(ByVal strFile As String, ByVal dicSettings As Dictionary(Of String, String)) As connection_manager.frmConnManager
+        Dim strSettings As String = String.Empty
+        For Each kv In dicSettings
+            Dim strValue As String = If(kv.Key.StartsWith("Nav") AndAlso kv.Key.EndsWith("URL"), kv.Value, CStr(CallApp("gfncEncrypt", kv.Value)))
+            strSettings &= "<add key=""" & kv.Key & """ value=""" & Security.SecurityElement.Escape(strValue) & """ />"
+        Next
+        File.WriteAllText(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile), "<configuration><appSettings>" & strSettings & "</appSettings></configuration>")
+        modApp.GetField("drarovikConfigFile").SetValue(Nothing, strFile)
+        Dim objForm As New connection_manager.frmConnManager
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        GetType(connection_manager.frmConnManager).GetMethod("frmConnManager_Load", flags).Invoke(objForm, {objForm, EventArgs.Empty})
+        GetType(connection_manager.frmConnManager).GetMethod("LoadForm", flags).Invoke(objForm, Nothing)
+        Return objForm
+    End Function
+
+    Private Shared Function Cbo(ByVal objForm As Windows.Forms.Form, ByVal strName As String) As Windows.Forms.ComboBox
+        Return objForm.Controls.Find(strName, True)(0)
+    End Function
+
+    Private Shared Function Database() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String) From {{"DBType", "0"}, {"Server", "127.0.0.1"}, {"Database", "SELVOZA"}, {"User", "selvoza"}, {"Password", "selvoza"}}
+    End Function
+
+    <Fact>
+    Public Sub EachProviderReloadsAsSavedAndChangesAlone()
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Dim dicSettings As Dictionary(Of String, String) = Database()
+        dicSettings.Add("Provider", "MSOLEDBSQL")
+        dicSettings.Add("DynProvider", "SQLNCLI")
+        dicSettings.Add("QLSProvider", "SQLNCLI11")
+        Try
+            Dim objForm As connection_manager.frmConnManager = LoadSaved(strFile, dicSettings)
+            Assert.Equal({"MSOLEDBSQL", "SQLNCLI", "SQLNCLI11"}, {Cbo(objForm, "cboProvider").Text, Cbo(objForm, "cboProviderDyn").Text, Cbo(objForm, "cboProviderQLS").Text})
+            Cbo(objForm, "cboProviderDyn").SelectedValue = "2"
+            Assert.Equal({"MSOLEDBSQL", "SQLNCLI10", "SQLNCLI11"}, {Cbo(objForm, "cboProvider").Text, Cbo(objForm, "cboProviderDyn").Text, Cbo(objForm, "cboProviderQLS").Text})
+
+            GetType(connection_manager.frmConnManager).GetMethod("frmConnManager_FormClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objForm, {objForm, Nothing})
+            Assert.IsType(Of JSEnvironmentObject.objEnvironment)(GarraRia.GlobalEnvironment.mobjEnvironment)
+        Finally
+            File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NavServicesAreListedFromTheServer()
+        Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        objPort.Start()
+        Dim intPort As Integer = CType(objPort.LocalEndpoint, Net.IPEndPoint).Port
+        objPort.Stop()
+        Dim strData As String = Path.GetTempFileName()
+        File.WriteAllText(strData, "<NavData><Page name=""ChartofAccounts"" /><Page name=""GeneralLedgerSetup"" /></NavData>")
+        Dim objServer As New DynamicsNavServer.NavServer(strData, intPort)
+        objServer.Start()
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Dim strWS As String = "http://127.0.0.1:" & intPort & "/DynamicsNAV71/WS/CRONUS/"
+        Dim dicSettings As Dictionary(Of String, String) = Database()
+        dicSettings.Add("NavServicesURL", strWS & "Services")
+        dicSettings.Add("NavUser", "navuser")
+        dicSettings.Add("NavCOAURL", strWS & "Page/ChartofAccounts")
+        Try
+            Dim objForm As connection_manager.frmConnManager = LoadSaved(strFile, dicSettings)
+            Assert.Equal({"", "ChartofAccounts", "GeneralLedgerSetup", "DrarovikSystems"}, Cbo(objForm, "cboNavGLSetupURL").Items.Cast(Of GarraRia.EvriMex).Select(Function(i) CStr(i.Value)))
+            Assert.Equal(strWS & "Page/ChartofAccounts", Cbo(objForm, "cboNavCOAURL").SelectedValue)
+        Finally
+            objServer.Stop()
+            File.Delete(strData)
+            File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
+        End Try
+    End Sub
+
 End Class
