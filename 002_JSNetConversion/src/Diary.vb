@@ -101,7 +101,7 @@ Public Class Diary
         ' argument and give one calendar month. The day-first text relies on a day-first current
         ' culture when it is converted to Date.
         If Not xstrMonth.Length = 0 AndAlso Not xstrYear.Length = 0 Then
-            xstrStartDate = "01/" & Format(xstrMonth, "00") & "/" & xstrYear
+            xstrStartDate = "01/" & Format(CInt(xstrMonth), "00") & "/" & xstrYear
 
             Dim myStartDate As Date = xstrStartDate
             Dim myEndDate As Date
@@ -118,10 +118,10 @@ Public Class Diary
                 If Not IsDate(xstrStartDate) Then
                     xstrStartDate = ""
                 Else
-                    xstrStartDate = Format(xstrStartDate, "dd/MM/yyyy")
+                    xstrStartDate = Format(CDate(xstrStartDate), "dd/MM/yyyy")
                 End If
                 If Not IsDate(xstrEndDate) Then xstrEndDate = "31/12/" & DatePart("yyyy", System.DateTime.Now)
-                xstrEndDate = Format(xstrEndDate, "dd/MM/yyyy")
+                xstrEndDate = Format(CDate(xstrEndDate), "dd/MM/yyyy")
             Else
                 xstrYear = Trim(gfncGetArgument(args, "YEAR"))
                 Dim lngYear As Double = 0 'All Dates
@@ -160,7 +160,7 @@ Public Class Diary
                         If intPos > 0 Then
                             xstrStartDate = "01" & Mid(xstrStartDate, intPos)
                         End If
-                        Dim myStartDate As Date = Format(xstrStartDate, "yyyy-MM-dd")
+                        Dim myStartDate As Date = Format(CDate(xstrStartDate), "yyyy-MM-dd")
                         Dim myEndDate As Date
                         myEndDate = DateAdd("yyyy", 1, myStartDate)
                         myEndDate = DateAdd("d", -1, myEndDate)

@@ -3,6 +3,7 @@ Imports JSNetConversionExample
 
 ' Needs the seeded database (database/start.sh): E100's two 2026 diary entries and the non-working day.
 Public Class DiaryTests
+    Implements IDisposable
 
     Public Sub New()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
@@ -34,6 +35,39 @@ Public Class DiaryTests
     <Fact>
     Public Sub TeamWithoutMembersGivesNoXml()
         Assert.Equal("", Example.GetDiary("<ACTIVITY>TEAM</ACTIVITY><USER_ID>SELVOZA</USER_ID><YEAR>2026</YEAR>"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        GarraRia.HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPDAY WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 901")
+    End Sub
+
+    ''' <summary>E100 also gets a diary row in November, outside the December ranges asked for below.</summary>
+    Private Shared Sub AddNovemberRow()
+        GarraRia.HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPDAY WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 901")
+        GarraRia.HRDataFunctions.gDataUpdate("INSERT INTO PNLEMPDAY (VARIATION_ID, SEQ_ID, EMP_ID, DIARY_DATE, TYPE_ID, DESCRIPTION) VALUES ('SELV', 901, 'E100', '2026-11-16', 'A', 'Dentist')")
+    End Sub
+
+    <Fact>
+    Public Sub MonthAndYearGiveThatMonth()
+        AddNovemberRow()
+        Dim xml As String = Example.GetDiary("<ACTIVITY>EMP</ACTIVITY><EMP_ID>E100</EMP_ID><MONTH>12</MONTH><YEAR>2026</YEAR>")
+        Assert.Contains("First aid course", xml)
+        Assert.DoesNotContain("Dentist", xml)
+    End Sub
+
+    <Fact>
+    Public Sub StartDateAloneGivesAYearFromTheFirstOfItsMonth()
+        AddNovemberRow()
+        Dim xml As String = Example.GetDiary("<ACTIVITY>EMP</ACTIVITY><EMP_ID>E100</EMP_ID><START_DATE>15/12/2026</START_DATE>")
+        Assert.Contains("First aid course", xml)
+        Assert.DoesNotContain("Dentist", xml)
+    End Sub
+
+    <Fact>
+    Public Sub UserDiaryKeepsToItsDateRange()
+        Dim xml As String = Example.GetDiary("<ACTIVITY>USER</ACTIVITY><EMP_ID>E100</EMP_ID><START_DATE>20/12/2026</START_DATE><END_DATE>31/12/2026</END_DATE>")
+        Assert.Contains("Annual leave", xml)
+        Assert.DoesNotContain("First aid course", xml)
     End Sub
 
 End Class
