@@ -81,6 +81,14 @@ Namespace GPADMBO
                     Case "UPDATE_WP"
                         If Execute("UPDATE WEBPATTERN SET DESCRIPTION = @D, NO_WEEKS = @N WHERE CODE_ID = @C", "@D", GetTag(xml, "DESCRIPTION"), "@N", Val(GetTag(xml, "NO_WEEKS")), "@C", GetTag(xml, "CODE_ID")) = 0 Then
                             SetTag(reply, "ERROR", "The working pattern was not found.")
+                        Else
+                            ' The request's week rows (its <item> rows) replace the pattern's weeks.
+                            Execute("DELETE FROM WEBPATTERNWEEK WHERE CODE_ID = @C", "@C", GetTag(xml, "CODE_ID"))
+                            For Each week In GetItems(xml)
+                                Dim field = Function(n As String) If(week.ContainsKey(n), week(n), Nothing)
+                                Execute("INSERT INTO WEBPATTERNWEEK (CODE_ID, WEEK_ID, DAY_ID, START_TIME, END_TIME, HOURS) VALUES (@C, @W, @D, @S, @E, @H)",
+                                        "@C", GetTag(xml, "CODE_ID"), "@W", field("WEEK_ID"), "@D", field("DAY_ID"), "@S", field("START_TIME"), "@E", field("END_TIME"), "@H", field("HOURS"))
+                            Next
                         End If
                     Case "SET_CANDIDATE_STAGE"
                         Dim ids = GetTag(xml, "CAND_ID_LIST").Split(","c).Select(Function(s) s.Trim()).ToList()

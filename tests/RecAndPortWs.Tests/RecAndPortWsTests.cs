@@ -221,5 +221,19 @@ namespace RecAndPortWs.Tests
             Assert.Equal(HttpStatusCode.OK, response.Status);
             Assert.Contains("\"DESCRIPTION\":\"Full time, five days\"", response.Body);
         }
+
+        [Fact]
+        public void WorkingPatterns_UpdateSavesThePatternAndItsWeeks()
+        {
+            var description = "Part time " + Guid.NewGuid().ToString("N").Substring(0, 6);
+            var weeks = new JArray(new JObject { ["@WEEK_ID"] = "W1", ["@DAY_ID"] = "MON", ["@HOURS"] = "7.5" }, new JObject { ["@WEEK_ID"] = "W2", ["@DAY_ID"] = "TUE", ["@HOURS"] = "3" });
+            var response = Ws.Post("workingpatterns", Json(("REQUEST", "UPDATE_WP"), ("CODE_ID", "PT3"), ("DESCRIPTION", description), ("NO_WEEKS", "2"), ("WEEKS", weeks)));
+            Assert.Contains("<RESULT>SUCCESS</RESULT>", response.Body);
+
+            var patterns = Ws.Post("workingpatterns", Json(("REQUEST", "GET_WP"))).Body;
+            Assert.Contains("\"DESCRIPTION\":\"" + description + "\"", patterns);
+            Assert.Equal(2, HostFixture.Scalar("SELECT NO_WEEKS FROM WEBPATTERN WHERE CODE_ID = 'PT3'"));
+            Assert.Equal("W1 MON 7.5,W2 TUE 3", HostFixture.Scalar("SELECT GROUP_CONCAT(CONCAT_WS(' ', WEEK_ID, DAY_ID, HOURS) ORDER BY WEEK_ID) FROM WEBPATTERNWEEK WHERE CODE_ID = 'PT3'"));
+        }
     }
 }

@@ -1,10 +1,12 @@
+using System.Text.RegularExpressions;
 using RecAndPortWs.Interfaces.Helpers;
 
 namespace RecAndPortWs.Helpers
 {
     /// <summary>
     /// Builds the back-office request: the standard header tags, then the elements taken from the
-    /// client's document.
+    /// client's document; the client's other elements (e.g. a working pattern's fields and week
+    /// rows) go along after them.
     /// </summary>
     public class XmlBuilder : IXmlBuilder
     {
@@ -19,6 +21,9 @@ namespace RecAndPortWs.Helpers
             foreach (var tag in new[] { Tag.CONFIG_FILE, Tag.SOURCE, Tag.ROLE, Tag.VB6_DEBUG, Tag.VB6_DEBUG_LEVEL })
                 ExtractAndAddElement(xmlDocument, tag, ref xmlRequest);
             AddExtractedFields(xmlDocument, ref xmlRequest);
+            foreach (Match element in Regex.Matches(xmlDocument, @"<(\w+)>.*?</\1>", RegexOptions.Singleline))
+                if (!xmlRequest.Contains("<" + element.Groups[1].Value + ">"))
+                    xmlRequest += element.Value;
         }
 
         public void AddExtractedFields(string xmlDocument, ref string xmlRequest)
