@@ -395,7 +395,7 @@ Partial Public Module HRGlobalFunctions
             End If
 
             If objClass IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objClass)
+                If System.Runtime.InteropServices.Marshal.IsComObject(objClass) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objClass)
             End If
 
         End If
@@ -441,7 +441,7 @@ Partial Public Module HRGlobalFunctions
             Dim objClass As New Object
             If gfncOpenClass("NOTES", objClass) Then
                 gfncNoteText = objClass.GetNoteText(strNoteId)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objClass)
+                If System.Runtime.InteropServices.Marshal.IsComObject(objClass) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objClass)
             End If
 
         End If
@@ -461,7 +461,7 @@ Partial Public Module HRGlobalFunctions
             ' opened, not that the text was saved.
             strNoteText = RTrim(strNoteText)
             objClass.UpdateNoteText(strNoteId, strNoteText)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objClass)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objClass) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objClass)
             gfncUpdateNoteText = True
         Else
             gfncUpdateNoteText = False
