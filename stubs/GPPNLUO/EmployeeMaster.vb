@@ -34,7 +34,7 @@ Namespace GPPNLUO
         ''' <summary>Sets one item of the employee, adding the employee when not yet on file.</summary>
         Public Function UpdateDataItem(ByVal strEmpId As String, ByVal strField As String, ByVal strValue As Object) As Boolean
             WriteRow("PNLEMPMST", New Dictionary(Of String, Object) From {{"VARIATION_ID", mstrVariation}, {"EMP_ID", UCase(Trim(strEmpId))}},
-                     New Dictionary(Of String, String) From {{UCase(Trim(strField)), If(IsDBNull(strValue) OrElse strValue Is Nothing, "", CStr(strValue))}})
+                     New Dictionary(Of String, String) From {{UCase(Trim(strField)), If(IsDBNull(strValue) OrElse strValue Is Nothing, "", If(TypeOf strValue Is Date, CDate(strValue).ToString("yyyy-MM-dd HH:mm:ss"), CStr(strValue)))}})
             Return True
         End Function
 

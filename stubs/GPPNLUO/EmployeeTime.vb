@@ -45,8 +45,8 @@ Namespace GPPNLUO
                    Not Date.TryParseExact(Arg(row, "maxTime"), "dd-MM-yyyy HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, dteOut) Then Continue For
                 Dim strSheet = "<MODE>I</MODE><EMP_ID>" & Arg(row, "EMP_ID") & "</EMP_ID><TYPE_ID>" & Arg(params, "Timesheet") & "</TYPE_ID>" &
                     "<STATUS_ID>" & Arg(params, "WorkingFileLive") & "</STATUS_ID><PAYROLL_ID>" & Arg(params, "StandardRate") & "</PAYROLL_ID>" &
-                    "<DESCRIPTION>Imported data from Net2</DESCRIPTION><START_DATE>" & dteIn.ToString("dd/MM/yyyy") & "</START_DATE><START_TIME>" & dteIn.ToString("HH:mm") & "</START_TIME>" &
-                    "<END_DATE>" & dteOut.ToString("dd/MM/yyyy") & "</END_DATE><END_TIME>" & dteOut.ToString("HH:mm") & "</END_TIME>" &
+                    "<DESCRIPTION>Imported data from Net2</DESCRIPTION><START_DATE>" & dteIn.ToString("yyyy-MM-dd") & "</START_DATE><START_TIME>" & dteIn.ToString("HH:mm") & "</START_TIME>" &
+                    "<END_DATE>" & dteOut.ToString("yyyy-MM-dd") & "</END_DATE><END_TIME>" & dteOut.ToString("HH:mm") & "</END_TIME>" &
                     "<ID_UNITS>" & Math.Round((dteOut - dteIn).TotalHours, 2).ToString(CultureInfo.InvariantCulture) & "</ID_UNITS>"
                 InsertRecord("PNLEMPTIME", mstrVariation, strSheet)
             Next
@@ -59,7 +59,7 @@ Namespace GPPNLUO
         ''' </summary>
         Public Function AccessPointDiaryWorkingDay(ByVal strDate As String, ByVal strEmpId As String, ByVal strUnused As String, ByRef strRoster As String, ByRef dblHours As Double) As Boolean
             Dim dteDay As Date
-            If Not Date.TryParse(strDate, CultureInfo.GetCultureInfo("en-GB"), DateTimeStyles.None, dteDay) Then Return False
+            If Not Date.TryParse(strDate, CultureInfo.CurrentCulture, DateTimeStyles.None, dteDay) Then Return False
             Dim strDay = dteDay.ToString("ddd", CultureInfo.InvariantCulture).ToUpper()
             Dim pattern = Rows("SELECT CODE_ID, [" & strDay & "_WORK_DAY] FROM PNLCAT WHERE VARIATION_ID = @V AND WP_EMP_ID = @E", "@V", mstrVariation, "@E", UCase(Trim(strEmpId)))
             If pattern.Rows.Count = 0 OrElse String.Empty & pattern.Rows(0)(1).ToString() <> "Y" Then Return False
