@@ -36,6 +36,8 @@ Partial Module Driver
         Result("copy", copy.Text)
         Result("columns", HRDataFunctions.gfncGetDataItemFromSQL("select count(*) from ADMGRIDD where CODE_ID = '" & copy.Key & "' and USER_ID = 'ADMIN'", "", ""))
         Result("isNew", copy.Key <> "1001")
+        ' The copy goes again, so the query lists of the other jobs stay as seeded.
+        Xml.QueryDeleteById(copy.Key)
     End Sub
 
 End Module
