@@ -20,11 +20,8 @@ Partial Public Class DesktopTests
     <Fact>
     Public Sub HolidayBalanceIsTheYearsEntitlementLessTheLeaveTaken()
         Dim results = Drive("Holidays")
-        Assert.Equal("2026-09-01", results("start"))
-        Assert.Equal("28", results("total"))
-        Assert.Equal("1", results("taken"))
-        Assert.Equal("27/202.5", results("balance"))
-        Assert.Equal("True", results("none"))
+        Assert.Equal("2026-09-01 28 1 27 202.5", results("balance"))
+        Assert.Equal("", results("none"))
     End Sub
 
     <Fact>

@@ -16,14 +16,13 @@ Partial Module Driver
         Result("text", HRGlobalFunctions.gfncNoteText(noteId))
     End Sub
 
-    ''' <summary>The holiday balance of an employee for the balance sync (HOLIDAYS).</summary>
+    ''' <summary>The holiday balance sync of an employee (HOLIDAYS) and of one with no holiday year.</summary>
     Private Sub Holidays()
-        Dim balance = New HolidaysData("E100", "", "").ExtractData(True)(0)
-        Result("start", balance.hol_start_date)
-        Result("total", balance.days_tot_year)
-        Result("taken", balance.days_tkn_year)
-        Result("balance", balance.days_bal_year & "/" & balance.hours_bal_year)
-        Result("none", New HolidaysData("E101", "", "").ExtractData(True) Is Nothing)
+        Call New HolidaysData("E100", "", "").SyncData()
+        Call New HolidaysData("E101", "", "").SyncData()
+        Dim sql As String = "select concat(HOL_START_DATE, ' ', DAYS_TOT_YEAR, ' ', DAYS_TKN_YEAR, ' ', DAYS_BAL_YEAR, ' ', HOURS_BAL_YEAR) from PNLEMPHOLBAL where VARIATION_ID = 'SELV' and EMP_ID = '<EMP>'"
+        Result("balance", HRDataFunctions.gfncGetDataItemFromSQL(sql.Replace("<EMP>", "E100"), "", ""))
+        Result("none", HRDataFunctions.gfncGetDataItemFromSQL(sql.Replace("<EMP>", "E101"), "", ""))
     End Sub
 
     ''' <summary>Duplicate Query from a saved query's menu in the queries bar (HRQUERY).</summary>
