@@ -249,7 +249,7 @@ Public Class Diary
                 End While
                 strYearStart = dteYearStart
             End If
-            GetHolidayYearStart = Format(strYearStart, "dd/MM/yyyy")
+            GetHolidayYearStart = Format(CDate(strYearStart), "dd/MM/yyyy")
         Else
             GetHolidayYearStart = ""
         End If

@@ -82,7 +82,7 @@ Partial Public Class frmConnManager
         'FOR CONNECTION TO QLS 
         With cboQLS_DB_TYPE
             .Items.Clear()
-            .DataSource = alDBType
+            .DataSource = alDBType.Clone()
             .DisplayMember = "Value"
             .ValueMember = "Key"
         End With

@@ -70,4 +70,12 @@ Public Class DiaryTests
         Assert.DoesNotContain("First aid course", xml)
     End Sub
 
+    <Fact>
+    Public Sub HolidayYearStartsAtTheEmployeesHolidayYear()
+        GarraRia.HRDataFunctions.gDataUpdate("INSERT INTO PNLEMPDAY (VARIATION_ID, SEQ_ID, EMP_ID, DIARY_DATE, TYPE_ID, DESCRIPTION) VALUES ('SELV', 901, 'E100', '2026-08-10', 'A', 'Dentist')")
+        Dim xml As String = Example.GetDiary("<ACTIVITY>EMP</ACTIVITY><EMP_ID>E100</EMP_ID><YEAR>2026</YEAR><DATE_DISPLAY_TYPE>HOL_YEAR</DATE_DISPLAY_TYPE>")
+        Assert.Contains("First aid course", xml)
+        Assert.DoesNotContain("Dentist", xml)
+    End Sub
+
 End Class
