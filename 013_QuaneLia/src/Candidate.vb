@@ -5,8 +5,15 @@ Imports GarraRia.HRClassFunctions
 Imports GarraRia.HRDataFunctions
 Imports GarraRia.HRGlobalFunctions
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
+<System.Runtime.InteropServices.ProgId("GPPNLUO.Candidate")>
 Public Class Candidate
 	Implements GarraRia.IUpdateObject
+
+	''' <summary>Opens the class on the desktop's environment (gfncOpenClass): True when it reaches the database.</summary>
+	Public Function OpenObject(ByVal objEnvironment As Object) As Boolean
+		Return HRClassFunctions.gfncOpenObject()
+	End Function
+
 	''' <summary>
 	''' Vacancy and stage shared with subSetInterviewDetails. Each public method sets them before
 	''' calling it.

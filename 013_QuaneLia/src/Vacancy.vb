@@ -4,9 +4,15 @@ Imports Microsoft.VisualBasic.Compatibility
 ''' Handles one vacancy row in PNLVACANT through the shared IUpdateObject contract. All input and
 ''' output travel in a single keyed argument string.
 ''' </summary>
+<System.Runtime.InteropServices.ProgId("GPPNLUO.Vacancy")>
 Public Class Vacancy
 
     Implements GarraRia.IUpdateObject
+
+    ''' <summary>Opens the class on the desktop's environment (gfncOpenClass): True when it reaches the database.</summary>
+    Public Function OpenObject(ByVal objEnvironment As Object) As Boolean
+        Return GarraRia.HRClassFunctions.gfncOpenObject()
+    End Function
 
     ''' <summary>
     ''' strData is both request and reply. MODE selects the action: "I" and "A" validate and write
@@ -160,6 +166,7 @@ Public Class Vacancy
         GarraRia.HRDataFunctions.gsubStringBoolean(strADVERT, True)
 
         strVARIATION_ID = UCase(RTrim(strVARIATION_ID))
+        If strVARIATION_ID = vbNullString Then strVARIATION_ID = GarraRia.HRGlobalVariables.VARIATION_ID
         strMODE = UCase(RTrim(strMODE))
         strERRORMESSAGE = ""
         ' Sets a blank ERROR so a request that passes validation never carries a stale message. On
@@ -220,6 +227,7 @@ Public Class Vacancy
             'Update Primary Entity (if it's an Add or a Modify)
             If strMODE = "A" Or strMODE = "I" Then
                 'Update code in file
+                Call GarraRia.HRDataFunctions.gsubSetValue(objUpdate.Fields("VARIATION_ID"), strVARIATION_ID, "")
                 Call GarraRia.HRDataFunctions.gsubSetValue( _
                     objUpdate.Fields("CODE_ID"), _
                     strCODE_ID, "")
@@ -467,6 +475,7 @@ Public Class Vacancy
             ' Clearing the string drops MODE, ERRORS and ERROR from the reply. Only the keys added
             ' below are returned.
             strData = ""
+            Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "VARIATION_ID", strVARIATION_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "CODE_ID", strCODE_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "DESCRIPTION", strDESCRIPTION)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "REFERENCE_ID", strREFERENCE_ID)

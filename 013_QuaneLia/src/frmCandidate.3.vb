@@ -169,6 +169,8 @@ Partial Public Class frmCandidate
 
     Private Sub subAttachments()
         Dim intAttachments As Integer = 0
+        ' A candidate not yet saved (no key, as from the Candidates tree node) has no attachments.
+        If KeyValue = String.Empty Then Exit Sub
         Dim lngSeqId As Int64 = CLng(KeyValue)
         Dim strSqlString As String
 

@@ -499,10 +499,10 @@ Partial Public Class frmVacancy
           subDisplayGrid(gexCandidates, "Candidates")
       End Select
 
-      ' The next entry is popped and pushed back with formMode, so it stays on top of RibbonForms
-      ' with that mode.
+      ' The next entry (none when this vacancy was opened from the tree, not from a grid) is
+      ' popped and pushed back with formMode, so it stays on top of RibbonForms with that mode.
       objQueuedForm = RibbonForms.Pop
-      RibbonForms.Push(objQueuedForm.Form, formMode, DotNetFunctions.MaintenanceFormButtons.KeySelection)
+      If objQueuedForm IsNot Nothing Then RibbonForms.Push(objQueuedForm.Form, formMode, DotNetFunctions.MaintenanceFormButtons.KeySelection)
     End If
 
 
