@@ -550,6 +550,17 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             If EventManager.AllEventsEnabled Then RaiseEvent ItemClick(Me, New ItemEventArgs(item))
         End Sub
 
+        Private mLaidOutSize As Size
+
+        ' A change of bounds (the desktop sizes the group containers as it paints) lays the bar out
+        ' again only when the bar's own size has changed, so a filled container keeps the size it
+        ' was given and the two do not resize each other forever.
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            If e.AffectedProperty = "Bounds" AndAlso Size = mLaidOutSize Then Return
+            mLaidOutSize = Size
+            MyBase.OnLayout(e)
+        End Sub
+
         ' Lays out headers, containers and item lists again.
         Friend Sub Rebuild()
             If mInit > 0 OrElse mUpdate > 0 OrElse mRebuilding OrElse IsDisposed Then Return

@@ -67,6 +67,7 @@ Partial Module Driver
 
     ''' <summary>A new vacancy saved from the docked vacancy screen; one without a code refused.</summary>
     Private Sub VacancyInsert()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC900'", "")
         Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "I")
         FindControl(frm, "txtCODE_ID").Text = "VAC900"
         FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Art"
@@ -76,8 +77,59 @@ Partial Module Driver
 
         frm = OpenDocked("frmVacancy", "I")
         FindControl(frm, "txtDESCRIPTION").Text = "No code"
-        Result("refused", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)))
+        Result("refused", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)) IsNot Nothing)
         Result("stored", Sql("SELECT COUNT(*) FROM PNLVACANT WHERE DESCRIPTION = 'No code'"))
+    End Sub
+
+    ''' <summary>A vacancy amended, viewed and deleted from the docked vacancy screen.</summary>
+    Private Sub VacancyAmendViewDelete()
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Mathematics and Statistics"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("amended", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC001'"))
+
+        frm = OpenDocked("frmVacancy", "E", "VAC001")
+        Result("viewed", FindControl(frm, "txtDESCRIPTION").Text & " " & FindControl(frm, "txtHOURS").Text)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+        HRDataFunctions.gfncExecute("INSERT IGNORE INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'VAC902', 'Caretaker')", "")
+        frm = OpenDocked("frmVacancy", "D", "VAC902")
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("deleted", Sql("SELECT COUNT(*) FROM PNLVACANT WHERE CODE_ID = 'VAC902'"))
+    End Sub
+
+    ''' <summary>The candidate screen docked from the vacancy's candidate grid button (New, Edit or Delete).</summary>
+    Private Function CandidateFromGrid(ByVal vacancy As frmDrarovikMaint, ByVal button As DrarovikGridButtons.ButtonClicked, Optional ByVal seqId As String = "") As frmDrarovikMaint
+        If seqId <> String.Empty Then
+            Dim grid As Janus.Windows.GridEX.GridEX = FindControl(vacancy, "gexCandidates")
+            WaitFor(Function() Enumerable.Range(0, grid.RowCount).Any(Function(i) CStr(grid.GetRow(i).Cells("SEQ_ID").Value) = seqId))
+            grid.Row = Enumerable.Range(0, grid.RowCount).First(Function(i) CStr(grid.GetRow(i).Cells("SEQ_ID").Value) = seqId)
+        End If
+        Run(vacancy, "CandidateGridButtons_ButtonClick", button)
+        Dim frm As frmDrarovikMaint = vacancy.Parent.Controls(0)
+        WaitFor(Function() button = DrarovikGridButtons.ButtonClicked.AddButton OrElse FindControl(frm, "txtCAN_SURNAME").Text <> String.Empty)
+        Return frm
+    End Function
+
+    ''' <summary>A candidate added, amended and deleted from the vacancy's candidate grid.</summary>
+    Private Sub CandidateInsertAmendDelete()
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+        FindControl(frm, "txtCAN_FORENAME").Text = "Ben"
+        FindControl(frm, "txtCAN_SURNAME").Text = "Carter"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Dim seqId As String = Sql("SELECT MAX(SEQ_ID) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Carter'")
+        Result("inserted", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+
+        frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, seqId)
+        FindControl(frm, "txtE_MAIL").Text = "ben.carter@example.org"
+        FindControl(frm, "txtPHONE_HOME").Text = "01904 123456"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("amended", Sql("SELECT CONCAT(E_MAIL, ' ', PHONE_HOME) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+
+        frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.DeleteButton, seqId)
+        Result("confirm", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save), Sub(box) box.DialogResult = DialogResult.Yes))
+        Result("deleted", Sql("SELECT COUNT(*) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
     End Sub
 
 End Module
