@@ -164,3 +164,9 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
 -- Issue 15: a holiday year of E100 for the HOLIDAYS class (its leave day is the diary's 'A' entry).
 INSERT INTO PNLEMPHOL (VARIATION_ID, SEQ_ID, EMP_ID, CAT_ID, START_DATE, DEFAULT_HOURS_PER_DAY, DAYS_WRK_WEEK, DAYS_GRD_YEAR, DAYS_ADD_YEAR, DAYS_CARRY_OVER) VALUES
   ('SELV', 1, 'E100', 'STD', '2026-09-01', 7.5, 5, 25, 2, 1);
+
+-- ---------------------------------------------------------------------------------------------
+-- Issue 20 (Recruitment): a job whose defaults a vacancy takes when the job is chosen; a fourth stage
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO PNLJOB (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS_PER_WEEK, MAN_ID, ALT_MAN_ID, SOC_ID, JOB_GROUP_ID) VALUES ('SELV', 'TEACH', 'Teacher', 'YORK', 32.5, 'E100', 'E101', '2314', 'ACAD');
+INSERT INTO PNLSTAGES (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID) VALUES ('SELV', '04', 'Appointed', 'A');

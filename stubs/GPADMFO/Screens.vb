@@ -2,7 +2,8 @@
 ' by their stand-in projects): opens a screen by name with its XML arguments (FORM_NAME, ARG_n,
 ' NO_ARGS). The screens the desktop itself drives work on the database through the environment's
 ' connection: notes (frmMADM010), record locks (frmEADM012), the query chosen for the desktop
-' (frmMADM001) and the two queries of an exceptions run (frmMADM017); any other screen opens as a
+' (frmMADM001), the two queries of an exceptions run (frmMADM017), and Recruitment's stage change
+' (frmMPNL312) and appointment (frmMPNL303) through its candidate class; any other screen opens as a
 ' plain window that shows what it was opened with.
 Imports System.Windows.Forms
 
@@ -73,6 +74,10 @@ Friend Module Screens
                 LockScreen(env)
             Case "FRMMADM001"
                 QueryOptionsScreen(env, args)
+            Case "FRMMPNL312"
+                StageChangeScreen(env, args)
+            Case "FRMMPNL303"
+                AppointmentScreen(env, args)
             Case Else
                 PlainScreen(Arg(xml, "FORM_NAME"), args)
         End Select
@@ -168,6 +173,39 @@ Friend Module Screens
         End Using
         xml &= "<EMP_QUERY>" & QueryCode(employees) & "</EMP_QUERY><CHECK_QUERY>" & QueryCode(checks) & "</CHECK_QUERY>" &
                "<DISPLAY_CHECK_QUERY>" & If(display.Checked, "Y", "N") & "</DISPLAY_CHECK_QUERY>"
+    End Sub
+
+    ''' <summary>Recruitment's candidate class (QuaneLia, ProgId GPPNLUO.Candidate), opened on the environment.</summary>
+    Private Function Candidate(env As Object) As Object
+        Dim cand As Object = CreateObject("GPPNLUO.Candidate")
+        cand.OpenObject(env)
+        Return cand
+    End Function
+
+    ''' <summary>
+    ''' frmMPNL312: moves the candidates that ARG_1 names (VACANCY_ID with CAND_ID, or CHANGE STAGE
+    ''' with STAGE_ID) to the vacancy stage chosen, through the candidate class's StageChange.
+    ''' </summary>
+    Private Sub StageChangeScreen(env As Object, args As List(Of String))
+        Dim list As New ListBox With {.Dock = DockStyle.Fill}
+        Dim rs As ADODB.Recordset = Run(env, "select STAGE_ID from PNLVACST where VARIATION_ID = ? and VACANCY_ID = ? order by SEQ_ID", CStr(env.CompanyCode), Arg(args(0), "VACANCY_ID"))
+        Do While Not rs.EOF
+            list.Items.Add(Column(rs, "STAGE_ID"))
+            rs.MoveNext()
+        Loop
+        Using frm As Form = Dialog("Stage Change: " & Arg(args(0), "SUMMARY"), list)
+            If frm.ShowDialog() <> DialogResult.OK OrElse list.SelectedItem Is Nothing Then Exit Sub
+        End Using
+        Candidate(env).StageChange(args(0) & "<NEW_STAGE_ID>" & CStr(list.SelectedItem) & "</NEW_STAGE_ID>")
+    End Sub
+
+    ''' <summary>frmMPNL303 ("RECRUITMENT", vacancy, candidate): appoints the candidate as the employee id entered.</summary>
+    Private Sub AppointmentScreen(env As Object, args As List(Of String))
+        Dim empId As New TextBox With {.Dock = DockStyle.Top}
+        Using frm As Form = Dialog("Appointment: new employee id", empId)
+            If frm.ShowDialog() <> DialogResult.OK OrElse empId.Text = String.Empty Then Exit Sub
+        End Using
+        Candidate(env).Appoint("<VACANCY_ID>" & args(1) & "</VACANCY_ID><SEQ_ID>" & args(2) & "</SEQ_ID><EMP_ID>" & empId.Text & "</EMP_ID>")
     End Sub
 
     ''' <summary>Any other screen: a window naming the screen and listing its arguments.</summary>

@@ -41,4 +41,36 @@ Public Class RecruitmentTests
         Assert.Equal("0", results("deleted"))
     End Sub
 
+    <Fact>
+    Public Sub CandidateStageChangesThroughTheStageScreen()
+        Dim results = DesktopTests.Drive("StageChange")
+        Assert.Equal("Stage Change: Ms Ann Walker", results("screen"))
+        Assert.Equal("02", results("stage"))
+        Assert.Equal("01>02", results("history"))
+    End Sub
+
+    <Fact>
+    Public Sub VacancyStagesAreAddedAndRemoved()
+        Dim results = DesktopTests.Drive("StagesAddRemove")
+        Assert.Equal("1", results("added"))
+        Assert.Equal("0", results("removed"))
+        Assert.Equal("02,03", results("stages"))
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAJobFillsTheVacancyDefaults()
+        Dim results = DesktopTests.Drive("JobDefaults")
+        Assert.Equal("Option Selection", results("question"))
+        Assert.Equal("YORK,E100,E101,2314,ACAD,32.50000", results("defaults"))
+    End Sub
+
+    <Fact>
+    Public Sub AppointedCandidateBecomesAnEmployee()
+        Dim results = DesktopTests.Drive("Appoint")
+        Assert.StartsWith("Appointment: new employee id", results("screens"))
+        Assert.Equal("Dan Hughes", results("employee"))
+        Assert.Equal("YORK", results("location"))
+        Assert.Equal("E900", results("linked"))
+    End Sub
+
 End Class

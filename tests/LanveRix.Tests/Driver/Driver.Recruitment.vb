@@ -132,4 +132,93 @@ Partial Module Driver
         Result("deleted", Sql("SELECT COUNT(*) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
     End Sub
 
+    ''' <summary>Answers a modal dialog: the list or text box in it set to value, then OK (Yes).</summary>
+    Private Function Answer(Optional ByVal value As String = Nothing) As Action(Of Form)
+        Return Sub(box)
+                   Dim list As ListBox = box.Controls.OfType(Of ListBox).FirstOrDefault()
+                   If list IsNot Nothing Then list.SelectedItem = value
+                   Dim text As TextBox = box.Controls.OfType(Of TextBox).FirstOrDefault()
+                   If text IsNot Nothing Then text.Text = value
+                   box.DialogResult = If(box.AcceptButton Is Nothing, DialogResult.Yes, DialogResult.OK)
+               End Sub
+    End Function
+
+    ''' <summary>Runs open; each modal window it shows in turn is handed to the next action (if any) and closed. Returns their captions.</summary>
+    Private Function OnDialogs(ByVal open As Action, ByVal ParamArray actions() As Action(Of Form)) As String
+        Dim shown As New List(Of String), seen As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If frm.Modal AndAlso Not seen.Contains(frm) Then
+                                           seen.Add(frm)
+                                           shown.Add(frm.Text)
+                                           If shown.Count <= actions.Length Then actions(shown.Count - 1)(frm)
+                                           frm.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        open()
+        timer.Stop()
+        Return String.Join("|", shown)
+    End Function
+
+    ''' <summary>The seeded vacancy's stages (01, 02) as the seed leaves them.</summary>
+    Private Sub SeededStages()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACST WHERE VACANCY_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACST (VARIATION_ID, VACANCY_ID, SEQ_ID, STAGE_ID, U_VERSION) VALUES ('SELV', 'VAC001', 1, '01', '!'), ('SELV', 'VAC001', 2, '02', '!')", "")
+    End Sub
+
+    ''' <summary>The seeded candidate moved to the vacancy's second stage from the candidate screen.</summary>
+    Private Sub StageChange()
+        SeededStages()
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET STAGE_ID = '01' WHERE SEQ_ID = '0000000001'", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000001")
+        Result("screen", OnDialog(Sub() Run(frm, "cmdStage_Click", Nothing, EventArgs.Empty), Answer("02")))
+        Result("stage", Sql("SELECT STAGE_ID FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
+        Result("history", Sql("SELECT CONCAT(FROM_STAGE_ID, '>', TO_STAGE_ID) FROM PNLCANDPR WHERE CAND_ID = '0000000001' ORDER BY SEQ_ID DESC"))
+    End Sub
+
+    ''' <summary>A stage added to the vacancy's stages and another removed.</summary>
+    Private Sub StagesAddRemove()
+        SeededStages()
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim all As ListBox = FindControl(frm, "lstALL"), selected As ListBox = FindControl(frm, "lstSELECTED")
+        WaitFor(Function() all.Items.Count > 0)
+        all.SelectedValue = "03"
+        Run(frm, "StagesAddRemoveButtons_ButtonClick", DrarovikAddRemButtons.ButtonClicked.cmdAdd)
+        Result("added", Sql("SELECT COUNT(*) FROM PNLVACST WHERE VACANCY_ID = 'VAC001' AND STAGE_ID = '03'"))
+        ' (Mono's list keeps its old position when rebound to the same list, so the last stage cannot be removed here.)
+        selected.SelectedValue = "01"
+        Run(frm, "StagesAddRemoveButtons_ButtonClick", DrarovikAddRemButtons.ButtonClicked.cmdRemove)
+        Result("removed", Sql("SELECT COUNT(*) FROM PNLVACST WHERE VACANCY_ID = 'VAC001' AND STAGE_ID = '01'"))
+        Result("stages", Sql("SELECT GROUP_CONCAT(STAGE_ID ORDER BY SEQ_ID) FROM PNLVACST WHERE VACANCY_ID = 'VAC001'"))
+    End Sub
+
+    ''' <summary>Choosing a job on a new vacancy fills its defaults once the user agrees.</summary>
+    Private Sub JobDefaults()
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "I")
+        Result("question", OnDialog(Sub() FindControl(frm, "txtJOB_ID").Text = "TEACH", Answer()))
+        Result("defaults", String.Join(",", {"txtLOC_ID", "txtMAN_ID", "txtALT_MAN_ID", "txtSOC_ID", "txtJOB_GROUP_ID", "txtHOURS"}.Select(Function(name) FindControl(frm, name).Text)))
+    End Sub
+
+    ''' <summary>A candidate appointed from the candidate screen becomes an employee.</summary>
+    Private Sub Appoint()
+        For Each table As String In {"PNLEMPMST", "PNLEMPHST", "PNLEMPA75"}
+            HRDataFunctions.gfncExecute("DELETE FROM " & table & " WHERE EMP_ID = 'E900'", "")
+        Next
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC903'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC903'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS, WEEKS_PER_YEAR) VALUES ('SELV', 'VAC903', 'Librarian', 'YORK', 30, 39)", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_TITLE, CAN_FORENAME, CAN_SURNAME, STAGE_ID) VALUES ('SELV', 'VAC903', '0000000903', '!', 'MR', 'Dan', 'Hughes', '01')", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC903")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000903")
+        Result("screens", OnDialogs(Sub() Run(frm, "cmdAppoint_Click", Nothing, EventArgs.Empty), Answer("E900")))
+        Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
+        Result("location", Sql("SELECT LOC_ID FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
+        Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '0000000903'"))
+    End Sub
+
 End Module
