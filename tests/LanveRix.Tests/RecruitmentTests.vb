@@ -73,4 +73,20 @@ Public Class RecruitmentTests
         Assert.Equal("E900", results("linked"))
     End Sub
 
+    <Fact>
+    Public Sub VacancyIsSubmittedToETeach()
+        Dim results = DesktopTests.Drive("SubmitToETeach")
+        Assert.Equal("ET1", results("number"))
+        Assert.Equal("VAC001 YORK-KEY", results("posted"))
+    End Sub
+
+    <Fact>
+    Public Sub VacancyIsPostedToGetGotAndItsApplicantsFetchedAndListed()
+        Dim results = DesktopTests.Drive("GetGot")
+        Assert.Equal("Posted successfully to GetGot", results("message"))
+        Assert.StartsWith("Teacher of Mathematics", results("job"))
+        Assert.Equal("Priya,Tom", results("candidates"))
+        Assert.Equal("1/1", results("listed"))
+    End Sub
+
 End Class

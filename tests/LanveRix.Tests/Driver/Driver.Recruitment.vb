@@ -5,6 +5,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 Imports GarraRia.Modules
 Imports Infragistics.Win.UltraWinExplorerBar
+Imports Newtonsoft.Json.Linq
 
 ''' <summary>The Recruitment module's jobs (issue 20), its screens opened as the desktop opens them.</summary>
 Partial Module Driver
@@ -219,6 +220,74 @@ Partial Module Driver
         Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
         Result("location", Sql("SELECT LOC_ID FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
         Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '0000000903'"))
+    End Sub
+
+    ''' <summary>The job-board stand-in started on a free port of 127.0.0.1, the ADM parameter named pointed at it.</summary>
+    Private Function StartBoard(ByVal parameter As String) As JobBoardServer.JobBoard
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim board As New JobBoardServer.JobBoard(port)
+        board.Start()
+        HRDataFunctions.gSetParameter("", "ADM", parameter, board.Address)
+        Return board
+    End Function
+
+    ''' <summary>A vacancy submitted to eTeach with its location's service key.</summary>
+    Private Sub SubmitToETeach()
+        Dim board As JobBoardServer.JobBoard = StartBoard("ETEACH_URL")
+        HRDataFunctions.gfncExecute("UPDATE PNLVACANT SET ETEACH_VAC_ID = NULL, ETEACH_VAC_NO = NULL WHERE CODE_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("UPDATE PNLLOCS SET ETEACH_KEY = 'YORK-KEY' WHERE CODE_ID = 'YORK'", "")
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.mfbSubmit)
+        Result("number", Sql("SELECT ETEACH_VAC_NO FROM PNLVACANT WHERE CODE_ID = 'VAC001'"))
+        Result("posted", board.Postings("ET1")("CODE_ID").ToString() & " " & board.Postings("ET1")("ServiceKey").ToString())
+        board.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' A vacancy posted to GetGot; two applications made on the board come in as its candidates
+    ''' when the vacancy is opened, and the GetGot Applicants screen lists their counts.
+    ''' </summary>
+    Private Sub GetGot()
+        Dim board As JobBoardServer.JobBoard = StartBoard("GETGOT")
+        Try
+            HRDataFunctions.gfncExecute("UPDATE PNLVACANT SET GETGOT_VAC_ID = NULL WHERE CODE_ID = 'VAC001'", "")
+            HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Patel'", "")
+            Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+            Dim message As Control = FindControl(frm, "lblMessages")
+            frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.mfbPostGotVacancy)
+            WaitFor(Function() message.Text.StartsWith("Posted") OrElse message.Text.StartsWith("There was"))
+            Result("message", message.Text)
+            Dim id As String = Sql("SELECT GETGOT_VAC_ID FROM PNLVACANT WHERE CODE_ID = 'VAC001'")
+            SyncLock board.Jobs
+                Result("job", board.Jobs(id)("DESCRIPTION"))
+                board.Jobs(id)("Applicants").Value(Of JArray).Add(New JObject From {{"CAN_FORENAME", "Priya"}, {"CAN_SURNAME", "Patel"}, {"Complete", True}})
+                board.Jobs(id)("Applicants").Value(Of JArray).Add(New JObject From {{"CAN_FORENAME", "Tom"}, {"CAN_SURNAME", "Patel"}, {"Complete", False}})
+            End SyncLock
+            frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+            frm = OpenDocked("frmVacancy", "E", "VAC001")
+            Dim fetched As Func(Of String) = Function() Sql("SELECT GROUP_CONCAT(CAN_FORENAME ORDER BY CAN_FORENAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Patel'")
+            WaitFor(Function() fetched() = "Priya,Tom")
+            Result("candidates", fetched())
+            frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+            Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+            bar.Groups.Clear()
+            Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
+            Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, "QuaneLia.frmGetGotApplicants")
+            Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
+            Dim list As Form = Docked.Controls.OfType(Of Form).First()
+            WaitFor(Function() list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).Any())
+            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
+            Dim row = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) CStr(r.GetCellValue("Vacancy")).StartsWith("VAC001"))
+            Result("listed", row.GetCellValue("Complete  Applications").ToString() & "/" & row.GetCellValue("Incomplete  Applications").ToString())
+        Finally
+            HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
+            board.Stop()
+        End Try
     End Sub
 
 End Module
