@@ -89,4 +89,18 @@ Public Class RecruitmentTests
         Assert.Equal("1/1", results("listed"))
     End Sub
 
+    <Fact>
+    Public Sub ApplicantsFileIsImportedAsCandidates()
+        Dim results = DesktopTests.Drive("ApplicantImport")
+        Assert.Equal("True", results("opened"))
+        Assert.Equal("G Grace Okafor, YO1 3CC, grace@example.org, 1990-03-05", results("imported"))
+    End Sub
+
+    <Fact>
+    Public Sub RecruitmentParametersOpenAndCloseWithTheRestartNotice()
+        Dim results = DesktopTests.Drive("Parameters")
+        Assert.Equal("Preferences|Settings", results("screens"))
+        Assert.Equal("False", results("stillOpen"))
+    End Sub
+
 End Class

@@ -144,7 +144,7 @@ Partial Module Driver
                End Sub
     End Function
 
-    ''' <summary>Runs open; each modal window it shows in turn is handed to the next action (if any) and closed. Returns their captions.</summary>
+    ''' <summary>Runs open; each modal window it shows in turn is handed to the next action, or closed when none is left. Returns their captions.</summary>
     Private Function OnDialogs(ByVal open As Action, ByVal ParamArray actions() As Action(Of Form)) As String
         Dim shown As New List(Of String), seen As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim timer As New Timer With {.Interval = 200}
@@ -153,8 +153,7 @@ Partial Module Driver
                                        If frm.Modal AndAlso Not seen.Contains(frm) Then
                                            seen.Add(frm)
                                            shown.Add(frm.Text)
-                                           If shown.Count <= actions.Length Then actions(shown.Count - 1)(frm)
-                                           frm.Close()
+                                           If shown.Count <= actions.Length Then actions(shown.Count - 1)(frm) Else frm.Close()
                                            Exit For
                                        End If
                                    Next
@@ -288,6 +287,36 @@ Partial Module Driver
             HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
             board.Stop()
         End Try
+    End Sub
+
+    ''' <summary>A node of the Recruitment tree, opened as a click on it opens it.</summary>
+    Private Sub OpenNode(ByVal key As String)
+        Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
+        Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, key)
+        Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
+    End Sub
+
+    ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
+    Private Sub Parameters()
+        Recruitment()
+        Result("screens", OnDialogs(Sub() OpenNode("QuaneLia.frmParameters"), Sub(frm) frm.BeginInvoke(Sub() CType(FindControl(frm, "btnOk"), Button).PerformClick())))
+        Result("stillOpen", Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "frmParameters"))
+    End Sub
+
+    ''' <summary>An applicants file (a header line, then one applicant a line) imported through the candidate class.</summary>
+    Private Sub ApplicantImport()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Okafor'", "")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "applicants_h20.csv")
+        IO.File.WriteAllText(file, "VACANCY,REF,DATE,SOURCE,TITLE,JOB,FORENAME,SURNAME,ADD1,ADD2,ADD3,ADD4,POSTCODE,EMAIL,HOME,OFFICE,DAY,MONTH,YEAR" & vbCrLf &
+                                   "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf)
+        Dim candidate As Object = Nothing
+        Result("opened", HRGlobalFunctions.gfncOpenClass("PNLCAND", candidate))
+        candidate.RENLETEC_Import(file)
+        Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Okafor'"))
+        IO.File.Delete(file)
     End Sub
 
 End Module
