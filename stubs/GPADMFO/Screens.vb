@@ -2,8 +2,9 @@
 ' by their stand-in projects): opens a screen by name with its XML arguments (FORM_NAME, ARG_n,
 ' NO_ARGS). The screens the desktop itself drives work on the database through the environment's
 ' connection: notes (frmMADM010), record locks (frmEADM012), the query chosen for the desktop
-' (frmMADM001), the two queries of an exceptions run (frmMADM017), and Recruitment's stage change
-' (frmMPNL312) and appointment (frmMPNL303) through its candidate class; any other screen opens as a
+' (frmMADM001), the two queries of an exceptions run (frmMADM017), the employee and candidate
+' chosen (frmEADM005, frmMPNL126), and Recruitment's stage change (frmMPNL312) and appointment
+' (frmMPNL303) through its candidate class; any other screen opens as a
 ' plain window that shows what it was opened with.
 Imports System.Windows.Forms
 
@@ -74,6 +75,10 @@ Friend Module Screens
                 LockScreen(env)
             Case "FRMMADM001"
                 QueryOptionsScreen(env, args)
+            Case "FRMEADM005"
+                SelectScreen(env, "Select an employee", "select EMP_ID, KNOWNAS from PNLEMPMST where VARIATION_ID = ? order by EMP_ID", "EMP_ID")
+            Case "FRMMPNL126"
+                SelectScreen(env, "Select a candidate", "select SEQ_ID, CONCAT(VACANCY_ID, ' ', CAN_FORENAME, ' ', CAN_SURNAME) from PNLCAND where VARIATION_ID = ? order by SEQ_ID", "CAND_ID")
             Case "FRMMPNL312"
                 StageChangeScreen(env, args)
             Case "FRMMPNL303"
@@ -149,13 +154,35 @@ Friend Module Screens
         Using frm As Form = Dialog("Query Options", list)
             If frm.ShowDialog() <> DialogResult.OK OrElse QueryCode(list) = String.Empty Then Exit Sub
         End Using
-        Dim keys() As Object = {CStr(env.CompanyCode), CStr(env.UserCode)}
-        Dim rs As ADODB.Recordset = Run(env, "select PARAM_ID from ADMCNTRL where CONTROL_TYPE = 'P' and VARIATION_ID = ? and LANGUAGE_ID = ? and MODULE_ID = 'VAR' and PARAM_ID = 'RETURN_ARG'", keys)
+        SetUserVar(env, "RETURN_ARG", QueryCode(list))
+    End Sub
+
+    ''' <summary>Sets the user's VAR parameter (ADMCNTRL), which the caller reads back on return.</summary>
+    Private Sub SetUserVar(env As Object, paramId As String, value As String)
+        Dim keys() As Object = {CStr(env.CompanyCode), CStr(env.UserCode), paramId}
+        Dim rs As ADODB.Recordset = Run(env, "select PARAM_ID from ADMCNTRL where CONTROL_TYPE = 'P' and VARIATION_ID = ? and LANGUAGE_ID = ? and MODULE_ID = 'VAR' and PARAM_ID = ?", keys)
         If rs.EOF Then
-            Run(env, "insert into ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) values ('P', ?, ?, 'VAR', 'RETURN_ARG', 'RETURN_ARG', 0, '', ?, 'S')", keys(0), keys(1), QueryCode(list))
+            Run(env, "insert into ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) values ('P', ?, ?, 'VAR', ?, ?, 0, '', ?, 'S')", keys(0), keys(1), paramId, paramId, value)
         Else
-            Run(env, "update ADMCNTRL set PARAM_VALUE = ? where CONTROL_TYPE = 'P' and VARIATION_ID = ? and LANGUAGE_ID = ? and MODULE_ID = 'VAR' and PARAM_ID = 'RETURN_ARG'", QueryCode(list), keys(0), keys(1))
+            Run(env, "update ADMCNTRL set PARAM_VALUE = ? where CONTROL_TYPE = 'P' and VARIATION_ID = ? and LANGUAGE_ID = ? and MODULE_ID = 'VAR' and PARAM_ID = ?", value, keys(0), keys(1), paramId)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' frmEADM005 and frmMPNL126: the employee or candidate chosen (code, then name, as the query
+    ''' gives them) becomes the user's VAR parameter EMP_ID or CAND_ID.
+    ''' </summary>
+    Private Sub SelectScreen(env As Object, caption As String, sql As String, paramId As String)
+        Dim list As New ListBox With {.Dock = DockStyle.Fill}
+        Dim rs As ADODB.Recordset = Run(env, sql, CStr(env.CompanyCode))
+        Do While Not rs.EOF
+            list.Items.Add(RTrim(CStr(rs.Fields(0).Value)) & " - " & RTrim(CStr(rs.Fields(1).Value)))
+            rs.MoveNext()
+        Loop
+        Using frm As Form = Dialog(caption, list)
+            If frm.ShowDialog() <> DialogResult.OK OrElse QueryCode(list) = String.Empty Then Exit Sub
+        End Using
+        SetUserVar(env, paramId, QueryCode(list))
     End Sub
 
     ''' <summary>

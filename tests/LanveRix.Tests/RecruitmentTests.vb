@@ -103,4 +103,11 @@ Public Class RecruitmentTests
         Assert.Equal("False", results("stillOpen"))
     End Sub
 
+    <Fact>
+    Public Sub NewCandidateTakesTheSelectedEmployeesDetails()
+        Dim results = DesktopTests.Drive("SelectEmployee")
+        Assert.StartsWith("Option Selection|Option Selection|Select an employee|Option Selection", results("screens"))
+        Assert.Equal("Sam Jones", results("candidate"))
+    End Sub
+
 End Class

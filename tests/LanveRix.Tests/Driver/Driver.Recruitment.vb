@@ -319,4 +319,14 @@ Partial Module Driver
         IO.File.Delete(file)
     End Sub
 
+    ''' <summary>A new candidate takes an existing employee's details (Select on the new candidate's screen).</summary>
+    Private Sub SelectEmployee()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE EXISTING_EMP_ID = 'E101'", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+        Result("screens", OnDialogs(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
+            Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E101 - Sam Jones"), Answer()))
+        Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
+    End Sub
+
 End Module
