@@ -110,4 +110,11 @@ Public Class RecruitmentTests
         Assert.Equal("Sam Jones", results("candidate"))
     End Sub
 
+    <Fact>
+    Public Sub CandidatesNodeDocksTheCandidateScreen()
+        Dim results = DesktopTests.Drive("CandidatesNode")
+        Assert.Equal("frmCandidate E", results("docked"))
+        Assert.Equal("True", results("closed"))
+    End Sub
+
 End Class

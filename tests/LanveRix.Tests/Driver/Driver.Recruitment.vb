@@ -329,4 +329,20 @@ Partial Module Driver
         Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
     End Sub
 
+    ''' <summary>The Candidates tree node docks the candidate screen (no candidate chosen yet: it says the record is not found); Close closes it.</summary>
+    Private Sub CandidatesNode()
+        Recruitment()
+        Result("messages", OnDialogs(Sub()
+                                         OpenNode("QuaneLia.frmCandidate")
+                                         Dim until As Date = Now.AddSeconds(2)
+                                         Do While Now < until
+                                             Application.DoEvents()
+                                         Loop
+                                     End Sub))
+        Dim frm As frmDrarovikMaint = Docked.Controls.OfType(Of frmDrarovikMaint).First()
+        Result("docked", frm.Name & " " & frm.Mode)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+        Result("closed", frm.IsDisposed)
+    End Sub
+
 End Module
