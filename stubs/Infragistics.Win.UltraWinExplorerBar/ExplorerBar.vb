@@ -341,6 +341,13 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Class UltraExplorerBarContainerControl
         Inherits Panel
+
+        ' Filling a navigation pane, the container takes its size from the bar's layout: a height
+        ' set from outside (the desktop sizes it as the bar paints) changes nothing.
+        Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+            If Dock = DockStyle.Fill AndAlso specified = BoundsSpecified.Height Then Return
+            MyBase.SetBoundsCore(x, y, width, height, specified)
+        End Sub
     End Class
 
     Public Class UltraExplorerBarGroupHeaderUIElement
@@ -548,17 +555,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             ActiveItem = item
             CheckedItem = item
             If EventManager.AllEventsEnabled Then RaiseEvent ItemClick(Me, New ItemEventArgs(item))
-        End Sub
-
-        Private mLaidOutSize As Size
-
-        ' A change of bounds (the desktop sizes the group containers as it paints) lays the bar out
-        ' again only when the bar's own size has changed, so a filled container keeps the size it
-        ' was given and the two do not resize each other forever.
-        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
-            If e.AffectedProperty = "Bounds" AndAlso Size = mLaidOutSize Then Return
-            mLaidOutSize = Size
-            MyBase.OnLayout(e)
         End Sub
 
         ' Lays out headers, containers and item lists again.
