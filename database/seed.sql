@@ -157,7 +157,11 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
 -- 002_JSNetConversion: a non-working day that the diary shows with SHOW_NON_WORKING_DAYS
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '2026-12-25');
--- 001_VelveTix: the SSRS report server that report packs render on (a local address; none runs here)
+-- 001_VelveTix: the SSRS report server that report packs render on (the stand-in stubs/ReportServer)
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
+-- issue 19: the dashboard's reports folder on that server, listed through ReportService2010
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLEXT', 'SSRS external reports folder', 0, '', '/Dashboard', 'S'),
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSSP',     'SSRS 2010 service (Y/N)',      0, '', 'Y', 'S');

@@ -1,10 +1,11 @@
 ' Stand-in for Microsoft.Reporting.WinForms (the SSRS report viewer) in remote processing mode:
 ' the server report is rendered through the report server's URL access (an HTTP GET of
 ' <ReportServerUrl>?<ReportPath>&rs:Command=Render&rs:Format=...&<parameters>), and the viewer
-' shows the report's address.
+' shows the text of the report rendered as HTML, or the server's error.
 Imports System.Collections.Specialized
 Imports System.IO
 Imports System.Net
+Imports System.Text.RegularExpressions
 Imports System.Xml
 
 Namespace Microsoft.Reporting.WinForms
@@ -34,13 +35,28 @@ Namespace Microsoft.Reporting.WinForms
             mLink.Text = ""
         End Sub
 
-        ''' <summary>Shows the address of the report as it stands.</summary>
+        ''' <summary>Shows the report's text as the server renders it in HTML, or the error it answers.</summary>
         Public Sub RefreshReport()
             If ProcessingMode = ProcessingMode.Remote AndAlso ServerReport.ReportServerUrl IsNot Nothing Then
-                mLink.Text = ServerReport.ReportUrl("HTML4.0")
+                Try
+                    Using html As New StreamReader(ServerReport.Render("HTML4.0", Nothing, Nothing, Nothing, Nothing))
+                        mLink.Text = ServerReport.PlainText(html.ReadToEnd())
+                    End Using
+                Catch ex As Exception
+                    mLink.Text = ex.Message
+                End Try
             Else
                 mLink.Text = ""
             End If
+        End Sub
+    End Class
+
+    ''' <summary>An error the report server answered, with its message.</summary>
+    Public Class ReportServerException
+        Inherits Exception
+
+        Public Sub New(message As String)
+            MyBase.New(message)
         End Sub
     End Class
 
@@ -103,12 +119,30 @@ Namespace Microsoft.Reporting.WinForms
             Return sb.ToString()
         End Function
 
+        ' The text of an HTML page's body: tags dropped, entities decoded, one line a paragraph.
+        Friend Shared Function PlainText(html As String) As String
+            Dim text As String = Regex.Replace(html, "<head>.*</head>|</(p|li|h1|tr)>", vbCrLf, RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            text = Regex.Replace(text, "<[^>]*>", "")
+            Return String.Join(vbCrLf, WebUtility.HtmlDecode(text).Split({vbCrLf, vbLf}, StringSplitOptions.None).Select(Function(l) l.Trim()).Where(Function(l) l <> ""))
+        End Function
+
         ''' <summary>Renders the report on the server and returns it (an empty stream when the server sends nothing).</summary>
         Public Function Render(format As String, deviceInfo As String, urlAccessParameters As NameValueCollection, <Global.System.Runtime.InteropServices.Out> ByRef mimeType As String, <Global.System.Runtime.InteropServices.Out> ByRef encoding As String) As Stream
             Dim request As HttpWebRequest = DirectCast(WebRequest.Create(ReportUrl(format, deviceInfo, urlAccessParameters)), HttpWebRequest)
             request.Credentials = ReportServerCredentials.NetworkCredentials
             request.CookieContainer = mCookies
-            Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+            Dim response As HttpWebResponse
+            Try
+                response = DirectCast(request.GetResponse(), HttpWebResponse)
+            Catch ex As WebException When ex.Response IsNot Nothing
+                ' The server's error page names the error in its list items.
+                Using page As New StreamReader(ex.Response.GetResponseStream())
+                    Dim text As String = page.ReadToEnd()
+                    Dim item As Match = Regex.Match(text, "<li>(.*?)</li>", RegexOptions.Singleline)
+                    Throw New ReportServerException(PlainText(If(item.Success, item.Groups(1).Value, text)))
+                End Using
+            End Try
+            Using response
                 mimeType = response.ContentType
                 encoding = If(response.CharacterSet, "")
                 Dim result As New MemoryStream()

@@ -185,18 +185,28 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub ReportViewerOpensTheReportTheDesktopLeft()
+    Public Sub ReportViewerShowsTheServerReportTheDesktopLeft()
         HRDataFunctions.gSetParameter("UK", "ADM", "SSRSURL", ReportServerUrl)
-        GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport") = "<REPORT_PATH>/Std/Absence</REPORT_PATH>"
-
-        Dim frm As Form = Launch("frmReportViewer")
-        OnShown(frm, Sub()
-                     End Sub)
-        frm.ShowDialog()
-
-        Assert.Equal("/Std/Absence", Member(frm, "viewer").ServerReport.ReportPath)
-        Assert.Equal(String.Empty, GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport"))
-        frm.Dispose()
+        Dim server As New ReportServer.ReportServerHost(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports.txt"), 18765)
+        server.Start()
+        Try
+            ' As the desktop leaves a report link for it: the viewer shows what the server renders.
+            Dim show = Function(strPath As String) As String
+                           GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport") = "<REPORT_PATH>" & strPath & "</REPORT_PATH>"
+                           Dim strShown As String = Nothing
+                           Using frm As Form = Launch("frmReportViewer")
+                               OnShown(frm, Sub() strShown = CType(Member(frm, "viewer"), Control).Controls(0).Text)
+                               frm.ShowDialog()
+                           End Using
+                           Return strShown
+                       End Function
+            Assert.Equal("Report: Staff List" & vbCrLf & "Path: /Reports/Staff List.rdl", show("/Reports/Staff List.rdl"))
+            ' An unknown report shows the server's error.
+            Assert.Equal("The item '/Reports/Missing.rdl' cannot be found. (rsItemNotFound)", show("/Reports/Missing.rdl"))
+            Assert.Equal(String.Empty, GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport"))
+        Finally
+            server.Stop()
+        End Try
     End Sub
 
     ''' <summary>The report server address the tests give (cached by the program for the session).</summary>
