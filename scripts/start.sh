@@ -3,6 +3,7 @@
 #   bash scripts/start.sh selvoza        the main program (login, then the desktop)
 #   bash scripts/start.sh connmgr        the connection manager
 #   bash scripts/start.sh recandportws   the RecAndPortWs web service host on 127.0.0.1
+#   bash scripts/start.sh reportserver   the report-server stand-in on 127.0.0.1:8080 (SelvoZa starts it too)
 set -euo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
@@ -11,12 +12,16 @@ bash database/start.sh
 x=(xvfb-run -a)
 [ -n "${DISPLAY:-}" ] && x=()
 case "${1:-selvoza}" in
-  selvoza) cd run/System && exec "${x[@]}" mono SelvoZa.exe ;;
+  selvoza)
+    # the report server of the ADM parameter SSRSURL, for the dashboard and the report viewer
+    mono stubs/ReportServer/bin/Debug/ReportServer.exe & trap 'kill $!' EXIT
+    cd run/System && "${x[@]}" mono SelvoZa.exe ;;
   connmgr)
     # the connection manager lists the configurations of the shared app-data folder
     d=/usr/share/DrarovikSystems/SelvoZa
     mkdir -p "$d" && [ -f "$d/SelvoZa.exe.config" ] || cp run/System/SelvoZa.exe.config "$d/"
     cd run/System && exec "${x[@]}" mono connectionmanager.exe ;;
   recandportws) exec mono 017_RecAndPortWs/host/bin/Debug/RecAndPortWsHost.exe ;;
-  *) echo "usage: $0 [selvoza|connmgr|recandportws]" >&2; exit 2 ;;
+  reportserver) exec mono stubs/ReportServer/bin/Debug/ReportServer.exe ;;
+  *) echo "usage: $0 [selvoza|connmgr|recandportws|reportserver]" >&2; exit 2 ;;
 esac
