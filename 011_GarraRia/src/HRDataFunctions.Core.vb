@@ -112,7 +112,7 @@ Partial Public Module HRDataFunctions
     End Function
 
     ''' <summary>As above, for a command whose "?" markers take its parameters' values in order.</summary>
-    Public Function gfncEnquiryDataSet(ByVal cmdData As OleDb.OleDbCommand, ByRef dsData As DataSet) As Boolean
+    Public Function gfncEnquiryDataSet(ByVal cmdData As Common.DbCommand, ByRef dsData As DataSet) As Boolean
         If dsData Is Nothing Then dsData = New DataSet
         Try
             Dim dtData As DataTable = DBOperations.Select(cmdData)
