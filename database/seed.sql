@@ -165,3 +165,13 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLEXT', 'SSRS external reports folder', 0, '', '/Dashboard', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSSP',     'SSRS 2010 service (Y/N)',      0, '', 'Y', 'S');
+-- issue 19: 001_VelveTix report packs: MONTHLY writes two reports of the stand-in's /Reports folder to
+-- files of their formats; BROKEN names a report the server does not hold
+INSERT INTO ADMRPPACKS (VARIATION_ID, CODE_ID, DESCRIPTION, TEMPLATE_ID, OUTPUT_ID, OUTPUT) VALUES
+  ('SELV', 'MONTHLY', 'Monthly staff reports', '', 'FILE', '/tmp/ReportPacks'),
+  ('SELV', 'BROKEN',  'Pack with a missing report', '', 'FILE', '/tmp/ReportPacks');
+INSERT INTO ADMRPITEMS (VARIATION_ID, SEQ_ID, PACK_ID, REPORT_ID, FORMAT_ID, OUTPUT) VALUES
+  ('SELV', '1', 'MONTHLY', 'Staff List', 'PDF', '<PATH>\Staff List.pdf'),
+  ('SELV', '2', 'MONTHLY', 'Absence Summary', 'CSV', '<PATH>\Absence Summary.csv'),
+  ('SELV', '3', 'BROKEN', 'Missing', 'PDF', '<PATH>\Missing.pdf');
+INSERT INTO ADMRPPARAMS (VARIATION_ID, ITEM_ID, PARAM_ID, PARAM_VALUE) VALUES ('SELV', '1', 'YEAR', '2026'), ('SELV', '2', 'DEPARTMENT', 'Science');

@@ -1,8 +1,7 @@
 using VelveTix;
 using Xunit;
 
-// The packs themselves are read through System.Data.OleDb, which Mono does not implement: only the
-// rule that needs no database is tested here.
+// The rule that needs no database; the packs themselves: ReportPackServerTests.
 public class ReportPacksTests
 {
     [Fact]
