@@ -263,7 +263,7 @@ Public Class ScreenTests
         End Using
     End Sub
 
-    <Fact(Skip:="Mono's System.Data.OleDb.OleDbCommand throws NotImplementedException on Parameters; frmChangePassword builds its commands with it (issue 6).")>
+    <Fact>
     Public Sub PasswordChangeStoresTheNewPasswordHashed()
         Dim strSalt As String = HRCryptoFunctions.GenerateSalt()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'PWTEST'")

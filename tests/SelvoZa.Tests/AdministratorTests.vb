@@ -13,7 +13,7 @@ Public Class AdministratorTests
         GlobalEnvironment.mobjEnvironment.HREnvironment.UserCode = "ADMIN"
     End Sub
 
-    <Fact(Skip:="Mono's System.Data.OleDb.OleDbCommand throws NotImplementedException when created; frmUserMaintenance builds its commands with it (issue 8).")>
+    <Fact>
     Public Sub UserIsAddedAmendedAndDeleted()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'TUSER'")
         Dim frmAdmin As New SelvoZa.frmAdministrator
@@ -31,7 +31,7 @@ Public Class AdministratorTests
         Invoke(frmAdmin, "cmdNewUser_Click", Nothing, Nothing)
         Dim strSalt As String = Data("SELECT PASSWORD_SALT FROM ADMUSER WHERE USER_ID = 'TUSER'")
         Assert.Equal(HRCryptoFunctions.EncodePassword("First#1", strSalt), Data("SELECT PASSWORD_ID FROM ADMUSER WHERE USER_ID = 'TUSER'"))
-        Assert.Equal("1", Data("SELECT DEFAULT_YN FROM ADMUCOMP WHERE USER_ID = 'TUSER' AND VARIATION_ID = 'SELV'"))
+        Assert.Equal("True", Data("SELECT DEFAULT_YN FROM ADMUCOMP WHERE USER_ID = 'TUSER' AND VARIATION_ID = 'SELV'"))
 
         Answer(Sub(f)
                    Member(f, "txtName").Text = "Renamed"
