@@ -51,6 +51,26 @@ Public Class AdministratorTests
     End Sub
 
     <Fact>
+    Public Sub AccessLevelsAreAddedChangedAndRemoved()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMACCLVL WHERE USER_ID = 'ADMIN'")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMACCLVL (USER_ID, U_VERSION, ACCESS_LEVEL, ALT_USER_ID) VALUES ('ADMIN', '!', 1, 'SELVOZA'), ('ADMIN', '!', 2, 'SELVOZA')")
+        ' From the user's screen, as the Access Levels button opens it.
+        Answer(Sub(f)
+                   Member(f, "cmdAccessLevels").PerformClick()
+                   Dim frm As Form = Application.OpenForms.OfType(Of SelvoZa.frmAccessLevels).First()
+                   Dim dt As DataTable = Member(Member(frm, "grdAccessLevels"), "DataSource")
+                   dt.Rows(0)("ACCESS_LEVEL") = 3
+                   dt.Rows(1).Delete()
+                   dt.Rows.Add("ADMIN", "SELVOZA", 5, "!")
+                   Member(frm, "btnOk").PerformClick()
+                   frm.Close()
+                   Member(f, "cmdClose").PerformClick()
+               End Sub)
+        Call New SelvoZa.frmUserMaintenance().GetArguments("A", "ADMIN")
+        Assert.Equal("3,5", Data("SELECT GROUP_CONCAT(ACCESS_LEVEL ORDER BY ACCESS_LEVEL) FROM ADMACCLVL WHERE USER_ID = 'ADMIN'"))
+    End Sub
+
+    <Fact>
     Public Sub CompanyIsAddedThenDeleted()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMCOMP WHERE VARIATION_ID = 'TCO'")
         Dim frmAdmin As New SelvoZa.frmAdministrator
