@@ -264,6 +264,27 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub UserMovedToNoGroupIsSavedWithoutAGroup()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'GRPTEST'")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMUSER (USER_ID, NAME, GROUP_ID, VARIATION_ID) VALUES ('GRPTEST', 'Group Test', 'ADMIN', 'SELV')")
+        ' List A opens on the first group (ADMIN), list B on the next ("No Group").
+        Dim frm As Form = Launch("frmUserGroupChange")
+        Dim tmr As Timer = Nothing
+        OnShown(frm, Sub()
+                         Dim lst As ListBox = Member(frm, "lstGroupA")
+                         lst.SelectedIndex = -1
+                         lst.SelectedItem = lst.Items.Cast(Of Object).First(Function(u) RTrim(u.UserID) = "GRPTEST")
+                         Member(frm, "btnSingletoB").PerformClick()
+                         tmr = CloseMessageBoxes()
+                         Member(frm, "btnSave").PerformClick()
+                     End Sub)
+        frm.ShowDialog()
+        tmr.Dispose()
+        Assert.Equal(String.Empty, Data("SELECT GROUP_ID FROM ADMUSER WHERE USER_ID = 'GRPTEST'"))
+        Assert.Equal("ADMIN", Data("SELECT GROUP_ID FROM ADMUSER WHERE USER_ID = 'ADMIN'"))
+    End Sub
+
+    <Fact>
     Public Sub PasswordChangeStoresTheNewPasswordHashed()
         Dim strSalt As String = HRCryptoFunctions.GenerateSalt()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'PWTEST'")
