@@ -28,7 +28,6 @@ namespace VelveTixExample
             }
             catch (Exception ex)
             {
-                // Under Mono System.Data.OleDb is not implemented: OpenObject stops at its first OleDbCommand.
                 Console.WriteLine("SchedulerCallIn(REPORTPACKS, " + packId + ") failed: " + ex.Message);
             }
         }
