@@ -5,4 +5,6 @@ cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build SelvoZa.sln
 bash database/start.sh
-xvfb-run -a dotnet test SelvoZa.sln --no-build
+# -noreset: the X server stays up between the test drivers, which open and close it one after another;
+# -m:1: one test project at a time, as they share the database and the desktop user's parameters
+xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" dotnet test SelvoZa.sln --no-build -m:1

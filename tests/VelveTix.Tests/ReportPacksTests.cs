@@ -1,6 +1,9 @@
 using VelveTix;
 using Xunit;
 
+// The packs share the scheduler's static cache (SSRSURL), so the classes run one after another.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 // The rule that needs no database, and the packs read through the OLE DB stand-in
 // (stubs/System.Data.OleDb) on the seeded database (database/start.sh).
 public class ReportPacksTests
