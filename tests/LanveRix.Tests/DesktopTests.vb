@@ -18,21 +18,16 @@ Public Class DesktopTests
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}
         start.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim results As New Dictionary(Of String, String)
-        ' A program started in a network namespace now and then cannot reach the X display: it is started again.
-        For attempt As Integer = 1 To 3
-            Using run As Process = Process.Start(start)
-                Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
-                Dim output As String = run.StandardOutput.ReadToEnd()
-                Assert.True(run.WaitForExit(120000), job & " did not finish")
-                If output.Contains("Could not open display") AndAlso attempt < 3 Then Continue For
-                Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
-                For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-                    Dim at As Integer = line.IndexOf("="c)
-                    If at > 0 Then results(line.Substring(0, at)) = line.Substring(at + 1).TrimEnd(ControlChars.Cr)
-                Next
-                Exit For
-            End Using
-        Next
+        Using run As Process = Process.Start(start)
+            Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
+            Dim output As String = run.StandardOutput.ReadToEnd()
+            Assert.True(run.WaitForExit(120000), job & " did not finish")
+            Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
+            For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                Dim at As Integer = line.IndexOf("="c)
+                If at > 0 Then results(line.Substring(0, at)) = line.Substring(at + 1).TrimEnd(ControlChars.Cr)
+            Next
+        End Using
         Assert.False(results.ContainsKey("error"), If(results.ContainsKey("error"), results("error"), ""))
         Return results
     End Function
