@@ -241,10 +241,10 @@ Partial Public Class frmVacancy
         ' Otherwise the stored scale point would not be found in the list.
         gsubPopulateScalesDDL(cboSCALE_POINT, Trim(txtGRADE_ID.Text))
         cboSCALE_POINT.SelectedValue = gfncGetArgument(mstrData, "SCALE_POINT")
-        ' HOURS and WEEKS_PER_YEAR must hold numbers because CDbl converts them. For example, 37.5
-        ' is shown as 37.50.
-        txtHOURS.Text = Format(CDbl(gfncGetArgument(mstrData, "HOURS")), "0.00")
-        txtWEEKS_PER_YEAR.Text = Format(CDbl(gfncGetArgument(mstrData, "WEEKS_PER_YEAR")), "0.00")
+        ' HOURS and WEEKS_PER_YEAR show two decimals (37.5 as 37.50); a vacancy saved without them
+        ' shows 0.00.
+        txtHOURS.Text = Format(Val(gfncGetArgument(mstrData, "HOURS")), "0.00")
+        txtWEEKS_PER_YEAR.Text = Format(Val(gfncGetArgument(mstrData, "WEEKS_PER_YEAR")), "0.00")
         cboWTE_ID.SelectedValue = gfncGetArgument(mstrData, "WTE_ID")
         txtWTE_FACTOR.Text = gfncGetArgument(mstrData, "WTE_FACTOR")
         txtADMIN_ID.Text = gfncGetArgument(mstrData, "ADMIN_ID")

@@ -20,6 +20,7 @@ Public Class RecruitmentTests
         Dim results = DesktopTests.Drive("VacancyInsert")
         Assert.Equal("Teacher of Art", results("description"))
         Assert.Equal("True", results("closed"))
+        Assert.Equal("Teacher of Art 0.00", results("viewed"))
         Assert.Equal("True", results("refused"))
         Assert.Equal("0", results("stored"))
     End Sub

@@ -66,7 +66,7 @@ Partial Module Driver
         Result("paints", paints)
     End Sub
 
-    ''' <summary>A new vacancy saved from the docked vacancy screen; one without a code refused.</summary>
+    ''' <summary>A new vacancy saved from the docked vacancy screen and opened again; one without a code refused.</summary>
     Private Sub VacancyInsert()
         HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC900'", "")
         Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "I")
@@ -75,6 +75,9 @@ Partial Module Driver
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Result("description", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC900'"))
         Result("closed", frm.IsDisposed)
+        frm = OpenDocked("frmVacancy", "E", "VAC900")
+        Result("viewed", FindControl(frm, "txtDESCRIPTION").Text & " " & FindControl(frm, "txtHOURS").Text)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
 
         frm = OpenDocked("frmVacancy", "I")
         FindControl(frm, "txtDESCRIPTION").Text = "No code"
