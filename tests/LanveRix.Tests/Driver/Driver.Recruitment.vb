@@ -1,0 +1,351 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Windows.Forms
+Imports GarraRia
+Imports GarraRia.Modules
+Imports Infragistics.Win.UltraWinExplorerBar
+Imports Newtonsoft.Json.Linq
+
+''' <summary>The Recruitment module's jobs (issue 20), its screens opened as the desktop opens them.</summary>
+Partial Module Driver
+
+    ''' <summary>The desktop's modules, Recruitment among them, as the shell loads them; its form launcher.</summary>
+    Private Function Recruitment() As LanveRix.FormLauncher
+        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
+        SetMember(desktop, "moduleList", list)
+        Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
+        Application.DoEvents()
+        Return Member(Member(desktop, "DrarovikEnv"), "Forms")
+    End Function
+
+    Private ReadOnly Property Docked As Control
+        Get
+            Return Member(desktop, "ribbonScreenFactory")("Modules").FormContainer
+        End Get
+    End Property
+
+    ''' <summary>Pumps the desktop's messages until done answers True (or ten seconds pass).</summary>
+    Private Sub WaitFor(ByVal done As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(10)
+        Do While Not done() AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>A Recruitment form docked by the launcher as a grid opens it (mode, key), its record loaded.</summary>
+    Private Function OpenDocked(ByVal form As String, ByVal mode As String, Optional ByVal key As String = "") As frmDrarovikMaint
+        Recruitment().LaunchDotNetForm("QuaneLia", form, Docked, AddressOf desktop.MaintenanceFormClosedCallBack, mode, key, "")
+        Dim frm As frmDrarovikMaint = Docked.Controls(0)
+        WaitFor(Function() mode = "I" OrElse FindControl(frm, "txtCODE_ID").Text <> String.Empty)
+        Return frm
+    End Function
+
+    Private Function Sql(ByVal query As String) As String
+        Return HRDataFunctions.gfncGetDataItemFromSQL(query, "", "")
+    End Function
+
+    ''' <summary>The Modules tab shows the Recruitment tree and the desktop stays responsive.</summary>
+    Private Sub RecruitmentTree()
+        Recruitment()
+        Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        Dim list As Dictionary(Of String, IDrarovikModule) = Member(desktop, "moduleList")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", list("SYSTEM").BBL, bar)
+        Run(desktop, "PopulateExplorerBar", list("Recruitment").BBL, bar)
+        Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
+        Dim paints As Integer = 0
+        AddHandler bar.Paint, Sub() paints += 1
+        Dim until As Date = Now.AddSeconds(2)
+        Do While Now < until
+            Application.DoEvents()
+        Loop
+        Result("groups", bar.Groups.Count)
+        Result("paints", paints)
+    End Sub
+
+    ''' <summary>A new vacancy saved from the docked vacancy screen and opened again; one without a code refused.</summary>
+    Private Sub VacancyInsert()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC900'", "")
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "I")
+        FindControl(frm, "txtCODE_ID").Text = "VAC900"
+        FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Art"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("description", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC900'"))
+        Result("closed", frm.IsDisposed)
+        frm = OpenDocked("frmVacancy", "E", "VAC900")
+        Result("viewed", FindControl(frm, "txtDESCRIPTION").Text & " " & FindControl(frm, "txtHOURS").Text)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+        frm = OpenDocked("frmVacancy", "I")
+        FindControl(frm, "txtDESCRIPTION").Text = "No code"
+        Result("refused", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)) IsNot Nothing)
+        Result("stored", Sql("SELECT COUNT(*) FROM PNLVACANT WHERE DESCRIPTION = 'No code'"))
+    End Sub
+
+    ''' <summary>A vacancy amended, viewed and deleted from the docked vacancy screen.</summary>
+    Private Sub VacancyAmendViewDelete()
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Mathematics and Statistics"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("amended", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC001'"))
+
+        frm = OpenDocked("frmVacancy", "E", "VAC001")
+        Result("viewed", FindControl(frm, "txtDESCRIPTION").Text & " " & FindControl(frm, "txtHOURS").Text)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+        HRDataFunctions.gfncExecute("INSERT IGNORE INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'VAC902', 'Caretaker')", "")
+        frm = OpenDocked("frmVacancy", "D", "VAC902")
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("deleted", Sql("SELECT COUNT(*) FROM PNLVACANT WHERE CODE_ID = 'VAC902'"))
+    End Sub
+
+    ''' <summary>The candidate screen docked from the vacancy's candidate grid button (New, Edit or Delete).</summary>
+    Private Function CandidateFromGrid(ByVal vacancy As frmDrarovikMaint, ByVal button As DrarovikGridButtons.ButtonClicked, Optional ByVal seqId As String = "") As frmDrarovikMaint
+        If seqId <> String.Empty Then
+            Dim grid As Janus.Windows.GridEX.GridEX = FindControl(vacancy, "gexCandidates")
+            WaitFor(Function() Enumerable.Range(0, grid.RowCount).Any(Function(i) CStr(grid.GetRow(i).Cells("SEQ_ID").Value) = seqId))
+            grid.Row = Enumerable.Range(0, grid.RowCount).First(Function(i) CStr(grid.GetRow(i).Cells("SEQ_ID").Value) = seqId)
+        End If
+        Run(vacancy, "CandidateGridButtons_ButtonClick", button)
+        Dim frm As frmDrarovikMaint = vacancy.Parent.Controls(0)
+        WaitFor(Function() button = DrarovikGridButtons.ButtonClicked.AddButton OrElse FindControl(frm, "txtCAN_SURNAME").Text <> String.Empty)
+        Return frm
+    End Function
+
+    ''' <summary>A candidate added, amended and deleted from the vacancy's candidate grid.</summary>
+    Private Sub CandidateInsertAmendDelete()
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+        FindControl(frm, "txtCAN_FORENAME").Text = "Ben"
+        FindControl(frm, "txtCAN_SURNAME").Text = "Carter"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Dim seqId As String = Sql("SELECT MAX(SEQ_ID) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Carter'")
+        Result("inserted", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+
+        frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, seqId)
+        FindControl(frm, "txtE_MAIL").Text = "ben.carter@example.org"
+        FindControl(frm, "txtPHONE_HOME").Text = "01904 123456"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("amended", Sql("SELECT CONCAT(E_MAIL, ' ', PHONE_HOME) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+
+        frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.DeleteButton, seqId)
+        Result("confirm", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save), Sub(box) box.DialogResult = DialogResult.Yes))
+        Result("deleted", Sql("SELECT COUNT(*) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+    End Sub
+
+    ''' <summary>Answers a modal dialog: the list or text box in it set to value, then OK (Yes).</summary>
+    Private Function Answer(Optional ByVal value As String = Nothing) As Action(Of Form)
+        Return Sub(box)
+                   Dim list As ListBox = box.Controls.OfType(Of ListBox).FirstOrDefault()
+                   If list IsNot Nothing Then list.SelectedItem = value
+                   Dim text As TextBox = box.Controls.OfType(Of TextBox).FirstOrDefault()
+                   If text IsNot Nothing Then text.Text = value
+                   box.DialogResult = If(box.AcceptButton Is Nothing, DialogResult.Yes, DialogResult.OK)
+               End Sub
+    End Function
+
+    ''' <summary>Runs open; each modal window it shows in turn is handed to the next action, or closed when none is left. Returns their captions.</summary>
+    Private Function OnDialogs(ByVal open As Action, ByVal ParamArray actions() As Action(Of Form)) As String
+        Dim shown As New List(Of String), seen As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If frm.Modal AndAlso Not seen.Contains(frm) Then
+                                           seen.Add(frm)
+                                           shown.Add(frm.Text)
+                                           If shown.Count <= actions.Length Then actions(shown.Count - 1)(frm) Else frm.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        open()
+        timer.Stop()
+        Return String.Join("|", shown)
+    End Function
+
+    ''' <summary>The seeded vacancy's stages (01, 02) as the seed leaves them.</summary>
+    Private Sub SeededStages()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACST WHERE VACANCY_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACST (VARIATION_ID, VACANCY_ID, SEQ_ID, STAGE_ID, U_VERSION) VALUES ('SELV', 'VAC001', 1, '01', '!'), ('SELV', 'VAC001', 2, '02', '!')", "")
+    End Sub
+
+    ''' <summary>The seeded candidate moved to the vacancy's second stage from the candidate screen.</summary>
+    Private Sub StageChange()
+        SeededStages()
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET STAGE_ID = '01' WHERE SEQ_ID = '0000000001'", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000001")
+        Result("screen", OnDialog(Sub() Run(frm, "cmdStage_Click", Nothing, EventArgs.Empty), Answer("02")))
+        Result("stage", Sql("SELECT STAGE_ID FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
+        Result("history", Sql("SELECT CONCAT(FROM_STAGE_ID, '>', TO_STAGE_ID) FROM PNLCANDPR WHERE CAND_ID = '0000000001' ORDER BY SEQ_ID DESC"))
+    End Sub
+
+    ''' <summary>A stage added to the vacancy's stages and another removed.</summary>
+    Private Sub StagesAddRemove()
+        SeededStages()
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim all As ListBox = FindControl(frm, "lstALL"), selected As ListBox = FindControl(frm, "lstSELECTED")
+        WaitFor(Function() all.Items.Count > 0)
+        all.SelectedValue = "03"
+        Run(frm, "StagesAddRemoveButtons_ButtonClick", DrarovikAddRemButtons.ButtonClicked.cmdAdd)
+        Result("added", Sql("SELECT COUNT(*) FROM PNLVACST WHERE VACANCY_ID = 'VAC001' AND STAGE_ID = '03'"))
+        ' (Mono's list keeps its old position when rebound to the same list, so the last stage cannot be removed here.)
+        selected.SelectedValue = "01"
+        Run(frm, "StagesAddRemoveButtons_ButtonClick", DrarovikAddRemButtons.ButtonClicked.cmdRemove)
+        Result("removed", Sql("SELECT COUNT(*) FROM PNLVACST WHERE VACANCY_ID = 'VAC001' AND STAGE_ID = '01'"))
+        Result("stages", Sql("SELECT GROUP_CONCAT(STAGE_ID ORDER BY SEQ_ID) FROM PNLVACST WHERE VACANCY_ID = 'VAC001'"))
+    End Sub
+
+    ''' <summary>Choosing a job on a new vacancy fills its defaults once the user agrees.</summary>
+    Private Sub JobDefaults()
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "I")
+        Result("question", OnDialog(Sub() FindControl(frm, "txtJOB_ID").Text = "TEACH", Answer()))
+        Result("defaults", String.Join(",", {"txtLOC_ID", "txtMAN_ID", "txtALT_MAN_ID", "txtSOC_ID", "txtJOB_GROUP_ID", "txtHOURS"}.Select(Function(name) FindControl(frm, name).Text)))
+    End Sub
+
+    ''' <summary>A candidate appointed from the candidate screen becomes an employee.</summary>
+    Private Sub Appoint()
+        For Each table As String In {"PNLEMPMST", "PNLEMPHST", "PNLEMPA75"}
+            HRDataFunctions.gfncExecute("DELETE FROM " & table & " WHERE EMP_ID = 'E900'", "")
+        Next
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC903'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC903'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS, WEEKS_PER_YEAR) VALUES ('SELV', 'VAC903', 'Librarian', 'YORK', 30, 39)", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_TITLE, CAN_FORENAME, CAN_SURNAME, STAGE_ID) VALUES ('SELV', 'VAC903', '0000000903', '!', 'MR', 'Dan', 'Hughes', '01')", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC903")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000903")
+        Result("screens", OnDialogs(Sub() Run(frm, "cmdAppoint_Click", Nothing, EventArgs.Empty), Answer("E900")))
+        Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
+        Result("location", Sql("SELECT LOC_ID FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
+        Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '0000000903'"))
+    End Sub
+
+    ''' <summary>The job-board stand-in started on a free port of 127.0.0.1, the ADM parameter named pointed at it.</summary>
+    Private Function StartBoard(ByVal parameter As String) As JobBoardServer.JobBoard
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim board As New JobBoardServer.JobBoard(port)
+        board.Start()
+        HRDataFunctions.gSetParameter("", "ADM", parameter, board.Address)
+        Return board
+    End Function
+
+    ''' <summary>A vacancy submitted to eTeach with its location's service key.</summary>
+    Private Sub SubmitToETeach()
+        Dim board As JobBoardServer.JobBoard = StartBoard("ETEACH_URL")
+        HRDataFunctions.gfncExecute("UPDATE PNLVACANT SET ETEACH_VAC_ID = NULL, ETEACH_VAC_NO = NULL WHERE CODE_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("UPDATE PNLLOCS SET ETEACH_KEY = 'YORK-KEY' WHERE CODE_ID = 'YORK'", "")
+        Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.mfbSubmit)
+        Result("number", Sql("SELECT ETEACH_VAC_NO FROM PNLVACANT WHERE CODE_ID = 'VAC001'"))
+        Result("posted", board.Postings("ET1")("CODE_ID").ToString() & " " & board.Postings("ET1")("ServiceKey").ToString())
+        board.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' A vacancy posted to GetGot; two applications made on the board come in as its candidates
+    ''' when the vacancy is opened, and the GetGot Applicants screen lists their counts.
+    ''' </summary>
+    Private Sub GetGot()
+        Dim board As JobBoardServer.JobBoard = StartBoard("GETGOT")
+        Try
+            HRDataFunctions.gfncExecute("UPDATE PNLVACANT SET GETGOT_VAC_ID = NULL WHERE CODE_ID = 'VAC001'", "")
+            HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Patel'", "")
+            Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+            Dim message As Control = FindControl(frm, "lblMessages")
+            frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.mfbPostGotVacancy)
+            WaitFor(Function() message.Text.StartsWith("Posted") OrElse message.Text.StartsWith("There was"))
+            Result("message", message.Text)
+            Dim id As String = Sql("SELECT GETGOT_VAC_ID FROM PNLVACANT WHERE CODE_ID = 'VAC001'")
+            SyncLock board.Jobs
+                Result("job", board.Jobs(id)("DESCRIPTION"))
+                board.Jobs(id)("Applicants").Value(Of JArray).Add(New JObject From {{"CAN_FORENAME", "Priya"}, {"CAN_SURNAME", "Patel"}, {"Complete", True}})
+                board.Jobs(id)("Applicants").Value(Of JArray).Add(New JObject From {{"CAN_FORENAME", "Tom"}, {"CAN_SURNAME", "Patel"}, {"Complete", False}})
+            End SyncLock
+            frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+            frm = OpenDocked("frmVacancy", "E", "VAC001")
+            Dim fetched As Func(Of String) = Function() Sql("SELECT GROUP_CONCAT(CAN_FORENAME ORDER BY CAN_FORENAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Patel'")
+            WaitFor(Function() fetched() = "Priya,Tom")
+            Result("candidates", fetched())
+            frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+            Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+            bar.Groups.Clear()
+            Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
+            Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, "QuaneLia.frmGetGotApplicants")
+            Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
+            Dim list As Form = Docked.Controls.OfType(Of Form).First()
+            WaitFor(Function() list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).Any())
+            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
+            Dim row = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) CStr(r.GetCellValue("Vacancy")).StartsWith("VAC001"))
+            Result("listed", row.GetCellValue("Complete  Applications").ToString() & "/" & row.GetCellValue("Incomplete  Applications").ToString())
+        Finally
+            HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
+            board.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>A node of the Recruitment tree, opened as a click on it opens it.</summary>
+    Private Sub OpenNode(ByVal key As String)
+        Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
+        Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, key)
+        Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
+    End Sub
+
+    ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
+    Private Sub Parameters()
+        Recruitment()
+        Result("screens", OnDialogs(Sub() OpenNode("QuaneLia.frmParameters"), Sub(frm) frm.BeginInvoke(Sub() CType(FindControl(frm, "btnOk"), Button).PerformClick())))
+        Result("stillOpen", Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "frmParameters"))
+    End Sub
+
+    ''' <summary>An applicants file (a header line, then one applicant a line) imported through the candidate class.</summary>
+    Private Sub ApplicantImport()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Okafor'", "")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "applicants_h20.csv")
+        IO.File.WriteAllText(file, "VACANCY,REF,DATE,SOURCE,TITLE,JOB,FORENAME,SURNAME,ADD1,ADD2,ADD3,ADD4,POSTCODE,EMAIL,HOME,OFFICE,DAY,MONTH,YEAR" & vbCrLf &
+                                   "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf)
+        Dim candidate As Object = Nothing
+        Result("opened", HRGlobalFunctions.gfncOpenClass("PNLCAND", candidate))
+        candidate.RENLETEC_Import(file)
+        Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Okafor'"))
+        IO.File.Delete(file)
+    End Sub
+
+    ''' <summary>A new candidate takes an existing employee's details (Select on the new candidate's screen).</summary>
+    Private Sub SelectEmployee()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE EXISTING_EMP_ID = 'E101'", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+        Result("screens", OnDialogs(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
+            Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E101 - Sam Jones"), Answer()))
+        Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
+    End Sub
+
+    ''' <summary>The Candidates tree node docks the candidate screen (no candidate chosen yet: it says the record is not found); Close closes it.</summary>
+    Private Sub CandidatesNode()
+        Recruitment()
+        Result("messages", OnDialogs(Sub()
+                                         OpenNode("QuaneLia.frmCandidate")
+                                         Dim until As Date = Now.AddSeconds(2)
+                                         Do While Now < until
+                                             Application.DoEvents()
+                                         Loop
+                                     End Sub))
+        Dim frm As frmDrarovikMaint = Docked.Controls.OfType(Of frmDrarovikMaint).First()
+        Result("docked", frm.Name & " " & frm.Mode)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+        Result("closed", frm.IsDisposed)
+    End Sub
+
+End Module
