@@ -190,7 +190,7 @@ INSERT INTO PNLSTAGES (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID) VALUES
 -- (no FE record), E211 whose FE record breaks FE006 and FE009, E212 whose record is clean; their
 -- history records that the census pay checks look up by salary and start date.
 -- ---------------------------------------------------------------------------------------------
-INSERT INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME) VALUES ('SELV', 'E210', 'Robin', 'Hale'), ('SELV', 'E211', 'Kim', 'Lowe'), ('SELV', 'E212', 'Pat', 'Reed');
+INSERT INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME, KNOWNAS) VALUES ('SELV', 'E210', 'Robin', 'Hale', 'Robin Hale'), ('SELV', 'E211', 'Kim', 'Lowe', 'Kim Lowe'), ('SELV', 'E212', 'Pat', 'Reed', 'Pat Reed');
 INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, U_VERSION, CAMPUS_ID, FTE, SALARY, WEEK_CON_HOURS, WEEKS_YEAR_CON_WORK, EMP_START_DATE) VALUES
   ('SELV', 'E211', '!', 'MAIN', '1.5', 28000, '37', NULL, '2021-09-01'), ('SELV', 'E212', '!', 'MAIN', '1', 38000, '37', '52', '2021-09-01');
 INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, SALARY) VALUES
