@@ -161,3 +161,11 @@ INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '202
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
+-- ---------------------------------------------------------------------------------------------
+-- Desktop shell and GarraRia screens (issue 17): the seeded location in use with its eTeach
+-- address; E101 in the FE workforce return (born 1985, permanent since 2021, one job role).
+-- ---------------------------------------------------------------------------------------------
+UPDATE PNLLOCS SET USE_STATUS_ID = 'A', URL = 'https://jobs.example.org/york' WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'YORK';
+UPDATE PNLEMPMST SET DATE_BIRTH = '1985-03-14' WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E101';
+INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, CAMPUS_ID, MAIN_ROLE, FTE, CON_TYPE, WEEKS_YEAR_CON_WORK, EMP_START_DATE, GEN_ID, ETHN_ID) VALUES ('SELV', 'E101', 'CAMP01', '1', '1.0', '1', '39', '2021-09-01', '2', '1');
+INSERT INTO PNLFEWEMPROLMAP (VARIATION_ID, MAP_ID, EMP_ID, ROLE_ID, SUBROLE_ID) VALUES ('SELV', 1, 'E101', '1', '2');

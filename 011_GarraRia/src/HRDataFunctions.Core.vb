@@ -146,14 +146,15 @@ Partial Public Module HRDataFunctions
 #Region "Values"
 
     ''' <summary>
-    ''' A field's value; Null gives "". A date is formatted with a date format ("dd/MM/yyyy"); a
-    ''' one-letter type code ("S", "N", ...) formats nothing.
+    ''' A field's value; Null gives "". A date comes back as text, as its callers compare it with
+    ''' "", join it and CDate it: formatted with a date format ("dd/MM/yyyy"), else as CStr gives
+    ''' it; a one-letter type code ("S", "N", ...) formats nothing.
     ''' </summary>
     Public Function gfncGetValue(ByVal fld As Field, Optional ByVal strFormat As String = "") As Object
         Dim objValue As Object = fld.Value
         If objValue Is Nothing OrElse IsDBNull(objValue) Then Return String.Empty
-        If Len(strFormat) > 1 AndAlso TypeOf objValue Is Date Then
-            Return Format(CDate(objValue), strFormat)
+        If TypeOf objValue Is Date Then
+            Return If(Len(strFormat) > 1, Format(CDate(objValue), strFormat), CStr(objValue))
         End If
         Return objValue
     End Function

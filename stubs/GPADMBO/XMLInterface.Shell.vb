@@ -1,7 +1,8 @@
 ' Stand-in for the VB6 request object GPADMBO.XMLInterface: the desktop shell's requests (issue 7).
 ' The desktop opens the object on its environment (OpenObject) before each XMLRequest; the request
 ' then runs for that environment's company and user: saved queries and their groups and exports,
-' entity grids, records, the employee list, summary and diary, SQL, notes and workflow steps.
+' entity grids, records, the employee list, summary and diary, SQL, notes, workflow steps and
+' the web forms' definitions (GET_CAPTURE_DEF, answered as for the web service).
 ' Rows go back in the ADO XML rowset form inside XML_DATA; names of tables and columns are checked
 ' against the database before they are used.
 Imports System.Security
@@ -58,6 +59,8 @@ Namespace GPADMBO
                         Execute("DELETE FROM ADMGRIDH WHERE CODE_ID = @Q AND USER_ID = @U", "@Q", GetTag(xml, "QUERY_ID"), "@U", UserId)
                     Case "EXCEPTIONS"
                         Exceptions(xml, reply)
+                    Case "GET_CAPTURE_DEF"
+                        GetCaptureDef(xml, reply, SelectedEmployee(), "ERROR")
                     Case "GET_QUERY_EXPORT_LIST"
                         SetTag(reply, "XML_DATA", AdoXml(Rows("SELECT EXPORT_REFERENCE AS CODE_ID, DESCRIPTION, CREATE_FILE, DOCUMENT_NAME FROM ADMQEXPORT WHERE QUERY_ID = @Q ORDER BY EXPORT_REFERENCE", "@Q", GetTag(xml, "QUERY_ID")), "ADMQEXPORT"), True)
                     Case "GET_QUERY_EXPORT"

@@ -130,11 +130,12 @@ Namespace GPADMBO
             SetTag(reply, "XML_DATA", AdoXml(Rows(Text(query("SQL_TEXT")), "@EMP_ID", empId), Text(query("ENTITY"))), True)
         End Sub
 
-        Private Sub GetCaptureDef(xml As String, ByRef reply As String, empId As String)
+        ''' <summary>A form's definition (and with SEQ_ID its record); the desktop reads errors from ERROR.</summary>
+        Private Sub GetCaptureDef(xml As String, ByRef reply As String, empId As String, Optional errorTag As String = "PROCESSING_ERROR")
             Dim formId = GetTag(xml, "CODE_ID")
             Dim form = FormRow(formId)
             If form Is Nothing Then
-                SetTag(reply, "PROCESSING_ERROR", "The form " & formId & " was not found.")
+                SetTag(reply, errorTag, "The form " & formId & " was not found.")
                 Return
             End If
             SetTag(reply, "FEATURES", Features(formId), True)
@@ -143,7 +144,7 @@ Namespace GPADMBO
             Dim seqId = GetTag(xml, "SEQ_ID")
             If seqId <> "IGNORE" AndAlso seqId <> "" Then
                 Dim data = FirstRow("SELECT " & FieldList(formId) & " FROM " & Text(form("TABLE_NAME")) & " WHERE " & Text(form("KEY_FIELD")) & " = @K AND EMP_ID = @E", "@K", seqId, "@E", empId)
-                If data Is Nothing Then SetTag(reply, "PROCESSING_ERROR", "The record was not found.") Else reply &= RowTags(data)
+                If data Is Nothing Then SetTag(reply, errorTag, "The record was not found.") Else reply &= RowTags(data)
             End If
         End Sub
 

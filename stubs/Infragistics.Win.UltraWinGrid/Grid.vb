@@ -1,7 +1,8 @@
 ' Stand-in for the Infragistics.Win.UltraWinGrid assembly: UltraGrid on a DataGridView. It binds
 ' DataSource/DataMember, mirrors the grid columns as band 0's columns and the grid rows as
-' UltraGridRows, and raises InitializeLayout/InitializeRow on binding and the row events when
-' the user acts.
+' UltraGridRows, and raises InitializeLayout/InitializeRow on binding (a row bound while
+' InitializeRow is off is initialised when the rows are next read) and the row events when the
+' user acts.
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 Imports System.IO
@@ -104,6 +105,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Appearance As New Appearance
         Public Property Tag As Object
         Public Property Description As String
+        Friend Initialized As Boolean
 
         Friend Sub New(ByVal grid As UltraGrid, ByVal row As DataGridViewRow)
             mGrid = grid
@@ -245,6 +247,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private ReadOnly Property Rows As List(Of UltraGridRow)
             Get
                 If mFixed IsNot Nothing Then Return mFixed
+                mGrid.InitializeRows()
                 Return mGrid.DataRows()
             End Get
         End Property
@@ -571,6 +574,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private ReadOnly mRows As RowsCollection
         Private mActiveRow As UltraGridRow
         Private mBinding As Boolean
+        Private mInitializing As Boolean
         Public ReadOnly Property Selected As Selected
         Public ReadOnly Property EventManager As New GridEventManager
         Public Property SyncWithCurrencyManager As Boolean = True
@@ -739,12 +743,24 @@ Namespace Infragistics.Win.UltraWinGrid
                 mActiveRow = Nothing
                 If EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(mLayout))
                 band.ApplySort()
-                For Each r As UltraGridRow In DataRows()
-                    If EventManager.IsEnabled(GridEventIds.InitializeRow) Then RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(r, False))
-                Next
+                InitializeRows()
                 GroupByRows()
             Finally
                 mBinding = False
+            End Try
+        End Sub
+
+        ' InitializeRow for each row not yet initialised, while the event is on.
+        Friend Sub InitializeRows()
+            If mInitializing OrElse Not EventManager.IsEnabled(GridEventIds.InitializeRow) Then Return
+            mInitializing = True
+            Try
+                For Each r As UltraGridRow In DataRows().Where(Function(row) Not row.Initialized)
+                    r.Initialized = True
+                    RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(r, False))
+                Next
+            Finally
+                mInitializing = False
             End Try
         End Sub
 
@@ -786,6 +802,12 @@ Namespace Infragistics.Win.UltraWinGrid
             If row Is mActiveRow Then Return
             mActiveRow = row
             If row IsNot Nothing AndAlso EventManager.IsEnabled(GridEventIds.AfterRowActivate) Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
+        End Sub
+
+        ' Disposing clears the DataGridView's selection; the grid raises no events for that.
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            EventManager.AllEventsEnabled = False
+            MyBase.Dispose(disposing)
         End Sub
 
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)

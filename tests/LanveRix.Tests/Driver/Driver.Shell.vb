@@ -1,0 +1,123 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports GarraRia
+
+''' <summary>The desktop's GarraRia screens and grid reload (issue 17), opened the way the shell opens them.</summary>
+Partial Module Driver
+
+    ''' <summary>A GarraRia screen opened from a tree option (LoadOption, then FormLauncher's dialog).</summary>
+    Private Function OpenOption(ByVal key As String, ByVal action As Action(Of Form)) As String
+        Dim ribbon As Object = Member(desktop, "ribbonScreenFactory")("Modules")
+        Return OnDialog(Sub() Run(desktop, "LoadOption", key, New LanveRix.frmMain.ExpBarTagItem, key, ribbon), action)
+    End Function
+
+    ''' <summary>The locations in use are listed; Apply stores a 36-character key and refuses a shorter one.</summary>
+    Private Sub EteachSetup()
+        HRDataFunctions.gDataUpdate("UPDATE PNLLOCS SET ETEACH_KEY = NULL WHERE CODE_ID = 'YORK'")
+        Result("shown", OpenOption("GarraRia.frmEteachSetup",
+            Sub(frm)
+                Dim schools As ComboBox = FindControl(frm, "cboSchool")
+                Result("schools", String.Join(",", schools.Items.Cast(Of Object).Select(Function(i) i.Value)))
+                schools.SelectedIndex = 0
+                Result("url", FindControl(frm, "txtUrl").Text)
+                FindControl(frm, "txtKey").Text = "short-key"
+                Run(frm, "btnApply_Click", Nothing, EventArgs.Empty)
+                Result("refused", FindControl(frm, "lblError").Text)
+                Result("keyAfterRefusal", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where CODE_ID = 'YORK'"))
+                FindControl(frm, "txtKey").Text = "0f8fad5b-d9cb-469f-a165-70867728950e"
+                Run(frm, "btnApply_Click", Nothing, EventArgs.Empty)
+                Result("listed", FindControl(frm, "txtOutput").Text.Trim())
+            End Sub))
+        Result("key", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where CODE_ID = 'YORK'"))
+    End Sub
+
+    ''' <summary>
+    ''' The form builder, view and duplicate screens on a web form's definition: each opens on a
+    ''' known form (the builder with its groups) and closes itself while it loads on an unknown one.
+    ''' </summary>
+    Private Sub FormBuilder()
+        For Each name As String In {"frmHRFormBuilder", "frmHRFormEditorView", "frmHRFormEditorDuplicate"}
+            For Each reference As String In {"PNLCAND", "NOFORM"}
+                Dim frm As Form = Assembly.Load("GarraRia").CreateInstance("GarraRia." & name)
+                CObj(frm).GetArguments(reference)
+                Dim shown As Boolean = False
+                Dim closedOnLoad As Boolean = False
+                Dim boxes As Integer = 0
+                ' The message boxes the screens show while they load are answered.
+                Dim timer As New Timer With {.Interval = 200}
+                AddHandler timer.Tick, Sub()
+                                           For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot frm AndAlso f.Modal).ToList()
+                                               boxes += 1
+                                               box.Close()
+                                           Next
+                                       End Sub
+                AddHandler frm.FormClosing, Sub() closedOnLoad = Not shown
+                AddHandler frm.Shown, Sub()
+                                          shown = True
+                                          Dim screen As String = name & "." & reference
+                                          Select Case name
+                                              Case "frmHRFormBuilder" : Result(screen & ".groups", String.Join(",", CType(FindControl(frm, "lstGroups"), ListBox).Items.Cast(Of Object).Select(Function(i) i.Value)))
+                                              Case "frmHRFormEditorView" : Result(screen & ".reference", FindControl(frm, "txtFormRef").Text)
+                                              Case Else : Result(screen & ".reference", FindControl(frm, "txtFormReferenceOriginal").Text)
+                                          End Select
+                                          If Not frm.IsDisposed Then frm.Close()
+                                      End Sub
+                timer.Start()
+                frm.ShowDialog()
+                timer.Stop()
+                Result(name & "." & reference & ".closedOnLoad", closedOnLoad)
+                Result(name & "." & reference & ".messages", boxes)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>The FE workforce return is written for the year's staff; a missing birth date stops it.</summary>
+    Private Sub FewReturn()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "few-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim status As String = "status"
+        Dim generate As Action(Of Form) = Sub(frm)
+                                              FindControl(frm, "txtUkPrn").Text = "10001234"
+                                              CType(FindControl(frm, "cmbYears"), ComboBox).SelectedItem = "2025"
+                                              Run(frm, "cmbYears_Leave", Nothing, EventArgs.Empty)
+                                              FindControl(frm, "txtFileLocation").Text = folder
+                                              CType(Member(frm, "ReportFolderBrowserDialog"), FolderBrowserDialog).SelectedPath = folder
+                                              OnDialog(Sub() Run(frm, "cmdOK_Click", Nothing, EventArgs.Empty))
+                                              Result(status, FindControl(frm, "lblReportStatus").Text & FindControl(frm, "lblError").Text)
+                                          End Sub
+        Result("shown", OpenOption("GarraRia.frmFEWReportCreation", generate))
+        Dim files As String() = Directory.GetFiles(folder)
+        Result("files", files.Length)
+        If files.Length > 0 Then Result("xml", File.ReadAllText(files(0)).Replace(vbCr, "").Replace(vbLf, ""))
+
+        ' Without a date of birth the whole return stops and nothing is written.
+        HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET DATE_BIRTH = NULL WHERE EMP_ID = 'E101'")
+        Try
+            Directory.Delete(folder, True)
+            Directory.CreateDirectory(folder)
+            status = "statusWithoutBirthDate"
+            OpenOption("GarraRia.frmFEWReportCreation", generate)
+            Result("filesWithoutBirthDate", Directory.GetFiles(folder).Length)
+        Finally
+            HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET DATE_BIRTH = '1985-03-14' WHERE EMP_ID = 'E101'")
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>After a reload the grid's active row, found by its key, is active again.</summary>
+    Private Sub GridReload()
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
+        grid.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}
+        Run(desktop, "ReloadGrid", grid)
+        Result("primaryKey", CType(grid.Tag, Dictionary(Of String, String))("primaryKey"))
+        grid.ActiveRow = grid.Rows(1)
+        Result("before", grid.ActiveRow.GetCellValue("EMP_ID"))
+        Run(desktop, "ReloadGrid", grid)
+        Result("after", If(grid.ActiveRow Is Nothing, "", grid.ActiveRow.GetCellValue("EMP_ID")))
+    End Sub
+
+End Module
