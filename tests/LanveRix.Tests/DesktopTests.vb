@@ -12,7 +12,7 @@ Imports Xunit
 ''' </summary>
 Public Class DesktopTests
 
-    Private Shared Function Drive(ByVal job As String) As Dictionary(Of String, String)
+    Friend Shared Function Drive(ByVal job As String) As Dictionary(Of String, String)
         Dim driver As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(DesktopTests).Assembly.CodeBase).LocalPath), "..", "..", "Driver", "bin", "Debug", "LanveRix.TestDriver.exe"))
         Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}

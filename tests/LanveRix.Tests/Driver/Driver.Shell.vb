@@ -69,6 +69,7 @@ Partial Module Driver
                 timer.Start()
                 frm.ShowDialog()
                 timer.Stop()
+                frm.Dispose()
                 Result(name & "." & reference & ".closedOnLoad", closedOnLoad)
                 Result(name & "." & reference & ".messages", boxes)
             Next

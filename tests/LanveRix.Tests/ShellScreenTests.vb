@@ -1,0 +1,68 @@
+Option Strict Off
+Option Explicit On
+
+Imports Xunit
+
+' The driver runs open the desktop one at a time on the one display and database.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The desktop's GarraRia screens and grid reload (issue 17) on the seeded database, each run in
+''' the test driver (Driver/Driver.Shell.vb) behind the licence check.
+''' </summary>
+Public Class ShellScreenTests
+
+    <Fact>
+    Public Sub EteachSetupListsTheLocationsAndStoresOnlyAFullKey()
+        Dim results = DesktopTests.Drive("EteachSetup")
+        Assert.Equal("frmEteachSetup", results("shown"))
+        Assert.Equal("York", results("schools"))
+        Assert.Equal("https://jobs.example.org/york", results("url"))
+        Assert.Equal("Keys are 36 characters, please check the key value.", results("refused"))
+        Assert.Equal("", results("keyAfterRefusal"))
+        Assert.Equal("0f8fad5b-d9cb-469f-a165-70867728950e", results("key"))
+        Assert.Equal("York - 0f8fad5b-d9cb-469f-a165-70867728950e - https://jobs.example.org/york", results("listed"))
+    End Sub
+
+    <Fact>
+    Public Sub FormBuilderScreensOpenOnAKnownFormAndCloseOnAnUnknownOne()
+        Dim results = DesktopTests.Drive("FormBuilder")
+        Assert.Equal("Personal details", results("frmHRFormBuilder.PNLCAND.groups"))
+        ' The builder shows the form's type and level as it loads.
+        Assert.Equal("2", results("frmHRFormBuilder.PNLCAND.messages"))
+        Assert.Equal("PNLCAND", results("frmHRFormEditorView.PNLCAND.reference"))
+        Assert.Equal("PNLCAND", results("frmHRFormEditorDuplicate.PNLCAND.reference"))
+        For Each screen As String In {"frmHRFormBuilder", "frmHRFormEditorView", "frmHRFormEditorDuplicate"}
+            Assert.Equal("False", results(screen & ".PNLCAND.closedOnLoad"))
+            Assert.Equal("True", results(screen & ".NOFORM.closedOnLoad"))
+        Next
+        ' The view and duplicate screens say so; the builder closes silently.
+        Assert.Equal("0", results("frmHRFormBuilder.NOFORM.messages"))
+        Assert.Equal("1", results("frmHRFormEditorView.NOFORM.messages"))
+    End Sub
+
+    <Fact>
+    Public Sub FeWorkforceReturnIsWrittenAndStopsWithoutABirthDate()
+        Dim results = DesktopTests.Drive("FewReturn")
+        Assert.Equal("1", results("files"))
+        Assert.StartsWith("Report successfully generated at ", results("status"))
+        Dim xml As String = results("xml")
+        Assert.Contains("xmlns=""ESFA/FEW/2025-26""", xml)
+        Assert.Contains("<FirstName>Sam</FirstName>", xml)
+        Assert.Contains("<DateOfBirth>1985-03-14</DateOfBirth>", xml)
+        Assert.Contains("<EmploymentStartDate>2021-09-01</EmploymentStartDate>", xml)
+        Assert.DoesNotContain("<EmploymentEndDate>", xml)
+        Assert.Contains("<WeeksAYearContractedToWork>39</WeeksAYearContractedToWork>", xml)
+        Assert.Equal("0", results("filesWithoutBirthDate"))
+        Assert.Equal("Unable to complete the action because an exception occurred", results("statusWithoutBirthDate"))
+    End Sub
+
+    <Fact>
+    Public Sub ReloadedGridKeepsItsActiveRow()
+        Dim results = DesktopTests.Drive("GridReload")
+        Assert.Equal("EMP_ID", results("primaryKey"))
+        Assert.Equal("E101", results("before"))
+        Assert.Equal("E101", results("after"))
+    End Sub
+
+End Class
