@@ -157,10 +157,24 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
 -- 002_JSNetConversion: a non-working day that the diary shows with SHOW_NON_WORKING_DAYS
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '2026-12-25');
--- 001_VelveTix: the SSRS report server that report packs render on (a local address; none runs here)
+-- 001_VelveTix: the SSRS report server that report packs render on (the stand-in stubs/ReportServer)
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
+-- issue 19: the dashboard's reports folder on that server, listed through ReportService2010
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLEXT', 'SSRS external reports folder', 0, '', '/Dashboard', 'S'),
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSSP',     'SSRS 2010 service (Y/N)',      0, '', 'Y', 'S');
+-- issue 19: 001_VelveTix report packs: MONTHLY writes two reports of the stand-in's /Reports folder to
+-- files of their formats; BROKEN names a report the server does not hold
+INSERT INTO ADMRPPACKS (VARIATION_ID, CODE_ID, DESCRIPTION, TEMPLATE_ID, OUTPUT_ID, OUTPUT) VALUES
+  ('SELV', 'MONTHLY', 'Monthly staff reports', '', 'FILE', '/tmp/ReportPacks'),
+  ('SELV', 'BROKEN',  'Pack with a missing report', '', 'FILE', '/tmp/ReportPacks');
+INSERT INTO ADMRPITEMS (VARIATION_ID, SEQ_ID, PACK_ID, REPORT_ID, FORMAT_ID, OUTPUT) VALUES
+  ('SELV', '1', 'MONTHLY', 'Staff List', 'PDF', '<PATH>\Staff List.pdf'),
+  ('SELV', '2', 'MONTHLY', 'Absence Summary', 'CSV', '<PATH>\Absence Summary.csv'),
+  ('SELV', '3', 'BROKEN', 'Missing', 'PDF', '<PATH>\Missing.pdf');
+INSERT INTO ADMRPPARAMS (VARIATION_ID, ITEM_ID, PARAM_ID, PARAM_VALUE) VALUES ('SELV', '1', 'YEAR', '2026'), ('SELV', '2', 'DEPARTMENT', 'Science');
 -- Issue 15: a holiday year of E100 for the HOLIDAYS class (its leave day is the diary's 'A' entry).
 INSERT INTO PNLEMPHOL (VARIATION_ID, SEQ_ID, EMP_ID, CAT_ID, START_DATE, DEFAULT_HOURS_PER_DAY, DAYS_WRK_WEEK, DAYS_GRD_YEAR, DAYS_ADD_YEAR, DAYS_CARRY_OVER) VALUES
   ('SELV', 1, 'E100', 'STD', '2026-09-01', 7.5, 5, 25, 2, 1);

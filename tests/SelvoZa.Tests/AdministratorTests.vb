@@ -13,7 +13,7 @@ Public Class AdministratorTests
         GlobalEnvironment.mobjEnvironment.HREnvironment.UserCode = "ADMIN"
     End Sub
 
-    <Fact(Skip:="Mono's System.Data.OleDb.OleDbCommand throws NotImplementedException when created; frmUserMaintenance builds its commands with it (issue 8).")>
+    <Fact>
     Public Sub UserIsAddedAmendedAndDeleted()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'TUSER'")
         Dim frmAdmin As New SelvoZa.frmAdministrator
@@ -31,7 +31,7 @@ Public Class AdministratorTests
         Invoke(frmAdmin, "cmdNewUser_Click", Nothing, Nothing)
         Dim strSalt As String = Data("SELECT PASSWORD_SALT FROM ADMUSER WHERE USER_ID = 'TUSER'")
         Assert.Equal(HRCryptoFunctions.EncodePassword("First#1", strSalt), Data("SELECT PASSWORD_ID FROM ADMUSER WHERE USER_ID = 'TUSER'"))
-        Assert.Equal("1", Data("SELECT DEFAULT_YN FROM ADMUCOMP WHERE USER_ID = 'TUSER' AND VARIATION_ID = 'SELV'"))
+        Assert.Equal("True", Data("SELECT DEFAULT_YN FROM ADMUCOMP WHERE USER_ID = 'TUSER' AND VARIATION_ID = 'SELV'"))
 
         Answer(Sub(f)
                    Member(f, "txtName").Text = "Renamed"
@@ -48,6 +48,26 @@ Public Class AdministratorTests
         Call New SelvoZa.frmUserMaintenance().GetArguments("D", "TUSER")
         Assert.Equal(String.Empty, Data("SELECT USER_ID FROM ADMUSER WHERE USER_ID = 'TUSER'"))
         Assert.Equal(String.Empty, Data("SELECT USER_ID FROM ADMUCOMP WHERE USER_ID = 'TUSER'"))
+    End Sub
+
+    <Fact>
+    Public Sub AccessLevelsAreAddedChangedAndRemoved()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMACCLVL WHERE USER_ID = 'ADMIN'")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMACCLVL (USER_ID, U_VERSION, ACCESS_LEVEL, ALT_USER_ID) VALUES ('ADMIN', '!', 1, 'SELVOZA'), ('ADMIN', '!', 2, 'SELVOZA')")
+        ' From the user's screen, as the Access Levels button opens it.
+        Answer(Sub(f)
+                   Member(f, "cmdAccessLevels").PerformClick()
+                   Dim frm As Form = Application.OpenForms.OfType(Of SelvoZa.frmAccessLevels).First()
+                   Dim dt As DataTable = Member(Member(frm, "grdAccessLevels"), "DataSource")
+                   dt.Rows(0)("ACCESS_LEVEL") = 3
+                   dt.Rows(1).Delete()
+                   dt.Rows.Add("ADMIN", "SELVOZA", 5, "!")
+                   Member(frm, "btnOk").PerformClick()
+                   frm.Close()
+                   Member(f, "cmdClose").PerformClick()
+               End Sub)
+        Call New SelvoZa.frmUserMaintenance().GetArguments("A", "ADMIN")
+        Assert.Equal("3,5", Data("SELECT GROUP_CONCAT(ACCESS_LEVEL ORDER BY ACCESS_LEVEL) FROM ADMACCLVL WHERE USER_ID = 'ADMIN'"))
     End Sub
 
     <Fact>
