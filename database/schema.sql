@@ -465,3 +465,9 @@ ALTER TABLE ADMUCOMP ADD COLUMN IF NOT EXISTS U_VERSION VARCHAR(1);
 ALTER TABLE PNLEMPMSTX ADD COLUMN IF NOT EXISTS LINKED_EMP_ID VARCHAR(20);
 ALTER TABLE PNLEMPDAY ADD COLUMN IF NOT EXISTS NW_DATE DATETIME, ADD COLUMN IF NOT EXISTS ENTITY_ID VARCHAR(20),
   ADD COLUMN IF NOT EXISTS DIARY_TYPE_ID VARCHAR(1), ADD COLUMN IF NOT EXISTS STATUS_ID VARCHAR(1);
+
+-- ---------------------------------------------------------------------------------------------
+-- Desktop shell and GarraRia screens (issue 17)
+-- ---------------------------------------------------------------------------------------------
+-- eTeach setup (frmEteachSetup) lists the locations in use (USE_STATUS_ID A) with their address.
+ALTER TABLE PNLLOCS ADD COLUMN IF NOT EXISTS URL VARCHAR(255), ADD COLUMN IF NOT EXISTS USE_STATUS_ID VARCHAR(1);
