@@ -186,6 +186,15 @@ INSERT INTO PNLJOB (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS_PER_WEEK, 
 INSERT INTO PNLSTAGES (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID) VALUES ('SELV', '04', 'Appointed', 'A');
 
 -- ---------------------------------------------------------------------------------------------
+-- Desktop shell and GarraRia screens (issue 17): the seeded location in use with its eTeach
+-- address; E101 in the FE workforce return (born 1985, permanent since 2021, one job role).
+-- ---------------------------------------------------------------------------------------------
+UPDATE PNLLOCS SET USE_STATUS_ID = 'A', URL = 'https://jobs.example.org/york' WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'YORK';
+UPDATE PNLEMPMST SET DATE_BIRTH = '1985-03-14' WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E101';
+INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, CAMPUS_ID, MAIN_ROLE, FTE, CON_TYPE, WEEKS_YEAR_CON_WORK, EMP_START_DATE, GEN_ID, ETHN_ID) VALUES ('SELV', 'E101', 'CAMP01', '1', '1.0', '1', '39', '2021-09-01', '2', '1');
+INSERT INTO PNLFEWEMPROLMAP (VARIATION_ID, MAP_ID, EMP_ID, ROLE_ID, SUBROLE_ID) VALUES ('SELV', 1, 'E101', '1', '2');
+
+-- ---------------------------------------------------------------------------------------------
 -- 010_JSFEWorkforce and 016_JSWorkforceCensus checks (issue 21): E210 for the staff data screen
 -- (no FE record), E211 whose FE record breaks FE006 and FE009, E212 whose record is clean; their
 -- history records that the census pay checks look up by salary and start date.
