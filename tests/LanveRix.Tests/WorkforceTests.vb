@@ -3,10 +3,6 @@ Option Explicit On
 
 Imports Xunit
 
-' The test classes' drivers share the database and the desktop user's selected employee (VAR
-' EMP_ID), so they run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' The FE Workforce and Workforce Census screens (issue 21), opened from their modules' layouts in
 ''' the test driver (Driver/Driver.Workforce.vb) on the seeded employees E210, E211 and E212.
