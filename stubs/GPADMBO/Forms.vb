@@ -1,6 +1,7 @@
 ' Stand-in for the VB6 library GPADMBO: capture formats (form definitions) built from the tables
-' WEBFORM and WEBFORMFIELD, in the tag form the web service reads.
+' WEBFORM and WEBFORMFIELD, in the tag form the web service reads, and saved back to them.
 Imports System.Text
+Imports System.Text.RegularExpressions
 
 Namespace GPADMBO
 
@@ -34,6 +35,23 @@ Namespace GPADMBO
             Next
             Return "<CAPTURE_FORMAT>" & sb.ToString() & "</CAPTURE_FORMAT>"
         End Function
+
+        ''' <summary>
+        ''' Saves a form of an entity from its CAPTURE_FORMAT (as CaptureFormat writes it): the form,
+        ''' with the table and key of the entity's other forms, and its fields in their groups.
+        ''' </summary>
+        Friend Sub SaveCaptureFormat(formId As String, entity As String, format As String)
+            Dim table = FirstRow("SELECT TABLE_NAME, KEY_FIELD FROM WEBFORM WHERE ENTITY = @E", "@E", entity)
+            Execute("REPLACE INTO WEBFORM (FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD) VALUES (@F, @E, @T, @Y, @K)",
+                    "@F", formId, "@E", entity, "@T", table?("TABLE_NAME"), "@Y", GetTag(format, "FORM_TYPE"), "@K", table?("KEY_FIELD"))
+            Execute("DELETE FROM WEBFORMFIELD WHERE FORM_ID = @F", "@F", formId)
+            For Each field As Match In Regex.Matches(format, "<((GROUP_(\d+))_FIELD_(\d+))_NAME>")
+                Dim value = Function(suffix As String) GetTag(format, field.Groups(1).Value & suffix)
+                Execute("INSERT INTO WEBFORMFIELD (FORM_ID, GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY) VALUES (@F, @G, @T, @N, @A, @L, @Y, @S, @M)",
+                        "@F", formId, "@G", CInt(field.Groups(3).Value), "@T", GetTag(format, field.Groups(2).Value), "@N", CInt(field.Groups(4).Value),
+                        "@A", value("_NAME"), "@L", value("_LABEL"), "@Y", value("_TYPE"), "@S", If(value("_SIZE") = "", Nothing, value("_SIZE")), "@M", value("_MANDATORY"))
+            Next
+        End Sub
 
         ''' <summary>The code lists of a form's fields as FIELD_LIST tags.</summary>
         Friend Function Features(formId As String) As String

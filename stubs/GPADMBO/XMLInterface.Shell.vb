@@ -2,7 +2,7 @@
 ' The desktop opens the object on its environment (OpenObject) before each XMLRequest; the request
 ' then runs for that environment's company and user: saved queries and their groups and exports,
 ' entity grids, records, the employee list, summary and diary, SQL, notes, workflow steps and
-' the web forms' definitions (GET_CAPTURE_DEF, answered as for the web service).
+' the web forms' definitions (GET_CAPTURE_DEF, answered as for the web service; SAVE_CAPTURE_DEF).
 ' Rows go back in the ADO XML rowset form inside XML_DATA; names of tables and columns are checked
 ' against the database before they are used.
 Imports System.Security
@@ -61,6 +61,8 @@ Namespace GPADMBO
                         Exceptions(xml, reply)
                     Case "GET_CAPTURE_DEF"
                         GetCaptureDef(xml, reply, SelectedEmployee(), "ERROR")
+                    Case "SAVE_CAPTURE_DEF"
+                        SaveCaptureFormat(GetTag(xml, "CODE_ID"), GetTag(xml, "ACTIVITY"), GetRaw(xml, "CAPTURE_FORMAT"))
                     Case "GET_QUERY_EXPORT_LIST"
                         SetTag(reply, "XML_DATA", AdoXml(Rows("SELECT EXPORT_REFERENCE AS CODE_ID, DESCRIPTION, CREATE_FILE, DOCUMENT_NAME FROM ADMQEXPORT WHERE QUERY_ID = @Q ORDER BY EXPORT_REFERENCE", "@Q", GetTag(xml, "QUERY_ID")), "ADMQEXPORT"), True)
                     Case "GET_QUERY_EXPORT"
@@ -134,13 +136,21 @@ Namespace GPADMBO
 
         ''' <summary>
         ''' The rows of a saved query (header) or of an entity's grid (the user's definition of that
-        ''' entity and type, or every column): the included columns of the entity, its conditions
+        ''' entity and type, made with every column when there is none): the included columns of the entity, its conditions
         ''' and the extra condition field/op/value; the company's rows only, and for the HR record
         ''' (type S) and employee card (C) the selected employee's.
         ''' </summary>
         Private Sub ShellQuery(ByRef reply As String, header As DataRow, entity As String, queryType As String, field As String, op As String, value As String)
             If header Is Nothing AndAlso entity <> "" Then
                 header = FirstRow("SELECT * FROM ADMGRIDH WHERE USER_ID = @U AND ENTITY_ID = @E AND QUERY_TYPE = @T", "@U", UserId, "@E", entity, "@T", queryType)
+                If header Is Nothing Then
+                    ' A user without a grid of the entity gets a default one (every column), as GarraRia's
+                    ' gfncDefaultScreen makes it: the shell reloads the grid by its reference.
+                    Dim code = CStr(CLng(Val(Scalar("SELECT MAX(CAST(CODE_ID AS UNSIGNED)) FROM ADMGRIDH"))) + 1)
+                    Execute("INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE) VALUES (@U, @C, @E, @D, @T)",
+                            "@U", UserId, "@C", code, "@E", Table(entity), "@D", "Default Screen " & Table(entity), "@T", queryType)
+                    header = FirstRow("SELECT * FROM ADMGRIDH WHERE CODE_ID = @Q", "@Q", code)
+                End If
             End If
             If header IsNot Nothing Then
                 entity = Text(header("ENTITY_ID"))

@@ -25,7 +25,7 @@ Public Class ShellScreenTests
     End Sub
 
     <Fact>
-    Public Sub FormBuilderScreensOpenOnAKnownFormAndCloseOnAnUnknownOne()
+    Public Sub FormBuilderScreensOpenOnAKnownFormAndCloseOnAnUnknownOneAndDuplicateIt()
         Dim results = DesktopTests.Drive("FormBuilder")
         Assert.Equal("Personal details", results("frmHRFormBuilder.PNLCAND.groups"))
         ' The builder shows the form's type and level as it loads.
@@ -39,6 +39,10 @@ Public Class ShellScreenTests
         ' The view and duplicate screens say so; the builder closes silently.
         Assert.Equal("0", results("frmHRFormBuilder.NOFORM.messages"))
         Assert.Equal("1", results("frmHRFormEditorView.NOFORM.messages"))
+        ' PNLCAND duplicated as PNLCOPY: saved with its fields, the builder shows the same groups.
+        Assert.Equal("Form Duplicated", results("duplicated"))
+        Assert.Equal("1 USER_ID E-mail,1 CAN_FORENAME Forename,1 CAN_SURNAME Surname,1 CAN_PHONE Telephone", results("copyFields"))
+        Assert.Equal("Personal details", results("frmHRFormBuilder.PNLCOPY.groups"))
     End Sub
 
     <Fact>
@@ -63,6 +67,12 @@ Public Class ShellScreenTests
         Assert.Equal("EMP_ID", results("primaryKey"))
         Assert.Equal("E101", results("before"))
         Assert.Equal("E101", results("after"))
+        ' The tree's employee list, with no saved grid of the user: reloaded by the default grid made for it.
+        Assert.Equal(results("userGrid"), results("listQueryId"))
+        Assert.Equal("", results("listReloadMessage"))
+        Assert.Equal(results("listRows"), results("listRowsAfter"))
+        Assert.Equal("E101", results("listBefore"))
+        Assert.Equal("E101", results("listAfter"))
     End Sub
 
 End Class

@@ -38,10 +38,22 @@ Partial Module Driver
     ''' <summary>
     ''' The form builder, view and duplicate screens on a web form's definition: each opens on a
     ''' known form (the builder with its groups) and closes itself while it loads on an unknown one.
+    ''' A known form duplicated under a new reference is saved with its fields and opens too.
     ''' </summary>
     Private Sub FormBuilder()
+        HRDataFunctions.gDataUpdate("DELETE FROM WEBFORMFIELD WHERE FORM_ID = 'PNLCOPY'")
+        HRDataFunctions.gDataUpdate("DELETE FROM WEBFORM WHERE FORM_ID = 'PNLCOPY'")
+        Dim duplicate As New frmHRFormEditorDuplicate
+        duplicate.GetArguments("PNLCAND")
+        OnDialog(Sub() duplicate.ShowDialog(),
+                 Sub(frm)
+                     FindControl(frm, "txtFormNameNew").Text = "Candidate copy"
+                     FindControl(frm, "txtFormReferenceNew").Text = "PNLCOPY"
+                     Result("duplicated", OnDialog(Sub() Run(frm, "cmdDuplicate_Click", Nothing, EventArgs.Empty)))
+                 End Sub)
+        Result("copyFields", HRDataFunctions.gfncGetDataItemFromSQL("select GROUP_CONCAT(CONCAT(GROUP_NO, ' ', FIELD_NAME, ' ', FIELD_LABEL) ORDER BY GROUP_NO, FIELD_NO) from WEBFORMFIELD where FORM_ID = 'PNLCOPY'"))
         For Each name As String In {"frmHRFormBuilder", "frmHRFormEditorView", "frmHRFormEditorDuplicate"}
-            For Each reference As String In {"PNLCAND", "NOFORM"}
+            For Each reference As String In {"PNLCAND", "NOFORM", "PNLCOPY"}
                 Dim frm As Form = Assembly.Load("GarraRia").CreateInstance("GarraRia." & name)
                 CObj(frm).GetArguments(reference)
                 Dim shown As Boolean = False
@@ -109,7 +121,10 @@ Partial Module Driver
         End Try
     End Sub
 
-    ''' <summary>After a reload the grid's active row, found by its key, is active again.</summary>
+    ''' <summary>
+    ''' After a reload the grid's active row, found by its key, is active again: a saved query's
+    ''' grid, and an entity's grid opened from the tree for a user with no saved grid of it.
+    ''' </summary>
     Private Sub GridReload()
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
         grid.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}
@@ -119,6 +134,19 @@ Partial Module Driver
         Result("before", grid.ActiveRow.GetCellValue("EMP_ID"))
         Run(desktop, "ReloadGrid", grid)
         Result("after", If(grid.ActiveRow Is Nothing, "", grid.ActiveRow.GetCellValue("EMP_ID")))
+
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDH WHERE USER_ID = 'ADMIN' AND ENTITY_ID = 'PNLEMPMST' AND QUERY_TYPE = 'A'")
+        Dim ribbon As Object = Member(desktop, "ribbonScreenFactory")("Modules")
+        Run(desktop, "LoadOption", "GarraRia.frmGrid.PNLEMPMST..frmMPNL010", New LanveRix.frmMain.ExpBarTagItem, "Employee List", ribbon)
+        Dim list As Infragistics.Win.UltraWinGrid.UltraGrid = ribbon.Grid
+        Result("listQueryId", CType(list.Tag, Dictionary(Of String, String))("queryId"))
+        Result("userGrid", HRDataFunctions.gfncGetDataItemFromSQL("select CODE_ID from ADMGRIDH where USER_ID = 'ADMIN' and ENTITY_ID = 'PNLEMPMST' and QUERY_TYPE = 'A'"))
+        Result("listRows", list.Rows.Count)
+        list.ActiveRow = list.Rows(1)
+        Result("listBefore", list.ActiveRow.GetCellValue("EMP_ID"))
+        Result("listReloadMessage", OnDialog(Sub() Run(desktop, "ReloadGrid", list)))
+        Result("listRowsAfter", list.Rows.Count)
+        Result("listAfter", If(list.ActiveRow Is Nothing, "", list.ActiveRow.GetCellValue("EMP_ID")))
     End Sub
 
 End Module
