@@ -206,7 +206,7 @@ Partial Public Class frmMain
 
                 ' Both conditions are always evaluated. Only the GetGot applicants form depends on
                 ' the GETGOT parameter; every other form passes on access alone.
-                If mFormAccess.HasAccessToForm(frm) And If(frm <> "QuaneLia.frmGetGotApplicantsV1", True, isGetGotApp) Then
+                If mFormAccess.HasAccessToForm(frm) And If(frm <> "QuaneLia.frmGetGotApplicants", True, isGetGotApp) Then
                     Dim tagObject As New ExpBarTagItem
 
                     frmCaption = HRAccessFunctions.gfncFormCaption(frm)

@@ -1052,9 +1052,10 @@ Proc_Err:
 	End Function
 	''' <summary>
 	''' Needs the target vacancy and the source sequence id. A blank source vacancy is looked up
-	''' from the sequence id, and the function returns False if none is found.
+	''' from the sequence id, and the function returns False if none is found. blnMove removes the
+	''' source afterwards; blnAttachs carries its attachments to the new candidate.
 	''' </summary>
-	Public Function CopyCandidateDetails(ByRef strFromVACANCY_ID As String, ByRef strFromSEQ_ID As String, ByRef strToVACANCY_ID As String, ByRef strToSEQ_ID As String) As Boolean
+	Public Function CopyCandidateDetails(ByRef strFromVACANCY_ID As String, ByRef strFromSEQ_ID As String, ByRef strToVACANCY_ID As String, ByRef strToSEQ_ID As String, Optional ByRef blnMove As Boolean = False, Optional ByRef blnAttachs As Boolean = False) As Boolean
 		Dim strnoquali1 As String
 		Dim strnoquali As String
 		Dim strType As String
@@ -1190,6 +1191,24 @@ Proc_Err:
 							
 						End With
 						
+					End If
+					
+					' The source's attachments (PNLEMPDOC rows of PNLCAND keyed by the ten-digit sequence
+					' id, as frmAttachments keeps them) go with a move, or are copied with a copy.
+					If blnAttachs Then
+						strSQL = " where VARIATION_ID = ? and ENTITY_ID = 'PNLCAND' and TRN_SEQ_ID = ?"
+						If blnMove Then
+							HRDataFunctions.gfncExecute("update PNLEMPDOC set EMP_ID = ?, TRN_SEQ_ID = ?" & strSQL, "", Format(CLng(strToSEQ_ID), "0000000000"), Format(CLng(strToSEQ_ID), "0000000000"), GarraRia.HRGlobalVariables.VARIATION_ID, Format(CLng(strFromSEQ_ID), "0000000000"))
+						Else
+							HRDataFunctions.gfncExecute("insert into PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT) select VARIATION_ID, SEQ_ID + (select MAX(SEQ_ID) from PNLEMPDOC), ?, ENTITY_ID, ?, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT from PNLEMPDOC" & strSQL, "", Format(CLng(strToSEQ_ID), "0000000000"), Format(CLng(strToSEQ_ID), "0000000000"), GarraRia.HRGlobalVariables.VARIATION_ID, Format(CLng(strFromSEQ_ID), "0000000000"))
+						End If
+					End If
+					' A move removes the source candidate through the class's own delete.
+					If blnMove Then
+						gsubAddArgument(arg, "MODE", "D")
+						gsubAddArgument(arg, "VACANCY_ID", strFromVACANCY_ID)
+						gsubAddArgument(arg, "SEQ_ID", strFromSEQ_ID)
+						objCand.Transaction(arg)
 					End If
 					
 					objCand = Nothing

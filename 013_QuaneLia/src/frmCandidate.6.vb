@@ -403,6 +403,11 @@ Partial Public Class frmCandidate
 
                 MyBase.Mode = "A"
 
+                ' The new record is loaded into the form first: the save in mode A sends the
+                ' record's keys and the form's values, which would otherwise be empty.
+                subDisplayDetails()
+                Do While MainDataWorker.IsBusy : Application.DoEvents() : Loop
+
                 '*** Clear loaded Employ record data ***
 
                 txtEMP_ID.Text = ""

@@ -9,7 +9,13 @@ Imports Janus.Windows.GridEX
 ''' </summary>
 Module modMain
 
-    Public Declare Function GetDesktopWindow Lib "user32" () As IntPtr
+    ''' <summary>
+    ''' The desktop window that gfncCustomMessageBox is handed (and does not use): none, in place of
+    ''' the Windows user32 call, which Mono does not have.
+    ''' </summary>
+    Public Function GetDesktopWindow() As IntPtr
+        Return IntPtr.Zero
+    End Function
 
     ''' <summary>Fills a list from a query whose first two columns are the code and the text.</summary>
     Public Sub gsubPopulateDDLFromSQL(ByVal ctlList As ListControl, ByVal strSQL As String, Optional ByVal strConnection As String = "", Optional ByVal bolBlank As Boolean = True, Optional ByVal bolSort As Boolean = False)

@@ -82,12 +82,14 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
-    Public Sub VacancyIsPostedToGetGotAndItsApplicantsFetchedAndListed()
+    Public Sub VacancyIsPostedToGetGotAndItsApplicantsFetchedAndListedFromTheTreeNodeShownOnlyWithGetGot()
         Dim results = DesktopTests.Drive("GetGot")
         Assert.Equal("Posted successfully to GetGot", results("message"))
         Assert.StartsWith("Teacher of Mathematics", results("job"))
         Assert.Equal("Priya,Tom", results("candidates"))
         Assert.Equal("1/1", results("listed"))
+        Assert.Equal("True", results("shownWhenOn"))
+        Assert.Equal("True", results("hiddenWhenOff"))
     End Sub
 
     <Fact>
@@ -105,10 +107,14 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
-    Public Sub NewCandidateTakesTheSelectedEmployeesDetails()
+    Public Sub NewCandidateTakesTheSelectedEmployeesOrCandidatesDetails()
         Dim results = DesktopTests.Drive("SelectEmployee")
-        Assert.StartsWith("Option Selection|Option Selection|Select an employee|Option Selection", results("screens"))
+        Assert.Equal("Option Selection|Option Selection|Select an employee|Option Selection", results("screens"))
         Assert.Equal("Sam Jones", results("candidate"))
+        Assert.Equal("Option Selection|Select a candidate|Process Type", results("copyScreens"))
+        Assert.Equal("2 1 1,1", results("copy"))
+        Assert.Equal("Option Selection|Select a candidate|Process Type", results("moveScreens"))
+        Assert.Equal("2 0 1,1", results("move"))
     End Sub
 
     <Fact>

@@ -276,11 +276,8 @@ Partial Module Driver
             Result("candidates", fetched())
             frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
 
-            Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
-            bar.Groups.Clear()
-            Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
-            Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, "QuaneLia.frmGetGotApplicants")
-            Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
+            Result("shownWhenOn", TreeNode("QuaneLia.frmGetGotApplicants") IsNot Nothing)
+            OpenNode("QuaneLia.frmGetGotApplicants")
             Dim list As Form = Docked.Controls.OfType(Of Form).First()
             WaitFor(Function() list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).Any())
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
@@ -290,14 +287,20 @@ Partial Module Driver
             HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
             board.Stop()
         End Try
+        Result("hiddenWhenOff", TreeNode("QuaneLia.frmGetGotApplicants") Is Nothing)
     End Sub
 
-    ''' <summary>A node of the Recruitment tree, opened as a click on it opens it.</summary>
-    Private Sub OpenNode(ByVal key As String)
+    ''' <summary>A node of the Recruitment tree as the desktop builds it now (Nothing when the tree leaves it out).</summary>
+    Private Function TreeNode(ByVal key As String) As Infragistics.Win.UltraWinTree.UltraTreeNode
         Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
         bar.Groups.Clear()
         Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
-        Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, key)
+        Return FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, key)
+    End Function
+
+    ''' <summary>A node of the Recruitment tree, opened as a click on it opens it.</summary>
+    Private Sub OpenNode(ByVal key As String)
+        Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = TreeNode(key)
         Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
     End Sub
 
@@ -322,7 +325,7 @@ Partial Module Driver
         IO.File.Delete(file)
     End Sub
 
-    ''' <summary>A new candidate takes an existing employee's details (Select on the new candidate's screen).</summary>
+    ''' <summary>New candidates take an existing employee's or candidate's details (Select on the new candidate's screen): copy, or move.</summary>
     Private Sub SelectEmployee()
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE EXISTING_EMP_ID = 'E101'", "")
         Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
@@ -330,6 +333,19 @@ Partial Module Driver
         Result("screens", OnDialogs(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
             Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E101 - Sam Jones"), Answer()))
         Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
+
+        ' A candidate with an attachment copied, then moved, onto new candidates of the vacancy.
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Moss'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_DISPLAY_NAME = 'moss.pdf'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000904', '!', 'Eve', 'Moss')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, '0000000904', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf')", "")
+        For Each process As String In {"copy", "move"}
+            frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+            Result(process & "Screens", OnDialogs(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
+                Sub(box) box.DialogResult = DialogResult.Yes, Answer("0000000904 - VAC001 Eve Moss"), Sub(box) box.DialogResult = If(process = "copy", DialogResult.Yes, DialogResult.No)))
+            ' Moss candidates (the source among them), and the attachments each of them holds.
+            Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = LPAD(SEQ_ID, 10, '0') AND EMP_ID = TRN_SEQ_ID) ORDER BY SEQ_ID)) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'"))
+        Next
     End Sub
 
     ''' <summary>The Candidates tree node docks the candidate screen (no candidate chosen yet: it says the record is not found); Close closes it.</summary>
