@@ -1,0 +1,107 @@
+' Stand-in for the finance system's query engine web service (not the real product). It answers, on
+' 127.0.0.1, the SOAP calls of the QueryEngineService200606DotNet proxy that the program makes:
+' GetTemplateList (the templates kept in the templates file), GetSearchCriteria (a template's
+' columns) and GetTemplateResultAsDataSet (the template's SQL select run on the local database).
+Imports System.Data
+Imports System.IO
+Imports System.Net
+Imports System.Text
+Imports System.Xml
+Imports System.Xml.Linq
+Imports MySqlConnector
+
+Public Class QueryEngineServer
+
+    Private Shared ReadOnly Soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
+    Private Shared ReadOnly Ns As XNamespace = "http://services.agresso.com/QueryEngineV200606DotNet"
+
+    Private ReadOnly listener As New HttpListener
+    Private ReadOnly templatesFile As String
+    Private ReadOnly connection As String
+
+    Public Sub New(ByVal templatesFile As String, ByVal connection As String, ByVal port As Integer)
+        Me.templatesFile = templatesFile
+        Me.connection = connection
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+    End Sub
+
+    Public Sub Start()
+        listener.Start()
+        Dim worker As New Threading.Thread(AddressOf Listen) With {.IsBackground = True}
+        worker.Start()
+    End Sub
+
+    Private Sub Listen()
+        While listener.IsListening
+            Dim ctx As HttpListenerContext
+            Try
+                ctx = listener.GetContext()
+            Catch ex As Exception
+                Exit While
+            End Try
+            Try
+                Dim op As XElement = XDocument.Load(ctx.Request.InputStream).Root.Element(Soap + "Body").Elements().First()
+                Reply(ctx, 200, Envelope(New XElement(Ns + (op.Name.LocalName & "Response"), New XElement(Ns + (op.Name.LocalName & "Result"), Answer(op)))))
+            Catch ex As Exception
+                Reply(ctx, 500, Envelope(New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))))
+            End Try
+        End While
+    End Sub
+
+    Private Function Answer(ByVal op As XElement) As Object
+        Dim templates As XElement = XElement.Load(templatesFile)
+        Select Case op.Name.LocalName
+            Case "GetTemplateList"
+                Return New XElement(Ns + "TemplateHeaderList", templates.Elements("Template").Select(Function(t) New XElement(Ns + "TemplateHeader",
+                    New XElement(Ns + "TemplateId", CStr(t.Attribute("Id"))), New XElement(Ns + "Name", CStr(t.Attribute("Name"))))))
+            Case "GetSearchCriteria"
+                Dim table As DataTable = Run(Template(templates, op.Element(Ns + "templateId").Value), True)
+                Return {New XElement(Ns + "ReturnCode", 0), New XElement(Ns + "Status", "OK"),
+                    New XElement(Ns + "SearchCriteriaPropertiesList", table.Columns.Cast(Of DataColumn).Select(Function(c) New XElement(Ns + "SearchCriteriaProperties",
+                        New XElement(Ns + "ColumnName", c.ColumnName), New XElement(Ns + "Description", c.ColumnName), New XElement(Ns + "IsVisible", "true"))))}
+            Case "GetTemplateResultAsDataSet"
+                Dim table As DataTable = Run(Template(templates, op.Element(Ns + "input").Element(Ns + "TemplateId").Value), False)
+                Dim data As New DataSet("TemplateResult")
+                data.Tables.Add(table)
+                Dim result As New XElement(Ns + "TemplateResult")
+                Using writer As XmlWriter = result.CreateWriter()
+                    data.WriteXmlSchema(writer)
+                    data.WriteXml(writer, XmlWriteMode.DiffGram)
+                End Using
+                Return {New XElement(Ns + "ReturnCode", 0), New XElement(Ns + "Status", "OK"), result}
+        End Select
+        Throw New NotSupportedException(op.Name.LocalName & " is not answered by the query engine stand-in")
+    End Function
+
+    Private Shared Function Template(ByVal templates As XElement, ByVal id As String) As String
+        Dim found As XElement = templates.Elements("Template").FirstOrDefault(Function(t) CStr(t.Attribute("Id")) = id.Trim())
+        If found Is Nothing Then Throw New ArgumentException("No template " & id)
+        Return found.Element("Sql").Value
+    End Function
+
+    ''' <summary>The template's select, its rows or (schemaOnly) only its columns.</summary>
+    Private Function Run(ByVal sql As String, ByVal schemaOnly As Boolean) As DataTable
+        Using cn As New MySqlConnection(connection), cmd As New MySqlCommand(sql, cn)
+            cn.Open()
+            Using rd As MySqlDataReader = cmd.ExecuteReader(If(schemaOnly, CommandBehavior.SchemaOnly, CommandBehavior.Default))
+                Dim table As New DataTable("Table")
+                table.Load(rd)
+                Return table
+            End Using
+        End Using
+    End Function
+
+    Private Shared Function Envelope(ByVal body As XElement) As String
+        Return New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap.NamespaceName), New XElement(Soap + "Body", body)).ToString(SaveOptions.DisableFormatting)
+    End Function
+
+    Private Shared Sub Reply(ByVal ctx As HttpListenerContext, ByVal status As Integer, ByVal body As String)
+        Dim bytes() As Byte = New UTF8Encoding(False).GetBytes("<?xml version=""1.0"" encoding=""utf-8""?>" & body)
+        ctx.Response.StatusCode = status
+        ctx.Response.ContentType = "text/xml; charset=utf-8"
+        ctx.Response.ContentLength64 = bytes.Length
+        ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
+        ctx.Response.Close()
+    End Sub
+
+End Class
