@@ -161,3 +161,13 @@ INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '202
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
+
+-- ---------------------------------------------------------------------------------------------
+-- Issue 22 (003_IXVITRA, HESA): the data items that Global Flood offers, the institution's UKPRN
+-- (System Definitions) and one employee's HESA person record
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO ADMHCL (TYPE_ID, CODE_ID, DESCRIPTION) VALUES ('PERSON', 'SEX', 'Legal sex'), ('PERSON', 'ETHNIC', 'Ethnicity'),
+  ('PERSON', 'NATION', 'Nationality'), ('CONTRACT', 'TERMS', 'Terms of employment'), ('CONTRACT', 'MOEMP', 'Mode of employment');
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'PNL', 'UKPRN', 'UK provider reference number', 0, '', '10001234', 'S');
+INSERT INTO PNLEMPHESAP (VARIATION_ID, EMP_ID, BIRTHDTE, DATEFHEI, SEX) VALUES ('SELV', 'E100', '1980-05-01', '2020-09-01', '1');

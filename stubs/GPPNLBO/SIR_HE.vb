@@ -25,7 +25,7 @@ Namespace GPPNLBO
             connection.Open(environment.ConnectionString())
             Dim command As New ADODB.Command With {.ActiveConnection = connection,
                 .CommandText = "SELECT * FROM (" & String.Join(" UNION ALL ", checks) & ") c ORDER BY EMP_ID, RECORD_TYPE, FIELD_ID"}
-            For Each check In checks
+            For Each item In checks
                 command.Parameters.Append(command.CreateParameter("VARIATION_ID", Value:=environment.CompanyCode))
             Next
             records = command.Execute()

@@ -6,7 +6,6 @@ Imports System.Data
 Imports System.IO
 Imports System.Net
 Imports System.Text
-Imports System.Xml
 Imports System.Xml.Linq
 Imports MySqlConnector
 
@@ -63,12 +62,11 @@ Public Class QueryEngineServer
                 Dim table As DataTable = Run(Template(templates, op.Element(Ns + "input").Element(Ns + "TemplateId").Value), False)
                 Dim data As New DataSet("TemplateResult")
                 data.Tables.Add(table)
-                Dim result As New XElement(Ns + "TemplateResult")
-                Using writer As XmlWriter = result.CreateWriter()
-                    data.WriteXmlSchema(writer)
-                    data.WriteXml(writer, XmlWriteMode.DiffGram)
-                End Using
-                Return {New XElement(Ns + "ReturnCode", 0), New XElement(Ns + "Status", "OK"), result}
+                Dim schema As New StringWriter, diffgram As New StringWriter
+                data.WriteXmlSchema(schema)
+                data.WriteXml(diffgram, XmlWriteMode.DiffGram)
+                Return {New XElement(Ns + "ReturnCode", 0), New XElement(Ns + "Status", "OK"),
+                    New XElement(Ns + "TemplateResult", XElement.Parse(schema.ToString()), XElement.Parse(diffgram.ToString()))}
         End Select
         Throw New NotSupportedException(op.Name.LocalName & " is not answered by the query engine stand-in")
     End Function
