@@ -55,7 +55,8 @@ Module modApp
 
         Try
 
-            gfncGetTemplates = mobjWebService.GetTemplateList(String.Empty, String.Empty, mobjWSCredentials)
+            ' Callers bind the list as a table (template_id, description, ...).
+            gfncGetTemplates = gfncTemplateListToDataSet(mobjWebService.GetTemplateList(String.Empty, String.Empty, mobjWSCredentials))
 
         Catch
             ' Any failure returns Nothing, and the exception detail is not kept.
@@ -85,6 +86,8 @@ Module modApp
             .SearchCriteriaPropertiesList = searchCriteria.SearchCriteriaPropertiesList
         End With
         objResults = mobjWebService.GetTemplateResultAsDataSet(mobjInputForTemplateResult, mobjWSCredentials).TemplateResult
+        ' Without a field name (Global Flood) the template's first column holds the employee ids.
+        If strEmpIdFieldName = String.Empty Then strEmpIdFieldName = objResults.Tables(0).Columns(0).ColumnName
 
         'Output result
         For Each objRow As DataRow In objResults.Tables(0).Rows

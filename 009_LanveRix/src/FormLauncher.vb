@@ -113,8 +113,9 @@ Public Class FormLauncher
             End If
         End If
 
-        ' A form tagged "FORM_NOT_FOUND" at this point is not shown.
-        If frmDotNet.tag <> "FORM_NOT_FOUND" Then frmDotNet.ShowDialog()
+        ' A form tagged "FORM_NOT_FOUND" at this point is not shown, nor one that its GetArguments
+        ' has already shown as a dialog (closed, it has a DialogResult) or closed.
+        If frmDotNet.tag <> "FORM_NOT_FOUND" AndAlso Not frmDotNet.IsDisposed AndAlso frmDotNet.DialogResult = DialogResult.None Then frmDotNet.ShowDialog()
 
     End Sub
 

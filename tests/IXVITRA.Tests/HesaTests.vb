@@ -62,7 +62,75 @@ Public Class HesaTests
         Assert.Equal("Refreshed,2", results("refreshed"))
     End Sub
 
+    <Fact>
+    Public Sub FloodTemplatesAreInsertedAmendedAndDeletedAndADuplicateCodeIsRefused()
+        Dim results = Drive("FloodTemplates")
+        Assert.Equal("1", results("shown"))
+        Assert.Equal("Sex mapping", results("insert"))
+        Assert.Equal("This template record already exists", results("duplicate"))
+        Assert.Equal("Sex from payroll", results("amended"))
+        Assert.Equal("0,0", results("deleted"))
+    End Sub
+
+    <Fact>
+    Public Sub SqlNoteIsTestedAndSavedWithItsTitle()
+        Dim results = Drive("SqlNote")
+        Assert.Equal("2", results("tested"))
+        Assert.Equal("HESA staff note", results("title"))
+        Assert.Equal("SELECT EMP_ID, SURNAME FROM PNLEMPMST", results("text"))
+    End Sub
+
+    <Fact>
+    Public Sub ToolkitRegistrationIsSaved()
+        Dim results = Drive("ToolkitRegistration")
+        Assert.Equal("True", results("path"))
+        Assert.Equal(" -v ", results("args"))
+    End Sub
+
+    <Fact>
+    Public Sub HesaReferencesAreCreatedFromTheStartYearAndUkprn()
+        Dim results = Drive("CreateReferences")
+        Assert.Matches("^201234\d{7}$", results("staffId"))
+        Assert.Equal(results("staffId"), results("hesaId"))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyContractRecordsAreCreatedForATemplatesEmployees()
+        Dim results = Drive("CreateEmpty")
+        Assert.Equal("2 Contract record(s) created.", results("status"))
+        Assert.Equal("E100:E100-1,E101:E101-1", results("contracts"))
+    End Sub
+
+    <Fact>
+    Public Sub GlobalFloodSetsADataItemOverATemplatesEmployees()
+        Dim results = Drive("GlobalFlood")
+        Assert.Equal("1 employee(s) amended.", results("status"))
+        Assert.Equal("2", results("sex"))
+    End Sub
+
+    <Fact>
+    Public Sub GlobalFloodRunMapsATemplateColumnThroughTheRules()
+        Dim results = Drive("GlobalFloodRun")
+        Assert.Equal("Are you sure you wish to continue?|Process Complete", results("messages"))
+        Assert.Equal("1", results("sex"))
+    End Sub
+
+    <Fact>
+    Public Sub ValuesAreImportedFromCsv()
+        Dim results = Drive("ImportValues")
+        Assert.Equal("Update completed successfully", results("status"))
+        Assert.Equal("10,GB", results("values"))
+    End Sub
+
+    <Fact>
+    Public Sub PrepareSubmissionWritesTheReturnFile()
+        Dim results = Drive("PrepareSubmission")
+        Assert.Equal("Export completed successfully.", results("status"))
+        Assert.Equal("P252010001234561       ", results("line"))
+    End Sub
+
 End Class
+
 
 ''' <summary>The query engine stand-in on a free port of 127.0.0.1 for the tests of this class.</summary>
 Public Class QueryEngineFixture

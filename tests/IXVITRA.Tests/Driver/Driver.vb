@@ -17,6 +17,7 @@ Partial Module Driver
 
     Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private desktop As LanveRix.frmMain
+    Private answering As Integer
 
     Function Main(ByVal args() As String) As Integer
         Try
@@ -92,15 +93,34 @@ Partial Module Driver
         Return shown
     End Function
 
-    ''' <summary>Runs open, answering OK to the message box it shows; returns the message.</summary>
-    Private Function Confirm(ByVal open As Action) As String
-        Dim message As String = Nothing
-        OnDialog(open, Sub(box)
-                           message = String.Join(" ", box.Controls.Cast(Of Control).Select(Function(c) c.Text))
-                           Dim ok As Button = box.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
-                           If ok IsNot Nothing Then ok.PerformClick()
-                       End Sub)
-        Return message
+    ''' <summary>Runs open, answering OK to each message box it shows; returns their texts.</summary>
+    Private Function Answer(ByVal open As Action) As String
+        Dim messages As New List(Of String)
+        answering += 1
+        Dim depth As Integer = answering
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   If answering <> depth Then Return
+                                   For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim ok As Button = box.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                                       If box.Modal AndAlso Not before.Contains(box) AndAlso ok IsNot Nothing AndAlso box.GetType().Name.Contains("MessageBox") Then
+                                           Dim text As FieldInfo = box.GetType().GetField("msgbox_text", Any)
+                                           messages.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))).Trim())
+                                           ok.PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        open()
+        timer.Stop()
+        answering -= 1
+        Return String.Join("|", messages)
+    End Function
+
+    ''' <summary>Runs a private method of a form, as its own handlers do.</summary>
+    Private Function Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethods(Any).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length).Invoke(target, args)
     End Function
 
     ''' <summary>Opens a HESA screen as the desktop does (FormLauncher); work runs on it while it is shown. Returns how many times it was shown.</summary>
@@ -110,7 +130,11 @@ Partial Module Driver
         Dim again As Action(Of Form) = Nothing
         again = Sub(frm)
                     times += 1
-                    If times = 1 Then work(frm)
+                    If times = 1 Then
+                        ' Activated, as the window system raises it when the dialog takes the focus (Xvfb has no window manager to do so).
+                        Run(frm, "OnActivated", EventArgs.Empty)
+                        work(frm)
+                    End If
                 End Sub
         Dim timer As New Timer With {.Interval = 300}
         Dim seen As New List(Of Form)
@@ -120,7 +144,7 @@ Partial Module Driver
                                            seen.Add(frm)
                                            timer.Stop()
                                            again(frm)
-                                           If Not frm.IsDisposed Then frm.Close()
+                                           If Not frm.IsDisposed Then Answer(Sub() frm.Close())
                                            seen.Remove(frm)
                                            timer.Start()
                                            Exit For
@@ -128,7 +152,7 @@ Partial Module Driver
                                    Next
                                End Sub
         timer.Start()
-        forms.LaunchDotNetForm("IXVITRA", formName, Nothing, Nothing, mode, code)
+        Answer(Sub() forms.LaunchDotNetForm("IXVITRA", formName, Nothing, Nothing, mode, code))
         timer.Stop()
         Return times
     End Function

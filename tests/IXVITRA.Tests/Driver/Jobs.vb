@@ -45,4 +45,154 @@ Partial Module Driver
         frm.Dispose()
     End Sub
 
+    ''' <summary>Flood templates: a new one saved (the desktop opens it once), a duplicate code refused, one amended, one deleted with its rules.</summary>
+    Private Sub FloodTemplates()
+        Data("delete from PNLSIRTT where CODE_ID in ('FT1', 'FT2')")
+        Data("delete from PNLSIRTR where TEMPLATE_ID = 'FT2'")
+        Result("shown", Open("frmFloodTemplates", Sub(frm) Result("insert", Save(frm, "FT1", "Sex mapping")), "I"))
+        Open("frmFloodTemplates", Sub(frm) Result("duplicate", Save(frm, "FT1", "Again")), "I")
+        Open("frmFloodTemplates", Sub(frm)
+                                      Member(frm, "txtDESCRIPTION").Text = "Sex from payroll"
+                                      Handler(frm, "cmdOK_Click")
+                                  End Sub, "A", "FT1")
+        Result("amended", Data("select DESCRIPTION from PNLSIRTT where CODE_ID = 'FT1'"))
+        Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID) values ('SELV', 'FT2', 'Old', 'A')")
+        Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 901, 'FT2', 'M', '1')")
+        Open("frmFloodTemplates", Sub(frm) Handler(frm, "cmdOK_Click"), "D", "FT2")
+        Result("deleted", Data("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Data("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
+    End Sub
+
+    Private Function Save(ByVal frm As Object, ByVal code As String, ByVal description As String) As String
+        Member(frm, "txtCODE_ID").Text = code
+        Run(frm, "txtCODE_ID_Leave", Nothing, EventArgs.Empty)
+        Member(frm, "txtDESCRIPTION").Text = description
+        Dim messages As String = Answer(Sub() Handler(frm, "cmdOK_Click"))
+        Return If(messages <> "", messages, Data("select DESCRIPTION from PNLSIRTT where CODE_ID = '" & code & "'"))
+    End Function
+
+    ''' <summary>SQL note: a statement tested into the grid, then saved with its title.</summary>
+    Private Sub SqlNote()
+        Dim frm As Object = ModuleForm("frmSQL")
+        OnDialog(Sub() frm.GetArguments(""), Sub(dialog)
+                                                 Member(dialog, "txtSQL").Text = "SELECT EMP_ID, SURNAME FROM PNLEMPMST"
+                                                 Member(dialog, "txtTitle").Text = "HESA staff note"
+                                                 Handler(dialog, "cmdTest_Click")
+                                                 Result("tested", Member(dialog, "gexMain").RowCount)
+                                                 Handler(dialog, "cmdSave_Click")
+                                             End Sub)
+        Result("title", Data("select TITLE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
+        Result("text", Data("select NOTE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
+    End Sub
+
+    Private Function ModuleForm(ByVal name As String) As Object
+        Return Activator.CreateInstance(Modules.DrarovikModule.GetModuleByNameSpace(Member(Member(desktop, "DrarovikEnv"), "ModuleList"), "IXVITRA").GetAssembly().GetType("IXVITRA." & name))
+    End Function
+
+    ''' <summary>Toolkit registration: the person toolkit's path and arguments saved in the registry.</summary>
+    Private Sub ToolkitRegistration()
+        Dim toolkit As String = IO.Path.Combine(IO.Path.GetTempPath(), "25025.exe")
+        IO.File.WriteAllText(toolkit, "")
+        Open("frmImportVTK", Sub(frm)
+                                 Member(frm, "txtPersonToolkit").Text = toolkit
+                                 Member(frm, "txtPersonArgs").Text = "-v"
+                                 Handler(frm, "cmdNext_Click")
+                             End Sub)
+        Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
+        Result("args", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "PersonArgs", ""))
+    End Sub
+
+    ''' <summary>Create HESA references: a staff identifier for each person record with a start date and none yet.</summary>
+    Private Sub CreateReferences()
+        Data("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where EMP_ID = 'E100'")
+        Open("frmCreateHESARef", Sub(frm) Answer(Sub() Handler(frm, "cmdNext_Click")))
+        Result("staffId", Data("select STAFFID from PNLEMPHESAP where EMP_ID = 'E100'"))
+        Result("hesaId", Data("select HESA_ID from PNLEMPMST where EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Create empty records: a contract record for each employee and contract of a browser template.</summary>
+    Private Sub CreateEmpty()
+        Data("delete from PNLEMPHESAC")
+        Open("frmCreateEmpty", Sub(frm)
+                                   Member(frm, "optBrowser").Checked = True
+                                   LookUp(frm, "HESA staff")
+                                   Run(frm, "subPopulateFieldLists")
+                                   Member(frm, "ddlEMP_ID").Text = "EMP_ID"
+                                   Member(frm, "ddlCONTRACT_ID").Text = "CONTRACT_ID"
+                                   Answer(Sub() Run(frm, "subCreateEvent"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("contracts", Data("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC"))
+    End Sub
+
+    ''' <summary>Picks a query engine template in the template lookup that the form's lookup button opens.</summary>
+    Private Sub LookUp(ByVal frm As Object, ByVal name As String)
+        OnDialog(Sub() Handler(frm, "cmdTemplateLookup_Click"), Sub(lookup)
+                                                                     Dim list As ListBox = lookup.Controls.OfType(Of ListBox).First()
+                                                                     list.SelectedIndex = list.FindStringExact(name)
+                                                                     lookup.DialogResult = DialogResult.OK
+                                                                 End Sub)
+    End Sub
+
+    ''' <summary>Global flood: a person data item set over a template's employees whose value is the one given.</summary>
+    Private Sub GlobalFlood()
+        Data("update PNLEMPHESAP set SEX = '1' where EMP_ID = 'E100'")
+        Open("frmGlobalFlood", Sub(frm)
+                                   Dim templates As Object = Member(frm, "cboQUERY_ID")
+                                   templates.Row = CType(templates.DataSource, DataTable).Rows.IndexOf(CType(templates.DataSource, DataTable).Select("template_id = 101")(0))
+                                   Member(frm, "optPERSON").Checked = True
+                                   Run(frm, "subValidDataItems")
+                                   Dim items As Object = Member(frm, "cboDataItem")
+                                   items.Row = CType(items.DataSource, DataTable).Rows.IndexOf(CType(items.DataSource, DataTable).Select("CODE_ID = 'SEX'")(0))
+                                   Member(frm, "txtFROM").Text = "1"
+                                   Member(frm, "txtTo").Text = "2"
+                                   Answer(Sub() Run(frm, "subCreateEvent"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("sex", Data("select SEX from PNLEMPHESAP where EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Global flood run: a flood template's rules carry a template column into the HESA records.</summary>
+    Private Sub GlobalFloodRun()
+        Data("delete from PNLSIRTT where CODE_ID = 'FTRUN'")
+        Data("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
+        Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
+        Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
+        Data("update PNLEMPHESAP set SEX = NULL where EMP_ID = 'E100'")
+        Open("frmGlobalFloodRun", Sub(frm)
+                                      Dim table As DataTable = Member(frm, "gexMain").DataSource
+                                      table.Select("CODE_ID = 'FTRUN'")(0)("RUN") = True
+                                      Result("messages", Answer(Sub() Handler(frm, "cmdNext_Click")))
+                                  End Sub)
+        Result("sex", Data("select SEX from PNLEMPHESAP where EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Import values: a CSV file's column written into the person records of the employees it names.</summary>
+    Private Sub ImportValues()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-import.csv")
+        IO.File.WriteAllText(file, "STAFF,ETHNIC,NATION" & vbCrLf & "E100,10,GB" & vbCrLf)
+        Open("frmImportValues", Sub(frm)
+                                    Member(frm, "optPERSON").Checked = True
+                                    Member(frm, "txtFile").Text = file
+                                    Member(frm, "cboEMP_REF").Text = "STAFF"
+                                    Answer(Sub() Run(frm, "subCreateEvent"))
+                                    Result("status", Member(frm, "objStatusLabel").Text)
+                                End Sub)
+        Result("values", Data("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Prepare submission: the person return file written in HESA's fixed-length format.</summary>
+    Private Sub PrepareSubmission()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-person.txt")
+        Data("update PNLEMPHESAP set STAFFID = '2010001234561' where EMP_ID = 'E100'")
+        Open("frmHESAExport", Sub(frm)
+                                  Member(frm, "optPERSON").Checked = True
+                                  Member(frm, "optHESA").Checked = True
+                                  Member(frm, "txtYEAR").Text = "25"
+                                  Member(frm, "txtCREATE_FILE").Text = file
+                                  Answer(Sub() Run(frm, "subCreateEvent"))
+                                  Result("status", Member(frm, "objStatusLabel").Text)
+                              End Sub)
+        Result("line", IO.File.ReadAllLines(file)(0).Substring(0, 23))
+    End Sub
+
 End Module
