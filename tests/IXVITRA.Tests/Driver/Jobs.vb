@@ -103,6 +103,7 @@ Partial Module Driver
 
     ''' <summary>Create HESA references: a staff identifier for each person record with a start date and none yet.</summary>
     Private Sub CreateReferences()
+        HRDataFunctions.gSetParameter("", "PNL", "UKPRN", "10001234")
         Data("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where EMP_ID = 'E100'")
         Open("frmCreateHESARef", Sub(frm) Answer(Sub() Handler(frm, "cmdNext_Click")))
         Result("staffId", Data("select STAFFID from PNLEMPHESAP where EMP_ID = 'E100'"))
