@@ -169,7 +169,8 @@ Partial Public Module HRDataFunctions
     Public Sub gsubSetValue(ByVal fld As Field, ByVal objValue As Object, Optional ByVal strFormat As String = "")
         If objValue Is Nothing OrElse IsDBNull(objValue) OrElse (TypeOf objValue Is String AndAlso Trim(objValue) = String.Empty) Then
             fld.Value = DBNull.Value
-        ElseIf strFormat <> String.Empty AndAlso TypeOf objValue Is String Then
+        ElseIf Len(strFormat) > 1 AndAlso TypeOf objValue Is String Then
+            ' A one-letter strFormat is a data type code ("S", "D", "N", "Y"), not a date format.
             Dim dtmValue As Date
             If Date.TryParseExact(Trim(objValue), strFormat, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtmValue) Then
                 fld.Value = dtmValue

@@ -129,7 +129,31 @@ Public Class HesaTests
         Assert.Equal("P252010001234561       ", results("line"))
     End Sub
 
+    <Fact>
+    Public Sub SynchroniseMakesHesaRecordsFromTheSynchronisationNote()
+        Dim results = Drive("Synchronise")
+        Assert.Equal("Process completed.", results("status"))
+        Assert.Equal("2021-09-01", results("person"))
+        Assert.Equal("Dr,S", results("employee"))
+    End Sub
+
+    <Fact>
+    Public Sub AnalyseDataRefreshesTheChecksAndExportsThem()
+        Dim results = Drive("AnalyseData")
+        Assert.Equal("1", results("checks"))
+        Assert.Equal("True", results("exported"))
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveCopiesTheSystemDataToANewCompany()
+        Dim results = Drive("ArchiveData")
+        Assert.Equal("Process Completed!", results("status"))
+        Assert.Equal("HESA 2025 archive", results("company"))
+        Assert.Equal("2,2", results("employees"))
+    End Sub
+
 End Class
+
 
 
 ''' <summary>The query engine stand-in on a free port of 127.0.0.1 for the tests of this class.</summary>

@@ -196,4 +196,57 @@ Partial Module Driver
         Result("line", IO.File.ReadAllLines(file)(0).Substring(0, 23))
     End Sub
 
+    ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>
+    Private Sub Synchronise()
+        Data("delete from ADMNOTE where SEQ_ID = '9101'")
+        Data("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE EMP_ID = ''E101''')")
+        Data("delete from PNLEMPHESAP where EMP_ID = 'E101'")
+        For Each setting In {"HESASQL_ID=9101", "RES_FIELD=REF", "NAME_FIELD=NAME", "FROM_FIELD=STARTED", "HESA_ID_FIELD=", "DOB_FIELD=", "TO_FIELD="}
+            HRDataFunctions.gSetParameter("", "PNL", setting.Split("="c)(0), setting.Split("="c)(1))
+        Next
+        Open("frmSynchronise", Sub(frm)
+                                   Answer(Sub() Handler(frm, "cmdNext_Click"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("person", Data("select date_format(DATEFHEI, '%Y-%m-%d') from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+        Result("employee", Data("select TITLE_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'") & "," & Data("select INITIALS from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+    End Sub
+
+    ''' <summary>Analyse data: the HESA data checks refreshed into the grid, then exported to a CSV file.</summary>
+    Private Sub AnalyseData()
+        Data("update PNLEMPHESAP set ETHNIC = NULL where EMP_ID = 'E100'")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-analysis.csv")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Open("frmAnalyseData", Sub(frm)
+                                   Answer(Sub() Handler(frm, "cmdRefresh_Click"))
+                                   Dim grid As Object = Member(frm, "gexMain")
+                                   Result("checks", CType(grid.DataSource, DataTable).Select("EMP_ID = 'E100' AND FIELD_ID = 'ETHNIC'").Length)
+                                   Answer(Sub() OnDialog(Sub() Handler(frm, "cmdExport_Click"), Sub(dialog)
+                                                                                                  All(dialog).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Items.Count = 0).Text = file
+                                                                                                  dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                                                                                              End Sub))
+                               End Sub)
+        Result("exported", IO.File.Exists(file) AndAlso IO.File.ReadAllText(file).Contains("ETHNIC"))
+    End Sub
+
+    Private Function All(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
+    End Function
+
+    ''' <summary>Archive data: the system data copied to a new archive company.</summary>
+    Private Sub ArchiveData()
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+            Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+        Next
+        Open("frmArchiveData", Sub(frm)
+                                   Member(frm, "chkSystem").Checked = True
+                                   Member(frm, "txtReference").Text = "ARCH1"
+                                   Member(frm, "txtDESCRIPTION").Text = "HESA 2025 archive"
+                                   Answer(Sub() Run(frm, "subCreateEvent"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("company", Data("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
+        Result("employees", Data("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Data("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
+    End Sub
+
 End Module
