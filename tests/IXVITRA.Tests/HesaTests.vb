@@ -152,7 +152,16 @@ Public Class HesaTests
         Assert.Equal("2,2", results("employees"))
     End Sub
 
+    <Fact>
+    Public Sub HesaTreeListsTheScreensAndOpensEachOnce()
+        Dim results = Drive("HesaTree")
+        Assert.Equal("16", results("screens"))
+        Assert.Equal("I", results("mode"))
+        Assert.Equal("1", results("shown"))
+    End Sub
+
 End Class
+
 
 
 

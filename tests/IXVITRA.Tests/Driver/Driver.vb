@@ -124,8 +124,9 @@ Partial Module Driver
     End Function
 
     ''' <summary>Opens a HESA screen as the desktop does (FormLauncher); work runs on it while it is shown. Returns how many times it was shown.</summary>
-    Private Function Open(ByVal formName As String, ByVal work As Action(Of Object), Optional ByVal mode As String = "", Optional ByVal code As String = "") As Integer
+    Private Function Open(ByVal formName As String, ByVal work As Action(Of Object), Optional ByVal mode As String = "", Optional ByVal code As String = "", Optional ByVal launch As Action = Nothing) As Integer
         Dim forms As LanveRix.FormLauncher = Member(Member(desktop, "DrarovikEnv"), "Forms")
+        If launch Is Nothing Then launch = Sub() forms.LaunchDotNetForm("IXVITRA", formName, Nothing, Nothing, mode, code)
         Dim times As Integer = 0
         Dim again As Action(Of Form) = Nothing
         again = Sub(frm)
@@ -152,7 +153,7 @@ Partial Module Driver
                                    Next
                                End Sub
         timer.Start()
-        Answer(Sub() forms.LaunchDotNetForm("IXVITRA", formName, Nothing, Nothing, mode, code))
+        Answer(launch)
         timer.Stop()
         Return times
     End Function

@@ -250,3 +250,31 @@ Partial Module Driver
     End Sub
 
 End Module
+
+''' <summary>The HESA tree of the desktop: its screens listed, and a node opening its screen once.</summary>
+Partial Module Driver
+
+    Private Sub HesaTree()
+        Dim list As Dictionary(Of String, Modules.IDrarovikModule) = Member(desktop, "moduleList")
+        Dim bar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", list("HESA").BBL, bar)
+        Dim nodes As New List(Of Infragistics.Win.UltraWinTree.UltraTreeNode)
+        For Each group As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup In bar.Groups
+            For Each tree As Infragistics.Win.UltraWinTree.UltraTree In group.Container.Controls.OfType(Of Infragistics.Win.UltraWinTree.UltraTree)
+                AddNodes(tree.Nodes, nodes)
+            Next
+        Next
+        Result("screens", nodes.Where(Function(n) n.Key.StartsWith("IXVITRA.")).Count())
+        Dim node = nodes.First(Function(n) n.Key = "IXVITRA.frmFloodTemplates.I")
+        Result("shown", Open("frmFloodTemplates", Sub(frm) Result("mode", Member(frm, "mstrMode")), launch:=Sub() Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))))
+    End Sub
+
+    Private Sub AddNodes(ByVal nodes As IEnumerable, ByVal found As List(Of Infragistics.Win.UltraWinTree.UltraTreeNode))
+        For Each node As Infragistics.Win.UltraWinTree.UltraTreeNode In nodes
+            found.Add(node)
+            AddNodes(node.Nodes, found)
+        Next
+    End Sub
+
+End Module
