@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds, starts the local MariaDB and starts one program under Xvfb (or on $DISPLAY when set):
-#   bash scripts/start.sh selvoza        the main program (login, then the desktop)
+#   bash scripts/start.sh selvoza        the main program (login, then the desktop), with the query
+#                                        engine stand-in on 127.0.0.1:8766
 #   bash scripts/start.sh connmgr        the connection manager
 #   bash scripts/start.sh recandportws   the RecAndPortWs web service host on 127.0.0.1
 set -euo pipefail
@@ -11,7 +12,10 @@ bash database/start.sh
 x=(xvfb-run -a)
 [ -n "${DISPLAY:-}" ] && x=()
 case "${1:-selvoza}" in
-  selvoza) cd run/System && exec "${x[@]}" mono SelvoZa.exe ;;
+  selvoza)
+    # the query engine web service stand-in that the HESA module's browsers read (WebRef)
+    mono stubs/QueryEngine/bin/Debug/QueryEngine.exe 8766 &
+    cd run/System && exec "${x[@]}" mono SelvoZa.exe ;;
   connmgr)
     # the connection manager lists the configurations of the shared app-data folder
     d=/usr/share/DrarovikSystems/SelvoZa
