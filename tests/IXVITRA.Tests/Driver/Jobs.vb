@@ -38,7 +38,7 @@ Partial Module Driver
                                                                  End Sub)
         Result("template", Member(frm, "txtQUERY_ID").Text)
         Result("rows", Member(frm, "gexMain").RowCount)
-        Data("update PNLEMPMST set SURNAME = 'Refreshed' where EMP_ID = 'E101'")
+        Data("update PNLEMPMST set SURNAME = 'Refreshed' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
         Handler(frm, "cmdRefresh_Click")
         Member(frm, "gexMain").Row = 1
         Result("refreshed", Member(frm, "gexMain").GetValue("SURNAME") & "," & Member(frm, "gexMain").RowCount)
@@ -74,7 +74,7 @@ Partial Module Driver
     Private Sub SqlNote()
         Dim frm As Object = ModuleForm("frmSQL")
         OnDialog(Sub() frm.GetArguments(""), Sub(dialog)
-                                                 Member(dialog, "txtSQL").Text = "SELECT EMP_ID, SURNAME FROM PNLEMPMST"
+                                                 Member(dialog, "txtSQL").Text = "SELECT EMP_ID, SURNAME FROM PNLEMPMST WHERE VARIATION_ID = 'SELV'"
                                                  Member(dialog, "txtTitle").Text = "HESA staff note"
                                                  Handler(dialog, "cmdTest_Click")
                                                  Result("tested", Member(dialog, "gexMain").RowCount)
@@ -104,15 +104,15 @@ Partial Module Driver
     ''' <summary>Create HESA references: a staff identifier for each person record with a start date and none yet.</summary>
     Private Sub CreateReferences()
         HRDataFunctions.gSetParameter("", "PNL", "UKPRN", "10001234")
-        Data("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where EMP_ID = 'E100'")
+        Data("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmCreateHESARef", Sub(frm) Answer(Sub() Handler(frm, "cmdNext_Click")))
-        Result("staffId", Data("select STAFFID from PNLEMPHESAP where EMP_ID = 'E100'"))
-        Result("hesaId", Data("select HESA_ID from PNLEMPMST where EMP_ID = 'E100'"))
+        Result("staffId", Data("select STAFFID from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("hesaId", Data("select HESA_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Create empty records: a contract record for each employee and contract of a browser template.</summary>
     Private Sub CreateEmpty()
-        Data("delete from PNLEMPHESAC")
+        Data("delete from PNLEMPHESAC where VARIATION_ID = 'SELV'")
         Open("frmCreateEmpty", Sub(frm)
                                    Member(frm, "optBrowser").Checked = True
                                    LookUp(frm, "HESA staff")
@@ -122,7 +122,7 @@ Partial Module Driver
                                    Answer(Sub() Run(frm, "subCreateEvent"))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("contracts", Data("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC"))
+        Result("contracts", Data("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
     End Sub
 
     ''' <summary>Picks a query engine template in the template lookup that the form's lookup button opens.</summary>
@@ -136,7 +136,7 @@ Partial Module Driver
 
     ''' <summary>Global flood: a person data item set over a template's employees whose value is the one given.</summary>
     Private Sub GlobalFlood()
-        Data("update PNLEMPHESAP set SEX = '1' where EMP_ID = 'E100'")
+        Data("update PNLEMPHESAP set SEX = '1' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmGlobalFlood", Sub(frm)
                                    Dim templates As Object = Member(frm, "cboQUERY_ID")
                                    templates.Row = CType(templates.DataSource, DataTable).Rows.IndexOf(CType(templates.DataSource, DataTable).Select("template_id = 101")(0))
@@ -149,7 +149,7 @@ Partial Module Driver
                                    Answer(Sub() Run(frm, "subCreateEvent"))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("sex", Data("select SEX from PNLEMPHESAP where EMP_ID = 'E100'"))
+        Result("sex", Data("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Global flood run: a flood template's rules carry a template column into the HESA records.</summary>
@@ -158,13 +158,13 @@ Partial Module Driver
         Data("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
         Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
         Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
-        Data("update PNLEMPHESAP set SEX = NULL where EMP_ID = 'E100'")
+        Data("update PNLEMPHESAP set SEX = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmGlobalFloodRun", Sub(frm)
                                       Dim table As DataTable = Member(frm, "gexMain").DataSource
                                       table.Select("CODE_ID = 'FTRUN'")(0)("RUN") = True
                                       Result("messages", Answer(Sub() Handler(frm, "cmdNext_Click")))
                                   End Sub)
-        Result("sex", Data("select SEX from PNLEMPHESAP where EMP_ID = 'E100'"))
+        Result("sex", Data("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Import values: a CSV file's column written into the person records of the employees it names.</summary>
@@ -178,13 +178,13 @@ Partial Module Driver
                                     Answer(Sub() Run(frm, "subCreateEvent"))
                                     Result("status", Member(frm, "objStatusLabel").Text)
                                 End Sub)
-        Result("values", Data("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where EMP_ID = 'E100'"))
+        Result("values", Data("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Prepare submission: the person return file written in HESA's fixed-length format.</summary>
     Private Sub PrepareSubmission()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-person.txt")
-        Data("update PNLEMPHESAP set STAFFID = '2010001234561' where EMP_ID = 'E100'")
+        Data("update PNLEMPHESAP set STAFFID = '2010001234561' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmHESAExport", Sub(frm)
                                   Member(frm, "optPERSON").Checked = True
                                   Member(frm, "optHESA").Checked = True
@@ -199,8 +199,8 @@ Partial Module Driver
     ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>
     Private Sub Synchronise()
         Data("delete from ADMNOTE where SEQ_ID = '9101'")
-        Data("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE EMP_ID = ''E101''')")
-        Data("delete from PNLEMPHESAP where EMP_ID = 'E101'")
+        Data("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE VARIATION_ID = ''SELV'' AND EMP_ID = ''E101''')")
+        Data("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
         For Each setting In {"HESASQL_ID=9101", "RES_FIELD=REF", "NAME_FIELD=NAME", "FROM_FIELD=STARTED", "HESA_ID_FIELD=", "DOB_FIELD=", "TO_FIELD="}
             HRDataFunctions.gSetParameter("", "PNL", setting.Split("="c)(0), setting.Split("="c)(1))
         Next
@@ -214,7 +214,7 @@ Partial Module Driver
 
     ''' <summary>Analyse data: the HESA data checks refreshed into the grid, then exported to a CSV file.</summary>
     Private Sub AnalyseData()
-        Data("update PNLEMPHESAP set ETHNIC = NULL where EMP_ID = 'E100'")
+        Data("update PNLEMPHESAP set ETHNIC = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-analysis.csv")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Open("frmAnalyseData", Sub(frm)
@@ -247,6 +247,9 @@ Partial Module Driver
                                End Sub)
         Result("company", Data("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
         Result("employees", Data("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Data("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+            Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+        Next
     End Sub
 
 End Module
