@@ -42,6 +42,7 @@ Partial Module Driver
         Handler(frm, "cmdRefresh_Click")
         Member(frm, "gexMain").Row = 1
         Result("refreshed", Member(frm, "gexMain").GetValue("SURNAME") & "," & Member(frm, "gexMain").RowCount)
+        Data("update PNLEMPMST set SURNAME = 'Jones' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
         frm.Dispose()
     End Sub
 
