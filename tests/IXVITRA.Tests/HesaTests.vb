@@ -65,12 +65,14 @@ Public Class HesaTests
     End Sub
 
     <Fact>
-    Public Sub FloodTemplatesAreInsertedAmendedAndDeletedAndADuplicateCodeIsRefused()
+    Public Sub FloodTemplatesAndRulesAreInsertedAmendedAndDeletedAndADuplicateCodeIsRefused()
         Dim results = Drive("FloodTemplates")
         Assert.Equal("1", results("shown"))
         Assert.Equal("Sex mapping", results("insert"))
         Assert.Equal("This template record already exists", results("duplicate"))
         Assert.Equal("Sex from payroll", results("amended"))
+        Assert.Equal("F2,M1", results("rules"))
+        Assert.Equal("M9", results("rulesAfter"))
         Assert.Equal("0,0", results("deleted"))
     End Sub
 

@@ -49,18 +49,36 @@ Partial Module Driver
     ''' <summary>Flood templates: a new one saved (the desktop opens it once), a duplicate code refused, one amended, one deleted with its rules.</summary>
     Private Sub FloodTemplates()
         Data("delete from PNLSIRTT where CODE_ID in ('FT1', 'FT2')")
-        Data("delete from PNLSIRTR where TEMPLATE_ID = 'FT2'")
+        Data("delete from PNLSIRTR where TEMPLATE_ID in ('FT1', 'FT2')")
         Result("shown", Open("frmFloodTemplates", Sub(frm) Result("insert", Save(frm, "FT1", "Sex mapping")), "I"))
         Open("frmFloodTemplates", Sub(frm) Result("duplicate", Save(frm, "FT1", "Again")), "I")
         Open("frmFloodTemplates", Sub(frm)
                                       Member(frm, "txtDESCRIPTION").Text = "Sex from payroll"
                                       Handler(frm, "cmdOK_Click")
+                                      Rule(frm, "cmdNew_Click", "M", "1")
+                                      Rule(frm, "cmdNew_Click", "F", "2")
+                                      Result("rules", Data("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
+                                      Member(frm, "gexRules").Row = 0
+                                      Rule(frm, "cmdAmend_Click", Nothing, "9")
+                                      Member(frm, "gexRules").Row = 1
+                                      Rule(frm, "cmdDelete_Click", Nothing, Nothing)
+                                      Result("rulesAfter", Data("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
                                   End Sub, "A", "FT1")
         Result("amended", Data("select DESCRIPTION from PNLSIRTT where CODE_ID = 'FT1'"))
         Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID) values ('SELV', 'FT2', 'Old', 'A')")
         Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 901, 'FT2', 'M', '1')")
         Open("frmFloodTemplates", Sub(frm) Handler(frm, "cmdOK_Click"), "D", "FT2")
         Result("deleted", Data("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Data("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
+    End Sub
+
+    ''' <summary>A rule button of the flood template opens the rules screen (modeless); its values are typed and saved.</summary>
+    Private Sub Rule(ByVal template As Object, ByVal button As String, ByVal source As String, ByVal dest As String)
+        Handler(template, button)
+        Dim rules As Form = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Name = "frmFloodRules")
+        If source IsNot Nothing Then Member(rules, "txtFROM").Text = source
+        If dest IsNot Nothing Then Member(rules, "txtTO").Text = dest
+        Answer(Sub() Handler(rules, "cmdOK_Click"))
+        Handler(template, "frmFloodTemplates_Activated")
     End Sub
 
     Private Function Save(ByVal frm As Object, ByVal code As String, ByVal description As String) As String
