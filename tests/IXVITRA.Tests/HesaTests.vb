@@ -1,0 +1,194 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports Xunit
+
+''' <summary>
+''' The HESA module's jobs (issue 22) on the seeded database (database/start.sh). Each runs in the
+''' test driver (Driver/), which opens the desktop behind the licence check from a folder laid out
+''' like run/ and opens the module's screens through the desktop's FormLauncher, against the query
+''' engine stand-in (stubs/QueryEngine) that the tests start on a free port.
+''' </summary>
+Public Class HesaTests
+    Implements IClassFixture(Of QueryEngineFixture)
+
+    Private ReadOnly engine As QueryEngineFixture
+
+    Public Sub New(ByVal engine As QueryEngineFixture)
+        Me.engine = engine
+    End Sub
+
+    Private Function Drive(ByVal job As String, Optional ByVal again As Boolean = True) As Dictionary(Of String, String)
+        Dim driver As String = Path.Combine(QueryEngineFixture.Root, "tests", "IXVITRA.Tests", "Driver", "bin", "Debug", "IXVITRA.TestDriver.exe")
+        Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job & " " & engine.Url) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim results As New Dictionary(Of String, String)
+        Using run As Process = Process.Start(start)
+            Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
+            Dim output As String = run.StandardOutput.ReadToEnd()
+            Assert.True(run.WaitForExit(120000), job & " did not finish")
+            ' The X display now and then refuses a new program at its start: the job runs once more.
+            If again AndAlso output.Contains("Could not open display") Then Return Drive(job, False)
+            Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
+            For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                Dim at As Integer = line.IndexOf("="c)
+                If at > 0 Then results(line.Substring(0, at)) = line.Substring(at + 1).TrimEnd(ControlChars.Cr)
+            Next
+        End Using
+        Return results
+    End Function
+
+    <Fact>
+    Public Sub SystemDefinitionsAreSaved()
+        Dim results = Drive("SystemDefinitions")
+        Assert.Equal("1", results("shown"))
+        Assert.Equal("10007777", results("ukprn"))
+        Assert.Equal("EMP_ID", results("resField"))
+    End Sub
+
+    <Fact>
+    Public Sub TestWebServiceReachesTheQueryEngine()
+        Assert.Equal("Test completed", Drive("TestWebService")("status"))
+    End Sub
+
+    <Fact>
+    Public Sub BrowserViewLooksUpATemplateAndRefreshesIt()
+        Dim results = Drive("BrowserView")
+        Assert.Equal("Staff names", results("template"))
+        Assert.Equal("2", results("rows"))
+        Assert.Equal("Refreshed,2", results("refreshed"))
+    End Sub
+
+    <Fact>
+    Public Sub FloodTemplatesAndRulesAreInsertedAmendedAndDeletedAndADuplicateCodeIsRefused()
+        Dim results = Drive("FloodTemplates")
+        Assert.Equal("1", results("shown"))
+        Assert.Equal("Sex mapping", results("insert"))
+        Assert.Equal("This template record already exists", results("duplicate"))
+        Assert.Equal("Sex from payroll", results("amended"))
+        Assert.Equal("F2,M1", results("rules"))
+        Assert.Equal("M9", results("rulesAfter"))
+        Assert.Equal("0,0", results("deleted"))
+    End Sub
+
+    <Fact>
+    Public Sub SqlNoteIsTestedAndSavedWithItsTitle()
+        Dim results = Drive("SqlNote")
+        Assert.Equal("2", results("tested"))
+        Assert.Equal("HESA staff note", results("title"))
+        Assert.Equal("SELECT EMP_ID, SURNAME FROM PNLEMPMST WHERE VARIATION_ID = 'SELV'", results("text"))
+    End Sub
+
+    <Fact>
+    Public Sub ToolkitRegistrationIsSaved()
+        Dim results = Drive("ToolkitRegistration")
+        Assert.Equal("True", results("path"))
+        Assert.Equal(" -v ", results("args"))
+    End Sub
+
+    <Fact>
+    Public Sub HesaReferencesAreCreatedFromTheStartYearAndUkprn()
+        Dim results = Drive("CreateReferences")
+        Assert.Matches("^201234\d{7}$", results("staffId"))
+        Assert.Equal(results("staffId"), results("hesaId"))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyContractRecordsAreCreatedForATemplatesEmployees()
+        Dim results = Drive("CreateEmpty")
+        Assert.Equal("2 Contract record(s) created.", results("status"))
+        Assert.Equal("E100:E100-1,E101:E101-1", results("contracts"))
+    End Sub
+
+    <Fact>
+    Public Sub GlobalFloodSetsADataItemOverATemplatesEmployees()
+        Dim results = Drive("GlobalFlood")
+        Assert.Equal("1 employee(s) amended.", results("status"))
+        Assert.Equal("2", results("sex"))
+    End Sub
+
+    <Fact>
+    Public Sub GlobalFloodRunMapsATemplateColumnThroughTheRules()
+        Dim results = Drive("GlobalFloodRun")
+        Assert.Equal("Are you sure you wish to continue?|Process Complete", results("messages"))
+        Assert.Equal("1", results("sex"))
+    End Sub
+
+    <Fact>
+    Public Sub ValuesAreImportedFromCsv()
+        Dim results = Drive("ImportValues")
+        Assert.Equal("Update completed successfully", results("status"))
+        Assert.Equal("10,GB", results("values"))
+    End Sub
+
+    <Fact>
+    Public Sub PrepareSubmissionWritesTheReturnFile()
+        Dim results = Drive("PrepareSubmission")
+        Assert.Equal("Export completed successfully.", results("status"))
+        Assert.Equal("P252010001234561       ", results("line"))
+    End Sub
+
+    <Fact>
+    Public Sub SynchroniseMakesHesaRecordsFromTheSynchronisationNote()
+        Dim results = Drive("Synchronise")
+        Assert.Equal("Process completed.", results("status"))
+        Assert.Equal("2021-09-01", results("person"))
+        Assert.Equal("Dr,S", results("employee"))
+    End Sub
+
+    <Fact>
+    Public Sub AnalyseDataRefreshesTheChecksAndExportsThem()
+        Dim results = Drive("AnalyseData")
+        Assert.Equal("1", results("checks"))
+        Assert.Equal("True", results("exported"))
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveCopiesTheSystemDataToANewCompany()
+        Dim results = Drive("ArchiveData")
+        Assert.Equal("Process Completed!", results("status"))
+        Assert.Equal("HESA 2025 archive", results("company"))
+        Assert.Equal("2,2", results("employees"))
+    End Sub
+
+    <Fact>
+    Public Sub HesaTreeListsTheScreensAndOpensEachOnce()
+        Dim results = Drive("HesaTree")
+        Assert.Equal("16", results("screens"))
+        Assert.Equal("I", results("mode"))
+        Assert.Equal("1", results("shown"))
+    End Sub
+
+End Class
+
+
+
+
+''' <summary>The query engine stand-in on a free port of 127.0.0.1 for the tests of this class.</summary>
+Public Class QueryEngineFixture
+    Implements IDisposable
+
+    Public Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(QueryEngineFixture).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
+    Public ReadOnly Url As String
+    Private ReadOnly server As Process
+
+    Public Sub New()
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Root, "stubs", "QueryEngine", "bin", "Debug", "QueryEngine.exe") & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server.StandardOutput.ReadLine()
+        Url = "http://127.0.0.1:" & port & "/QueryEngine/QueryEngineService200606DotNet.asmx"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not server.HasExited Then server.Kill()
+    End Sub
+
+End Class
