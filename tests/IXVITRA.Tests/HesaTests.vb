@@ -11,7 +11,8 @@ Imports Xunit
 ''' The HESA module's jobs (issue 22) on the seeded database (database/start.sh). Each runs in the
 ''' test driver (Driver/), which opens the desktop behind the licence check from a folder laid out
 ''' like run/ and opens the module's screens through the desktop's FormLauncher, against the query
-''' engine stand-in (stubs/QueryEngine) that the tests start on a free port.
+''' engine stand-in (stubs/QueryEngine) that the tests start on a free port. The company's seeded
+''' employees are E100, E101 and issue 21's E210, E211 and E212.
 ''' </summary>
 Public Class HesaTests
     Implements IClassFixture(Of QueryEngineFixture)
@@ -60,8 +61,8 @@ Public Class HesaTests
     Public Sub BrowserViewLooksUpATemplateAndRefreshesIt()
         Dim results = Drive("BrowserView")
         Assert.Equal("Staff names", results("template"))
-        Assert.Equal("2", results("rows"))
-        Assert.Equal("Refreshed,2", results("refreshed"))
+        Assert.Equal("5", results("rows"))
+        Assert.Equal("Refreshed,5", results("refreshed"))
     End Sub
 
     <Fact>
@@ -79,7 +80,7 @@ Public Class HesaTests
     <Fact>
     Public Sub SqlNoteIsTestedAndSavedWithItsTitle()
         Dim results = Drive("SqlNote")
-        Assert.Equal("2", results("tested"))
+        Assert.Equal("5", results("tested"))
         Assert.Equal("HESA staff note", results("title"))
         Assert.Equal("SELECT EMP_ID, SURNAME FROM PNLEMPMST WHERE VARIATION_ID = 'SELV'", results("text"))
     End Sub
@@ -101,8 +102,8 @@ Public Class HesaTests
     <Fact>
     Public Sub EmptyContractRecordsAreCreatedForATemplatesEmployees()
         Dim results = Drive("CreateEmpty")
-        Assert.Equal("2 Contract record(s) created.", results("status"))
-        Assert.Equal("E100:E100-1,E101:E101-1", results("contracts"))
+        Assert.Equal("5 Contract record(s) created.", results("status"))
+        Assert.Equal("E100:E100-1,E101:E101-1,E210:E210-1,E211:E211-1,E212:E212-1", results("contracts"))
     End Sub
 
     <Fact>
@@ -153,7 +154,7 @@ Public Class HesaTests
         Dim results = Drive("ArchiveData")
         Assert.Equal("Process Completed!", results("status"))
         Assert.Equal("HESA 2025 archive", results("company"))
-        Assert.Equal("2,2", results("employees"))
+        Assert.Equal("5,5", results("employees"))
     End Sub
 
     <Fact>
