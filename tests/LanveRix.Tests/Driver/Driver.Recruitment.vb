@@ -209,9 +209,12 @@ Partial Module Driver
 
     ''' <summary>A candidate appointed from the candidate screen becomes an employee.</summary>
     Private Sub Appoint()
-        For Each table As String In {"PNLEMPMST", "PNLEMPHST", "PNLEMPA75"}
-            HRDataFunctions.gfncExecute("DELETE FROM " & table & " WHERE EMP_ID = 'E900'", "")
-        Next
+        Dim removeEmployee As Action = Sub()
+                                           For Each table As String In {"PNLEMPMST", "PNLEMPHST", "PNLEMPA75"}
+                                               HRDataFunctions.gfncExecute("DELETE FROM " & table & " WHERE EMP_ID = 'E900'", "")
+                                           Next
+                                       End Sub
+        removeEmployee()
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC903'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC903'", "")
         HRDataFunctions.gfncExecute("INSERT INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS, WEEKS_PER_YEAR) VALUES ('SELV', 'VAC903', 'Librarian', 'YORK', 30, 39)", "")
@@ -222,6 +225,8 @@ Partial Module Driver
         Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
         Result("location", Sql("SELECT LOC_ID FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
         Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '0000000903'"))
+        ' The other tests count the seeded employees: the one appointed here does not stay.
+        removeEmployee()
     End Sub
 
     ''' <summary>The job-board stand-in started on a free port of 127.0.0.1, the ADM parameter named pointed at it.</summary>
