@@ -7,15 +7,9 @@ Namespace GPADDUO
 
     <ComVisible(True), ProgId("GPADDUO.Address")>
     Public Class Address
+        Inherits UpdateObject
 
         Private Shared ReadOnly Fields() As String = {"NAME", "ADD_1", "ADD_2", "ADD_3", "ADD_4", "ADD_5", "POST_CODE", "COUNTRY_ID", "PHONE_OFFICE", "PHONE_HOME", "PHONE_FAX", "E_MAIL"}
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
 
         ''' <summary>Saves the address; a blank id gets a new one (ADM ADRES_ID counter), given back in strAddId.</summary>
         Public Function UpdateAddress(ByRef strAddId As String, ByVal strName As String, ByVal strAdd1 As String, ByVal strAdd2 As String, ByVal strAdd3 As String, ByVal strAdd4 As String, ByVal strAdd5 As String, ByVal strPostCode As String, ByVal strCountry As String, ByVal strPhoneOffice As String, ByVal strPhoneHome As String, ByVal strPhoneFax As String, ByVal strEmail As String) As Boolean

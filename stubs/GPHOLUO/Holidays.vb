@@ -10,19 +10,13 @@ Namespace GPHOLUO
 
     <ComVisible(True), ProgId("GPHOLUO.Holidays")>
     Public Class Holidays
+        Inherits UpdateObject
 
         Private Shared ReadOnly Fields() As String = {"EMP_ID", "HOL_START_DATE", "DEFAULT_HOURS_PER_DAY", "HOURS_WRK_YEAR", "DAYS_WRK_WEEK", "DAYS_WRK_YEAR",
             "HOURS_WRK_MON", "HOURS_WRK_TUE", "HOURS_WRK_WED", "HOURS_WRK_THU", "HOURS_WRK_FRI", "HOURS_WRK_SAT", "HOURS_WRK_SUN",
             "HOURS_GRD_YEAR", "DAYS_GRD_YEAR", "HOURS_ALL_YEAR", "DAYS_ALL_YEAR", "HOURS_ADG_YEAR", "DAYS_ADG_YEAR", "HOURS_ADD_YEAR", "DAYS_ADD_YEAR",
             "HOURS_NWD_YEAR", "DAYS_NWD_YEAR", "HOURS_EXC_YEAR", "DAYS_EXC_YEAR", "HOURS_TOT_YEAR", "DAYS_TOT_YEAR", "HOURS_TKN_YEAR", "DAYS_TKN_YEAR",
             "DAYS_BAL_YEAR", "HOURS_BAL_YEAR", "DAYS_PCT_YEAR", "HOURS_PCT_YEAR", "DAYS_CARRY_OVER", "HOURS_CARRY_OVER"}
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
 
         ''' <summary>One record of the balance; none when the employee has no holiday year started.</summary>
         Public Function ExtractData(ByVal strEmpId As String, ByVal strCatId As String, ByVal strHours As String) As ADODB.Recordset

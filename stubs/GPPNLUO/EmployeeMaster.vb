@@ -9,14 +9,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.EmployeeMaster")>
     Public Class EmployeeMaster
-
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         ''' <summary>One item of the employee as text (dates in strFormat, else dd/MM/yyyy); "" when absent.</summary>
         Public Function GetDataItem(ByVal strEmpId As String, ByVal strField As String, Optional ByVal strFormat As String = "") As String

@@ -9,13 +9,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.EmployeeHistory")>
     Public Class EmployeeHistory
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         Public Function Transaction(ByRef strData As String) As Boolean
             Return InsertRecord("PNLEMPHST", mstrVariation, strData)
@@ -24,13 +18,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.EmployeeA75")>
     Public Class EmployeeA75
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         Public Function Transaction(ByRef strData As String) As Boolean
             Dim args = Arguments(strData)
@@ -42,13 +30,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.EmployeeQualification")>
     Public Class EmployeeQualification
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         Public Function Transaction(ByRef strData As String) As Boolean
             Return InsertRecord("PNLEMPQUA", mstrVariation, strData)

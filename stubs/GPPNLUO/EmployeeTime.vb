@@ -11,14 +11,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.EmployeeTime")>
     Public Class EmployeeTime
-
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         ''' <summary>MODE I adds a timesheet (SEQ_ID given back), MODE A amends the one of SEQ_ID.</summary>
         Public Function Transaction(ByRef strData As String) As Boolean

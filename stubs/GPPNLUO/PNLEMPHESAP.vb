@@ -10,14 +10,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.PNLEMPHESAP")>
     Public Class PNLEMPHESAP
-
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         ''' <summary>
         ''' RECORDS PERSON: a person record for each employee of EMP_ID_LIST ("-!-" separated) that has

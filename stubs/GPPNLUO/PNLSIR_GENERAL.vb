@@ -10,14 +10,7 @@ Namespace GPPNLUO
 
     <ComVisible(True), ProgId("GPPNLUO.PNLSIR_GENERAL")>
     Public Class PNLSIR_GENERAL
-
-        Private mstrVariation As String
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         Public Sub ImportFromCSV(ByRef strArguments As String)
             Dim args = Arguments(strArguments)

@@ -22,7 +22,7 @@ Public Class HesaTests
         Me.engine = engine
     End Sub
 
-    Private Function Drive(ByVal job As String, Optional ByVal again As Boolean = True) As Dictionary(Of String, String)
+    Private Function Drive(ByVal job As String) As Dictionary(Of String, String)
         Dim driver As String = Path.Combine(QueryEngineFixture.Root, "tests", "IXVITRA.Tests", "Driver", "bin", "Debug", "IXVITRA.TestDriver.exe")
         Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job & " " & engine.Url) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}
@@ -32,8 +32,6 @@ Public Class HesaTests
             Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
             Dim output As String = run.StandardOutput.ReadToEnd()
             Assert.True(run.WaitForExit(120000), job & " did not finish")
-            ' The X display now and then refuses a new program at its start: the job runs once more.
-            If again AndAlso output.Contains("Could not open display") Then Return Drive(job, False)
             Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
             For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
                 Dim at As Integer = line.IndexOf("="c)
