@@ -76,10 +76,10 @@ Public Class StaffData
     Run("delete from PNLFEWEMPROLMAP where VARIATION_ID = ? and EMP_ID = ?", HRGlobalVariables.VARIATION_ID(), empId)
   End Sub
 
-  ''' <summary>Writes the roles; a role with no map id yet gets one from the sequence.</summary>
+  ''' <summary>Writes the roles; a role with no map id yet gets the table's next one, as frmPersonFewMaintenance numbers them.</summary>
   Public Sub UpdateEmployeeJobRoles(jobRoles As List(Of FEWEmployeeRole))
     For Each role As FEWEmployeeRole In jobRoles
-      If Trim(role.map_id) = "" Then role.map_id = HRDataFunctions.SEQ_ID("", "EVENT")
+      If Trim(role.map_id) = "" Then role.map_id = CStr(Val(Text(Run("select max(MAP_ID) as MAP_ID from PNLFEWEMPROLMAP"), "MAP_ID")) + 1)
       Run("insert into PNLFEWEMPROLMAP (VARIATION_ID, MAP_ID, EMP_ID, ROLE_ID, SUBROLE_ID, U_VERSION, USE_STATUS_ID) values (?, ?, ?, ?, ?, ?, 'A')",
         role.variation_id, role.map_id, role.emp_id, role.role_id, Value(role.subrole_id), role.u_version)
     Next
