@@ -456,8 +456,7 @@ Public Class Accidents
                     End If
                 Else
                     ' Non-employees keep the birth date stored on the accident row.
-                    gsubGetValue(.Fields("DATE_BIRTH"), strPdDateBirth, "")
-                    strPdDateBirth = Format(strPdDateBirth, "dd/MM/yyyy")
+                    gsubGetValue(.Fields("DATE_BIRTH"), strPdDateBirth, "dd/MM/yyyy")
                 End If
 
                 ' Student name, address and birth date come live from the QLS connection, not from

@@ -58,10 +58,9 @@ Partial Public Class frmAccidentRecord
     Friend WithEvents cboINC_TYPE_ID As System.Windows.Forms.ComboBox
 
     ''' <summary>
-    ''' Holds Nothing until an instance is assigned. Any call through it before that throws a
-    ''' NullReferenceException.
+    ''' The accident class the form reads and saves its record through.
     ''' </summary>
-    Private UpdateClass As Accidents
+    Private UpdateClass As New Accidents
     ''' <summary>
     ''' One As clause covers every name in the list, so all four of these fields are String. None of
     ''' them starts out as an empty string: each stays Nothing until it is assigned.
@@ -90,9 +89,8 @@ Partial Public Class frmAccidentRecord
     Private mbolQLSIntegrated As Boolean
     Private mbolUserEnquiryOnly As Boolean
     ''' <summary>
-    ''' Declared without New, so this stays Nothing until a list is assigned. Calling Add or Count
-    ''' before then throws a NullReferenceException. An ArrayList holds items as Object, so it does
-    ''' not check what is added.
+    ''' The listed body parts. An ArrayList holds items as Object, so it does not check what is
+    ''' added.
     ''' </summary>
-    Private marrBODY_PART_ID As System.Collections.ArrayList
+    Private marrBODY_PART_ID As New System.Collections.ArrayList
 End Class

@@ -419,6 +419,8 @@ Partial Public Class frmMain
     Public Sub MaintenanceFormClosedCallBack(ByVal formMode As String, ByVal refreshGrid As Boolean)
 
         With MainToolbarManager.Ribbon.Tabs("Form")
+            ' A form docked from the tree (not from a grid) opened no Form tab: nothing to restore.
+            If .Tag Is Nothing Then Exit Sub
 
             For n As Integer = 0 To MainToolbarManager.Ribbon.Tabs.Count - 2
                 MainToolbarManager.Ribbon.Tabs(n).UIElement.Enabled = True

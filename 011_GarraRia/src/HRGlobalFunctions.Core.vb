@@ -16,12 +16,19 @@ Partial Public Module HRGlobalFunctions
 #Region "Arguments"
 
     ''' <summary>
-    ''' Appends "&lt;NAME&gt;value&lt;/NAME&gt;" to an argument string; gfncGetArgument reads
-    ''' the first tag of a name, so callers blank the string before rebuilding a reply.
+    ''' Sets "&lt;NAME&gt;value&lt;/NAME&gt;" in an argument string: the value of the first tag of
+    ''' that name (the one gfncGetArgument reads) is replaced, else the tag is appended.
     ''' </summary>
     Public Sub gsubAddArgument(ByRef strArgList As String, ByVal strFieldName As String, ByVal objValue As Object)
         Dim strValue As String = If(objValue Is Nothing OrElse IsDBNull(objValue), String.Empty, objValue.ToString)
-        strArgList = strArgList & "<" & Trim(strFieldName) & ">" & strValue & "</" & Trim(strFieldName) & ">"
+        strFieldName = Trim(strFieldName)
+        Dim intStart As Integer = InStr(1, strArgList, "<" & strFieldName & ">", vbTextCompare)
+        Dim intEnd As Integer = If(intStart > 0, InStr(intStart, strArgList, "</" & strFieldName & ">", vbTextCompare), 0)
+        If intEnd > 0 Then
+            strArgList = Left(strArgList, intStart + Len(strFieldName) + 1) & strValue & Mid(strArgList, intEnd)
+        Else
+            strArgList = strArgList & "<" & strFieldName & ">" & strValue & "</" & strFieldName & ">"
+        End If
     End Sub
 
     Public Function gfncGetArgument(strArgList As String, strFieldName As String, Optional strDataType As String = "S") As String

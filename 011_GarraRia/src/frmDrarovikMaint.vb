@@ -95,6 +95,15 @@ Public Class frmDrarovikMaint
         ControlGroups.Groups(0).Expanded = True
     End Sub
 
+    ''' <summary>
+    ''' The mode and record key a launcher opens the form with (FormLauncher.LaunchDotNetForm, the
+    ''' late-bound call with two or three values); the form reads them when it loads.
+    ''' </summary>
+    Public Sub GetArguments(ByVal strMode As String, ByVal strKeyValue As String, Optional ByVal strEntity As String = "")
+        Mode = strMode
+        KeyValue = strKeyValue
+    End Sub
+
     Public Overridable Function ChildForm() As Form
         Throw New NotImplementedException("ChildForm must be overridden.")
     End Function

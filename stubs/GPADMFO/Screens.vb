@@ -78,10 +78,10 @@ Friend Module Screens
         End Select
     End Sub
 
-    ''' <summary>frmMADM010: edits the note ARG_2 (title and text); mode D deletes it.</summary>
+    ''' <summary>frmMADM010: edits the note ARG_2 (ADMNOTE SEQ_ID, as gfncNotes numbers it): title and text; mode D deletes it.</summary>
     Private Sub NoteScreen(env As Object, args As List(Of String))
         Dim noteId As String = If(args.Count > 1, args(1), String.Empty)
-        Dim rs As ADODB.Recordset = Run(env, "select TITLE_TEXT, NOTE_TEXT from ADMNOTE where NOTE_ID = ?", noteId)
+        Dim rs As ADODB.Recordset = Run(env, "select TITLE_TEXT, NOTE_TEXT from ADMNOTE where SEQ_ID = ?", noteId)
         Dim exists As Boolean = Not rs.EOF
         Dim title As New TextBox With {.Dock = DockStyle.Top, .Text = If(exists, Column(rs, "TITLE_TEXT"), String.Empty)}
         Dim text As New TextBox With {.Dock = DockStyle.Fill, .Multiline = True, .Text = If(exists, Column(rs, "NOTE_TEXT"), String.Empty)}
@@ -90,9 +90,9 @@ Friend Module Screens
             If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
         End Using
         If mode = "D" Then
-            Run(env, "delete from ADMNOTE where NOTE_ID = ?", noteId)
+            Run(env, "delete from ADMNOTE where SEQ_ID = ?", noteId)
         ElseIf exists Then
-            Run(env, "update ADMNOTE set TITLE_TEXT = ?, NOTE_TEXT = ? where NOTE_ID = ?", title.Text, text.Text, noteId)
+            Run(env, "update ADMNOTE set TITLE_TEXT = ?, NOTE_TEXT = ? where SEQ_ID = ?", title.Text, text.Text, noteId)
         Else
             Run(env, "insert into ADMNOTE (SEQ_ID, NOTE_ID, TITLE_TEXT, NOTE_TEXT) values (?, ?, ?, ?)", noteId, noteId, title.Text, text.Text)
         End If

@@ -1,0 +1,312 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Windows.Forms
+Imports GarraRia
+Imports GarraRia.Modules
+
+''' <summary>
+''' Accident Recording's and Session Contracts' jobs (issue 23), their screens opened by the
+''' desktop's form launcher as a module grid opens them (mode and key).
+''' </summary>
+Partial Module Driver
+
+    ''' <summary>The desktop's modules as the shell loads them; a module screen launched into the Modules tab.</summary>
+    Private Function LaunchModuleForm(ByVal library As String, ByVal form As String, ByVal mode As String, Optional ByVal key As String = "", Optional ByVal entity As String = "") As Control
+        ' A UK school's desktop: dates typed and shown day first, as the screens hand them back.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
+        SetMember(desktop, "moduleList", list)
+        Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
+        Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon
+        ribbon.SelectedTab = ribbon.Tabs("Modules")
+        Application.DoEvents()
+        Dim container As Control = Member(desktop, "ribbonScreenFactory")("Modules").FormContainer
+        Dim launcher As LanveRix.FormLauncher = Member(Member(desktop, "DrarovikEnv"), "Forms")
+        launcher.LaunchDotNetForm(library, form, container, AddressOf desktop.MaintenanceFormClosedCallBack, mode, key, entity)
+        Application.DoEvents()
+        Return If(container.Controls.Count = 0, Nothing, container.Controls(0))
+    End Function
+
+    Private Function AccidentForm(ByVal mode As String, Optional ByVal key As String = "") As frmDrarovikMaint
+        Return LaunchModuleForm("JSAccidentRecording", "frmAccidentRecord", mode, key, "PNLEMPACD")
+    End Function
+
+    Private Function ChainAt(c As Control, i As Integer) As String
+        For k = 1 To i
+            If c Is Nothing Then Return ""
+            c = c.Parent
+        Next
+        Return If(c Is Nothing, "", c.Name & ":" & c.Visible & ":" & c.IsHandleCreated)
+    End Function
+
+    Private Function SqlValue(ByVal query As String) As String
+        Return HRDataFunctions.gfncGetDataItemFromSQL(query, "", "")
+    End Function
+
+    ''' <summary>Every modal window opened while open runs is handed to action (or closed); their captions, joined.</summary>
+    Private Function OnDialogs(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing) As String
+        Dim shown As New List(Of String)
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If frm.Modal AndAlso Not before.Contains(frm) AndAlso frm.Visible Then
+                                           shown.Add(If(frm.Name = String.Empty, frm.Text, frm.Name))
+                                           before.Add(frm)
+                                           If action IsNot Nothing Then action(frm) Else frm.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        open()
+        timer.Stop()
+        Return String.Join("|", shown)
+    End Function
+
+    ''' <summary>The message of the first message box shown while open runs (it is answered OK).</summary>
+    Private Function MessageOf(ByVal open As Action) As String
+        Dim text As String = Nothing
+        OnDialog(open, Sub(box) text = CStr(Member(box, "msgbox_text")))
+        Return text
+    End Function
+
+    ''' <summary>Fills a new accident of a visitor as a user would, two body parts listed.</summary>
+    Private Sub FillVisitorAccident(ByVal frm As Control, ByVal name As String)
+        CType(FindControl(frm, "cboWHO_ID"), ComboBox).SelectedValue = "V"
+        FindControl(frm, "txtNAME").Text = name
+        FindControl(frm, "txtadd1").Text = "3 Mill Lane"
+        FindControl(frm, "txtpcode").Text = "YO8 2CC"
+        FindControl(frm, "dtpDATE_BIRTH").Text = New Date(1990, 2, 1).ToShortDateString()
+        FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 10).ToShortDateString()
+        FindControl(frm, "txtINC_TIME").Text = "09:30"
+        CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "SLIP"
+        FindControl(frm, "txtreported_by").Text = "Pat Reid"
+        FindControl(frm, "txtadd_1").Text = "4 Front Street"
+        Dim parts As ComboBox = FindControl(frm, "cboBODY_PART_ID")
+        For Each part As String In {"ARM", "LEG"}
+            parts.SelectedValue = part
+            ' The body part toolbar's Add, as its click raises the toolbar's ItemClicked.
+            Run(Member(frm, "tstMain"), "OnItemClicked", New ToolStripItemClickedEventArgs(Member(frm, "cmdNew")))
+        Next
+    End Sub
+
+    ''' <summary>A visitor's accident saved from a new accident screen, with its body parts, address and reporter.</summary>
+    Private Sub AccidentInsert()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE ACC_NAME = 'Chris Lowe'", "")
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        Dim seqId As String = frm.KeyValue
+        FillVisitorAccident(frm, "Chris Lowe")
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Dim row As String = "FROM PNLEMPACD WHERE VARIATION_ID = 'SELV' AND SEQ_ID = '" & seqId & "'"
+        Result("accident", SqlValue("SELECT CONCAT(WHO_ID, ' ', ACC_NAME, ' ', DATE_FORMAT(INC_DATE, '%Y-%m-%d'), ' ', INC_TIME, ' ', INC_TYPE_ID) " & row))
+        Result("bodyParts", SqlValue("SELECT GROUP_CONCAT(BODY_PART_ID ORDER BY BODY_PART_ID) FROM PNLEMPABP WHERE ACC_SEQ_ID = '" & seqId & "'"))
+        Result("address", SqlValue("SELECT CONCAT(NAME, ' ', ADD_1, ' ', POST_CODE) FROM ADMADRES WHERE SEQ_ID = (SELECT ADD_ID " & row & ")"))
+        Result("reporter", SqlValue("SELECT CONCAT(NAME, ' ', ADD_1) FROM ADMADRES WHERE SEQ_ID = (SELECT REPORTED_BY " & row & ")"))
+        Result("closed", frm.IsDisposed)
+    End Sub
+
+    ''' <summary>
+    ''' An accident with a cost, an action and a witness: viewed, amended, then deleted with them;
+    ''' the grid buttons open the cost, action and witness screens with the accident's key.
+    ''' </summary>
+    Private Sub AccidentAmendViewDelete()
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        Console.Error.WriteLine("DBG0 [" & CStr(Member(frm, "mstrFormPainted")) & "] " & String.Join(">", Enumerable.Range(0, 8).Select(Function(i) frm).Select(Function(f, i) ChainAt(f, i))))
+        Dim seqId As String = frm.KeyValue
+        FillVisitorAccident(frm, "Dana Fox")
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPACT (VARIATION_ID, SEQ_ID, ACC_SEQ_ID, SUMMARY_DESC, COST_AMT) VALUES ('SELV', " & seqId & ", '" & seqId & "', 'First aid kit', 12.5)", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPAAT (VARIATION_ID, SEQ_ID, ACC_SEQ_ID, SUMMARY_DESC) VALUES ('SELV', " & seqId & ", '" & seqId & "', 'Mop the floor')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPACW (VARIATION_ID, SEQ_ID, ACC_SEQ_ID, WHO_ID, NAME) VALUES ('SELV', " & seqId & ", '" & seqId & "', 'V', 'Lee Hart')", "")
+
+        frm = AccidentForm("E", seqId)
+        Console.Error.WriteLine("DBG [" & CStr(Member(frm, "mstrFormPainted")) & "] " & frm.Mode & " " & CStr(Member(frm, "mstrData")) & " " & frm.IsHandleCreated & " " & frm.Visible & " " & frm.Parent.Controls.Count & " " & String.Join(">", Enumerable.Range(0, 8).Select(Function(i) frm).Select(Function(f, i) ChainAt(f, i))))
+        Result("viewed", FindControl(frm, "txtNAME").Text & " " & FindControl(frm, "txtadd1").Text & " " & FindControl(frm, "dtpINC_DATE").Text)
+        Result("viewedParts", String.Join(",", CType(FindControl(frm, "lstBODY_PART_ID"), ListBox).Items.Cast(Of EvriMex).Select(Function(i) i.Value)))
+        Result("grids", String.Join(",", {"gexCost", "gexAction", "gexWitness"}.Select(Function(g) CType(FindControl(frm, g), Janus.Windows.GridEX.GridEX).RowCount)))
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
+
+        frm = AccidentForm("A", seqId)
+        Result("screens", OnDialogs(Sub()
+                                        Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked)
+                                        Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.EditClicked)
+                                    End Sub))
+        FindControl(frm, "txtREFERENCE_ID").Text = "R-77"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Console.Error.WriteLine("DBGA " & CStr(Member(frm, "mstrData")))
+        Result("amended", SqlValue("SELECT CONCAT(REFERENCE_ID, ' ', ACC_NAME) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
+
+        frm = AccidentForm("D", seqId)
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save), Sub(box) box.DialogResult = DialogResult.Yes)
+        Result("deleted", String.Join(",", {"PNLEMPACD WHERE SEQ_ID", "PNLEMPABP WHERE ACC_SEQ_ID", "PNLEMPACT WHERE ACC_SEQ_ID", "PNLEMPAAT WHERE ACC_SEQ_ID", "PNLEMPACW WHERE ACC_SEQ_ID"}.Select(Function(t) SqlValue("SELECT COUNT(*) FROM " & t & " = '" & seqId & "'"))))
+    End Sub
+
+    ''' <summary>With five accidents on file (the demo limit) a sixth is refused with the code's message.</summary>
+    Private Sub AccidentLimit()
+        Dim stored As Integer = CInt(SqlValue("SELECT COUNT(*) FROM PNLEMPACD WHERE VARIATION_ID = 'SELV'"))
+        For i As Integer = stored + 1 To 5
+            HRDataFunctions.gfncExecute("INSERT INTO PNLEMPACD (VARIATION_ID, SEQ_ID, WHO_ID, ACC_NAME) VALUES ('SELV', " & (9900 + i) & ", 'V', 'Filler " & i & "')", "")
+        Next
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        Dim seqId As String = frm.KeyValue
+        FillVisitorAccident(frm, "Sixth Person")
+        Result("message", MessageOf(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)))
+        Result("stored", SqlValue("SELECT COUNT(*) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE ACC_NAME LIKE 'Filler %'", "")
+        If Not frm.IsDisposed Then frm.Dispose()
+    End Sub
+
+    ''' <summary>A new visitor accident saved from the accident screen; its key.</summary>
+    Private Function NewAccident(ByVal name As String) As String
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        Dim seqId As String = frm.KeyValue
+        FillVisitorAccident(frm, name)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Return seqId
+    End Function
+
+    ''' <summary>The text boxes of the note screen (frmMADM010) filled in and confirmed.</summary>
+    Private Sub WriteNote(ByVal box As Form, ByVal title As String, ByVal text As String)
+        Dim boxes = box.Controls.OfType(Of TextBox)()
+        boxes.First(Function(t) Not t.Multiline).Text = title
+        boxes.First(Function(t) t.Multiline).Text = text
+        box.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>The accident's notes button numbers a note, links it to the accident and opens it; its title shows.</summary>
+    Private Sub AccidentNotes()
+        Dim seqId As String = NewAccident("Eve Moss")
+        Dim frm As frmDrarovikMaint = AccidentForm("A", seqId)
+        OnDialog(Sub() Run(frm, "cmdACC_NOTE_ID_Click", Nothing, EventArgs.Empty), Sub(box) WriteNote(box, "Wet floor", "Cleaner had just mopped."))
+        Dim noteId As String = SqlValue("SELECT ACC_NOTE_ID FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'")
+        Result("note", SqlValue("SELECT CONCAT(TITLE_TEXT, ': ', NOTE_TEXT) FROM ADMNOTE WHERE SEQ_ID = '" & noteId & "'"))
+        Result("shown", FindControl(frm, "txtACC_NOTE_ID").Text)
+        OnDialogs(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
+    ''' <summary>
+    ''' The lookups: a new accident of the current employee is filled from the employee master, a
+    ''' reporter's employee id fills and locks the reporter, a student is typed in like a visitor
+    ''' while students are not read from the college system (PNL ACCRECSTU); saved as the employee's.
+    ''' </summary>
+    Private Sub AccidentLookups()
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", String.Empty)
+        Dim seqId As String = frm.KeyValue
+        Result("employee", FindControl(frm, "txtNAME").Text & ", " & FindControl(frm, "txtadd1").Text & ", " & FindControl(frm, "txtpcode").Text)
+        FindControl(frm, "txtREPORTED_EMP_ID").Text = "E101"
+        Run(frm, "txtREPORTED_EMP_ID_Leave", Nothing, EventArgs.Empty)
+        Result("reporter", FindControl(frm, "txtreported_by").Text & ", " & FindControl(frm, "txtadd_2").Text & ", " & CType(FindControl(frm, "txtreported_by"), TextBoxBase).ReadOnly)
+        Dim who As ComboBox = FindControl(frm, "cboWHO_ID")
+        who.SelectedValue = "S"
+        Run(frm, "subSetupScreen")
+        Result("student", FindControl(frm, "txtSTUDENT_ID").Visible & ", " & CType(FindControl(frm, "txtNAME"), TextBoxBase).ReadOnly)
+        who.SelectedValue = "E"
+        Run(frm, "subSetupScreen")
+        FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 11).ToShortDateString()
+        FindControl(frm, "txtINC_TIME").Text = "14:00"
+        CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("saved", SqlValue("SELECT CONCAT(WHO_ID, ' ', EMP_ID, ' ', ACC_NAME, ' ', REPORTED_EMP_ID) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
+    ''' <summary>
+    ''' Output on an accident fills the RIDDOR form F2508 (the template the code names, C:\F2508.pdf,
+    ''' made here with some of its text fields) and writes the filled copy; the F2058 setting names
+    ''' the form.
+    ''' </summary>
+    Private Sub AccidentRiddor()
+        Dim template As String = "C:\F2508.pdf"
+        Using doc As New PdfSharp.Pdf.PdfDocument()
+            doc.AddPage()
+            Dim fields As New PdfSharp.Pdf.PdfArray(doc)
+            For Each name As String In {"parta q1", "partb q1", "partb q2", "partc q1", "part h signature"}
+                Dim field As New PdfSharp.Pdf.PdfDictionary(doc)
+                field.Elements.SetName("/FT", "/Tx")
+                field.Elements.SetString("/T", name)
+                doc.Internals.AddObject(field)
+                fields.Elements.Add(field.Reference)
+            Next
+            Dim form As New PdfSharp.Pdf.PdfDictionary(doc)
+            form.Elements("/Fields") = fields
+            doc.Internals.AddObject(form)
+            doc.Internals.Catalog.Elements("/AcroForm") = form.Reference
+            doc.Save(template)
+        End Using
+        Dim config As String = IO.Path.Combine(IO.Directory.GetParent(AppDomain.CurrentDomain.BaseDirectory).FullName, "System", "SelvoZa.exe.config")
+        Dim original As String = If(IO.File.Exists(config), IO.File.ReadAllText(config), Nothing)
+        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""F2058"" value=""" & template & """ /></appSettings></configuration>")
+        Dim output As String = IO.Path.Combine(IO.Path.GetTempPath(), "F2508.pdf")
+        IO.File.Delete(output)
+        Try
+            Dim seqId As String = NewAccident("Fay Gold")
+            Dim frm As frmDrarovikMaint = AccidentForm("E", seqId)
+            OnDialogs(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
+            Using filled = PdfSharp.Pdf.IO.PdfReader.Open(output, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+                Dim fields = filled.Internals.Catalog.Elements.GetDictionary("/AcroForm").Elements.GetArray("/Fields")
+                Result("filled", String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V"))))
+            End Using
+            HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+        Finally
+            If original Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllText(config, original)
+        End Try
+    End Sub
+
+#Region "Session Contracts"
+
+    ''' <summary>The session contract screen opened by the launcher (a dialog) in a mode; action runs on it while it shows.</summary>
+    Private Sub OnContract(ByVal mode As String, ByVal key As String, ByVal action As Action(Of frmDrarovikMaint))
+        OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmSessionContracts", mode, key), Sub(frm) action(frm))
+    End Sub
+
+    ''' <summary>The seeded contract loads with its dates and an amended description is saved; a new contract gets its weekly dates.</summary>
+    Private Sub ContractLoadSave()
+        OnContract("A", "1", Sub(frm)
+                                 Result("loaded", FindControl(frm, "txtDESCRIPTION").Text & ", " & FindControl(frm, "txtEMP_ID").Text & ", " & FindControl(frm, "dtpSTART_DATE").Text & ", " & CType(FindControl(frm, "txtCONT_RATE"), Object).Value)
+                                 Result("dates", CType(FindControl(frm, "gexContractDates"), Janus.Windows.GridEX.GridEX).RowCount)
+                                 FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery and glazing"
+                                 frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+                             End Sub)
+        Result("saved", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', COURSE_ID) FROM PAYCON WHERE CODE_ID = '1'"))
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '900'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '900'", "")
+        OnContract("I", "", Sub(frm)
+                                FindControl(frm, "txtCODE_ID").Text = "900"
+                                FindControl(frm, "txtEMP_ID").Text = "E101"
+                                FindControl(frm, "txtDESCRIPTION").Text = "Saturday drawing"
+                                FindControl(frm, "dtpSTART_DATE").Text = New Date(2026, 1, 3).ToShortDateString()
+                                FindControl(frm, "dtpEND_DATE").Text = New Date(2026, 1, 17).ToShortDateString()
+                                frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+                            End Sub)
+        Result("inserted", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID) FROM PAYCON WHERE CODE_ID = '900'"))
+        Result("newDates", SqlValue("SELECT GROUP_CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m') ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '900'"))
+    End Sub
+
+    ''' <summary>Contract dates: an open date is deleted (after the question), a booked one is not; a date's note is written.</summary>
+    Private Sub ContractDates()
+        HRDataFunctions.gfncExecute("UPDATE PAYCONDET SET NOTE_ID = NULL WHERE CONTRACT_ID = '1'", "")
+        HRDataFunctions.gfncExecute("INSERT IGNORE INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 3, '1', '2026-01-20', 'O')", "")
+        OnContract("A", "1", Sub(frm)
+                                 Dim grid As Janus.Windows.GridEX.GridEX = FindControl(frm, "gexContractDates")
+                                 grid.Row = 0
+                                 Result("bookedAsked", OnDialog(Sub() CType(Member(frm, "deleteButton"), ToolStripButton).PerformClick()) IsNot Nothing)
+                                 grid.Row = 2
+                                 Result("openAsked", OnDialog(Sub() CType(Member(frm, "deleteButton"), ToolStripButton).PerformClick(), Sub(box) box.DialogResult = DialogResult.Yes) IsNot Nothing)
+                                 Result("rows", grid.RowCount)
+                                 grid.Row = 1
+                                 OnDialog(Sub() CType(Member(frm, "notesButton"), ToolStripButton).PerformClick(), Sub(box) WriteNote(box, "Cover", "Room 4 instead"))
+                                 Result("preview", CStr(grid.GetRow(1).Cells("NOTE_TEXT").Value))
+                             End Sub)
+        Result("dates", SqlValue("SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"))
+        Result("note", SqlValue("SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = (SELECT NOTE_ID FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 2)"))
+    End Sub
+
+#End Region
+
+End Module
