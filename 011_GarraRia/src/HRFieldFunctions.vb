@@ -65,6 +65,16 @@ Public Module HRFieldFunctions
     ''' </summary>
     Public Sub gsubPopulateDDL(ByVal ctlList As ListControl, ByVal strEntity As String, Optional ByVal strWhere As String = "", Optional ByVal bolBlank As Boolean = True, Optional ByVal bolSort As Boolean = True, Optional ByVal strSelected As String = "", Optional ByVal strMode As String = "")
         Dim lstItems As New List(Of EvriMex)
+        If Trim(strEntity) = String.Empty Then
+            ' No table: the codes are the data vault list (XRefList) of the field the control's Tag
+            ' names as "FIELD.ENTITY".
+            Dim arrTag() As String = Split(String.Empty & CStr(ctlList.Tag) & ".", ".")
+            For Each strCode As String In Split(fncVaultValue(arrTag(1) & "." & arrTag(0), "XRefList"), ",")
+                If Trim(strCode) <> String.Empty Then lstItems.Add(New EvriMex(Trim(strCode), Trim(strCode)))
+            Next
+            subFillList(ctlList, lstItems, bolBlank, bolSort, strSelected)
+            Return
+        End If
         Dim strSQL As String = "select CODE_ID, DESCRIPTION from " & strEntity
         Dim lstWhere As New List(Of String)
         If gfncFieldExists(strEntity & ".VARIATION_ID") Then lstWhere.Add("VARIATION_ID = '" & Replace(VARIATION_ID(), "'", "''") & "'")

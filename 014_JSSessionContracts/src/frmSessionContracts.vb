@@ -148,7 +148,7 @@ Public Class frmSessionContracts
         ' The save result is whatever Transaction returns, converted to Boolean. The COM object is
         ' released afterwards either way.
         SaveRecord = CBool(objPayroll.Transaction(strMessage))
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(objPayroll)
+        If System.Runtime.InteropServices.Marshal.IsComObject(objPayroll) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPayroll)
 
     End Function
 
@@ -286,7 +286,7 @@ Public Class frmSessionContracts
                 If CBool(objPayroll.Transaction(strMessage)) Then
                     gexContractDates.Delete()
                 End If
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objPayroll)
+                If System.Runtime.InteropServices.Marshal.IsComObject(objPayroll) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPayroll)
             End If
         End If
     End Sub

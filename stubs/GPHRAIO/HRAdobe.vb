@@ -21,9 +21,15 @@ Namespace GPHRAIO
         ''' the template is missing or holds no form. The title is the document's.
         ''' </summary>
         Public Function gfncGetPDFDoc(ByRef objDoc As Object, ByVal strTemplate As String, ByVal strTitle As String) As Boolean
-            If Not File.Exists(strTemplate) Then Return False
+            ' Read as it is opened (under Mono a Windows path resolves on open, not in File.Exists).
+            Dim bytes As Byte()
+            Try
+                bytes = File.ReadAllBytes(strTemplate)
+            Catch ex As IOException
+                Return False
+            End Try
             Dim strOutput = Path.Combine(Path.GetTempPath(), Path.GetFileName(strTemplate))
-            Using doc = PdfReader.Open(New MemoryStream(File.ReadAllBytes(strTemplate)), PdfDocumentOpenMode.Modify)
+            Using doc = PdfReader.Open(New MemoryStream(bytes), PdfDocumentOpenMode.Modify)
                 If doc.AcroForm Is Nothing Then Return False
                 doc.AcroForm.Elements.SetBoolean("/NeedAppearances", True)
                 doc.Info.Title = strTitle

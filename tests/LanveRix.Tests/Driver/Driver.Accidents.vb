@@ -33,29 +33,28 @@ Partial Module Driver
         Return LaunchModuleForm("JSAccidentRecording", "frmAccidentRecord", mode, key, "PNLEMPACD")
     End Function
 
-    Private Function ChainAt(c As Control, i As Integer) As String
-        For k = 1 To i
-            If c Is Nothing Then Return ""
-            c = c.Parent
-        Next
-        Return If(c Is Nothing, "", c.Name & ":" & c.Visible & ":" & c.IsHandleCreated)
-    End Function
-
     Private Function SqlValue(ByVal query As String) As String
         Return HRDataFunctions.gfncGetDataItemFromSQL(query, "", "")
     End Function
 
-    ''' <summary>Every modal window opened while open runs is handed to action (or closed); their captions, joined.</summary>
-    Private Function OnDialogs(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing) As String
+    ''' <summary>
+    ''' Every modal window shown while open runs (a message box gives its message, another window
+    ''' its name or caption), but the one named except, is handed to action, if any, and closed;
+    ''' what was shown, joined.
+    ''' </summary>
+    Private Function OnDialogs(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing, Optional ByVal except As String = Nothing) As String
         Dim shown As New List(Of String)
         Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If frm.Modal AndAlso Not before.Contains(frm) AndAlso frm.Visible Then
-                                           shown.Add(If(frm.Name = String.Empty, frm.Text, frm.Name))
+                                       If frm.Modal AndAlso frm.Visible AndAlso Not before.Contains(frm) AndAlso frm.Name <> except Then
                                            before.Add(frm)
-                                           If action IsNot Nothing Then action(frm) Else frm.Close()
+                                           Dim message As Reflection.FieldInfo = frm.GetType().GetField("msgbox_text", Any)
+                                           shown.Add(If(message IsNot Nothing, CStr(message.GetValue(frm)), If(frm.Name = String.Empty, frm.Text, frm.Name)))
+                                           If action IsNot Nothing Then action(frm)
+                                           frm.Close()
+                                           before.Remove(frm)
                                            Exit For
                                        End If
                                    Next
@@ -114,7 +113,6 @@ Partial Module Driver
     ''' </summary>
     Private Sub AccidentAmendViewDelete()
         Dim frm As frmDrarovikMaint = AccidentForm("I")
-        Console.Error.WriteLine("DBG0 [" & CStr(Member(frm, "mstrFormPainted")) & "] " & String.Join(">", Enumerable.Range(0, 8).Select(Function(i) frm).Select(Function(f, i) ChainAt(f, i))))
         Dim seqId As String = frm.KeyValue
         FillVisitorAccident(frm, "Dana Fox")
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
@@ -123,7 +121,6 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("INSERT INTO PNLEMPACW (VARIATION_ID, SEQ_ID, ACC_SEQ_ID, WHO_ID, NAME) VALUES ('SELV', " & seqId & ", '" & seqId & "', 'V', 'Lee Hart')", "")
 
         frm = AccidentForm("E", seqId)
-        Console.Error.WriteLine("DBG [" & CStr(Member(frm, "mstrFormPainted")) & "] " & frm.Mode & " " & CStr(Member(frm, "mstrData")) & " " & frm.IsHandleCreated & " " & frm.Visible & " " & frm.Parent.Controls.Count & " " & String.Join(">", Enumerable.Range(0, 8).Select(Function(i) frm).Select(Function(f, i) ChainAt(f, i))))
         Result("viewed", FindControl(frm, "txtNAME").Text & " " & FindControl(frm, "txtadd1").Text & " " & FindControl(frm, "dtpINC_DATE").Text)
         Result("viewedParts", String.Join(",", CType(FindControl(frm, "lstBODY_PART_ID"), ListBox).Items.Cast(Of EvriMex).Select(Function(i) i.Value)))
         Result("grids", String.Join(",", {"gexCost", "gexAction", "gexWitness"}.Select(Function(g) CType(FindControl(frm, g), Janus.Windows.GridEX.GridEX).RowCount)))
@@ -136,7 +133,6 @@ Partial Module Driver
                                     End Sub))
         FindControl(frm, "txtREFERENCE_ID").Text = "R-77"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
-        Console.Error.WriteLine("DBGA " & CStr(Member(frm, "mstrData")))
         Result("amended", SqlValue("SELECT CONCAT(REFERENCE_ID, ' ', ACC_NAME) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
 
         frm = AccidentForm("D", seqId)
@@ -153,7 +149,9 @@ Partial Module Driver
         Dim frm As frmDrarovikMaint = AccidentForm("I")
         Dim seqId As String = frm.KeyValue
         FillVisitorAccident(frm, "Sixth Person")
-        Result("message", MessageOf(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)))
+        Dim first As String = Nothing
+        Dim second As String = MessageOf(Sub() first = MessageOf(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)))
+        Result("message", first & "|" & second)
         Result("stored", SqlValue("SELECT COUNT(*) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE ACC_NAME LIKE 'Filler %'", "")
         If Not frm.IsDisposed Then frm.Dispose()
@@ -202,18 +200,17 @@ Partial Module Driver
         FindControl(frm, "txtREPORTED_EMP_ID").Text = "E101"
         Run(frm, "txtREPORTED_EMP_ID_Leave", Nothing, EventArgs.Empty)
         Result("reporter", FindControl(frm, "txtreported_by").Text & ", " & FindControl(frm, "txtadd_2").Text & ", " & CType(FindControl(frm, "txtreported_by"), TextBoxBase).ReadOnly)
-        Dim who As ComboBox = FindControl(frm, "cboWHO_ID")
-        who.SelectedValue = "S"
-        Run(frm, "subSetupScreen")
-        Result("student", FindControl(frm, "txtSTUDENT_ID").Visible & ", " & CType(FindControl(frm, "txtNAME"), TextBoxBase).ReadOnly)
-        who.SelectedValue = "E"
-        Run(frm, "subSetupScreen")
         FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 11).ToShortDateString()
         FindControl(frm, "txtINC_TIME").Text = "14:00"
         CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Result("saved", SqlValue("SELECT CONCAT(WHO_ID, ' ', EMP_ID, ' ', ACC_NAME, ' ', REPORTED_EMP_ID) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+        frm = AccidentForm("I")
+        CType(FindControl(frm, "cboWHO_ID"), ComboBox).SelectedValue = "S"
+        Run(frm, "subSetupScreen")
+        Result("student", FindControl(frm, "txtSTUDENT_ID").Visible & ", " & CType(FindControl(frm, "txtNAME"), TextBoxBase).ReadOnly)
+        OnDialogs(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
     End Sub
 
     ''' <summary>
@@ -223,6 +220,7 @@ Partial Module Driver
     ''' </summary>
     Private Sub AccidentRiddor()
         Dim template As String = "C:\F2508.pdf"
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.GetFullPath(template)))
         Using doc As New PdfSharp.Pdf.PdfDocument()
             doc.AddPage()
             Dim fields As New PdfSharp.Pdf.PdfArray(doc)
@@ -237,12 +235,18 @@ Partial Module Driver
             form.Elements("/Fields") = fields
             doc.Internals.AddObject(form)
             doc.Internals.Catalog.Elements("/AcroForm") = form.Reference
-            doc.Save(template)
+            Dim bytes As New IO.MemoryStream()
+            doc.Save(bytes)
+            IO.File.WriteAllBytes(template, bytes.ToArray())
+            ' The form the F2058 setting names (read upper-cased), beside the program.
+            IO.File.WriteAllBytes("F2508.PDF", bytes.ToArray())
         End Using
-        Dim config As String = IO.Path.Combine(IO.Directory.GetParent(AppDomain.CurrentDomain.BaseDirectory).FullName, "System", "SelvoZa.exe.config")
+        ' The program's settings file where gfncINI reads it.
+        Dim config As String = IO.Directory.GetParent(AppDomain.CurrentDomain.BaseDirectory).FullName & "\System\SelvoZa.exe.config"
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.GetFullPath(config)))
         Dim original As String = If(IO.File.Exists(config), IO.File.ReadAllText(config), Nothing)
-        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""F2058"" value=""" & template & """ /></appSettings></configuration>")
-        Dim output As String = IO.Path.Combine(IO.Path.GetTempPath(), "F2508.pdf")
+        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""F2058"" value=""F2508.PDF"" /></appSettings></configuration>")
+        Dim output As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetFileName(template))
         IO.File.Delete(output)
         Try
             Dim seqId As String = NewAccident("Fay Gold")
@@ -255,6 +259,8 @@ Partial Module Driver
             HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
         Finally
             If original Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllText(config, original)
+            IO.File.Delete(IO.Path.GetFullPath(template))
+            IO.File.Delete("F2508.PDF")
         End Try
     End Sub
 
@@ -262,18 +268,24 @@ Partial Module Driver
 
     ''' <summary>The session contract screen opened by the launcher (a dialog) in a mode; action runs on it while it shows.</summary>
     Private Sub OnContract(ByVal mode As String, ByVal key As String, ByVal action As Action(Of frmDrarovikMaint))
-        OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmSessionContracts", mode, key), Sub(frm) action(frm))
+        Dim screen As Form = Nothing
+        OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmSessionContracts", mode, key), Sub(frm)
+                                                                                                  screen = frm
+                                                                                                  action(frm)
+                                                                                              End Sub)
+        screen.Dispose()
     End Sub
 
     ''' <summary>The seeded contract loads with its dates and an amended description is saved; a new contract gets its weekly dates.</summary>
     Private Sub ContractLoadSave()
+        HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE VARIATION_ID = 'SELV' AND CODE_ID = '1'", "")
         OnContract("A", "1", Sub(frm)
                                  Result("loaded", FindControl(frm, "txtDESCRIPTION").Text & ", " & FindControl(frm, "txtEMP_ID").Text & ", " & FindControl(frm, "dtpSTART_DATE").Text & ", " & CType(FindControl(frm, "txtCONT_RATE"), Object).Value)
                                  Result("dates", CType(FindControl(frm, "gexContractDates"), Janus.Windows.GridEX.GridEX).RowCount)
                                  FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery and glazing"
                                  frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
                              End Sub)
-        Result("saved", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', COURSE_ID) FROM PAYCON WHERE CODE_ID = '1'"))
+        Result("saved", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', COURSE_ID, ', ', STATUS_ID, ', ', DAY_NUMBER) FROM PAYCON WHERE CODE_ID = '1'"))
         HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '900'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '900'", "")
         OnContract("I", "", Sub(frm)
@@ -282,6 +294,7 @@ Partial Module Driver
                                 FindControl(frm, "txtDESCRIPTION").Text = "Saturday drawing"
                                 FindControl(frm, "dtpSTART_DATE").Text = New Date(2026, 1, 3).ToShortDateString()
                                 FindControl(frm, "dtpEND_DATE").Text = New Date(2026, 1, 17).ToShortDateString()
+                                CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = "6"
                                 frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
                             End Sub)
         Result("inserted", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID) FROM PAYCON WHERE CODE_ID = '900'"))
@@ -290,14 +303,14 @@ Partial Module Driver
 
     ''' <summary>Contract dates: an open date is deleted (after the question), a booked one is not; a date's note is written.</summary>
     Private Sub ContractDates()
-        HRDataFunctions.gfncExecute("UPDATE PAYCONDET SET NOTE_ID = NULL WHERE CONTRACT_ID = '1'", "")
-        HRDataFunctions.gfncExecute("INSERT IGNORE INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 3, '1', '2026-01-20', 'O')", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '1'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O')", "")
         OnContract("A", "1", Sub(frm)
                                  Dim grid As Janus.Windows.GridEX.GridEX = FindControl(frm, "gexContractDates")
                                  grid.Row = 0
                                  Result("bookedAsked", OnDialog(Sub() CType(Member(frm, "deleteButton"), ToolStripButton).PerformClick()) IsNot Nothing)
                                  grid.Row = 2
-                                 Result("openAsked", OnDialog(Sub() CType(Member(frm, "deleteButton"), ToolStripButton).PerformClick(), Sub(box) box.DialogResult = DialogResult.Yes) IsNot Nothing)
+                                 Result("openAsked", OnDialog(Sub() CType(Member(frm, "deleteButton"), ToolStripButton).PerformClick(), Sub(box) box.DialogResult = DialogResult.OK) IsNot Nothing)
                                  Result("rows", grid.RowCount)
                                  grid.Row = 1
                                  OnDialog(Sub() CType(Member(frm, "notesButton"), ToolStripButton).PerformClick(), Sub(box) WriteNote(box, "Cover", "Room 4 instead"))
@@ -305,6 +318,48 @@ Partial Module Driver
                              End Sub)
         Result("dates", SqlValue("SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"))
         Result("note", SqlValue("SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = (SELECT NOTE_ID FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 2)"))
+    End Sub
+
+#End Region
+
+#Region "Pay mix"
+
+    ''' <summary>The pay mix screen opened by the launcher in a mode; action runs on its first showing. The messages it gave.</summary>
+    Private Function OnPayMix(ByVal mode As String, ByVal code As String, ByVal action As Action(Of Form)) As String
+        Dim messages As String = Nothing
+        Dim screen As Form = Nothing
+        ' The screen is watched by the inner watch, its messages by the outer one (the launcher shows
+        ' it again once it closes: that showing is closed as it stands).
+        messages = OnDialogs(Sub() OnDialogs(Sub() LaunchModuleForm("JSSessionContracts", "frmPAYMIX", mode, code),
+                                             Sub(frm)
+                                                 If screen Is Nothing Then action(frm)
+                                                 screen = frm
+                                             End Sub), except:="frmPAYMIX")
+        ' A dialog is the shower's to dispose (here, not on the finalizer thread).
+        screen.Dispose()
+        Return messages
+    End Function
+
+    ''' <summary>A course and subject mix inserted, amended and deleted from its screen; one without a course refused.</summary>
+    Private Sub PayMix()
+        HRDataFunctions.gfncExecute("DELETE FROM PAYMIX WHERE COURSE_ID IN ('ART', '')", "")
+        Dim fill = Sub(frm As Form, course As String)
+                       FindControl(frm, "txtCOURSE_ID").Text = course
+                       FindControl(frm, "txtSUBJECT_ID").Text = "POT"
+                       FindControl(frm, "txtDESCRIPTION").Text = "Art - Pottery"
+                       CType(FindControl(frm, "cmdOK"), Button).PerformClick()
+                   End Sub
+        Result("inserted", OnPayMix("I", "", Sub(frm) fill(frm, "ART")))
+        Dim code As String = SqlValue("SELECT CODE_ID FROM PAYMIX WHERE COURSE_ID = 'ART' AND SUBJECT_ID = 'POT'")
+        Result("row", SqlValue("SELECT CONCAT(CODE_ID, ' ', DESCRIPTION) FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
+        Result("refused", OnPayMix("I", "", Sub(frm) fill(frm, "")))
+        OnPayMix("A", code, Sub(frm)
+                                FindControl(frm, "txtDESCRIPTION").Text = "Art - Pottery and glazing"
+                                CType(FindControl(frm, "cmdOK"), Button).PerformClick()
+                            End Sub)
+        Result("amended", SqlValue("SELECT DESCRIPTION FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
+        OnPayMix("D", code, Sub(frm) CType(FindControl(frm, "cmdOK"), Button).PerformClick())
+        Result("deleted", SqlValue("SELECT COUNT(*) FROM PAYMIX WHERE VARIATION_ID = 'SELV'"))
     End Sub
 
 #End Region
