@@ -157,10 +157,34 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
 -- 002_JSNetConversion: a non-working day that the diary shows with SHOW_NON_WORKING_DAYS
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO PNLCATNW (VARIATION_ID, CAT_ID, NW_DATE) VALUES ('SELV', 'STD', '2026-12-25');
--- 001_VelveTix: the SSRS report server that report packs render on (a local address; none runs here)
+-- 001_VelveTix: the SSRS report server that report packs render on (the stand-in stubs/ReportServer)
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSURL',    'SSRS report server URL', 0, '', 'http://127.0.0.1:8080/ReportServer', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
+
+-- ---------------------------------------------------------------------------------------------
+-- Issue 22 (003_IXVITRA, HESA): the data items that Global Flood offers, the institution's UKPRN
+-- (System Definitions) and one employee's HESA person record
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO ADMHCL (TYPE_ID, CODE_ID, DESCRIPTION) VALUES ('PERSON', 'SEX', 'Legal sex'), ('PERSON', 'ETHNIC', 'Ethnicity'),
+  ('PERSON', 'NATION', 'Nationality'), ('CONTRACT', 'TERMS', 'Terms of employment'), ('CONTRACT', 'MOEMP', 'Mode of employment');
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'PNL', 'UKPRN', 'UK provider reference number', 0, '', '10001234', 'S');
+INSERT INTO PNLEMPHESAP (VARIATION_ID, EMP_ID, BIRTHDTE, DATEFHEI, SEX) VALUES ('SELV', 'E100', '1980-05-01', '2020-09-01', '1');
+-- issue 19: the dashboard's reports folder on that server, listed through ReportService2010
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLEXT', 'SSRS external reports folder', 0, '', '/Dashboard', 'S'),
+  ('P', 'SELV', 'UK', 'ADM', 'SSRSSP',     'SSRS 2010 service (Y/N)',      0, '', 'Y', 'S');
+-- issue 19: 001_VelveTix report packs: MONTHLY writes two reports of the stand-in's /Reports folder to
+-- files of their formats; BROKEN names a report the server does not hold
+INSERT INTO ADMRPPACKS (VARIATION_ID, CODE_ID, DESCRIPTION, TEMPLATE_ID, OUTPUT_ID, OUTPUT) VALUES
+  ('SELV', 'MONTHLY', 'Monthly staff reports', '', 'FILE', '/tmp/ReportPacks'),
+  ('SELV', 'BROKEN',  'Pack with a missing report', '', 'FILE', '/tmp/ReportPacks');
+INSERT INTO ADMRPITEMS (VARIATION_ID, SEQ_ID, PACK_ID, REPORT_ID, FORMAT_ID, OUTPUT) VALUES
+  ('SELV', '1', 'MONTHLY', 'Staff List', 'PDF', '<PATH>\Staff List.pdf'),
+  ('SELV', '2', 'MONTHLY', 'Absence Summary', 'CSV', '<PATH>\Absence Summary.csv'),
+  ('SELV', '3', 'BROKEN', 'Missing', 'PDF', '<PATH>\Missing.pdf');
+INSERT INTO ADMRPPARAMS (VARIATION_ID, ITEM_ID, PARAM_ID, PARAM_VALUE) VALUES ('SELV', '1', 'YEAR', '2026'), ('SELV', '2', 'DEPARTMENT', 'Science');
 -- Issue 15: a holiday year of E100 for the HOLIDAYS class (its leave day is the diary's 'A' entry).
 INSERT INTO PNLEMPHOL (VARIATION_ID, SEQ_ID, EMP_ID, CAT_ID, START_DATE, DEFAULT_HOURS_PER_DAY, DAYS_WRK_WEEK, DAYS_GRD_YEAR, DAYS_ADD_YEAR, DAYS_CARRY_OVER) VALUES
   ('SELV', 1, 'E100', 'STD', '2026-09-01', 7.5, 5, 25, 2, 1);
@@ -172,3 +196,30 @@ INSERT INTO PAYCON (VARIATION_ID, CODE_ID, EMP_ID, DESCRIPTION, COURSE_ID, SUBJE
   ('SELV', '1', 'E100', 'Evening pottery', 'ART', 'POT', '2', '2026-01-06', '18:00', '2026-01-20', '20:00', 'A', 25.50, 76.50);
 INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES
   ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O');
+
+-- ---------------------------------------------------------------------------------------------
+-- Issue 20 (Recruitment): a job whose defaults a vacancy takes when the job is chosen; a fourth stage
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO PNLJOB (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS_PER_WEEK, MAN_ID, ALT_MAN_ID, SOC_ID, JOB_GROUP_ID) VALUES ('SELV', 'TEACH', 'Teacher', 'YORK', 32.5, 'E100', 'E101', '2314', 'ACAD');
+INSERT INTO PNLSTAGES (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID) VALUES ('SELV', '04', 'Appointed', 'A');
+
+-- ---------------------------------------------------------------------------------------------
+-- Desktop shell and GarraRia screens (issue 17): the seeded location in use with its eTeach
+-- address; E101 in the FE workforce return (born 1985, permanent since 2021, one job role).
+-- ---------------------------------------------------------------------------------------------
+UPDATE PNLLOCS SET USE_STATUS_ID = 'A', URL = 'https://jobs.example.org/york' WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'YORK';
+UPDATE PNLEMPMST SET DATE_BIRTH = '1985-03-14' WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E101';
+INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, CAMPUS_ID, MAIN_ROLE, FTE, CON_TYPE, WEEKS_YEAR_CON_WORK, EMP_START_DATE, GEN_ID, ETHN_ID) VALUES ('SELV', 'E101', 'CAMP01', '1', '1.0', '1', '39', '2021-09-01', '2', '1');
+INSERT INTO PNLFEWEMPROLMAP (VARIATION_ID, MAP_ID, EMP_ID, ROLE_ID, SUBROLE_ID) VALUES ('SELV', 1, 'E101', '1', '2');
+
+-- ---------------------------------------------------------------------------------------------
+-- 010_JSFEWorkforce and 016_JSWorkforceCensus checks (issue 21): E210 for the staff data screen
+-- (no FE record), E211 whose FE record breaks FE006 and FE009, E212 whose record is clean (each
+-- with a birth date, which the FE return needs); their history records that the census pay checks
+-- look up by salary and start date.
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME, KNOWNAS, DATE_BIRTH) VALUES ('SELV', 'E210', 'Robin', 'Hale', 'Robin Hale', '1979-02-11'), ('SELV', 'E211', 'Kim', 'Lowe', 'Kim Lowe', '1990-06-23'), ('SELV', 'E212', 'Pat', 'Reed', 'Pat Reed', '1984-10-02');
+INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, U_VERSION, CAMPUS_ID, FTE, SALARY, WEEK_CON_HOURS, WEEKS_YEAR_CON_WORK, EMP_START_DATE) VALUES
+  ('SELV', 'E211', '!', 'MAIN', '1.5', 28000, '37', NULL, '2021-09-01'), ('SELV', 'E212', '!', 'MAIN', '1', 38000, '37', '52', '2021-09-01');
+INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, SALARY) VALUES
+  ('SELV', 211, 'E211', 'Teacher', '2021-09-01', '28000'), ('SELV', 212, 'E212', 'Teacher', '2021-09-01', '38000'), ('SELV', 213, 'E211', 'Tutor', '2022-09-01', NULL);

@@ -68,13 +68,13 @@ Partial Public Class frmConnManager
         End With
         With cboProviderDyn
             .Items.Clear()
-            .DataSource = alProvider
+            .DataSource = alProvider.Clone()
             .DisplayMember = "Value"
             .ValueMember = "Key"
         End With
         With cboProviderQLS
             .Items.Clear()
-            .DataSource = alProvider
+            .DataSource = alProvider.Clone()
             .DisplayMember = "Value"
             .ValueMember = "Key"
         End With
@@ -82,7 +82,7 @@ Partial Public Class frmConnManager
         'FOR CONNECTION TO QLS 
         With cboQLS_DB_TYPE
             .Items.Clear()
-            .DataSource = alDBType
+            .DataSource = alDBType.Clone()
             .DisplayMember = "Value"
             .ValueMember = "Key"
         End With

@@ -112,7 +112,7 @@ Partial Public Module HRDataFunctions
     End Function
 
     ''' <summary>As above, for a command whose "?" markers take its parameters' values in order.</summary>
-    Public Function gfncEnquiryDataSet(ByVal cmdData As OleDb.OleDbCommand, ByRef dsData As DataSet) As Boolean
+    Public Function gfncEnquiryDataSet(ByVal cmdData As Common.DbCommand, ByRef dsData As DataSet) As Boolean
         If dsData Is Nothing Then dsData = New DataSet
         Try
             Dim dtData As DataTable = DBOperations.Select(cmdData)
@@ -146,14 +146,15 @@ Partial Public Module HRDataFunctions
 #Region "Values"
 
     ''' <summary>
-    ''' A field's value; Null gives "". A date is formatted with a date format ("dd/MM/yyyy"); a
-    ''' one-letter type code ("S", "N", ...) formats nothing.
+    ''' A field's value; Null gives "". A date comes back as text, as its callers compare it with
+    ''' "", join it and CDate it: formatted with a date format ("dd/MM/yyyy"), else as CStr gives
+    ''' it; a one-letter type code ("S", "N", ...) formats nothing.
     ''' </summary>
     Public Function gfncGetValue(ByVal fld As Field, Optional ByVal strFormat As String = "") As Object
         Dim objValue As Object = fld.Value
         If objValue Is Nothing OrElse IsDBNull(objValue) Then Return String.Empty
-        If Len(strFormat) > 1 AndAlso TypeOf objValue Is Date Then
-            Return Format(CDate(objValue), strFormat)
+        If TypeOf objValue Is Date Then
+            Return If(Len(strFormat) > 1, Format(CDate(objValue), strFormat), CStr(objValue))
         End If
         Return objValue
     End Function
@@ -169,7 +170,8 @@ Partial Public Module HRDataFunctions
     Public Sub gsubSetValue(ByVal fld As Field, ByVal objValue As Object, Optional ByVal strFormat As String = "")
         If objValue Is Nothing OrElse IsDBNull(objValue) OrElse (TypeOf objValue Is String AndAlso Trim(objValue) = String.Empty) Then
             fld.Value = DBNull.Value
-        ElseIf strFormat <> String.Empty AndAlso TypeOf objValue Is String Then
+        ElseIf Len(strFormat) > 1 AndAlso TypeOf objValue Is String Then
+            ' A one-letter strFormat is a data type code ("S", "D", "N", "Y"), not a date format.
             Dim dtmValue As Date
             If Date.TryParseExact(Trim(objValue), strFormat, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtmValue) Then
                 fld.Value = dtmValue

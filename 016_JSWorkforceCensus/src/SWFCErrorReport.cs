@@ -50,7 +50,7 @@ namespace JSWorkforceCensus
                             offleave = false;
                         }
 
-                        if ("LD TE TU LP".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))) && !offleave)
+                        if (" LD TE TU LP ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " ") && !offleave)
                         {
                             ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
@@ -62,7 +62,7 @@ namespace JSWorkforceCensus
                             ContractErrorID++;
                         }
 
-                        if ("SUP LNT OSP TAS SBP".Contains(post) && "LD TE TU LP UT".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))))
+                        if ("SUP LNT OSP TAS SBP".Contains(post) && " LD TE TU LP UT ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " "))
                         {
                             ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
@@ -72,14 +72,14 @@ namespace JSWorkforceCensus
                         SWFCitem = Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")));
                         if (Operators.CompareString(basepay, "", false) != 0)
                         {
-                            if (Operators.CompareString(SWFCitem, "", false) == 0 || !"LD TE TU LP UT SO NJ OT".Contains(SWFCitem.ToUpper()))
+                            if (Operators.CompareString(SWFCitem, "", false) == 0 || !" LD TE TU LP UT SO NJ OT ".Contains(" " + SWFCitem.ToUpper() + " "))
                             {
                                 ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                                 ContractErrorID++;
                             }
                         }
 
-                        if ("LD OT".Contains(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")))))
+                        if (" LD OT ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " "))
                         {
                             PayDetails = true;
                         }

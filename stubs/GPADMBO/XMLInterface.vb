@@ -81,6 +81,14 @@ Namespace GPADMBO
                     Case "UPDATE_WP"
                         If Execute("UPDATE WEBPATTERN SET DESCRIPTION = @D, NO_WEEKS = @N WHERE CODE_ID = @C", "@D", GetTag(xml, "DESCRIPTION"), "@N", Val(GetTag(xml, "NO_WEEKS")), "@C", GetTag(xml, "CODE_ID")) = 0 Then
                             SetTag(reply, "ERROR", "The working pattern was not found.")
+                        Else
+                            ' The request's week rows (its <item> rows) replace the pattern's weeks.
+                            Execute("DELETE FROM WEBPATTERNWEEK WHERE CODE_ID = @C", "@C", GetTag(xml, "CODE_ID"))
+                            For Each week In GetItems(xml)
+                                Dim field = Function(n As String) If(week.ContainsKey(n), week(n), Nothing)
+                                Execute("INSERT INTO WEBPATTERNWEEK (CODE_ID, WEEK_ID, DAY_ID, START_TIME, END_TIME, HOURS) VALUES (@C, @W, @D, @S, @E, @H)",
+                                        "@C", GetTag(xml, "CODE_ID"), "@W", field("WEEK_ID"), "@D", field("DAY_ID"), "@S", field("START_TIME"), "@E", field("END_TIME"), "@H", field("HOURS"))
+                            Next
                         End If
                     Case "SET_CANDIDATE_STAGE"
                         Dim ids = GetTag(xml, "CAND_ID_LIST").Split(","c).Select(Function(s) s.Trim()).ToList()
@@ -130,11 +138,12 @@ Namespace GPADMBO
             SetTag(reply, "XML_DATA", AdoXml(Rows(Text(query("SQL_TEXT")), "@EMP_ID", empId), Text(query("ENTITY"))), True)
         End Sub
 
-        Private Sub GetCaptureDef(xml As String, ByRef reply As String, empId As String)
+        ''' <summary>A form's definition (and with SEQ_ID its record); the desktop reads errors from ERROR.</summary>
+        Private Sub GetCaptureDef(xml As String, ByRef reply As String, empId As String, Optional errorTag As String = "PROCESSING_ERROR")
             Dim formId = GetTag(xml, "CODE_ID")
             Dim form = FormRow(formId)
             If form Is Nothing Then
-                SetTag(reply, "PROCESSING_ERROR", "The form " & formId & " was not found.")
+                SetTag(reply, errorTag, "The form " & formId & " was not found.")
                 Return
             End If
             SetTag(reply, "FEATURES", Features(formId), True)
@@ -143,7 +152,7 @@ Namespace GPADMBO
             Dim seqId = GetTag(xml, "SEQ_ID")
             If seqId <> "IGNORE" AndAlso seqId <> "" Then
                 Dim data = FirstRow("SELECT " & FieldList(formId) & " FROM " & Text(form("TABLE_NAME")) & " WHERE " & Text(form("KEY_FIELD")) & " = @K AND EMP_ID = @E", "@K", seqId, "@E", empId)
-                If data Is Nothing Then SetTag(reply, "PROCESSING_ERROR", "The record was not found.") Else reply &= RowTags(data)
+                If data Is Nothing Then SetTag(reply, errorTag, "The record was not found.") Else reply &= RowTags(data)
             End If
         End Sub
 

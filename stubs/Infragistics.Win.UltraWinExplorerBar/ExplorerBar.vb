@@ -341,6 +341,13 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Class UltraExplorerBarContainerControl
         Inherits Panel
+
+        ' Filling a navigation pane, the container takes its size from the bar's layout: a height
+        ' set from outside (the desktop sizes it as the bar paints) changes nothing.
+        Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+            If Dock = DockStyle.Fill AndAlso specified = BoundsSpecified.Height Then Return
+            MyBase.SetBoundsCore(x, y, width, height, specified)
+        End Sub
     End Class
 
     Public Class UltraExplorerBarGroupHeaderUIElement

@@ -185,18 +185,28 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub ReportViewerOpensTheReportTheDesktopLeft()
+    Public Sub ReportViewerShowsTheServerReportTheDesktopLeft()
         HRDataFunctions.gSetParameter("UK", "ADM", "SSRSURL", ReportServerUrl)
-        GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport") = "<REPORT_PATH>/Std/Absence</REPORT_PATH>"
-
-        Dim frm As Form = Launch("frmReportViewer")
-        OnShown(frm, Sub()
-                     End Sub)
-        frm.ShowDialog()
-
-        Assert.Equal("/Std/Absence", Member(frm, "viewer").ServerReport.ReportPath)
-        Assert.Equal(String.Empty, GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport"))
-        frm.Dispose()
+        Dim server As New ReportServer.ReportServerHost(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports.txt"), 18765)
+        server.Start()
+        Try
+            ' As the desktop leaves a report link for it: the viewer shows what the server renders.
+            Dim show = Function(strPath As String) As String
+                           GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport") = "<REPORT_PATH>" & strPath & "</REPORT_PATH>"
+                           Dim strShown As String = Nothing
+                           Using frm As Form = Launch("frmReportViewer")
+                               OnShown(frm, Sub() strShown = CType(Member(frm, "viewer"), Control).Controls(0).Text)
+                               frm.ShowDialog()
+                           End Using
+                           Return strShown
+                       End Function
+            Assert.Equal("Report: Staff List" & vbCrLf & "Path: /Reports/Staff List.rdl", show("/Reports/Staff List.rdl"))
+            ' An unknown report shows the server's error.
+            Assert.Equal("The item '/Reports/Missing.rdl' cannot be found. (rsItemNotFound)", show("/Reports/Missing.rdl"))
+            Assert.Equal(String.Empty, GlobalEnvironment.mobjEnvironment.HREnvironment.GlobalVariable("SSRSReport"))
+        Finally
+            server.Stop()
+        End Try
     End Sub
 
     ''' <summary>The report server address the tests give (cached by the program for the session).</summary>
@@ -263,7 +273,28 @@ Public Class ScreenTests
         End Using
     End Sub
 
-    <Fact(Skip:="Mono's System.Data.OleDb.OleDbCommand throws NotImplementedException on Parameters; frmChangePassword builds its commands with it (issue 6).")>
+    <Fact>
+    Public Sub UserMovedToNoGroupIsSavedWithoutAGroup()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'GRPTEST'")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMUSER (USER_ID, NAME, GROUP_ID, VARIATION_ID) VALUES ('GRPTEST', 'Group Test', 'ADMIN', 'SELV')")
+        ' List A opens on the first group (ADMIN), list B on the next ("No Group").
+        Dim frm As Form = Launch("frmUserGroupChange")
+        Dim tmr As Timer = Nothing
+        OnShown(frm, Sub()
+                         Dim lst As ListBox = Member(frm, "lstGroupA")
+                         lst.SelectedIndex = -1
+                         lst.SelectedItem = lst.Items.Cast(Of Object).First(Function(u) RTrim(u.UserID) = "GRPTEST")
+                         Member(frm, "btnSingletoB").PerformClick()
+                         tmr = CloseMessageBoxes()
+                         Member(frm, "btnSave").PerformClick()
+                     End Sub)
+        frm.ShowDialog()
+        tmr.Dispose()
+        Assert.Equal(String.Empty, Data("SELECT GROUP_ID FROM ADMUSER WHERE USER_ID = 'GRPTEST'"))
+        Assert.Equal("ADMIN", Data("SELECT GROUP_ID FROM ADMUSER WHERE USER_ID = 'ADMIN'"))
+    End Sub
+
+    <Fact>
     Public Sub PasswordChangeStoresTheNewPasswordHashed()
         Dim strSalt As String = HRCryptoFunctions.GenerateSalt()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'PWTEST'")

@@ -13,7 +13,7 @@ Public Class AdministratorTests
         GlobalEnvironment.mobjEnvironment.HREnvironment.UserCode = "ADMIN"
     End Sub
 
-    <Fact(Skip:="Mono's System.Data.OleDb.OleDbCommand throws NotImplementedException when created; frmUserMaintenance builds its commands with it (issue 8).")>
+    <Fact>
     Public Sub UserIsAddedAmendedAndDeleted()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMUSER WHERE USER_ID = 'TUSER'")
         Dim frmAdmin As New SelvoZa.frmAdministrator
@@ -31,7 +31,7 @@ Public Class AdministratorTests
         Invoke(frmAdmin, "cmdNewUser_Click", Nothing, Nothing)
         Dim strSalt As String = Data("SELECT PASSWORD_SALT FROM ADMUSER WHERE USER_ID = 'TUSER'")
         Assert.Equal(HRCryptoFunctions.EncodePassword("First#1", strSalt), Data("SELECT PASSWORD_ID FROM ADMUSER WHERE USER_ID = 'TUSER'"))
-        Assert.Equal("1", Data("SELECT DEFAULT_YN FROM ADMUCOMP WHERE USER_ID = 'TUSER' AND VARIATION_ID = 'SELV'"))
+        Assert.Equal("True", Data("SELECT DEFAULT_YN FROM ADMUCOMP WHERE USER_ID = 'TUSER' AND VARIATION_ID = 'SELV'"))
 
         Answer(Sub(f)
                    Member(f, "txtName").Text = "Renamed"
@@ -51,6 +51,26 @@ Public Class AdministratorTests
     End Sub
 
     <Fact>
+    Public Sub AccessLevelsAreAddedChangedAndRemoved()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMACCLVL WHERE USER_ID = 'ADMIN'")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMACCLVL (USER_ID, U_VERSION, ACCESS_LEVEL, ALT_USER_ID) VALUES ('ADMIN', '!', 1, 'SELVOZA'), ('ADMIN', '!', 2, 'SELVOZA')")
+        ' From the user's screen, as the Access Levels button opens it.
+        Answer(Sub(f)
+                   Member(f, "cmdAccessLevels").PerformClick()
+                   Dim frm As Form = Application.OpenForms.OfType(Of SelvoZa.frmAccessLevels).First()
+                   Dim dt As DataTable = Member(Member(frm, "grdAccessLevels"), "DataSource")
+                   dt.Rows(0)("ACCESS_LEVEL") = 3
+                   dt.Rows(1).Delete()
+                   dt.Rows.Add("ADMIN", "SELVOZA", 5, "!")
+                   Member(frm, "btnOk").PerformClick()
+                   frm.Close()
+                   Member(f, "cmdClose").PerformClick()
+               End Sub)
+        Call New SelvoZa.frmUserMaintenance().GetArguments("A", "ADMIN")
+        Assert.Equal("3,5", Data("SELECT GROUP_CONCAT(ACCESS_LEVEL ORDER BY ACCESS_LEVEL) FROM ADMACCLVL WHERE USER_ID = 'ADMIN'"))
+    End Sub
+
+    <Fact>
     Public Sub CompanyIsAddedThenDeleted()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMCOMP WHERE VARIATION_ID = 'TCO'")
         Dim frmAdmin As New SelvoZa.frmAdministrator
@@ -67,6 +87,24 @@ Public Class AdministratorTests
         Answer(Click("cmdOK"))
         Invoke(frmAdmin, "cmdDeleteCompany_Click", Nothing, Nothing)
         Assert.Equal(String.Empty, Data("SELECT VARIATION_ID FROM ADMCOMP WHERE VARIATION_ID = 'TCO'"))
+    End Sub
+
+    <Fact>
+    Public Sub AccessDriverListsTheDataVaultEntities()
+        Dim strVault As String = IO.Path.Combine(IO.Path.GetTempPath(), "SelvoZaTests.Entities.xml")
+        IO.File.WriteAllText(strVault, "<DataBaseVault><Body><Entity Name=""PNLEMPMST""/><Entity Name=""PAYORGS""/></Body></DataBaseVault>")
+        GlobalEnvironment.mobjEnvironment.HREnvironment.InitialiseDataVault(strVault)
+        Dim frm As New SelvoZa.frmUserMaintenance
+        Invoke(frm, "subPopulateCombos")
+        Dim cbo As ComboBox = Member(frm, "cboACCESS_DRIVER")
+        Assert.Equal({"", "PAYORGS", "PNLEMPMST"}, cbo.Items.Cast(Of EvriMex).Select(Function(i) CStr(i.Key)))
+    End Sub
+
+    <Fact>
+    Public Sub AccessLevelsGridTakesItsLayoutFromTheFormResources()
+        Dim gex As Janus.Windows.GridEX.GridEX = Member(New SelvoZa.frmAccessLevels, "grdAccessLevels")
+        Assert.Equal({"USER_ID", "U_VERSION", "ACCESS_LEVEL", "ALT_USER_ID"}, gex.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Select(Function(c) c.Key))
+        Assert.Same(gex.DropDowns("USER_ID"), gex.RootTable.Columns("ALT_USER_ID").DropDown)
     End Sub
 
 End Class

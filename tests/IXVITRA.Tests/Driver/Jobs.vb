@@ -1,0 +1,302 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Windows.Forms
+Imports GarraRia
+
+''' <summary>The HESA module's jobs, each run on its screens as opened by the desktop.</summary>
+Partial Module Driver
+
+    ''' <summary>System Definitions: the institution's UKPRN and the employee reference field saved.</summary>
+    Private Sub SystemDefinitions()
+        Result("shown", Open("frmRegistry", Sub(frm)
+                                                 frm.Controls.Find("txtUKPRN", True)(0).Text = "10007777"
+                                                 frm.Controls.Find("cboRES_FIELD", True)(0).Text = "EMP_ID"
+                                                 Handler(frm, "cmdOK_Click")
+                                             End Sub))
+        Result("ukprn", HRDataFunctions.gGetParameter("", "PNL", "UKPRN"))
+        Result("resField", HRDataFunctions.gGetParameter("", "PNL", "RES_FIELD"))
+    End Sub
+
+    ''' <summary>Test Web Service: the query engine is reached and lists templates.</summary>
+    Private Sub TestWebService()
+        Open("frmTestWebService", Sub(frm)
+                                      Handler(frm, "cmdTest_Click")
+                                      Result("status", Member(frm, "objStatusLabel").Text)
+                                  End Sub)
+    End Sub
+
+    ''' <summary>Browser View: a template looked up, its rows shown, then refreshed.</summary>
+    Private Sub BrowserView()
+        Dim frm As Object = Activator.CreateInstance(Modules.DrarovikModule.GetModuleByNameSpace(Member(Member(desktop, "DrarovikEnv"), "ModuleList"), "IXVITRA").GetAssembly().GetType("IXVITRA.frmBrowserView"))
+        GlobalEnvironment.mobjParentWindow = desktop
+        frm.GetArguments()
+        OnDialog(Sub() Handler(frm, "cmdTemplateLookup_Click"), Sub(lookup)
+                                                                     Dim list As ListBox = lookup.Controls.OfType(Of ListBox).First()
+                                                                     list.SelectedIndex = list.FindStringExact("Staff names")
+                                                                     lookup.DialogResult = DialogResult.OK
+                                                                 End Sub)
+        Result("template", Member(frm, "txtQUERY_ID").Text)
+        Result("rows", Member(frm, "gexMain").RowCount)
+        Data("update PNLEMPMST set SURNAME = 'Refreshed' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        Handler(frm, "cmdRefresh_Click")
+        Member(frm, "gexMain").Row = 1
+        Result("refreshed", Member(frm, "gexMain").GetValue("SURNAME") & "," & Member(frm, "gexMain").RowCount)
+        Data("update PNLEMPMST set SURNAME = 'Jones' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>Flood templates: a new one saved (the desktop opens it once), a duplicate code refused, one amended, one deleted with its rules.</summary>
+    Private Sub FloodTemplates()
+        Data("delete from PNLSIRTT where CODE_ID in ('FT1', 'FT2')")
+        Data("delete from PNLSIRTR where TEMPLATE_ID in ('FT1', 'FT2')")
+        Result("shown", Open("frmFloodTemplates", Sub(frm) Result("insert", Save(frm, "FT1", "Sex mapping")), "I"))
+        Open("frmFloodTemplates", Sub(frm) Result("duplicate", Save(frm, "FT1", "Again")), "I")
+        Open("frmFloodTemplates", Sub(frm)
+                                      Member(frm, "txtDESCRIPTION").Text = "Sex from payroll"
+                                      Handler(frm, "cmdOK_Click")
+                                      Rule(frm, "cmdNew_Click", "M", "1")
+                                      Rule(frm, "cmdNew_Click", "F", "2")
+                                      Result("rules", Data("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
+                                      Member(frm, "gexRules").Row = 0
+                                      Rule(frm, "cmdAmend_Click", Nothing, "9")
+                                      Member(frm, "gexRules").Row = 1
+                                      Rule(frm, "cmdDelete_Click", Nothing, Nothing)
+                                      Result("rulesAfter", Data("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
+                                  End Sub, "A", "FT1")
+        Result("amended", Data("select DESCRIPTION from PNLSIRTT where CODE_ID = 'FT1'"))
+        Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID) values ('SELV', 'FT2', 'Old', 'A')")
+        Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 901, 'FT2', 'M', '1')")
+        Open("frmFloodTemplates", Sub(frm) Handler(frm, "cmdOK_Click"), "D", "FT2")
+        Result("deleted", Data("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Data("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
+    End Sub
+
+    ''' <summary>A rule button of the flood template opens the rules screen (modeless); its values are typed and saved.</summary>
+    Private Sub Rule(ByVal template As Object, ByVal button As String, ByVal source As String, ByVal dest As String)
+        Handler(template, button)
+        Dim rules As Form = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Name = "frmFloodRules")
+        If source IsNot Nothing Then Member(rules, "txtFROM").Text = source
+        If dest IsNot Nothing Then Member(rules, "txtTO").Text = dest
+        Answer(Sub() Handler(rules, "cmdOK_Click"))
+        Handler(template, "frmFloodTemplates_Activated")
+    End Sub
+
+    Private Function Save(ByVal frm As Object, ByVal code As String, ByVal description As String) As String
+        Member(frm, "txtCODE_ID").Text = code
+        Run(frm, "txtCODE_ID_Leave", Nothing, EventArgs.Empty)
+        Member(frm, "txtDESCRIPTION").Text = description
+        Dim messages As String = Answer(Sub() Handler(frm, "cmdOK_Click"))
+        Return If(messages <> "", messages, Data("select DESCRIPTION from PNLSIRTT where CODE_ID = '" & code & "'"))
+    End Function
+
+    ''' <summary>SQL note: a statement tested into the grid, then saved with its title.</summary>
+    Private Sub SqlNote()
+        Dim frm As Object = ModuleForm("frmSQL")
+        OnDialog(Sub() frm.GetArguments(""), Sub(dialog)
+                                                 Member(dialog, "txtSQL").Text = "SELECT EMP_ID, SURNAME FROM PNLEMPMST WHERE VARIATION_ID = 'SELV'"
+                                                 Member(dialog, "txtTitle").Text = "HESA staff note"
+                                                 Handler(dialog, "cmdTest_Click")
+                                                 Result("tested", Member(dialog, "gexMain").RowCount)
+                                                 Handler(dialog, "cmdSave_Click")
+                                             End Sub)
+        Result("title", Data("select TITLE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
+        Result("text", Data("select NOTE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
+    End Sub
+
+    Private Function ModuleForm(ByVal name As String) As Object
+        Return Activator.CreateInstance(Modules.DrarovikModule.GetModuleByNameSpace(Member(Member(desktop, "DrarovikEnv"), "ModuleList"), "IXVITRA").GetAssembly().GetType("IXVITRA." & name))
+    End Function
+
+    ''' <summary>Toolkit registration: the person toolkit's path and arguments saved in the registry.</summary>
+    Private Sub ToolkitRegistration()
+        Dim toolkit As String = IO.Path.Combine(IO.Path.GetTempPath(), "25025.exe")
+        IO.File.WriteAllText(toolkit, "")
+        Open("frmImportVTK", Sub(frm)
+                                 Member(frm, "txtPersonToolkit").Text = toolkit
+                                 Member(frm, "txtPersonArgs").Text = "-v"
+                                 Handler(frm, "cmdNext_Click")
+                             End Sub)
+        Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
+        Result("args", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "PersonArgs", ""))
+    End Sub
+
+    ''' <summary>Create HESA references: a staff identifier for each person record with a start date and none yet.</summary>
+    Private Sub CreateReferences()
+        HRDataFunctions.gSetParameter("", "PNL", "UKPRN", "10001234")
+        Data("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Open("frmCreateHESARef", Sub(frm) Answer(Sub() Handler(frm, "cmdNext_Click")))
+        Result("staffId", Data("select STAFFID from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("hesaId", Data("select HESA_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Create empty records: a contract record for each employee and contract of a browser template.</summary>
+    Private Sub CreateEmpty()
+        Data("delete from PNLEMPHESAC where VARIATION_ID = 'SELV'")
+        Open("frmCreateEmpty", Sub(frm)
+                                   Member(frm, "optBrowser").Checked = True
+                                   LookUp(frm, "HESA staff")
+                                   Run(frm, "subPopulateFieldLists")
+                                   Member(frm, "ddlEMP_ID").Text = "EMP_ID"
+                                   Member(frm, "ddlCONTRACT_ID").Text = "CONTRACT_ID"
+                                   Answer(Sub() Run(frm, "subCreateEvent"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("contracts", Data("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
+    End Sub
+
+    ''' <summary>Picks a query engine template in the template lookup that the form's lookup button opens.</summary>
+    Private Sub LookUp(ByVal frm As Object, ByVal name As String)
+        OnDialog(Sub() Handler(frm, "cmdTemplateLookup_Click"), Sub(lookup)
+                                                                     Dim list As ListBox = lookup.Controls.OfType(Of ListBox).First()
+                                                                     list.SelectedIndex = list.FindStringExact(name)
+                                                                     lookup.DialogResult = DialogResult.OK
+                                                                 End Sub)
+    End Sub
+
+    ''' <summary>Global flood: a person data item set over a template's employees whose value is the one given.</summary>
+    Private Sub GlobalFlood()
+        Data("update PNLEMPHESAP set SEX = '1' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Open("frmGlobalFlood", Sub(frm)
+                                   Dim templates As Object = Member(frm, "cboQUERY_ID")
+                                   templates.Row = CType(templates.DataSource, DataTable).Rows.IndexOf(CType(templates.DataSource, DataTable).Select("template_id = 101")(0))
+                                   Member(frm, "optPERSON").Checked = True
+                                   Run(frm, "subValidDataItems")
+                                   Dim items As Object = Member(frm, "cboDataItem")
+                                   items.Row = CType(items.DataSource, DataTable).Rows.IndexOf(CType(items.DataSource, DataTable).Select("CODE_ID = 'SEX'")(0))
+                                   Member(frm, "txtFROM").Text = "1"
+                                   Member(frm, "txtTo").Text = "2"
+                                   Answer(Sub() Run(frm, "subCreateEvent"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("sex", Data("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Global flood run: a flood template's rules carry a template column into the HESA records.</summary>
+    Private Sub GlobalFloodRun()
+        Data("delete from PNLSIRTT where CODE_ID = 'FTRUN'")
+        Data("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
+        Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
+        Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
+        Data("update PNLEMPHESAP set SEX = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Open("frmGlobalFloodRun", Sub(frm)
+                                      Dim table As DataTable = Member(frm, "gexMain").DataSource
+                                      table.Select("CODE_ID = 'FTRUN'")(0)("RUN") = True
+                                      Result("messages", Answer(Sub() Handler(frm, "cmdNext_Click")))
+                                  End Sub)
+        Result("sex", Data("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Import values: a CSV file's column written into the person records of the employees it names.</summary>
+    Private Sub ImportValues()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-import.csv")
+        IO.File.WriteAllText(file, "STAFF,ETHNIC,NATION" & vbCrLf & "E100,10,GB" & vbCrLf)
+        Open("frmImportValues", Sub(frm)
+                                    Member(frm, "optPERSON").Checked = True
+                                    Member(frm, "txtFile").Text = file
+                                    Member(frm, "cboEMP_REF").Text = "STAFF"
+                                    Answer(Sub() Run(frm, "subCreateEvent"))
+                                    Result("status", Member(frm, "objStatusLabel").Text)
+                                End Sub)
+        Result("values", Data("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+    End Sub
+
+    ''' <summary>Prepare submission: the person return file written in HESA's fixed-length format.</summary>
+    Private Sub PrepareSubmission()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-person.txt")
+        Data("update PNLEMPHESAP set STAFFID = '2010001234561' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Open("frmHESAExport", Sub(frm)
+                                  Member(frm, "optPERSON").Checked = True
+                                  Member(frm, "optHESA").Checked = True
+                                  Member(frm, "txtYEAR").Text = "25"
+                                  Member(frm, "txtCREATE_FILE").Text = file
+                                  Answer(Sub() Run(frm, "subCreateEvent"))
+                                  Result("status", Member(frm, "objStatusLabel").Text)
+                              End Sub)
+        Result("line", IO.File.ReadAllLines(file)(0).Substring(0, 23))
+    End Sub
+
+    ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>
+    Private Sub Synchronise()
+        Data("delete from ADMNOTE where SEQ_ID = '9101'")
+        Data("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE VARIATION_ID = ''SELV'' AND EMP_ID = ''E101''')")
+        Data("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        For Each setting In {"HESASQL_ID=9101", "RES_FIELD=REF", "NAME_FIELD=NAME", "FROM_FIELD=STARTED", "HESA_ID_FIELD=", "DOB_FIELD=", "TO_FIELD="}
+            HRDataFunctions.gSetParameter("", "PNL", setting.Split("="c)(0), setting.Split("="c)(1))
+        Next
+        Open("frmSynchronise", Sub(frm)
+                                   Answer(Sub() Handler(frm, "cmdNext_Click"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("person", Data("select date_format(DATEFHEI, '%Y-%m-%d') from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+        Result("employee", Data("select TITLE_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'") & "," & Data("select INITIALS from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+    End Sub
+
+    ''' <summary>Analyse data: the HESA data checks refreshed into the grid, then exported to a CSV file.</summary>
+    Private Sub AnalyseData()
+        Data("update PNLEMPHESAP set ETHNIC = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-analysis.csv")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Open("frmAnalyseData", Sub(frm)
+                                   Answer(Sub() Handler(frm, "cmdRefresh_Click"))
+                                   Dim grid As Object = Member(frm, "gexMain")
+                                   Result("checks", CType(grid.DataSource, DataTable).Select("EMP_ID = 'E100' AND FIELD_ID = 'ETHNIC'").Length)
+                                   Answer(Sub() OnDialog(Sub() Handler(frm, "cmdExport_Click"), Sub(dialog)
+                                                                                                  All(dialog).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Items.Count = 0).Text = file
+                                                                                                  dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                                                                                              End Sub))
+                               End Sub)
+        Result("exported", IO.File.Exists(file) AndAlso IO.File.ReadAllText(file).Contains("ETHNIC"))
+    End Sub
+
+    Private Function All(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
+    End Function
+
+    ''' <summary>Archive data: the system data copied to a new archive company.</summary>
+    Private Sub ArchiveData()
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+            Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+        Next
+        Open("frmArchiveData", Sub(frm)
+                                   Member(frm, "chkSystem").Checked = True
+                                   Member(frm, "txtReference").Text = "ARCH1"
+                                   Member(frm, "txtDESCRIPTION").Text = "HESA 2025 archive"
+                                   Answer(Sub() Run(frm, "subCreateEvent"))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("company", Data("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
+        Result("employees", Data("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Data("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+            Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+        Next
+    End Sub
+
+End Module
+
+''' <summary>The HESA tree of the desktop: its screens listed, and a node opening its screen once.</summary>
+Partial Module Driver
+
+    Private Sub HesaTree()
+        Dim list As Dictionary(Of String, Modules.IDrarovikModule) = Member(desktop, "moduleList")
+        Dim bar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+        bar.Groups.Clear()
+        Run(desktop, "PopulateExplorerBar", list("HESA").BBL, bar)
+        Dim nodes As New List(Of Infragistics.Win.UltraWinTree.UltraTreeNode)
+        For Each group As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup In bar.Groups
+            For Each tree As Infragistics.Win.UltraWinTree.UltraTree In group.Container.Controls.OfType(Of Infragistics.Win.UltraWinTree.UltraTree)
+                AddNodes(tree.Nodes, nodes)
+            Next
+        Next
+        Result("screens", nodes.Where(Function(n) n.Key.StartsWith("IXVITRA.")).Count())
+        Dim node = nodes.First(Function(n) n.Key = "IXVITRA.frmFloodTemplates.I")
+        Result("shown", Open("frmFloodTemplates", Sub(frm) Result("mode", Member(frm, "mstrMode")), launch:=Sub() Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))))
+    End Sub
+
+    Private Sub AddNodes(ByVal nodes As IEnumerable, ByVal found As List(Of Infragistics.Win.UltraWinTree.UltraTreeNode))
+        For Each node As Infragistics.Win.UltraWinTree.UltraTreeNode In nodes
+            found.Add(node)
+            AddNodes(node.Nodes, found)
+        Next
+    End Sub
+
+End Module

@@ -1,0 +1,127 @@
+Option Strict Off
+Option Explicit On
+
+Imports Xunit
+
+''' <summary>
+''' The Recruitment module's jobs (issue 20) on the seeded database, each run in the test driver
+''' (Driver/Driver.Recruitment.vb) with its screens opened as the desktop opens them.
+''' </summary>
+Public Class RecruitmentTests
+
+    <Fact>
+    Public Sub ModulesTabWithTheRecruitmentTreeStaysResponsive()
+        Dim results = DesktopTests.Drive("RecruitmentTree")
+        Assert.Equal("2", results("groups"))
+    End Sub
+
+    <Fact>
+    Public Sub NewVacancyIsSavedAndOneWithoutACodeRefused()
+        Dim results = DesktopTests.Drive("VacancyInsert")
+        Assert.Equal("Teacher of Art", results("description"))
+        Assert.Equal("True", results("closed"))
+        Assert.Equal("Teacher of Art 0.00", results("viewed"))
+        Assert.Equal("True", results("refused"))
+        Assert.Equal("0", results("stored"))
+    End Sub
+
+    <Fact>
+    Public Sub VacancyIsAmendedViewedAndDeleted()
+        Dim results = DesktopTests.Drive("VacancyAmendViewDelete")
+        Assert.Equal("Teacher of Mathematics and Statistics", results("amended"))
+        Assert.Equal("Teacher of Mathematics and Statistics 37.50", results("viewed"))
+        Assert.Equal("0", results("deleted"))
+    End Sub
+
+    <Fact>
+    Public Sub CandidateIsAddedAmendedAndDeletedFromTheVacancysGrid()
+        Dim results = DesktopTests.Drive("CandidateInsertAmendDelete")
+        Assert.Equal("Ben Carter", results("inserted"))
+        Assert.Equal("ben.carter@example.org 01904 123456", results("amended"))
+        Assert.Equal("Confirm Candidate Deletion", results("confirm"))
+        Assert.Equal("0", results("deleted"))
+    End Sub
+
+    <Fact>
+    Public Sub CandidateStageChangesThroughTheStageScreen()
+        Dim results = DesktopTests.Drive("StageChange")
+        Assert.Equal("Stage Change: Ms Ann Walker", results("screen"))
+        Assert.Equal("02", results("stage"))
+        Assert.Equal("01>02", results("history"))
+    End Sub
+
+    <Fact>
+    Public Sub VacancyStagesAreAddedAndRemoved()
+        Dim results = DesktopTests.Drive("StagesAddRemove")
+        Assert.Equal("1", results("added"))
+        Assert.Equal("0", results("removed"))
+        Assert.Equal("02,03", results("stages"))
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAJobFillsTheVacancyDefaults()
+        Dim results = DesktopTests.Drive("JobDefaults")
+        Assert.Equal("Option Selection", results("question"))
+        Assert.Equal("YORK,E100,E101,2314,ACAD,32.50000", results("defaults"))
+    End Sub
+
+    <Fact>
+    Public Sub AppointedCandidateBecomesAnEmployee()
+        Dim results = DesktopTests.Drive("Appoint")
+        Assert.StartsWith("Appointment: new employee id", results("screens"))
+        Assert.Equal("Dan Hughes", results("employee"))
+        Assert.Equal("YORK", results("location"))
+        Assert.Equal("E900", results("linked"))
+    End Sub
+
+    <Fact>
+    Public Sub VacancyIsSubmittedToETeach()
+        Dim results = DesktopTests.Drive("SubmitToETeach")
+        Assert.Equal("ET1", results("number"))
+        Assert.Equal("VAC001 YORK-KEY", results("posted"))
+    End Sub
+
+    <Fact>
+    Public Sub VacancyIsPostedToGetGotAndItsApplicantsFetchedAndListedFromTheTreeNodeShownOnlyWithGetGot()
+        Dim results = DesktopTests.Drive("GetGot")
+        Assert.Equal("Posted successfully to GetGot", results("message"))
+        Assert.StartsWith("Teacher of Mathematics", results("job"))
+        Assert.Equal("Priya,Tom", results("candidates"))
+        Assert.Equal("1/1", results("listed"))
+        Assert.Equal("True", results("shownWhenOn"))
+        Assert.Equal("True", results("hiddenWhenOff"))
+    End Sub
+
+    <Fact>
+    Public Sub ApplicantsFileIsImportedAsCandidates()
+        Dim results = DesktopTests.Drive("ApplicantImport")
+        Assert.Equal("True", results("opened"))
+        Assert.Equal("G Grace Okafor, YO1 3CC, grace@example.org, 1990-03-05", results("imported"))
+    End Sub
+
+    <Fact>
+    Public Sub RecruitmentParametersOpenAndCloseWithTheRestartNotice()
+        Dim results = DesktopTests.Drive("Parameters")
+        Assert.Equal("Preferences|Settings", results("screens"))
+        Assert.Equal("False", results("stillOpen"))
+    End Sub
+
+    <Fact>
+    Public Sub NewCandidateTakesTheSelectedEmployeesOrCandidatesDetails()
+        Dim results = DesktopTests.Drive("SelectEmployee")
+        Assert.Equal("Option Selection|Option Selection|Select an employee|Option Selection", results("screens"))
+        Assert.Equal("Sam Jones", results("candidate"))
+        Assert.Equal("Option Selection|Select a candidate|Process Type", results("copyScreens"))
+        Assert.Equal("2 1 1,1", results("copy"))
+        Assert.Equal("Option Selection|Select a candidate|Process Type", results("moveScreens"))
+        Assert.Equal("2 0 1,1", results("move"))
+    End Sub
+
+    <Fact>
+    Public Sub CandidatesNodeDocksTheCandidateScreen()
+        Dim results = DesktopTests.Drive("CandidatesNode")
+        Assert.Equal("frmCandidate E", results("docked"))
+        Assert.Equal("True", results("closed"))
+    End Sub
+
+End Class
