@@ -188,6 +188,14 @@ INSERT INTO ADMRPPARAMS (VARIATION_ID, ITEM_ID, PARAM_ID, PARAM_VALUE) VALUES ('
 -- Issue 15: a holiday year of E100 for the HOLIDAYS class (its leave day is the diary's 'A' entry).
 INSERT INTO PNLEMPHOL (VARIATION_ID, SEQ_ID, EMP_ID, CAT_ID, START_DATE, DEFAULT_HOURS_PER_DAY, DAYS_WRK_WEEK, DAYS_GRD_YEAR, DAYS_ADD_YEAR, DAYS_CARRY_OVER) VALUES
   ('SELV', 1, 'E100', 'STD', '2026-09-01', 7.5, 5, 25, 2, 1);
+-- Issue 23: accident codes, and a session contract of E100 with two open dates and one booked.
+INSERT INTO PNLACCTYP (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'SLIP', 'Slip or trip'), ('SELV', 'CUT', 'Cut');
+INSERT INTO PNLACCABP (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'ARM', 'Arm'), ('SELV', 'LEG', 'Leg');
+INSERT INTO PNLACCSEV (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'MIN', 'Minor');
+INSERT INTO PAYCON (VARIATION_ID, CODE_ID, EMP_ID, DESCRIPTION, COURSE_ID, SUBJECT_ID, DAY_NUMBER, START_DATE, START_TIME, END_DATE, END_TIME, STATUS_ID, CONT_RATE, CONT_VALUE) VALUES
+  ('SELV', '1', 'E100', 'Evening pottery', 'ART', 'POT', '2', '2026-01-06', '18:00', '2026-01-20', '20:00', 'A', 25.50, 76.50);
+INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES
+  ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O');
 
 -- ---------------------------------------------------------------------------------------------
 -- Issue 20 (Recruitment): a job whose defaults a vacancy takes when the job is chosen; a fourth stage
