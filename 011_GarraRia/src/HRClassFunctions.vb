@@ -66,12 +66,19 @@ Public Module HRClassFunctions
         Return fncPrepEntity("select * from " & strEntity & " where VARIATION_ID = '" & Replace(Trim(strVariationId), "'", "''") & "' and CODE_ID = '" & Replace(Trim(strCodeId), "'", "''") & "'", strMode, rsData, "")
     End Function
 
-    ''' <summary>As gfncPrepDefinitionEntity, for an employee record (VARIATION_ID, EMP_ID, SEQ_ID).</summary>
+    ''' <summary>As gfncPrepDefinitionEntity, for an employee record (VARIATION_ID, EMP_ID, SEQ_ID); a new record gets those keys.</summary>
     Public Function gfncPrepEmployeeEntity(ByVal strEntity As String, ByVal strVariationId As String, ByVal strEmpId As String, ByVal strSeqId As String, ByVal strMode As String, ByRef rsData As Recordset, Optional ByRef strError As String = "", Optional ByVal bolProcessPersData As Boolean = True) As Boolean
         Dim strSQL As String = "select * from " & strEntity & " where VARIATION_ID = '" & Replace(Trim(strVariationId), "'", "''") & "'"
         If Trim(strEmpId) <> String.Empty Then strSQL &= " and EMP_ID = '" & Replace(Trim(strEmpId), "'", "''") & "'"
         strSQL &= " and SEQ_ID = '" & Replace(Trim(strSeqId), "'", "''") & "'"
-        Return fncPrepEntity(strSQL, strMode, rsData, strError)
+        If Not fncPrepEntity(strSQL, strMode, rsData, strError) Then Return False
+        ' A new record starts with its keys.
+        If UCase(Trim(strMode)) = "I" Then
+            gsubSetValue(rsData.Fields("VARIATION_ID"), strVariationId, "")
+            gsubSetValue(rsData.Fields("EMP_ID"), strEmpId, "")
+            gsubSetValue(rsData.Fields("SEQ_ID"), strSeqId, "")
+        End If
+        Return True
     End Function
 
     Private Function fncPrepEntity(ByVal strSQL As String, ByVal strMode As String, ByRef rsData As Recordset, ByRef strError As String) As Boolean

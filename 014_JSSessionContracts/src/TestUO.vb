@@ -74,8 +74,7 @@ Public Class TestUO
         Dim strErrors As String
 
         mblnSuccessfulOperation = True
-        ' Entity name for loading and updating. It is also the prefix of every returned key, e.g.
-        ' "PNLEMPGRV.EMP_ID".
+        ' Entity name for loading and updating.
         strObject = "PNLEMPGRV"
 
         ' If the connection fails, strData is returned unchanged and nothing is read or written.
@@ -199,20 +198,20 @@ Public Class TestUO
             If strMode <> "D" Then
                 ' Outside E mode these are the request values, after date masking, echoed back
                 ' rather than values read from the record.
-                Call gsubAddArgument(strData, strObject & ".EMP_ID", strEmp_id)
-                Call gsubAddArgument(strData, strObject & ".SEQ_ID", strSeq_id)
-                Call gsubAddArgument(strData, strObject & ".STATUS_ID", strStatus_id)
-                Call gsubAddArgument(strData, strObject & ".START_DATE", strStart_date$)
-                Call gsubAddArgument(strData, strObject & ".END_DATE", strEnd_Date$)
-                Call gsubAddArgument(strData, strObject & ".DECISION_DATE", strDecision_Date$)
-                Call gsubAddArgument(strData, strObject & ".DESCRIPTION", strDescription$)
-                Call gsubAddArgument(strData, strObject & ".REFERENCE_ID", strReference_ID$)
-                Call gsubAddArgument(strData, strObject & ".LEVEL_ID", strLevel_ID$)
-                Call gsubAddArgument(strData, strObject & ".TYPE_ID", strType_ID$)
-                Call gsubAddArgument(strData, strObject & ".OUTCOME_ID", strOutcome_ID$)
-                Call gsubAddArgument(strData, strObject & ".MAN_ID", strMan_ID$)
-                Call gsubAddArgument(strData, strObject & ".REVIEW_DATE", strReview_date$)
-                Call gsubAddArgument(strData, strObject & ".NOTE_ID", strNote_ID$)
+                Call gsubAddArgument(strData, "EMP_ID", strEmp_id)
+                Call gsubAddArgument(strData, "SEQ_ID", strSeq_id)
+                Call gsubAddArgument(strData, "STATUS_ID", strStatus_id)
+                Call gsubAddArgument(strData, "START_DATE", strStart_date$)
+                Call gsubAddArgument(strData, "END_DATE", strEnd_Date$)
+                Call gsubAddArgument(strData, "DECISION_DATE", strDecision_Date$)
+                Call gsubAddArgument(strData, "DESCRIPTION", strDescription$)
+                Call gsubAddArgument(strData, "REFERENCE_ID", strReference_ID$)
+                Call gsubAddArgument(strData, "LEVEL_ID", strLevel_ID$)
+                Call gsubAddArgument(strData, "TYPE_ID", strType_ID$)
+                Call gsubAddArgument(strData, "OUTCOME_ID", strOutcome_ID$)
+                Call gsubAddArgument(strData, "MAN_ID", strMan_ID$)
+                Call gsubAddArgument(strData, "REVIEW_DATE", strReview_date$)
+                Call gsubAddArgument(strData, "NOTE_ID", strNote_ID$)
             End If
         End If
 

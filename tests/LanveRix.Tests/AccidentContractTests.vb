@@ -91,4 +91,13 @@ Partial Public Class DesktopTests
         Assert.Equal("0", results("deleted"))
     End Sub
 
+    <Fact>
+    Public Sub TheTestScreensGrievanceIsInsertedReadBackAndAmended()
+        Dim results = Drive("GrievanceRecord")
+        Assert.Equal("True", results("cleared"))
+        Assert.Equal("SELV OPEN Rota complaint", results("inserted"))
+        Assert.Equal("OPEN Rota complaint", results("loaded"))
+        Assert.Equal("1 Rota complaint upheld", results("amended"))
+    End Sub
+
 End Class

@@ -20,8 +20,12 @@ Public Class DesktopTests
         Dim results As New Dictionary(Of String, String)
         Using run As Process = Process.Start(start)
             Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
-            Dim output As String = run.StandardOutput.ReadToEnd()
-            Assert.True(run.WaitForExit(120000), job & " did not finish")
+            Dim reading As Threading.Tasks.Task(Of String) = run.StandardOutput.ReadToEndAsync()
+            ' A job left waiting on a dialog is stopped, so it fails alone and the run goes on.
+            Dim finished As Boolean = run.WaitForExit(120000)
+            If Not finished Then run.Kill()
+            Dim output As String = reading.Result
+            Assert.True(finished, job & " did not finish: " & output)
             Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
             For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
                 Dim at As Integer = line.IndexOf("="c)

@@ -42,13 +42,13 @@ Partial Module Driver
     ''' its name or caption), but the one named except, is handed to action, if any, and closed;
     ''' what was shown, joined.
     ''' </summary>
-    Private Function OnDialogs(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing, Optional ByVal except As String = Nothing) As String
+    Private Function EachDialog(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing, Optional ByVal except As String = Nothing) As String
         Dim shown As New List(Of String)
         Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If frm.Modal AndAlso frm.Visible AndAlso Not before.Contains(frm) AndAlso frm.Name <> except Then
+                                       If frm.Modal AndAlso frm.Visible AndAlso Not before.Contains(frm) AndAlso (except Is Nothing OrElse frm.Name <> except) Then
                                            before.Add(frm)
                                            Dim message As Reflection.FieldInfo = frm.GetType().GetField("msgbox_text", Any)
                                            shown.Add(If(message IsNot Nothing, CStr(message.GetValue(frm)), If(frm.Name = String.Empty, frm.Text, frm.Name)))
@@ -127,7 +127,7 @@ Partial Module Driver
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
 
         frm = AccidentForm("A", seqId)
-        Result("screens", OnDialogs(Sub()
+        Result("screens", EachDialog(Sub()
                                         Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked)
                                         Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.EditClicked)
                                     End Sub))
@@ -182,7 +182,7 @@ Partial Module Driver
         Dim noteId As String = SqlValue("SELECT ACC_NOTE_ID FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'")
         Result("note", SqlValue("SELECT CONCAT(TITLE_TEXT, ': ', NOTE_TEXT) FROM ADMNOTE WHERE SEQ_ID = '" & noteId & "'"))
         Result("shown", FindControl(frm, "txtACC_NOTE_ID").Text)
-        OnDialogs(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        EachDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
@@ -210,7 +210,7 @@ Partial Module Driver
         CType(FindControl(frm, "cboWHO_ID"), ComboBox).SelectedValue = "S"
         Run(frm, "subSetupScreen")
         Result("student", FindControl(frm, "txtSTUDENT_ID").Visible & ", " & CType(FindControl(frm, "txtNAME"), TextBoxBase).ReadOnly)
-        OnDialogs(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        EachDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
     End Sub
 
     ''' <summary>
@@ -251,7 +251,7 @@ Partial Module Driver
         Try
             Dim seqId As String = NewAccident("Fay Gold")
             Dim frm As frmDrarovikMaint = AccidentForm("E", seqId)
-            OnDialogs(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
+            EachDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
             Using filled = PdfSharp.Pdf.IO.PdfReader.Open(output, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
                 Dim fields = filled.Internals.Catalog.Elements.GetDictionary("/AcroForm").Elements.GetArray("/Fields")
                 Result("filled", String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V"))))
@@ -276,9 +276,16 @@ Partial Module Driver
         screen.Dispose()
     End Sub
 
+    ''' <summary>The seeded contract's dates as the seed leaves them: one booked, two open.</summary>
+    Private Sub SeededContractDates()
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '1'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O')", "")
+    End Sub
+
     ''' <summary>The seeded contract loads with its dates and an amended description is saved; a new contract gets its weekly dates.</summary>
     Private Sub ContractLoadSave()
         HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE VARIATION_ID = 'SELV' AND CODE_ID = '1'", "")
+        SeededContractDates()
         OnContract("A", "1", Sub(frm)
                                  Result("loaded", FindControl(frm, "txtDESCRIPTION").Text & ", " & FindControl(frm, "txtEMP_ID").Text & ", " & FindControl(frm, "dtpSTART_DATE").Text & ", " & CType(FindControl(frm, "txtCONT_RATE"), Object).Value)
                                  Result("dates", CType(FindControl(frm, "gexContractDates"), Janus.Windows.GridEX.GridEX).RowCount)
@@ -303,8 +310,7 @@ Partial Module Driver
 
     ''' <summary>Contract dates: an open date is deleted (after the question), a booked one is not; a date's note is written.</summary>
     Private Sub ContractDates()
-        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '1'", "")
-        HRDataFunctions.gfncExecute("INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O')", "")
+        SeededContractDates()
         OnContract("A", "1", Sub(frm)
                                  Dim grid As Janus.Windows.GridEX.GridEX = FindControl(frm, "gexContractDates")
                                  grid.Row = 0
@@ -324,17 +330,17 @@ Partial Module Driver
 
 #Region "Pay mix"
 
-    ''' <summary>The pay mix screen opened by the launcher in a mode; action runs on its first showing. The messages it gave.</summary>
-    Private Function OnPayMix(ByVal mode As String, ByVal code As String, ByVal action As Action(Of Form)) As String
+    ''' <summary>A session contracts dialog screen opened by the launcher in a mode; action runs on its first showing. The messages it gave.</summary>
+    Private Function OnScreen(ByVal form As String, ByVal mode As String, ByVal code As String, ByVal action As Action(Of Form)) As String
         Dim messages As String = Nothing
         Dim screen As Form = Nothing
         ' The screen is watched by the inner watch, its messages by the outer one (the launcher shows
         ' it again once it closes: that showing is closed as it stands).
-        messages = OnDialogs(Sub() OnDialogs(Sub() LaunchModuleForm("JSSessionContracts", "frmPAYMIX", mode, code),
+        messages = EachDialog(Sub() EachDialog(Sub() LaunchModuleForm("JSSessionContracts", form, mode, code),
                                              Sub(frm)
                                                  If screen Is Nothing Then action(frm)
                                                  screen = frm
-                                             End Sub), except:="frmPAYMIX")
+                                             End Sub), except:=form)
         ' A dialog is the shower's to dispose (here, not on the finalizer thread).
         screen.Dispose()
         Return messages
@@ -349,17 +355,41 @@ Partial Module Driver
                        FindControl(frm, "txtDESCRIPTION").Text = "Art - Pottery"
                        CType(FindControl(frm, "cmdOK"), Button).PerformClick()
                    End Sub
-        Result("inserted", OnPayMix("I", "", Sub(frm) fill(frm, "ART")))
+        Result("inserted", OnScreen("frmPAYMIX", "I", "", Sub(frm) fill(frm, "ART")))
         Dim code As String = SqlValue("SELECT CODE_ID FROM PAYMIX WHERE COURSE_ID = 'ART' AND SUBJECT_ID = 'POT'")
         Result("row", SqlValue("SELECT CONCAT(CODE_ID, ' ', DESCRIPTION) FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
-        Result("refused", OnPayMix("I", "", Sub(frm) fill(frm, "")))
-        OnPayMix("A", code, Sub(frm)
+        Result("refused", OnScreen("frmPAYMIX", "I", "", Sub(frm) fill(frm, "")))
+        OnScreen("frmPAYMIX", "A", code, Sub(frm)
                                 FindControl(frm, "txtDESCRIPTION").Text = "Art - Pottery and glazing"
                                 CType(FindControl(frm, "cmdOK"), Button).PerformClick()
                             End Sub)
         Result("amended", SqlValue("SELECT DESCRIPTION FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
-        OnPayMix("D", code, Sub(frm) CType(FindControl(frm, "cmdOK"), Button).PerformClick())
+        OnScreen("frmPAYMIX", "D", code, Sub(frm) CType(FindControl(frm, "cmdOK"), Button).PerformClick())
         Result("deleted", SqlValue("SELECT COUNT(*) FROM PAYMIX WHERE VARIATION_ID = 'SELV'"))
+    End Sub
+
+#End Region
+
+#Region "Grievance test screen"
+
+    ''' <summary>frmTest's grievance record through its update class (TestUO): inserted, read back and amended.</summary>
+    Private Sub GrievanceRecord()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'", "")
+        OnScreen("frmTest", "I", "", Sub(frm)
+                                         FindControl(frm, "txtSTATUS_ID").Text = "OPEN"
+                                         FindControl(frm, "txtDESCRIPTION").Text = "Rota complaint"
+                                         FindControl(frm, "txtREFERENCE_ID").Text = "G-1"
+                                         CType(FindControl(frm, "cmdOK"), Button).PerformClick()
+                                         Result("cleared", FindControl(frm, "txtDESCRIPTION").Text = String.Empty)
+                                     End Sub)
+        Dim seqId As String = SqlValue("SELECT SEQ_ID FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'")
+        Result("inserted", SqlValue("SELECT CONCAT(VARIATION_ID, ' ', STATUS_ID, ' ', DESCRIPTION) FROM PNLEMPGRV WHERE SEQ_ID = '" & seqId & "'"))
+        OnScreen("frmTest", "A", seqId, Sub(frm)
+                                            Result("loaded", FindControl(frm, "txtSTATUS_ID").Text & " " & FindControl(frm, "txtDESCRIPTION").Text)
+                                            FindControl(frm, "txtDESCRIPTION").Text = "Rota complaint upheld"
+                                            CType(FindControl(frm, "cmdOK"), Button).PerformClick()
+                                        End Sub)
+        Result("amended", SqlValue("SELECT CONCAT(COUNT(*), ' ', MAX(DESCRIPTION)) FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'"))
     End Sub
 
 #End Region
