@@ -498,3 +498,7 @@ ALTER TABLE PNLEMPDAY ADD COLUMN IF NOT EXISTS NW_DATE DATETIME, ADD COLUMN IF N
 -- eTeach setup (frmEteachSetup) lists the locations in use (USE_STATUS_ID A) with their address.
 ALTER TABLE PNLLOCS ADD COLUMN IF NOT EXISTS URL VARCHAR(255), ADD COLUMN IF NOT EXISTS USE_STATUS_ID VARCHAR(1);
 
+
+-- HESA grade submission (frmHESAExport, GRADE): the contract's grade identifier, whose values the
+-- grade records of the return file list.
+ALTER TABLE PNLEMPHESAC ADD COLUMN IF NOT EXISTS GRADID VARCHAR(20);

@@ -33,15 +33,15 @@ namespace JSWorkforceCensus
                         }
 
                         bool offleave = false;
-                        if ("True true TRUE 1.".Contains(Status["QTS"]))
+                        if (Status["QTS"] != "" && "True true TRUE 1.".Contains(Status["QTS"]))
                         {
                             offleave = true;
                         }
-                        else if ("True true TRUE 1.".Contains(Status["EYTS"]))
+                        else if (Status["EYTS"] != "" && "True true TRUE 1.".Contains(Status["EYTS"]))
                         {
                             offleave = true;
                         }
-                        else if ("True true TRUE 1.".Contains(Status["QTLS"]))
+                        else if (Status["QTLS"] != "" && "True true TRUE 1.".Contains(Status["QTLS"]))
                         {
                             offleave = true;
                         }

@@ -2,7 +2,8 @@
 ' PNLEMPHESAP, so gfncOpenClass creates GPPNLUO.PNLEMPHESAP): the person records (PNLEMPHESAP) and
 ' contract records (PNLEMPHESAC) of the company. CreateEmpty adds the records that are missing,
 ' SetHESAReference gives staff identifiers, Flood and Mapping set a data item over many records and
-' Submit writes the return file. Arguments come and go as "<NAME>value</NAME>" lists.
+' Submit writes the return file (person, contract or grade records). Arguments come and go as
+' "<NAME>value</NAME>" lists.
 Imports System.IO
 Imports System.Runtime.InteropServices
 
@@ -117,10 +118,17 @@ Namespace GPPNLUO
         ''' Writes the return file FILE_NAME: one line per PERSON or CONTRACT record of the company (or
         ''' of EMP_ID), starting with the record type letter and YEAR. FORMAT CSV gives the type, year,
         ''' staff identifier, employee reference, then the record's fields; else fixed length: type and
-        ''' year, then each field in 20 characters (a contract's CONTID at column 24).
+        ''' year, then each field in 20 characters (a contract's CONTID at column 24). GRADE: one line
+        ''' per grade identifier (GRADID) of the company's contract records: type G, YEAR, then GRADID.
         ''' </summary>
         Public Sub Submit(ByRef strArguments As String)
             Dim args = Arguments(strArguments)
+            If UCase(Arg(args, "RECORDS")) = "GRADE" Then
+                Dim grades = Rows("SELECT DISTINCT GRADID FROM PNLEMPHESAC WHERE VARIATION_ID = @V AND COALESCE(GRADID, '') <> '' ORDER BY GRADID", "@V", mstrVariation).Rows.Cast(Of DataRow)
+                Dim year As String = Right("00" & Arg(args, "YEAR"), 2)
+                File.WriteAllText(Arg(args, "FILE_NAME"), String.Concat(grades.Select(Function(r) If(UCase(Arg(args, "FORMAT")) = "CSV", "G," & year & ",", "G" & year) & Text(r(0)) & vbCrLf)))
+                Return
+            End If
             Dim contracts As Boolean = UCase(Arg(args, "RECORDS")) = "CONTRACT"
             If Not contracts AndAlso UCase(Arg(args, "RECORDS")) <> "PERSON" Then Return
             Dim sql As String = If(contracts, "SELECT p.STAFFID, c.* FROM PNLEMPHESAC c LEFT JOIN PNLEMPHESAP p ON p.VARIATION_ID = c.VARIATION_ID AND p.EMP_ID = c.EMP_ID", "SELECT * FROM PNLEMPHESAP c") &

@@ -133,6 +133,13 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub PrepareGradeSubmissionWritesOneRecordPerGrade()
+        Dim results = Drive("PrepareGradeSubmission")
+        Assert.Equal("Export completed successfully.", results("status"))
+        Assert.Equal("G25HE02|G25HE05", results("lines"))
+    End Sub
+
+    <Fact>
     Public Sub SynchroniseMakesHesaRecordsFromTheSynchronisationNote()
         Dim results = Drive("Synchronise")
         Assert.Equal("Process completed.", results("status"))

@@ -33,10 +33,13 @@ namespace JSWorkforceCensus.Tests
             return string.Join(",", report.ContractDetails.Values.Select(i => i.Rule + ":" + i.SeqID));
         }
 
-        [Fact]
-        public void QualifiedTeacherOnATeachersRangeIsClean()
+        // An empty qualified status is no qualification: the unqualified teacher breaks 4470Q.
+        [Theory]
+        [InlineData("true", "")]
+        [InlineData("", "4470Q:211")]
+        public void TeacherOnATeachersRangeBreaks4470QUnlessQualified(string qualified, string expected)
         {
-            Assert.Equal("", Check("true", "TCH", "28000", "TE"));
+            Assert.Equal(expected, Check(qualified, "TCH", "28000", "TE"));
         }
 
         [Fact]

@@ -300,3 +300,24 @@ Partial Module Driver
     End Sub
 
 End Module
+
+''' <summary>Prepare submission of grades: the grade return file, one record per contract grade identifier.</summary>
+Partial Module Driver
+
+    Private Sub PrepareGradeSubmission()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-grade.txt")
+        Data("delete from PNLEMPHESAC where VARIATION_ID = 'SELV' and SEQ_ID in (9331, 9332, 9333)")
+        Data("insert into PNLEMPHESAC (VARIATION_ID, SEQ_ID, EMP_ID, CONTID, GRADID) values ('SELV', 9331, 'E100', 'G1', 'HE05'), ('SELV', 9332, 'E101', 'G2', 'HE02'), ('SELV', 9333, 'E210', 'G3', 'HE05')")
+        Open("frmHESAExport", Sub(frm)
+                                  Member(frm, "optGRADE").Checked = True
+                                  Member(frm, "optHESA").Checked = True
+                                  Member(frm, "txtYEAR").Text = "25"
+                                  Member(frm, "txtCREATE_FILE").Text = file
+                                  Answer(Sub() Run(frm, "subCreateEvent"))
+                                  Result("status", Member(frm, "objStatusLabel").Text)
+                              End Sub)
+        Data("delete from PNLEMPHESAC where VARIATION_ID = 'SELV' and SEQ_ID in (9331, 9332, 9333)")
+        Result("lines", String.Join("|", IO.File.ReadAllLines(file)))
+    End Sub
+
+End Module
