@@ -254,7 +254,7 @@ Partial Module Driver
 
     ''' <summary>Archive data: the system data copied to a new archive company.</summary>
     Private Sub ArchiveData()
-        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPMSTX", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
             Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
         Next
         Open("frmArchiveData", Sub(frm)
@@ -266,7 +266,7 @@ Partial Module Driver
                                End Sub)
         Result("company", Data("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
         Result("employees", Data("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Data("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
-        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPMSTX", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
             Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
         Next
     End Sub
