@@ -4,11 +4,11 @@
 ' connection manager reads. Each page holds its records as elements named after the
 ' record; what is created, updated and deleted is kept in memory and written to the data file.
 Imports System.Net
-Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.Xml.Linq
 
 Public Class NavServer
+    Inherits LocalServer
 
     Private Shared ReadOnly Soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
     Private Shared ReadOnly Atom As XNamespace = "http://www.w3.org/2005/Atom"
@@ -17,50 +17,24 @@ Public Class NavServer
     Private Shared ReadOnly Disco As XNamespace = "http://schemas.xmlsoap.org/disco/"
     Private Shared ReadOnly Scl As XNamespace = "http://schemas.xmlsoap.org/disco/scl/"
 
-    Private ReadOnly listener As New HttpListener
     Private ReadOnly dataFile As String
     Private ReadOnly data As XElement
 
     Public Sub New(ByVal dataFile As String, ByVal ParamArray ports() As Integer)
+        MyBase.New(ports)
         Me.dataFile = dataFile
         data = If(IO.File.Exists(dataFile), XElement.Load(dataFile), New XElement("NavData"))
         For Each rec In data.Elements("Page").Elements().Where(Function(r) r.Element("Key") Is Nothing)
             rec.AddFirst(New XElement("Key", NewKey()))
         Next
-        For Each port In ports
-            listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
-        Next
     End Sub
 
-    Public Sub Start()
-        listener.Start()
-        Dim worker As New Threading.Thread(AddressOf Listen)
-        worker.IsBackground = True
-        worker.Start()
+    Protected Overrides Sub Failed(ByVal ctx As HttpListenerContext, ByVal ex As Exception)
+        Reply(ctx, 500, "text/xml; charset=utf-8", New XElement(Soap + "Envelope", New XElement(Soap + "Body",
+            New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message)))).ToString())
     End Sub
 
-    Public Sub [Stop]()
-        listener.Close()
-    End Sub
-
-    Private Sub Listen()
-        While listener.IsListening
-            Dim ctx As HttpListenerContext
-            Try
-                ctx = listener.GetContext()
-            Catch ex As Exception
-                Exit While
-            End Try
-            Try
-                Handle(ctx)
-            Catch ex As Exception
-                Reply(ctx, 500, "text/xml; charset=utf-8", New XElement(Soap + "Envelope", New XElement(Soap + "Body",
-                    New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message)))).ToString())
-            End Try
-        End While
-    End Sub
-
-    Private Sub Handle(ByVal ctx As HttpListenerContext)
+    Protected Overrides Sub Handle(ByVal ctx As HttpListenerContext)
         Dim segments() As String = Uri.UnescapeDataString(ctx.Request.Url.AbsolutePath).TrimEnd("/"c).Split("/"c)
         Dim name As String = segments(segments.Length - 1)
         If segments.Contains("OData") Then
@@ -81,15 +55,6 @@ Public Class NavServer
         End If
         If dataFile <> "" Then data.Save(dataFile)
         Reply(ctx, 200, "text/xml; charset=utf-8", New XElement(Soap + "Envelope", New XElement(Soap + "Body", result)).ToString())
-    End Sub
-
-    Private Sub Reply(ByVal ctx As HttpListenerContext, ByVal status As Integer, ByVal contentType As String, ByVal body As String)
-        Dim bytes() As Byte = New UTF8Encoding(False).GetBytes(body)
-        ctx.Response.StatusCode = status
-        ctx.Response.ContentType = contentType
-        ctx.Response.ContentLength64 = bytes.Length
-        ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
-        ctx.Response.Close()
     End Sub
 
     Private Function Page(ByVal name As String) As XElement

@@ -7,9 +7,7 @@ Module Program
         Dim odataPort As Integer = If(args.Length > 1, CInt(args(1)), 9048)
         Dim dataFile As String = If(args.Length > 2, args(2), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NavData.xml"))
         Dim server As New NavServer(dataFile, wsPort, odataPort)
-        server.Start()
-        Console.WriteLine("NAV stand-in listening on 127.0.0.1:" & wsPort & " and :" & odataPort & ", data in " & dataFile)
-        Threading.Thread.Sleep(Threading.Timeout.Infinite)
+        server.Serve("NAV stand-in listening on 127.0.0.1:" & wsPort & " and :" & odataPort & ", data in " & dataFile)
     End Sub
 
 End Module

@@ -1,7 +1,7 @@
 ' Stand-in for the VB6 library GPADMBO: helpers shared by its request objects XMLInterface and
 ' ExternalInterface. A request is a string of tags; the reply is the request with the answer tags
-' set in it. Data comes from the local database (appSetting GPADMBO.ConnectionString).
-Imports System.Configuration
+' set in it. Data comes from the local database (appSetting GPADMBO.ConnectionString) through
+' Connect and Rows of UpdateData.vb (stubs/GPPNLUO), linked in.
 Imports System.Data.Common
 Imports System.Globalization
 Imports System.Net
@@ -13,8 +13,6 @@ Imports MySqlConnector
 Namespace GPADMBO
 
     Friend Module RequestXml
-
-        Private Const DefaultConnection As String = "Server=127.0.0.1;Port=3306;Database=SELVOZA;User Id=selvoza;Password=selvoza"
 
         ''' <summary>The inner text of the first element tag, as written.</summary>
         Friend Function GetRaw(xml As String, tag As String) As String
@@ -49,30 +47,6 @@ Namespace GPADMBO
                 fields(field.Groups(1).Value) = WebUtility.HtmlDecode(field.Groups(2).Value).Trim()
             Next
             Return fields
-        End Function
-
-        Friend Function Connect() As MySqlConnection
-            Dim cs = ConfigurationManager.AppSettings("GPADMBO.ConnectionString")
-            Dim cn As New MySqlConnection(If(String.IsNullOrEmpty(cs), DefaultConnection, cs))
-            cn.Open()
-            Return cn
-        End Function
-
-        ''' <summary>A command with its parameters given as name, value pairs.</summary>
-        Private Function NewCommand(cn As MySqlConnection, sql As String, args() As Object) As MySqlCommand
-            Dim cmd As New MySqlCommand(sql, cn)
-            For i = 0 To args.Length - 2 Step 2
-                cmd.Parameters.AddWithValue(CStr(args(i)), If(args(i + 1), DBNull.Value))
-            Next
-            Return cmd
-        End Function
-
-        Friend Function Rows(sql As String, ParamArray args() As Object) As DataTable
-            Using cn = Connect(), cmd = NewCommand(cn, sql, args), rd = cmd.ExecuteReader()
-                Dim table As New DataTable()
-                table.Load(rd)
-                Return table
-            End Using
         End Function
 
         Friend Function Scalar(sql As String, ParamArray args() As Object) As String

@@ -6,7 +6,6 @@
 ' The HR database is reached through the running program's GarraRia (it references this
 ' library, so it is found at run time): parameters, queries and the PNLCAND update class.
 Imports System.Net.Http
-Imports System.Reflection
 Imports System.Text
 Imports GetGot.Models
 Imports Newtonsoft.Json
@@ -32,10 +31,7 @@ Namespace GetGot
         ''' </summary>
         Public Async Function PostToGetGotAsync(data As String) As Task
             Try
-                Dim job As New JObject()
-                For Each m As RegularExpressions.Match In RegularExpressions.Regex.Matches(data, "<([A-Za-z0-9_]+)>(.*?)</\1>", RegularExpressions.RegexOptions.Singleline)
-                    job(m.Groups(1).Value) = m.Groups(2).Value
-                Next
+                Dim job As JObject = Fields(data)
                 Using client As New HttpClient()
                     Dim response = Await client.PostAsync(Address() & "/jobs", New StringContent(job.ToString(), Encoding.UTF8, "application/json"))
                     Dim body As String = Await response.Content.ReadAsStringAsync()
@@ -104,16 +100,6 @@ Namespace GetGot
             Return value.TrimEnd("/"c)
         End Function
 
-        Private Shared Function GarraRiaMethod(moduleName As String, method As String) As MethodInfo
-            Dim asm As Assembly = AppDomain.CurrentDomain.GetAssemblies().FirstOrDefault(Function(x) x.GetName().Name = "GarraRia")
-            If asm Is Nothing Then asm = Assembly.Load("GarraRia")
-            Return asm.GetType("GarraRia." & moduleName, True).GetMethod(method, BindingFlags.Public Or BindingFlags.Static)
-        End Function
-
-        ' Calls a public function of one of GarraRia's modules.
-        Private Shared Function GarraRia(moduleName As String, method As String, ParamArray args() As Object) As Object
-            Return GarraRiaMethod(moduleName, method).Invoke(Nothing, args)
-        End Function
     End Class
 
 End Namespace

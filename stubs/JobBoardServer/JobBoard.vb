@@ -11,8 +11,8 @@ Imports System.Text
 Imports Newtonsoft.Json.Linq
 
 Public Class JobBoard
+    Inherits LocalServer
 
-    Private ReadOnly listener As New HttpListener
     Public ReadOnly Address As String
     ''' <summary>The eTeach postings by vacancy number.</summary>
     Public ReadOnly Postings As New Dictionary(Of String, JObject)
@@ -20,43 +20,24 @@ Public Class JobBoard
     Public ReadOnly Jobs As New Dictionary(Of String, JObject)
 
     Public Sub New(ByVal port As Integer)
+        MyBase.New(port)
         Address = "http://127.0.0.1:" & port
-        listener.Prefixes.Add(Address & "/")
     End Sub
 
-    Public Sub Start()
-        listener.Start()
-        Dim worker As New Threading.Thread(AddressOf Listen) With {.IsBackground = True}
-        worker.Start()
+    Protected Overrides Sub Handle(ByVal ctx As HttpListenerContext)
+        Dim result As JToken
+        SyncLock Jobs
+            result = Answer(ctx.Request.HttpMethod, ctx.Request.Url.AbsolutePath.Trim("/"c).Split("/"c), ctx.Request)
+        End SyncLock
+        If result Is Nothing Then
+            Reply(ctx, 404, "application/json", New JObject From {{"Errors", "Not found"}}.ToString())
+        Else
+            Reply(ctx, 200, "application/json", result.ToString())
+        End If
     End Sub
 
-    Public Sub [Stop]()
-        listener.Close()
-    End Sub
-
-    Private Sub Listen()
-        While listener.IsListening
-            Dim ctx As HttpListenerContext
-            Try
-                ctx = listener.GetContext()
-            Catch ex As Exception
-                Exit While
-            End Try
-            Dim status As Integer = 200, answer As JToken
-            Try
-                SyncLock Jobs
-                    answer = Handle(ctx.Request.HttpMethod, ctx.Request.Url.AbsolutePath.Trim("/"c).Split("/"c), ctx.Request)
-                End SyncLock
-                If answer Is Nothing Then status = 404 : answer = New JObject From {{"Errors", "Not found"}}
-            Catch ex As Exception
-                status = 400 : answer = New JObject From {{"Errors", ex.Message}}
-            End Try
-            Dim bytes As Byte() = Encoding.UTF8.GetBytes(answer.ToString())
-            ctx.Response.StatusCode = status
-            ctx.Response.ContentType = "application/json"
-            ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
-            ctx.Response.Close()
-        End While
+    Protected Overrides Sub Failed(ByVal ctx As HttpListenerContext, ByVal ex As Exception)
+        Reply(ctx, 400, "application/json", New JObject From {{"Errors", ex.Message}}.ToString())
     End Sub
 
     Private Function Body(ByVal request As HttpListenerRequest) As JObject
@@ -65,7 +46,7 @@ Public Class JobBoard
         End Using
     End Function
 
-    Private Function Handle(ByVal method As String, ByVal path() As String, ByVal request As HttpListenerRequest) As JToken
+    Private Function Answer(ByVal method As String, ByVal path() As String, ByVal request As HttpListenerRequest) As JToken
         Select Case method & " " & path(0) & "/" & path.Length
             Case "POST vacancies/1"
                 Dim vacancy As JObject = Body(request)

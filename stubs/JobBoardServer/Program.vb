@@ -4,9 +4,7 @@ Module Program
 
     Sub Main(ByVal args() As String)
         Dim board As New JobBoard(If(args.Length > 0, CInt(args(0)), 8020))
-        board.Start()
-        Console.WriteLine("Job board stand-in listening on " & board.Address)
-        Threading.Thread.Sleep(Threading.Timeout.Infinite)
+        board.Serve("Job board stand-in listening on " & board.Address)
     End Sub
 
 End Module

@@ -8,9 +8,7 @@ Module Program
         Dim templates As String = If(args.Length > 1, args(1), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates.xml"))
         Dim connection As String = If(args.Length > 2, args(2), "Server=127.0.0.1;Port=3306;Database=SELVOZA;User Id=selvoza;Password=selvoza")
         Dim server As New QueryEngineServer(templates, connection, port)
-        server.Start()
-        Console.WriteLine("Query engine stand-in listening on http://127.0.0.1:" & port & "/, templates in " & templates)
-        Threading.Thread.Sleep(Threading.Timeout.Infinite)
+        server.Serve("Query engine stand-in listening on http://127.0.0.1:" & port & "/, templates in " & templates)
     End Sub
 
 End Module

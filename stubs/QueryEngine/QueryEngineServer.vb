@@ -5,46 +5,31 @@
 Imports System.Data
 Imports System.IO
 Imports System.Net
-Imports System.Text
 Imports System.Xml.Linq
 Imports MySqlConnector
 
 Public Class QueryEngineServer
+    Inherits LocalServer
 
     Private Shared ReadOnly Soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
     Private Shared ReadOnly Ns As XNamespace = "http://services.agresso.com/QueryEngineV200606DotNet"
 
-    Private ReadOnly listener As New HttpListener
     Private ReadOnly templatesFile As String
     Private ReadOnly connection As String
 
     Public Sub New(ByVal templatesFile As String, ByVal connection As String, ByVal port As Integer)
+        MyBase.New(port)
         Me.templatesFile = templatesFile
         Me.connection = connection
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
     End Sub
 
-    Public Sub Start()
-        listener.Start()
-        Dim worker As New Threading.Thread(AddressOf Listen) With {.IsBackground = True}
-        worker.Start()
+    Protected Overrides Sub Handle(ByVal ctx As HttpListenerContext)
+        Dim op As XElement = XDocument.Load(ctx.Request.InputStream).Root.Element(Soap + "Body").Elements().First()
+        Reply(ctx, 200, "text/xml; charset=utf-8", Envelope(New XElement(Ns + (op.Name.LocalName & "Response"), New XElement(Ns + (op.Name.LocalName & "Result"), Answer(op)))))
     End Sub
 
-    Private Sub Listen()
-        While listener.IsListening
-            Dim ctx As HttpListenerContext
-            Try
-                ctx = listener.GetContext()
-            Catch ex As Exception
-                Exit While
-            End Try
-            Try
-                Dim op As XElement = XDocument.Load(ctx.Request.InputStream).Root.Element(Soap + "Body").Elements().First()
-                Reply(ctx, 200, Envelope(New XElement(Ns + (op.Name.LocalName & "Response"), New XElement(Ns + (op.Name.LocalName & "Result"), Answer(op)))))
-            Catch ex As Exception
-                Reply(ctx, 500, Envelope(New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))))
-            End Try
-        End While
+    Protected Overrides Sub Failed(ByVal ctx As HttpListenerContext, ByVal ex As Exception)
+        Reply(ctx, 500, "text/xml; charset=utf-8", Envelope(New XElement(Soap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))))
     End Sub
 
     Private Function Answer(ByVal op As XElement) As Object
@@ -89,17 +74,9 @@ Public Class QueryEngineServer
         End Using
     End Function
 
+    ''' <summary>A SOAP envelope round the body, with the XML declaration.</summary>
     Private Shared Function Envelope(ByVal body As XElement) As String
-        Return New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap.NamespaceName), New XElement(Soap + "Body", body)).ToString(SaveOptions.DisableFormatting)
+        Return "<?xml version=""1.0"" encoding=""utf-8""?>" & New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap.NamespaceName), New XElement(Soap + "Body", body)).ToString(SaveOptions.DisableFormatting)
     End Function
-
-    Private Shared Sub Reply(ByVal ctx As HttpListenerContext, ByVal status As Integer, ByVal body As String)
-        Dim bytes() As Byte = New UTF8Encoding(False).GetBytes("<?xml version=""1.0"" encoding=""utf-8""?>" & body)
-        ctx.Response.StatusCode = status
-        ctx.Response.ContentType = "text/xml; charset=utf-8"
-        ctx.Response.ContentLength64 = bytes.Length
-        ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
-        ctx.Response.Close()
-    End Sub
 
 End Class

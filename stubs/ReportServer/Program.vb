@@ -6,9 +6,7 @@ Module Program
         Dim port As Integer = If(args.Length > 0, CInt(args(0)), 8080)
         Dim catalogFile As String = If(args.Length > 1, args(1), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports.txt"))
         Dim server As New ReportServerHost(catalogFile, port)
-        server.Start()
-        Console.WriteLine("Report server stand-in listening on http://127.0.0.1:" & port & "/ReportServer, catalog in " & catalogFile)
-        Threading.Thread.Sleep(Threading.Timeout.Infinite)
+        server.Serve("Report server stand-in listening on http://127.0.0.1:" & port & "/ReportServer, catalog in " & catalogFile)
     End Sub
 
 End Module

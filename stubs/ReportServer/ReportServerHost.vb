@@ -10,50 +10,23 @@ Imports System.Text
 Imports System.Xml.Linq
 
 Public Class ReportServerHost
+    Inherits LocalServer
 
     Private Shared ReadOnly Soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
 
-    Private ReadOnly listener As New HttpListener
     Private ReadOnly reports As List(Of String)
 
     Public Sub New(ByVal catalogFile As String, ByVal port As Integer)
+        MyBase.New(port)
         reports = File.ReadAllLines(catalogFile).Select(Function(l) l.Trim()).Where(Function(l) l.StartsWith("/")).ToList()
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
     End Sub
 
-    Public Sub Start()
-        listener.Start()
-        Dim worker As New Threading.Thread(AddressOf Listen)
-        worker.IsBackground = True
-        worker.Start()
+    Protected Overrides Sub Handle(ByVal ctx As HttpListenerContext)
+        If ctx.Request.HttpMethod = "POST" Then ListChildren(ctx) Else Render(ctx)
     End Sub
 
-    Public Sub [Stop]()
-        listener.Close()
-    End Sub
-
-    Private Sub Listen()
-        While listener.IsListening
-            Dim ctx As HttpListenerContext
-            Try
-                ctx = listener.GetContext()
-            Catch ex As Exception
-                Exit While
-            End Try
-            Try
-                If ctx.Request.HttpMethod = "POST" Then ListChildren(ctx) Else Render(ctx)
-            Catch ex As Exception
-                ErrorPage(ctx, 500, ex.Message)
-            End Try
-        End While
-    End Sub
-
-    Private Shared Sub Reply(ByVal ctx As HttpListenerContext, ByVal status As Integer, ByVal contentType As String, ByVal body() As Byte)
-        ctx.Response.StatusCode = status
-        ctx.Response.ContentType = contentType
-        ctx.Response.ContentLength64 = body.Length
-        ctx.Response.OutputStream.Write(body, 0, body.Length)
-        ctx.Response.Close()
+    Protected Overrides Sub Failed(ByVal ctx As HttpListenerContext, ByVal ex As Exception)
+        ErrorPage(ctx, 500, ex.Message)
     End Sub
 
     Private Shared Sub ErrorPage(ByVal ctx As HttpListenerContext, ByVal status As Integer, ByVal message As String)

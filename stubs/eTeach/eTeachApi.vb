@@ -4,7 +4,6 @@
 ' posting id and number are stored as the vacancy's ETEACH_VAC_ID and ETEACH_VAC_NO. The HR
 ' database is reached through the running program's GarraRia, found at run time.
 Imports System.Net.Http
-Imports System.Reflection
 Imports System.Text
 Imports Newtonsoft.Json.Linq
 
@@ -25,10 +24,7 @@ Namespace eTeach
         ''' <summary>Posts the vacancy held in the argument string; Errors holds any failure.</summary>
         Public Sub SubmitJob(data As String)
             Try
-                Dim job As New JObject()
-                For Each m As RegularExpressions.Match In RegularExpressions.Regex.Matches(data, "<([A-Za-z0-9_]+)>(.*?)</\1>", RegularExpressions.RegexOptions.Singleline)
-                    job(m.Groups(1).Value) = m.Groups(2).Value
-                Next
+                Dim job As JObject = Fields(data)
                 job("ServiceKey") = serviceKey
                 job("VacancyId") = vacancyId
                 job("VacancyNo") = vacancyNo
@@ -48,12 +44,6 @@ Namespace eTeach
             End Try
         End Sub
 
-        ' Calls a public function of one of GarraRia's modules.
-        Private Shared Function GarraRia(moduleName As String, method As String, ParamArray args() As Object) As Object
-            Dim asm As Assembly = AppDomain.CurrentDomain.GetAssemblies().FirstOrDefault(Function(x) x.GetName().Name = "GarraRia")
-            If asm Is Nothing Then asm = Assembly.Load("GarraRia")
-            Return asm.GetType("GarraRia." & moduleName, True).GetMethod(method, BindingFlags.Public Or BindingFlags.Static).Invoke(Nothing, args)
-        End Function
     End Class
 
 End Namespace
