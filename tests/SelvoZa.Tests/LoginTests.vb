@@ -104,4 +104,16 @@ Public Class LoginTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheLaidOutWebServiceSettingsSetUpTheQueryEngineQuietly()
+        Dim appConfig As New Dictionary(Of String, String)
+        HRGlobalFunctions.ReadAppConfig(IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../run/System/SelvoZa.exe.config")), appConfig)
+        Dim frm As New SelvoZa.frmLogin
+        frm.GetType().GetField("appConfig", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(frm, appConfig)
+        Answer()
+        Assert.True(Invoke(frm, "ABWWebServiceSet"))
+        Invoke(frm, "LoginABWWebService")
+        Assert.Empty(Captions)
+    End Sub
+
 End Class
