@@ -10,7 +10,18 @@ Namespace Infragistics.Shared
         End Function
     End Class
 
-    ' A list of keyed objects, reached by position or by key (keys compare without case).
+    ''' <summary>A keyed object that knows the owner of the collection holding it (set as it is added).</summary>
+    Public Class OwnedSubObjectBase(Of TOwner As Class)
+        Inherits KeyedSubObjectBase
+        Friend mOwner As TOwner
+
+        Public ReadOnly Property Owner As TOwner
+            Get
+                Return mOwner
+            End Get
+        End Property
+    End Class
+
     ''' <summary>Which of a control's events are raised: all unless turned off, one by one or together.</summary>
     Public Class EventManagerBase(Of TEventId)
         Private ReadOnly mDisabled As New HashSet(Of TEventId)
@@ -25,6 +36,7 @@ Namespace Infragistics.Shared
         End Function
     End Class
 
+    ' A list of keyed objects, reached by position or by key (keys compare without case).
     Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
         Implements IEnumerable(Of T)
 
@@ -144,6 +156,24 @@ Namespace Infragistics.Shared
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List.GetEnumerator()
         End Function
+    End Class
+
+    ''' <summary>The keyed collection of one owner: an object added gets the owner, one removed loses it.</summary>
+    Public Class OwnedSubObjectsCollectionBase(Of T As OwnedSubObjectBase(Of TOwner), TOwner As Class)
+        Inherits KeyedSubObjectsCollectionBase(Of T)
+        Protected ReadOnly Owner As TOwner
+
+        Public Sub New(ByVal owner As TOwner)
+            Me.Owner = owner
+        End Sub
+
+        Protected Overrides Sub OnAdded(ByVal obj As T)
+            obj.mOwner = Owner
+        End Sub
+
+        Protected Overrides Sub OnRemoved(ByVal obj As T)
+            obj.mOwner = Nothing
+        End Sub
     End Class
 
 End Namespace

@@ -107,9 +107,8 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarItem
-        Inherits KeyedSubObjectBase
+        Inherits OwnedSubObjectBase(Of UltraExplorerBarGroup)
         Private mText As String
-        Friend mGroup As UltraExplorerBarGroup
         Public Property Settings As New ItemSettings
         Public Property Visible As Boolean = True
 
@@ -125,19 +124,19 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
         Public ReadOnly Property Group As UltraExplorerBarGroup
             Get
-                Return mGroup
+                Return Owner
             End Get
         End Property
 
         Public ReadOnly Property Index As Integer
             Get
-                Return If(mGroup Is Nothing, -1, mGroup.Items.IndexOf(Me))
+                Return If(Owner Is Nothing, -1, Owner.Items.IndexOf(Me))
             End Get
         End Property
 
         Private ReadOnly Property Bar As UltraExplorerBar
             Get
-                Return If(mGroup Is Nothing, Nothing, mGroup.ExplorerBar)
+                Return If(Owner Is Nothing, Nothing, Owner.ExplorerBar)
             End Get
         End Property
 
@@ -161,11 +160,10 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarItemsCollection
-        Inherits KeyedSubObjectsCollectionBase(Of UltraExplorerBarItem)
-        Private ReadOnly mGroup As UltraExplorerBarGroup
+        Inherits OwnedSubObjectsCollectionBase(Of UltraExplorerBarItem, UltraExplorerBarGroup)
 
         Friend Sub New(ByVal group As UltraExplorerBarGroup)
-            mGroup = group
+            MyBase.New(group)
         End Sub
 
         Public Overloads Function Add(ByVal key As String, ByVal text As String) As UltraExplorerBarItem
@@ -179,22 +177,21 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         End Function
 
         Protected Overrides Sub OnAdded(ByVal obj As UltraExplorerBarItem)
-            obj.mGroup = mGroup
-            If mGroup.ExplorerBar IsNot Nothing Then mGroup.ExplorerBar.Rebuild()
+            MyBase.OnAdded(obj)
+            If Owner.ExplorerBar IsNot Nothing Then Owner.ExplorerBar.Rebuild()
         End Sub
 
         Protected Overrides Sub OnRemoved(ByVal obj As UltraExplorerBarItem)
-            If mGroup.ExplorerBar IsNot Nothing Then
-                If mGroup.ExplorerBar.ActiveItem Is obj Then mGroup.ExplorerBar.ActiveItem = Nothing
-                mGroup.ExplorerBar.Rebuild()
+            If Owner.ExplorerBar IsNot Nothing Then
+                If Owner.ExplorerBar.ActiveItem Is obj Then Owner.ExplorerBar.ActiveItem = Nothing
+                Owner.ExplorerBar.Rebuild()
             End If
-            obj.mGroup = Nothing
+            MyBase.OnRemoved(obj)
         End Sub
     End Class
 
     Public Class UltraExplorerBarGroup
-        Inherits KeyedSubObjectBase
-        Friend mBar As UltraExplorerBar
+        Inherits OwnedSubObjectBase(Of UltraExplorerBar)
         Private mText As String
         Private mExpanded As Boolean = True
         Private mVisible As Boolean = True
@@ -213,13 +210,13 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
         Public ReadOnly Property ExplorerBar As UltraExplorerBar
             Get
-                Return mBar
+                Return Owner
             End Get
         End Property
 
         Public ReadOnly Property Index As Integer
             Get
-                Return If(mBar Is Nothing, -1, mBar.Groups.IndexOf(Me))
+                Return If(Owner Is Nothing, -1, Owner.Groups.IndexOf(Me))
             End Get
         End Property
 
@@ -229,7 +226,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             End Get
             Set(ByVal value As String)
                 mText = value
-                If mBar IsNot Nothing Then mBar.Rebuild()
+                If Owner IsNot Nothing Then Owner.Rebuild()
             End Set
         End Property
 
@@ -239,7 +236,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             End Get
             Set(ByVal value As Boolean)
                 mVisible = value
-                If mBar IsNot Nothing Then mBar.Rebuild()
+                If Owner IsNot Nothing Then Owner.Rebuild()
             End Set
         End Property
 
@@ -250,25 +247,25 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             Set(ByVal value As Boolean)
                 If mExpanded = value Then Return
                 mExpanded = value
-                If mBar IsNot Nothing Then mBar.Rebuild() : mBar.OnGroupExpansion(Me)
+                If Owner IsNot Nothing Then Owner.Rebuild() : Owner.OnGroupExpansion(Me)
             End Set
         End Property
 
         Public Property Active As Boolean
             Get
-                Return mBar IsNot Nothing AndAlso mBar.ActiveGroup Is Me
+                Return Owner IsNot Nothing AndAlso Owner.ActiveGroup Is Me
             End Get
             Set(ByVal value As Boolean)
-                If mBar IsNot Nothing Then mBar.ActiveGroup = If(value, Me, Nothing)
+                If Owner IsNot Nothing Then Owner.ActiveGroup = If(value, Me, Nothing)
             End Set
         End Property
 
         Public Property Selected As Boolean
             Get
-                Return mBar IsNot Nothing AndAlso mBar.SelectedGroup Is Me
+                Return Owner IsNot Nothing AndAlso Owner.SelectedGroup Is Me
             End Get
             Set(ByVal value As Boolean)
-                If value AndAlso mBar IsNot Nothing Then mBar.SelectedGroup = Me
+                If value AndAlso Owner IsNot Nothing Then Owner.SelectedGroup = Me
             End Set
         End Property
 
@@ -277,13 +274,13 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             Get
                 If mContainer Is Nothing Then
                     mContainer = New UltraExplorerBarContainerControl
-                    If mBar IsNot Nothing Then mBar.Rebuild()
+                    If Owner IsNot Nothing Then Owner.Rebuild()
                 End If
                 Return mContainer
             End Get
             Set(ByVal value As UltraExplorerBarContainerControl)
                 mContainer = value
-                If mBar IsNot Nothing Then mBar.Rebuild()
+                If Owner IsNot Nothing Then Owner.Rebuild()
             End Set
         End Property
 
@@ -295,11 +292,10 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarGroupsCollection
-        Inherits KeyedSubObjectsCollectionBase(Of UltraExplorerBarGroup)
-        Private ReadOnly mBar As UltraExplorerBar
+        Inherits OwnedSubObjectsCollectionBase(Of UltraExplorerBarGroup, UltraExplorerBar)
 
         Friend Sub New(ByVal bar As UltraExplorerBar)
-            mBar = bar
+            MyBase.New(bar)
         End Sub
 
         Public Overloads Function Add(ByVal key As String, ByVal text As String) As UltraExplorerBarGroup
@@ -323,15 +319,15 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         End Sub
 
         Protected Overrides Sub OnAdded(ByVal obj As UltraExplorerBarGroup)
-            obj.mBar = mBar
-            mBar.Rebuild()
+            MyBase.OnAdded(obj)
+            Owner.Rebuild()
         End Sub
 
         Protected Overrides Sub OnRemoved(ByVal obj As UltraExplorerBarGroup)
-            If mBar.SelectedGroup Is obj Then mBar.SelectedGroup = Nothing
-            If obj.HasContainer AndAlso obj.Container.Parent Is mBar Then mBar.Controls.Remove(obj.Container)
-            obj.mBar = Nothing
-            mBar.Rebuild()
+            If Owner.SelectedGroup Is obj Then Owner.SelectedGroup = Nothing
+            If obj.HasContainer AndAlso obj.Container.Parent Is Owner Then Owner.Controls.Remove(obj.Container)
+            MyBase.OnRemoved(obj)
+            Owner.Rebuild()
         End Sub
     End Class
 

@@ -218,9 +218,8 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class UltraGridColumn
-        Inherits KeyedSubObjectBase
+        Inherits OwnedSubObjectBase(Of UltraGridBand)
         Friend GridColumn As DataGridViewColumn
-        Friend mBand As UltraGridBand
         Private mHidden As Boolean
         Private mWidth As Integer = 100
         Private mFormat As String
@@ -238,13 +237,13 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public ReadOnly Property Band As UltraGridBand
             Get
-                Return mBand
+                Return Owner
             End Get
         End Property
 
         Public ReadOnly Property Index As Integer
             Get
-                Return If(mBand Is Nothing, -1, mBand.Columns.IndexOf(Me))
+                Return If(Owner Is Nothing, -1, Owner.Columns.IndexOf(Me))
             End Get
         End Property
 
@@ -284,19 +283,19 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(ByVal value As SortIndicator)
                 mSort = value
-                If mBand IsNot Nothing Then mBand.ApplySort()
+                If Owner IsNot Nothing Then Owner.ApplySort()
             End Set
         End Property
 
         Public ReadOnly Property IsGroupByColumn As Boolean
             Get
-                Return mBand IsNot Nothing AndAlso mBand.SortedColumns.GroupByColumns.Contains(Me)
+                Return Owner IsNot Nothing AndAlso Owner.SortedColumns.GroupByColumns.Contains(Me)
             End Get
         End Property
 
         ' The visible column next to (or first/last of) this one in the shown order.
         Public Function GetRelatedVisibleColumn(ByVal relation As VisibleRelation) As UltraGridColumn
-            Dim cols = mBand.Columns.Where(Function(c) Not c.Hidden).OrderBy(Function(c) c.Header.VisiblePosition).ToList()
+            Dim cols = Owner.Columns.Where(Function(c) Not c.Hidden).OrderBy(Function(c) c.Header.VisiblePosition).ToList()
             Dim i As Integer = cols.IndexOf(Me)
             Select Case relation
                 Case VisibleRelation.First : Return cols.FirstOrDefault()
@@ -365,11 +364,10 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class ColumnsCollection
-        Inherits KeyedSubObjectsCollectionBase(Of UltraGridColumn)
-        Private ReadOnly mBand As UltraGridBand
+        Inherits OwnedSubObjectsCollectionBase(Of UltraGridColumn, UltraGridBand)
 
         Friend Sub New(ByVal band As UltraGridBand)
-            mBand = band
+            MyBase.New(band)
         End Sub
 
         ' An unbound column added to the band (and to the grid when bound).
@@ -381,7 +379,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim col As New UltraGridColumn(key)
             col.Header.Caption = caption
             Add(col)
-            Dim dgv As DataGridView = If(mBand.Layout Is Nothing, Nothing, mBand.Layout.Grid)
+            Dim dgv As DataGridView = If(Owner.Owner Is Nothing, Nothing, Owner.Owner.Grid)
             If dgv IsNot Nothing Then
                 Dim i As Integer = dgv.Columns.Add(key, caption)
                 col.Attach(dgv.Columns(i))
@@ -389,13 +387,9 @@ Namespace Infragistics.Win.UltraWinGrid
             Return col
         End Function
 
-        Protected Overrides Sub OnAdded(ByVal obj As UltraGridColumn)
-            obj.mBand = mBand
-        End Sub
-
         Protected Overrides Sub OnRemoved(ByVal obj As UltraGridColumn)
             If obj.GridColumn IsNot Nothing AndAlso obj.GridColumn.DataGridView IsNot Nothing AndAlso obj.GridColumn.DataPropertyName = "" Then obj.GridColumn.DataGridView.Columns.Remove(obj.GridColumn)
-            obj.mBand = Nothing
+            MyBase.OnRemoved(obj)
         End Sub
 
         Public Shadows Function GetEnumerator() As ColumnEnumerator
@@ -458,8 +452,7 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class UltraGridBand
-        Inherits KeyedSubObjectBase
-        Friend Layout As UltraGridLayout
+        Inherits OwnedSubObjectBase(Of UltraGridLayout)
         Public ReadOnly Property Columns As ColumnsCollection
         Public ReadOnly Property SortedColumns As SortedColumnsCollection
         Public ReadOnly Property Override As New UltraGridOverride
@@ -490,7 +483,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ' Sorts the grid by the first sorted column (a DataGridView sorts by one column).
         Friend Sub ApplySort()
-            Dim g As DataGridView = If(Layout Is Nothing, Nothing, Layout.Grid)
+            Dim g As DataGridView = If(Owner Is Nothing, Nothing, Owner.Grid)
             If g Is Nothing Then Return
             Dim col As UltraGridColumn = SortedColumns.Cast(Of UltraGridColumn).FirstOrDefault(Function(c) c.SortIndicator = SortIndicator.Ascending OrElse c.SortIndicator = SortIndicator.Descending)
             If col Is Nothing OrElse col.GridColumn Is Nothing OrElse g.DataSource Is Nothing Then Return
@@ -511,20 +504,19 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Public Sub ClearAllFilters()
-            If mBand.Layout IsNot Nothing AndAlso mBand.Layout.Grid IsNot Nothing Then mBand.Layout.Grid.ApplyFilter("")
+            If mBand.Owner IsNot Nothing AndAlso mBand.Owner.Grid IsNot Nothing Then mBand.Owner.Grid.ApplyFilter("")
         End Sub
     End Class
 
     Public Class BandsCollection
-        Inherits KeyedSubObjectsCollectionBase(Of UltraGridBand)
-        Private ReadOnly mLayout As UltraGridLayout
+        Inherits OwnedSubObjectsCollectionBase(Of UltraGridBand, UltraGridLayout)
 
         Friend Sub New(ByVal layout As UltraGridLayout)
-            mLayout = layout
+            MyBase.New(layout)
         End Sub
 
         Protected Overrides Sub OnAdded(ByVal obj As UltraGridBand)
-            obj.Layout = mLayout
+            MyBase.OnAdded(obj)
             obj.Index = List.IndexOf(obj)
         End Sub
     End Class

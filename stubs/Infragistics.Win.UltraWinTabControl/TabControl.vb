@@ -22,11 +22,11 @@ Namespace Infragistics.Win.UltraWinTabControl
     End Class
 
     Public Class UltraTab
-        Inherits KeyedSubObjectBase
+        Inherits OwnedSubObjectBase(Of UltraTabControl)
         Friend Page As TabPage
         Private mText As String
-        Private mVisible As Boolean = True
         Public Property TabPage As UltraTabPageControl
+        Public Property Visible As Boolean = True
 
         Public Property Text As String
             Get
@@ -37,31 +37,23 @@ Namespace Infragistics.Win.UltraWinTabControl
                 If Page IsNot Nothing Then Page.Text = value
             End Set
         End Property
-
-        Public Property Visible As Boolean
-            Get
-                Return mVisible
-            End Get
-            Set(ByVal value As Boolean)
-                mVisible = value
-            End Set
-        End Property
     End Class
 
     Public Class UltraTabsCollection
-        Inherits KeyedSubObjectsCollectionBase(Of UltraTab)
-        Private ReadOnly mOwner As UltraTabControl
+        Inherits OwnedSubObjectsCollectionBase(Of UltraTab, UltraTabControl)
 
         Friend Sub New(ByVal owner As UltraTabControl)
-            mOwner = owner
+            MyBase.New(owner)
         End Sub
 
         Protected Overrides Sub OnAdded(ByVal obj As UltraTab)
-            mOwner.ShowTab(obj)
+            MyBase.OnAdded(obj)
+            Owner.ShowTab(obj)
         End Sub
 
         Protected Overrides Sub OnRemoved(ByVal obj As UltraTab)
-            If obj.Page IsNot Nothing Then mOwner.TabPages.Remove(obj.Page)
+            If obj.Page IsNot Nothing Then Owner.TabPages.Remove(obj.Page)
+            MyBase.OnRemoved(obj)
         End Sub
     End Class
 

@@ -95,8 +95,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class RibbonGroup
-        Inherits KeyedSubObjectBase
-        Friend mTab As RibbonTab
+        Inherits OwnedSubObjectBase(Of RibbonTab)
         Public Property Caption As String
         Public Property PreferredToolSize As RibbonToolSize
         Public Property LayoutAlignment As RibbonGroupLayoutAlignment
@@ -116,17 +115,16 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Public ReadOnly Property Tab As RibbonTab
             Get
-                Return mTab
+                Return Owner
             End Get
         End Property
     End Class
 
     Public Class RibbonGroupCollection
-        Inherits KeyedSubObjectsCollectionBase(Of RibbonGroup)
-        Private ReadOnly mTab As RibbonTab
+        Inherits OwnedSubObjectsCollectionBase(Of RibbonGroup, RibbonTab)
 
         Public Sub New(ByVal tab As RibbonTab)
-            mTab = tab
+            MyBase.New(tab)
         End Sub
 
         Public Overloads Function Add(ByVal key As String) As RibbonGroup
@@ -134,14 +132,13 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Function
 
         Protected Overrides Sub OnAdded(ByVal obj As RibbonGroup)
-            obj.mTab = mTab
-            If mTab.Ribbon IsNot Nothing AndAlso mTab.Ribbon.Manager IsNot Nothing Then mTab.Ribbon.Manager.Invalidate()
+            MyBase.OnAdded(obj)
+            UltraToolbarsManager.InvalidateOf(Owner)
         End Sub
     End Class
 
     Public Class RibbonTab
-        Inherits KeyedSubObjectBase
-        Friend Ribbon As Ribbon
+        Inherits OwnedSubObjectBase(Of Ribbon)
         Private mCaption As String
         Private mVisible As Boolean = True
         Public Property ContextualTabGroup As ContextualTabGroup
@@ -170,7 +167,8 @@ Namespace Infragistics.Win.UltraWinToolbars
                 End Get
                 Set(ByVal value As Boolean)
                     MyBase.Enabled = value
-                    If mTab.Ribbon IsNot Nothing AndAlso mTab.Ribbon.Manager IsNot Nothing Then mTab.Ribbon.Manager.SyncTabs()
+                    Dim m As UltraToolbarsManager = ToolBase.ManagerOf(mTab)
+                    If m IsNot Nothing Then m.SyncTabs()
                 End Set
             End Property
         End Class
@@ -194,7 +192,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Property
 
         Private Sub Changed()
-            If Ribbon IsNot Nothing AndAlso Ribbon.Manager IsNot Nothing Then Ribbon.Manager.Invalidate()
+            UltraToolbarsManager.InvalidateOf(Me)
         End Sub
 
         ' Shown when it and its contextual group (if any) are visible.
@@ -206,22 +204,20 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class RibbonTabCollection
-        Inherits KeyedSubObjectsCollectionBase(Of RibbonTab)
-        Private ReadOnly mRibbon As Ribbon
+        Inherits OwnedSubObjectsCollectionBase(Of RibbonTab, Ribbon)
 
         Public Sub New(ByVal ribbon As Ribbon)
-            mRibbon = ribbon
+            MyBase.New(ribbon)
         End Sub
 
         Protected Overrides Sub OnAdded(ByVal obj As RibbonTab)
-            obj.Ribbon = mRibbon
-            If mRibbon.Manager IsNot Nothing Then mRibbon.Manager.Invalidate()
+            MyBase.OnAdded(obj)
+            UltraToolbarsManager.InvalidateOf(Owner)
         End Sub
     End Class
 
     Public Class ContextualTabGroup
-        Inherits KeyedSubObjectBase
-        Friend Ribbon As Ribbon
+        Inherits OwnedSubObjectBase(Of Ribbon)
         Private mVisible As Boolean = True
         Public Property Caption As String
 
@@ -235,21 +231,16 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
             Set(ByVal value As Boolean)
                 mVisible = value
-                If Ribbon IsNot Nothing AndAlso Ribbon.Manager IsNot Nothing Then Ribbon.Manager.Invalidate()
+                UltraToolbarsManager.InvalidateOf(Owner)
             End Set
         End Property
     End Class
 
     Public Class ContextualTabGroupCollection
-        Inherits KeyedSubObjectsCollectionBase(Of ContextualTabGroup)
-        Private ReadOnly mRibbon As Ribbon
+        Inherits OwnedSubObjectsCollectionBase(Of ContextualTabGroup, Ribbon)
 
         Public Sub New(ByVal ribbon As Ribbon)
-            mRibbon = ribbon
-        End Sub
-
-        Protected Overrides Sub OnAdded(ByVal obj As ContextualTabGroup)
-            obj.Ribbon = mRibbon
+            MyBase.New(ribbon)
         End Sub
     End Class
 
@@ -385,6 +376,12 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Sub EndUpdate()
             If mUpdate > 0 Then mUpdate -= 1
             Invalidate()
+        End Sub
+
+        ' Rebuilds the manager that the object (a tool, group, tab, ribbon or bar) belongs to, if any.
+        Friend Shared Sub InvalidateOf(ByVal o As Object)
+            Dim m As UltraToolbarsManager = ToolBase.ManagerOf(o)
+            If m IsNot Nothing Then m.Invalidate()
         End Sub
 
         Friend Sub OnToolKeyUp(ByVal e As ToolKeyEventArgs)

@@ -141,11 +141,10 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public MustInherit Class ToolBase
-        Inherits KeyedSubObjectBase
+        Inherits OwnedSubObjectBase(Of Object)
 
         Private ReadOnly mShared As New SharedProps
         Private ReadOnly mInstance As New InstanceProps
-        Friend Owner As Object
         Friend Item As ToolStripItem
         Private mControl As Control
 
@@ -192,25 +191,29 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
             Set(ByVal value As Control)
                 mControl = value
-                If Manager IsNot Nothing Then Manager.Invalidate()
+                UltraToolbarsManager.InvalidateOf(Me)
             End Set
         End Property
 
         Public ReadOnly Property Manager As UltraToolbarsManager
             Get
-                Dim o As Object = Owner
-                While o IsNot Nothing
-                    If TypeOf o Is UltraToolbarsManager Then Return CType(o, UltraToolbarsManager)
-                    o = OwnerOf(o)
-                End While
-                Return Nothing
+                Return ManagerOf(Owner)
             End Get
         End Property
 
-        Friend Shared Function OwnerOf(ByVal o As Object) As Object
+        ' The manager reached from the object through its owners, or Nothing.
+        Friend Shared Function ManagerOf(ByVal o As Object) As UltraToolbarsManager
+            While o IsNot Nothing
+                If TypeOf o Is UltraToolbarsManager Then Return CType(o, UltraToolbarsManager)
+                o = OwnerOf(o)
+            End While
+            Return Nothing
+        End Function
+
+        Private Shared Function OwnerOf(ByVal o As Object) As Object
             If TypeOf o Is ToolBase Then Return CType(o, ToolBase).Owner
-            If TypeOf o Is RibbonGroup Then Return CType(o, RibbonGroup).mTab
-            If TypeOf o Is RibbonTab Then Return CType(o, RibbonTab).Ribbon
+            If TypeOf o Is RibbonGroup Then Return CType(o, RibbonGroup).Owner
+            If TypeOf o Is RibbonTab Then Return CType(o, RibbonTab).Owner
             If TypeOf o Is Ribbon Then Return CType(o, Ribbon).Manager
             If TypeOf o Is UltraToolbarBase Then Return CType(o, UltraToolbarBase).Manager
             Return Nothing
@@ -271,36 +274,27 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class ToolsCollection
-        Inherits KeyedSubObjectsCollectionBase(Of ToolBase)
-
-        Private ReadOnly mOwner As Object
+        Inherits OwnedSubObjectsCollectionBase(Of ToolBase, Object)
 
         Public Sub New(ByVal owner As Object)
-            mOwner = owner
+            MyBase.New(owner)
         End Sub
 
         ' Places a new instance of the manager's tool of that key here.
         Public Function AddTool(ByVal key As String) As ToolBase
-            Dim m As UltraToolbarsManager = Nothing
-            Dim o As Object = mOwner
-            While o IsNot Nothing AndAlso m Is Nothing
-                m = TryCast(o, UltraToolbarsManager)
-                o = ToolBase.OwnerOf(o)
-            End While
+            Dim m As UltraToolbarsManager = ToolBase.ManagerOf(Owner)
             If m Is Nothing OrElse Not m.Tools.Exists(key) Then Throw New ArgumentException("No tool with key " & key, "key")
             Return Add(m.Tools(key).CreateInstance())
         End Function
 
         Protected Overrides Sub OnAdded(ByVal obj As ToolBase)
-            obj.Owner = mOwner
-            Dim m As UltraToolbarsManager = obj.Manager
-            If m IsNot Nothing Then m.Invalidate()
+            MyBase.OnAdded(obj)
+            UltraToolbarsManager.InvalidateOf(Owner)
         End Sub
 
         Protected Overrides Sub OnRemoved(ByVal obj As ToolBase)
-            Dim m As UltraToolbarsManager = obj.Manager
-            obj.Owner = Nothing
-            If m IsNot Nothing Then m.Invalidate()
+            MyBase.OnRemoved(obj)
+            UltraToolbarsManager.InvalidateOf(Owner)
         End Sub
     End Class
 
@@ -435,7 +429,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             Set(ByVal value As ValueList)
                 If Root IsNot Me Then Root.ValueList = value : Return
                 mValueList = value
-                If Manager IsNot Nothing Then Manager.Invalidate()
+                UltraToolbarsManager.InvalidateOf(Me)
             End Set
         End Property
 
@@ -623,15 +617,14 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class OptionSet
-        Inherits KeyedSubObjectBase
-        Friend Manager As UltraToolbarsManager
+        Inherits OwnedSubObjectBase(Of UltraToolbarsManager)
         Public Property AllowAllUp As Boolean = True
 
         ' The checked state button of this set.
         Public ReadOnly Property SelectedTool As StateButtonTool
             Get
-                If Manager Is Nothing Then Return Nothing
-                Return Manager.Tools.OfType(Of StateButtonTool)().FirstOrDefault(Function(t) String.Equals(t.OptionSetKey, Key, StringComparison.OrdinalIgnoreCase) AndAlso t.Checked)
+                If Owner Is Nothing Then Return Nothing
+                Return Owner.Tools.OfType(Of StateButtonTool)().FirstOrDefault(Function(t) String.Equals(t.OptionSetKey, Key, StringComparison.OrdinalIgnoreCase) AndAlso t.Checked)
             End Get
         End Property
 
@@ -641,15 +634,10 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class OptionSetCollection
-        Inherits KeyedSubObjectsCollectionBase(Of OptionSet)
-        Private ReadOnly mManager As UltraToolbarsManager
+        Inherits OwnedSubObjectsCollectionBase(Of OptionSet, UltraToolbarsManager)
 
         Friend Sub New(ByVal manager As UltraToolbarsManager)
-            mManager = manager
-        End Sub
-
-        Protected Overrides Sub OnAdded(ByVal obj As OptionSet)
-            obj.Manager = mManager
+            MyBase.New(manager)
         End Sub
     End Class
 
