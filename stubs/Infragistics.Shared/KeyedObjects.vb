@@ -36,13 +36,11 @@ Namespace Infragistics.Shared
         End Function
     End Class
 
-    ' A list of keyed objects, reached by position or by key (keys compare without case).
-    Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
+    ''' <summary>A list read by position and in order: the subclass gives the list.</summary>
+    Public MustInherit Class ListBase(Of T)
         Implements IEnumerable(Of T)
 
-        Protected ReadOnly List As New List(Of T)
-        Private ReadOnly mByKey As New Dictionary(Of String, T)(StringComparer.OrdinalIgnoreCase)
-        Public Event Changed As EventHandler
+        Protected MustOverride ReadOnly Property List As List(Of T)
 
         Default Public Overridable ReadOnly Property Item(ByVal index As Integer) As T
             Get
@@ -50,17 +48,40 @@ Namespace Infragistics.Shared
             End Get
         End Property
 
-        Default Public Overridable ReadOnly Property Item(ByVal key As String) As T
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
+            Return List.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+    End Class
+
+    ' A list of keyed objects, reached by position or by key (keys compare without case).
+    Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
+        Inherits ListBase(Of T)
+
+        Private ReadOnly mList As New List(Of T)
+        Private ReadOnly mByKey As New Dictionary(Of String, T)(StringComparer.OrdinalIgnoreCase)
+        Public Event Changed As EventHandler
+
+        Protected Overrides ReadOnly Property List As List(Of T)
+            Get
+                Return mList
+            End Get
+        End Property
+
+        Default Public Overridable Overloads ReadOnly Property Item(ByVal key As String) As T
             Get
                 Dim o As T = Find(key)
                 If o Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
                 Return o
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
             End Get
         End Property
 
@@ -148,14 +169,6 @@ Namespace Infragistics.Shared
         Protected Sub OnChanged()
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
-            Return List.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>The keyed collection of one owner: an object added gets the owner, one removed loses it.</summary>

@@ -235,7 +235,7 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class RowsCollection
-        Implements IEnumerable(Of UltraGridRow)
+        Inherits Infragistics.Shared.ListBase(Of UltraGridRow)
         Private ReadOnly mGrid As UltraGrid
         Private ReadOnly mFixed As List(Of UltraGridRow)
 
@@ -244,7 +244,7 @@ Namespace Infragistics.Win.UltraWinGrid
             mFixed = fixed
         End Sub
 
-        Private ReadOnly Property Rows As List(Of UltraGridRow)
+        Protected Overrides ReadOnly Property List As List(Of UltraGridRow)
             Get
                 If mFixed IsNot Nothing Then Return mFixed
                 mGrid.InitializeRows()
@@ -252,21 +252,9 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Rows.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridRow
-            Get
-                Return Rows(index)
-            End Get
-        End Property
-
         Public ReadOnly Property All As Object()
             Get
-                Return Rows.ToArray()
+                Return List.ToArray()
             End Get
         End Property
 
@@ -292,46 +280,26 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Function GetRowEnumerator(ByVal rowTypes As GridRowType, ByVal band As UltraGridBand, ByVal bandToTraverse As UltraGridBand) As IEnumerable
             Dim result As New List(Of UltraGridRow)
             If (rowTypes And GridRowType.GroupByRow) <> 0 Then result.AddRange(mGrid.GroupByRows())
-            If (rowTypes And GridRowType.DataRow) <> 0 Then result.AddRange(Rows)
+            If (rowTypes And GridRowType.DataRow) <> 0 Then result.AddRange(List)
             Return result
         End Function
 
-        Public Function GetEnumerator() As RowEnumerator
-            Return New RowEnumerator(New List(Of UltraGridRow)(Rows))
-        End Function
-
-        Private Function GetEnumerator2() As IEnumerator(Of UltraGridRow) Implements IEnumerable(Of UltraGridRow).GetEnumerator
-            Return GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
+        Public Shadows Function GetEnumerator() As RowEnumerator
+            Return New RowEnumerator(New List(Of UltraGridRow)(List))
         End Function
     End Class
 
     Public Class SelectedRowsCollection
-        Implements IEnumerable(Of UltraGridRow)
+        Inherits Infragistics.Shared.ListBase(Of UltraGridRow)
         Private ReadOnly mGrid As UltraGrid
 
         Friend Sub New(ByVal grid As UltraGrid)
             mGrid = grid
         End Sub
 
-        Private ReadOnly Property List As List(Of UltraGridRow)
+        Protected Overrides ReadOnly Property List As List(Of UltraGridRow)
             Get
                 Return mGrid.DataRows().Where(Function(r) r.Selected).ToList()
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridRow
-            Get
-                Return List(index)
             End Get
         End Property
 
@@ -348,14 +316,6 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Sub Clear()
             mGrid.ClearSelection()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator(Of UltraGridRow) Implements IEnumerable(Of UltraGridRow).GetEnumerator
-            Return List.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
-        End Function
     End Class
 
     Public Class Selected
