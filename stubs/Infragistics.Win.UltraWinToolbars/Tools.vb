@@ -166,10 +166,14 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
         End Property
 
+        ' The root tool when it is a T, else this tool: the one holding the state every instance shares.
+        Friend Function StateRoot(Of T As ToolBase)() As T
+            Return If(TryCast(RootTool, T), TryCast(Me, T))
+        End Function
+
         Public ReadOnly Property SharedProps As SharedProps
             Get
-                Dim root As ToolBase = RootTool
-                Return If(root Is Me, mShared, root.SharedProps)
+                Return StateRoot(Of ToolBase)().mShared
             End Get
         End Property
 
@@ -325,12 +329,11 @@ Namespace Infragistics.Win.UltraWinToolbars
         ' Checked belongs to the root tool; checking one tool of an option set unchecks the rest.
         Public Property Checked As Boolean
             Get
-                Dim root As StateButtonTool = TryCast(RootTool, StateButtonTool)
-                Return If(root Is Nothing OrElse root Is Me, mChecked, root.Checked)
+                Return StateRoot(Of StateButtonTool)().mChecked
             End Get
             Set(ByVal value As Boolean)
-                Dim root As StateButtonTool = TryCast(RootTool, StateButtonTool)
-                If root IsNot Nothing AndAlso root IsNot Me Then root.Checked = value : Return
+                Dim root As StateButtonTool = StateRoot(Of StateButtonTool)()
+                If root IsNot Me Then root.Checked = value : Return
                 mChecked = value
                 Dim m As UltraToolbarsManager = Manager
                 If m Is Nothing Then Return
@@ -375,12 +378,11 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Public Property Text As String
             Get
-                Dim root As TextBoxTool = TryCast(RootTool, TextBoxTool)
-                Return If(root Is Nothing OrElse root Is Me, mText, root.Text)
+                Return StateRoot(Of TextBoxTool)().mText
             End Get
             Set(ByVal value As String)
-                Dim root As TextBoxTool = TryCast(RootTool, TextBoxTool)
-                If root IsNot Nothing AndAlso root IsNot Me Then root.Text = value : Return
+                Dim root As TextBoxTool = StateRoot(Of TextBoxTool)()
+                If root IsNot Me Then root.Text = value : Return
                 mText = If(value, "")
                 If Manager IsNot Nothing Then Manager.SyncItems()
             End Set
@@ -415,8 +417,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Private ReadOnly Property Root As ComboBoxTool
             Get
-                Dim r As ComboBoxTool = TryCast(RootTool, ComboBoxTool)
-                Return If(r Is Nothing, Me, r)
+                Return StateRoot(Of ComboBoxTool)()
             End Get
         End Property
 
@@ -567,8 +568,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Public ReadOnly Property Items As GalleryToolItemCollection
             Get
-                Dim root As PopupGalleryTool = TryCast(RootTool, PopupGalleryTool)
-                Return If(root Is Nothing OrElse root Is Me, mItems, root.Items)
+                Return StateRoot(Of PopupGalleryTool)().mItems
             End Get
         End Property
 
