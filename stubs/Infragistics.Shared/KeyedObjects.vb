@@ -1,5 +1,5 @@
 ' Stand-in for the Infragistics.Shared assembly: keyed objects, the keyed collections and the event managers the
-' other Infragistics stand-ins build on.
+' other Infragistics stand-ins build on, and the notifying collection the Janus stand-ins build on.
 Namespace Infragistics.Shared
 
     Public Class KeyedSubObjectBase
@@ -186,6 +186,38 @@ Namespace Infragistics.Shared
 
         Protected Overrides Sub OnRemoved(ByVal obj As T)
             obj.mOwner = Nothing
+        End Sub
+    End Class
+
+    ''' <summary>A collection that hands each item put in to OnItemSet and tells OnChanged of every change.</summary>
+    Public MustInherit Class NotifyingCollection(Of T)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
+
+        Protected Overridable Sub OnItemSet(ByVal item As T)
+        End Sub
+
+        Protected MustOverride Sub OnChanged()
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
+            MyBase.InsertItem(index, item)
+            OnItemSet(item)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
+            MyBase.SetItem(index, item)
+            OnItemSet(item)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            OnChanged()
         End Sub
     End Class
 

@@ -1,6 +1,5 @@
 ' Stand-in for Janus.Windows.ButtonBar (Janus button bar control): a panel with one header button
 ' per group and the selected group's items in a ListView, holding what the menu builder sets.
-Imports System.Collections.ObjectModel
 
 Namespace Janus.Windows.ButtonBar
 
@@ -72,7 +71,7 @@ Namespace Janus.Windows.ButtonBar
     End Class
 
     Public Class ButtonBarGroupCollection
-        Inherits Collection(Of ButtonBarGroup)
+        Inherits Infragistics.Shared.NotifyingCollection(Of ButtonBarGroup)
 
         Private ReadOnly mOwner As ButtonBar
 
@@ -87,25 +86,11 @@ Namespace Janus.Windows.ButtonBar
             End Get
         End Property
 
-        Protected Overrides Sub InsertItem(index As Integer, item As ButtonBarGroup)
-            MyBase.InsertItem(index, item)
+        Protected Overrides Sub OnItemSet(item As ButtonBarGroup)
             item.Owner = mOwner
-            mOwner.Rebuild()
         End Sub
 
-        Protected Overrides Sub SetItem(index As Integer, item As ButtonBarGroup)
-            MyBase.SetItem(index, item)
-            item.Owner = mOwner
-            mOwner.Rebuild()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            mOwner.Rebuild()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
+        Protected Overrides Sub OnChanged()
             mOwner.Rebuild()
         End Sub
     End Class
@@ -159,7 +144,7 @@ Namespace Janus.Windows.ButtonBar
     End Class
 
     Public Class ButtonBarItemCollection
-        Inherits Collection(Of ButtonBarItem)
+        Inherits Infragistics.Shared.NotifyingCollection(Of ButtonBarItem)
 
         Private ReadOnly mGroup As ButtonBarGroup
 
@@ -167,23 +152,7 @@ Namespace Janus.Windows.ButtonBar
             mGroup = group
         End Sub
 
-        Protected Overrides Sub InsertItem(index As Integer, item As ButtonBarItem)
-            MyBase.InsertItem(index, item)
-            mGroup.Changed()
-        End Sub
-
-        Protected Overrides Sub SetItem(index As Integer, item As ButtonBarItem)
-            MyBase.SetItem(index, item)
-            mGroup.Changed()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            mGroup.Changed()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
+        Protected Overrides Sub OnChanged()
             mGroup.Changed()
         End Sub
     End Class

@@ -37,7 +37,7 @@ Namespace Janus.Windows.GridEX
     End Class
 
     Public Class GridEXColumnCollection
-        Inherits Collection(Of GridEXColumn)
+        Inherits Infragistics.Shared.NotifyingCollection(Of GridEXColumn)
 
         Private ReadOnly mTable As GridEXTable
 
@@ -58,19 +58,11 @@ Namespace Janus.Windows.GridEX
             Return c
         End Function
 
-        Protected Overrides Sub InsertItem(index As Integer, item As GridEXColumn)
-            MyBase.InsertItem(index, item)
+        Protected Overrides Sub OnItemSet(item As GridEXColumn)
             item.Table = mTable
-            mTable.ColumnsChanged()
         End Sub
 
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            mTable.ColumnsChanged()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
+        Protected Overrides Sub OnChanged()
             mTable.ColumnsChanged()
         End Sub
     End Class
