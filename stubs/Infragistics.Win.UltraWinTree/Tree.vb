@@ -68,12 +68,18 @@ Namespace Infragistics.Win.UltraWinTree
     End Class
 
     Public Class TreeNodesCollection
-        Implements IEnumerable(Of UltraTreeNode)
+        Inherits Infragistics.Shared.ListBase(Of UltraTreeNode)
         Private ReadOnly mNodes As TreeNodeCollection
 
         Friend Sub New(ByVal nodes As TreeNodeCollection)
             mNodes = nodes
         End Sub
+
+        Protected Overrides ReadOnly Property List As List(Of UltraTreeNode)
+            Get
+                Return mNodes.OfType(Of UltraTreeNode)().ToList()
+            End Get
+        End Property
 
         Public Function Add(ByVal key As String, ByVal text As String) As UltraTreeNode
             Dim n As New UltraTreeNode(key, text)
@@ -89,35 +95,15 @@ Namespace Infragistics.Win.UltraWinTree
             Return mNodes.ContainsKey(key)
         End Function
 
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraTreeNode
+        Default Public Overloads ReadOnly Property Item(ByVal key As String) As UltraTreeNode
             Get
                 Return CType(mNodes(key), UltraTreeNode)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraTreeNode
-            Get
-                Return CType(mNodes(index), UltraTreeNode)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mNodes.Count
             End Get
         End Property
 
         Public Sub Clear()
             mNodes.Clear()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator(Of UltraTreeNode) Implements IEnumerable(Of UltraTreeNode).GetEnumerator
-            Return mNodes.OfType(Of UltraTreeNode)().GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
-        End Function
     End Class
 
     Public Class UltraTree
