@@ -10,14 +10,22 @@ Namespace Infragistics.Shared
         End Function
     End Class
 
-    ''' <summary>A keyed object that knows the owner of the collection holding it (set as it is added).</summary>
+    ''' <summary>A keyed object that knows the owner of the collection holding it and its place there (set as it is added).</summary>
     Public Class OwnedSubObjectBase(Of TOwner As Class)
         Inherits KeyedSubObjectBase
         Friend mOwner As TOwner
+        Friend mList As IList
 
         Public ReadOnly Property Owner As TOwner
             Get
                 Return mOwner
+            End Get
+        End Property
+
+        ' The position in the owner's collection, or -1 when in none.
+        Public ReadOnly Property Index As Integer
+            Get
+                Return If(mList Is Nothing, -1, mList.IndexOf(Me))
             End Get
         End Property
     End Class
@@ -182,10 +190,12 @@ Namespace Infragistics.Shared
 
         Protected Overrides Sub OnAdded(ByVal obj As T)
             obj.mOwner = Owner
+            obj.mList = List
         End Sub
 
         Protected Overrides Sub OnRemoved(ByVal obj As T)
             obj.mOwner = Nothing
+            obj.mList = Nothing
         End Sub
     End Class
 

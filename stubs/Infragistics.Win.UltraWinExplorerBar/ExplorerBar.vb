@@ -128,12 +128,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             End Get
         End Property
 
-        Public ReadOnly Property Index As Integer
-            Get
-                Return If(Owner Is Nothing, -1, Owner.Items.IndexOf(Me))
-            End Get
-        End Property
-
         Private ReadOnly Property Bar As UltraExplorerBar
             Get
                 Return If(Owner Is Nothing, Nothing, Owner.ExplorerBar)
@@ -211,12 +205,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Public ReadOnly Property ExplorerBar As UltraExplorerBar
             Get
                 Return Owner
-            End Get
-        End Property
-
-        Public ReadOnly Property Index As Integer
-            Get
-                Return If(Owner Is Nothing, -1, Owner.Groups.IndexOf(Me))
             End Get
         End Property
 

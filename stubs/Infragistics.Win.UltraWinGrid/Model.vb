@@ -241,12 +241,6 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Public ReadOnly Property Index As Integer
-            Get
-                Return If(Owner Is Nothing, -1, Owner.Columns.IndexOf(Me))
-            End Get
-        End Property
-
         Public Property Hidden As Boolean
             Get
                 Return If(GridColumn Is Nothing, mHidden, Not GridColumn.Visible)
@@ -459,7 +453,6 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Hidden As Boolean
         Public Property AutoPreviewEnabled As Boolean
         Public Property CardView As Boolean
-        Public Property Index As Integer
         Public Property AutoPreviewField As String
         Public Property AutoPreviewMaxLines As Integer
         Public Property AutoPreviewIndentation As Integer
@@ -513,11 +506,6 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Friend Sub New(ByVal layout As UltraGridLayout)
             MyBase.New(layout)
-        End Sub
-
-        Protected Overrides Sub OnAdded(ByVal obj As UltraGridBand)
-            MyBase.OnAdded(obj)
-            obj.Index = List.IndexOf(obj)
         End Sub
     End Class
 
