@@ -1,5 +1,5 @@
 ' Stand-in for the Infragistics.Shared assembly: keyed objects, the keyed collections and the event managers the
-' other Infragistics stand-ins build on.
+' other Infragistics stand-ins build on, and the notifying collection the Janus stand-ins build on.
 Namespace Infragistics.Shared
 
     Public Class KeyedSubObjectBase
@@ -10,7 +10,26 @@ Namespace Infragistics.Shared
         End Function
     End Class
 
-    ' A list of keyed objects, reached by position or by key (keys compare without case).
+    ''' <summary>A keyed object that knows the owner of the collection holding it and its place there (set as it is added).</summary>
+    Public Class OwnedSubObjectBase(Of TOwner As Class)
+        Inherits KeyedSubObjectBase
+        Friend mOwner As TOwner
+        Friend mList As IList
+
+        Public ReadOnly Property Owner As TOwner
+            Get
+                Return mOwner
+            End Get
+        End Property
+
+        ' The position in the owner's collection, or -1 when in none.
+        Public ReadOnly Property Index As Integer
+            Get
+                Return If(mList Is Nothing, -1, mList.IndexOf(Me))
+            End Get
+        End Property
+    End Class
+
     ''' <summary>Which of a control's events are raised: all unless turned off, one by one or together.</summary>
     Public Class EventManagerBase(Of TEventId)
         Private ReadOnly mDisabled As New HashSet(Of TEventId)
@@ -25,12 +44,11 @@ Namespace Infragistics.Shared
         End Function
     End Class
 
-    Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
+    ''' <summary>A list read by position and in order: the subclass gives the list.</summary>
+    Public MustInherit Class ListBase(Of T)
         Implements IEnumerable(Of T)
 
-        Protected ReadOnly List As New List(Of T)
-        Private ReadOnly mByKey As New Dictionary(Of String, T)(StringComparer.OrdinalIgnoreCase)
-        Public Event Changed As EventHandler
+        Protected MustOverride ReadOnly Property List As List(Of T)
 
         Default Public Overridable ReadOnly Property Item(ByVal index As Integer) As T
             Get
@@ -38,17 +56,40 @@ Namespace Infragistics.Shared
             End Get
         End Property
 
-        Default Public Overridable ReadOnly Property Item(ByVal key As String) As T
+        Public ReadOnly Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
+            Return List.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+    End Class
+
+    ' A list of keyed objects, reached by position or by key (keys compare without case).
+    Public Class KeyedSubObjectsCollectionBase(Of T As KeyedSubObjectBase)
+        Inherits ListBase(Of T)
+
+        Private ReadOnly mList As New List(Of T)
+        Private ReadOnly mByKey As New Dictionary(Of String, T)(StringComparer.OrdinalIgnoreCase)
+        Public Event Changed As EventHandler
+
+        Protected Overrides ReadOnly Property List As List(Of T)
+            Get
+                Return mList
+            End Get
+        End Property
+
+        Default Public Overridable Overloads ReadOnly Property Item(ByVal key As String) As T
             Get
                 Dim o As T = Find(key)
                 If o Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
                 Return o
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
             End Get
         End Property
 
@@ -136,14 +177,58 @@ Namespace Infragistics.Shared
         Protected Sub OnChanged()
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
+    End Class
 
-        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
-            Return List.GetEnumerator()
-        End Function
+    ''' <summary>The keyed collection of one owner: an object added gets the owner, one removed loses it.</summary>
+    Public Class OwnedSubObjectsCollectionBase(Of T As OwnedSubObjectBase(Of TOwner), TOwner As Class)
+        Inherits KeyedSubObjectsCollectionBase(Of T)
+        Protected ReadOnly Owner As TOwner
 
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
+        Public Sub New(ByVal owner As TOwner)
+            Me.Owner = owner
+        End Sub
+
+        Protected Overrides Sub OnAdded(ByVal obj As T)
+            obj.mOwner = Owner
+            obj.mList = List
+        End Sub
+
+        Protected Overrides Sub OnRemoved(ByVal obj As T)
+            obj.mOwner = Nothing
+            obj.mList = Nothing
+        End Sub
+    End Class
+
+    ''' <summary>A collection that hands each item put in to OnItemSet and tells OnChanged of every change.</summary>
+    Public MustInherit Class NotifyingCollection(Of T)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
+
+        Protected Overridable Sub OnItemSet(ByVal item As T)
+        End Sub
+
+        Protected MustOverride Sub OnChanged()
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
+            MyBase.InsertItem(index, item)
+            OnItemSet(item)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
+            MyBase.SetItem(index, item)
+            OnItemSet(item)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            OnChanged()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            OnChanged()
+        End Sub
     End Class
 
 End Namespace
