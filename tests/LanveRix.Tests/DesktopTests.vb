@@ -12,9 +12,10 @@ Imports Xunit
 ''' </summary>
 Public Class DesktopTests
 
-    Friend Shared Function Drive(ByVal job As String) As Dictionary(Of String, String)
+    ''' <summary>Runs the job in the driver, with a value of its own (a HESA job: the query engine's address) if given.</summary>
+    Friend Shared Function Drive(ByVal job As String, Optional ByVal value As String = "") As Dictionary(Of String, String)
         Dim driver As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(DesktopTests).Assembly.CodeBase).LocalPath), "..", "..", "Driver", "bin", "Debug", "LanveRix.TestDriver.exe"))
-        Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job) With {
+        Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job & " " & value) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}
         start.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim results As New Dictionary(Of String, String)

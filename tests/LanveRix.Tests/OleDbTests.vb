@@ -37,7 +37,7 @@ Partial Public Class DesktopTests
 
     <Fact>
     Public Sub GridLayoutIsSavedForTheQuerysColumns()
-        Assert.Equal("Grid Definition", Drive("GridSave")("message"))
+        Assert.Equal("Grid definition saved.", Drive("GridSave")("message"))
     End Sub
 
 End Class

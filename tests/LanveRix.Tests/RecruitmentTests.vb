@@ -38,7 +38,7 @@ Public Class RecruitmentTests
         Dim results = DesktopTests.Drive("CandidateInsertAmendDelete")
         Assert.Equal("Ben Carter", results("inserted"))
         Assert.Equal("ben.carter@example.org 01904 123456", results("amended"))
-        Assert.Equal("Confirm Candidate Deletion", results("confirm"))
+        Assert.Equal("Are you sure you wish to delete this candidate?", results("confirm"))
         Assert.Equal("0", results("deleted"))
     End Sub
 
@@ -61,7 +61,7 @@ Public Class RecruitmentTests
     <Fact>
     Public Sub ChoosingAJobFillsTheVacancyDefaults()
         Dim results = DesktopTests.Drive("JobDefaults")
-        Assert.Equal("Option Selection", results("question"))
+        Assert.Equal("Default values from selected activity?", results("question"))
         Assert.Equal("YORK,E100,E101,2314,ACAD,32.50000", results("defaults"))
     End Sub
 
@@ -102,18 +102,20 @@ Public Class RecruitmentTests
     <Fact>
     Public Sub RecruitmentParametersOpenAndCloseWithTheRestartNotice()
         Dim results = DesktopTests.Drive("Parameters")
-        Assert.Equal("Preferences|Settings", results("screens"))
+        Assert.Equal("frmParameters", results("screens"))
+        Assert.Equal("Some settings will not take effect until you restart the application.", results("notice"))
         Assert.Equal("False", results("stillOpen"))
     End Sub
 
     <Fact>
     Public Sub NewCandidateTakesTheSelectedEmployeesOrCandidatesDetails()
         Dim results = DesktopTests.Drive("SelectEmployee")
-        Assert.Equal("Option Selection|Option Selection|Select an employee|Option Selection", results("screens"))
+        Dim copyCandidate As String = "Do you want to copy the details of an existing candidate record ?"
+        Assert.Equal(copyCandidate & "|Do you want to copy the details of an existing HR Record ?|Select an employee|Are you sure you want to select the details from Sam Jones (E101) ?", results("screens"))
         Assert.Equal("Sam Jones", results("candidate"))
-        Assert.Equal("Option Selection|Select a candidate|Process Type", results("copyScreens"))
+        Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("copyScreens"))
         Assert.Equal("2 1 1,1", results("copy"))
-        Assert.Equal("Option Selection|Select a candidate|Process Type", results("moveScreens"))
+        Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("moveScreens"))
         Assert.Equal("2 0 1,1", results("move"))
     End Sub
 

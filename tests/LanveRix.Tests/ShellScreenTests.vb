@@ -40,7 +40,7 @@ Public Class ShellScreenTests
         Assert.Equal("0", results("frmHRFormBuilder.NOFORM.messages"))
         Assert.Equal("1", results("frmHRFormEditorView.NOFORM.messages"))
         ' PNLCAND duplicated as PNLCOPY: saved with its fields, the builder shows the same groups.
-        Assert.Equal("Form Duplicated", results("duplicated"))
+        Assert.Equal("The form has been successfully duplicated.", results("duplicated"))
         Assert.Equal("1 USER_ID E-mail,1 CAN_FORENAME Forename,1 CAN_SURNAME Surname,1 CAN_PHONE Telephone", results("copyFields"))
         Assert.Equal("Personal details", results("frmHRFormBuilder.PNLCOPY.groups"))
     End Sub

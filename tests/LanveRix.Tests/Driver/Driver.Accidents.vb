@@ -33,45 +33,6 @@ Partial Module Driver
         Return LaunchModuleForm("JSAccidentRecording", "frmAccidentRecord", mode, key, "PNLEMPACD")
     End Function
 
-    Private Function SqlValue(ByVal query As String) As String
-        Return HRDataFunctions.gfncGetDataItemFromSQL(query, "", "")
-    End Function
-
-    ''' <summary>
-    ''' Every modal window shown while open runs (a message box gives its message, another window
-    ''' its name or caption), but the one named except, is handed to action, if any, and closed;
-    ''' what was shown, joined.
-    ''' </summary>
-    Private Function EachDialog(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing, Optional ByVal except As String = Nothing) As String
-        Dim shown As New List(Of String)
-        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If frm.Modal AndAlso frm.Visible AndAlso Not before.Contains(frm) AndAlso (except Is Nothing OrElse frm.Name <> except) Then
-                                           before.Add(frm)
-                                           Dim message As Reflection.FieldInfo = frm.GetType().GetField("msgbox_text", Any)
-                                           shown.Add(If(message IsNot Nothing, CStr(message.GetValue(frm)), If(frm.Name = String.Empty, frm.Text, frm.Name)))
-                                           If action IsNot Nothing Then action(frm)
-                                           frm.Close()
-                                           before.Remove(frm)
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        open()
-        timer.Stop()
-        Return String.Join("|", shown)
-    End Function
-
-    ''' <summary>The message of the first message box shown while open runs (it is answered OK).</summary>
-    Private Function MessageOf(ByVal open As Action) As String
-        Dim text As String = Nothing
-        OnDialog(open, Sub(box) text = CStr(Member(box, "msgbox_text")))
-        Return text
-    End Function
-
     ''' <summary>Fills a new accident of a visitor as a user would, two body parts listed.</summary>
     Private Sub FillVisitorAccident(ByVal frm As Control, ByVal name As String)
         CType(FindControl(frm, "cboWHO_ID"), ComboBox).SelectedValue = "V"
@@ -100,10 +61,10 @@ Partial Module Driver
         FillVisitorAccident(frm, "Chris Lowe")
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Dim row As String = "FROM PNLEMPACD WHERE VARIATION_ID = 'SELV' AND SEQ_ID = '" & seqId & "'"
-        Result("accident", SqlValue("SELECT CONCAT(WHO_ID, ' ', ACC_NAME, ' ', DATE_FORMAT(INC_DATE, '%Y-%m-%d'), ' ', INC_TIME, ' ', INC_TYPE_ID) " & row))
-        Result("bodyParts", SqlValue("SELECT GROUP_CONCAT(BODY_PART_ID ORDER BY BODY_PART_ID) FROM PNLEMPABP WHERE ACC_SEQ_ID = '" & seqId & "'"))
-        Result("address", SqlValue("SELECT CONCAT(NAME, ' ', ADD_1, ' ', POST_CODE) FROM ADMADRES WHERE SEQ_ID = (SELECT ADD_ID " & row & ")"))
-        Result("reporter", SqlValue("SELECT CONCAT(NAME, ' ', ADD_1) FROM ADMADRES WHERE SEQ_ID = (SELECT REPORTED_BY " & row & ")"))
+        Result("accident", Sql("SELECT CONCAT(WHO_ID, ' ', ACC_NAME, ' ', DATE_FORMAT(INC_DATE, '%Y-%m-%d'), ' ', INC_TIME, ' ', INC_TYPE_ID) " & row))
+        Result("bodyParts", Sql("SELECT GROUP_CONCAT(BODY_PART_ID ORDER BY BODY_PART_ID) FROM PNLEMPABP WHERE ACC_SEQ_ID = '" & seqId & "'"))
+        Result("address", Sql("SELECT CONCAT(NAME, ' ', ADD_1, ' ', POST_CODE) FROM ADMADRES WHERE SEQ_ID = (SELECT ADD_ID " & row & ")"))
+        Result("reporter", Sql("SELECT CONCAT(NAME, ' ', ADD_1) FROM ADMADRES WHERE SEQ_ID = (SELECT REPORTED_BY " & row & ")"))
         Result("closed", frm.IsDisposed)
     End Sub
 
@@ -127,32 +88,30 @@ Partial Module Driver
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
 
         frm = AccidentForm("A", seqId)
-        Result("screens", EachDialog(Sub()
-                                        Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked)
-                                        Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.EditClicked)
-                                    End Sub))
+        Result("screens", OnDialog(Sub()
+                                      Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked)
+                                      Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.EditClicked)
+                                  End Sub))
         FindControl(frm, "txtREFERENCE_ID").Text = "R-77"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
-        Result("amended", SqlValue("SELECT CONCAT(REFERENCE_ID, ' ', ACC_NAME) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
+        Result("amended", Sql("SELECT CONCAT(REFERENCE_ID, ' ', ACC_NAME) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
 
         frm = AccidentForm("D", seqId)
         OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save), Sub(box) box.DialogResult = DialogResult.Yes)
-        Result("deleted", String.Join(",", {"PNLEMPACD WHERE SEQ_ID", "PNLEMPABP WHERE ACC_SEQ_ID", "PNLEMPACT WHERE ACC_SEQ_ID", "PNLEMPAAT WHERE ACC_SEQ_ID", "PNLEMPACW WHERE ACC_SEQ_ID"}.Select(Function(t) SqlValue("SELECT COUNT(*) FROM " & t & " = '" & seqId & "'"))))
+        Result("deleted", String.Join(",", {"PNLEMPACD WHERE SEQ_ID", "PNLEMPABP WHERE ACC_SEQ_ID", "PNLEMPACT WHERE ACC_SEQ_ID", "PNLEMPAAT WHERE ACC_SEQ_ID", "PNLEMPACW WHERE ACC_SEQ_ID"}.Select(Function(t) Sql("SELECT COUNT(*) FROM " & t & " = '" & seqId & "'"))))
     End Sub
 
     ''' <summary>With five accidents on file (the demo limit) a sixth is refused with the code's message.</summary>
     Private Sub AccidentLimit()
-        Dim stored As Integer = CInt(SqlValue("SELECT COUNT(*) FROM PNLEMPACD WHERE VARIATION_ID = 'SELV'"))
+        Dim stored As Integer = CInt(Sql("SELECT COUNT(*) FROM PNLEMPACD WHERE VARIATION_ID = 'SELV'"))
         For i As Integer = stored + 1 To 5
             HRDataFunctions.gfncExecute("INSERT INTO PNLEMPACD (VARIATION_ID, SEQ_ID, WHO_ID, ACC_NAME) VALUES ('SELV', " & (9900 + i) & ", 'V', 'Filler " & i & "')", "")
         Next
         Dim frm As frmDrarovikMaint = AccidentForm("I")
         Dim seqId As String = frm.KeyValue
         FillVisitorAccident(frm, "Sixth Person")
-        Dim first As String = Nothing
-        Dim second As String = MessageOf(Sub() first = MessageOf(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)))
-        Result("message", first & "|" & second)
-        Result("stored", SqlValue("SELECT COUNT(*) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
+        Result("message", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)))
+        Result("stored", Sql("SELECT COUNT(*) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE ACC_NAME LIKE 'Filler %'", "")
         If Not frm.IsDisposed Then frm.Dispose()
     End Sub
@@ -179,10 +138,10 @@ Partial Module Driver
         Dim seqId As String = NewAccident("Eve Moss")
         Dim frm As frmDrarovikMaint = AccidentForm("A", seqId)
         OnDialog(Sub() Run(frm, "cmdACC_NOTE_ID_Click", Nothing, EventArgs.Empty), Sub(box) WriteNote(box, "Wet floor", "Cleaner had just mopped."))
-        Dim noteId As String = SqlValue("SELECT ACC_NOTE_ID FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'")
-        Result("note", SqlValue("SELECT CONCAT(TITLE_TEXT, ': ', NOTE_TEXT) FROM ADMNOTE WHERE SEQ_ID = '" & noteId & "'"))
+        Dim noteId As String = Sql("SELECT ACC_NOTE_ID FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'")
+        Result("note", Sql("SELECT CONCAT(TITLE_TEXT, ': ', NOTE_TEXT) FROM ADMNOTE WHERE SEQ_ID = '" & noteId & "'"))
         Result("shown", FindControl(frm, "txtACC_NOTE_ID").Text)
-        EachDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
@@ -204,13 +163,13 @@ Partial Module Driver
         FindControl(frm, "txtINC_TIME").Text = "14:00"
         CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
-        Result("saved", SqlValue("SELECT CONCAT(WHO_ID, ' ', EMP_ID, ' ', ACC_NAME, ' ', REPORTED_EMP_ID) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
+        Result("saved", Sql("SELECT CONCAT(WHO_ID, ' ', EMP_ID, ' ', ACC_NAME, ' ', REPORTED_EMP_ID) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
         frm = AccidentForm("I")
         CType(FindControl(frm, "cboWHO_ID"), ComboBox).SelectedValue = "S"
         Run(frm, "subSetupScreen")
         Result("student", FindControl(frm, "txtSTUDENT_ID").Visible & ", " & CType(FindControl(frm, "txtNAME"), TextBoxBase).ReadOnly)
-        EachDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
     End Sub
 
     ''' <summary>
@@ -251,7 +210,7 @@ Partial Module Driver
         Try
             Dim seqId As String = NewAccident("Fay Gold")
             Dim frm As frmDrarovikMaint = AccidentForm("E", seqId)
-            EachDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
+            OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
             Using filled = PdfSharp.Pdf.IO.PdfReader.Open(output, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
                 Dim fields = filled.Internals.Catalog.Elements.GetDictionary("/AcroForm").Elements.GetArray("/Fields")
                 Result("filled", String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V"))))
@@ -292,7 +251,7 @@ Partial Module Driver
                                  FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery and glazing"
                                  frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
                              End Sub)
-        Result("saved", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', COURSE_ID, ', ', STATUS_ID, ', ', DAY_NUMBER) FROM PAYCON WHERE CODE_ID = '1'"))
+        Result("saved", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', COURSE_ID, ', ', STATUS_ID, ', ', DAY_NUMBER) FROM PAYCON WHERE CODE_ID = '1'"))
         HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '900'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '900'", "")
         OnContract("I", "", Sub(frm)
@@ -304,8 +263,8 @@ Partial Module Driver
                                 CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = "6"
                                 frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
                             End Sub)
-        Result("inserted", SqlValue("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID) FROM PAYCON WHERE CODE_ID = '900'"))
-        Result("newDates", SqlValue("SELECT GROUP_CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m') ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '900'"))
+        Result("inserted", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID) FROM PAYCON WHERE CODE_ID = '900'"))
+        Result("newDates", Sql("SELECT GROUP_CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m') ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '900'"))
     End Sub
 
     ''' <summary>Contract dates: an open date is deleted (after the question), a booked one is not; a date's note is written.</summary>
@@ -322,8 +281,8 @@ Partial Module Driver
                                  OnDialog(Sub() CType(Member(frm, "notesButton"), ToolStripButton).PerformClick(), Sub(box) WriteNote(box, "Cover", "Room 4 instead"))
                                  Result("preview", CStr(grid.GetRow(1).Cells("NOTE_TEXT").Value))
                              End Sub)
-        Result("dates", SqlValue("SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"))
-        Result("note", SqlValue("SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = (SELECT NOTE_ID FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 2)"))
+        Result("dates", Sql("SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"))
+        Result("note", Sql("SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = (SELECT NOTE_ID FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 2)"))
     End Sub
 
 #End Region
@@ -334,13 +293,13 @@ Partial Module Driver
     Private Function OnScreen(ByVal form As String, ByVal mode As String, ByVal code As String, ByVal action As Action(Of Form)) As String
         Dim messages As String = Nothing
         Dim screen As Form = Nothing
-        ' The screen is watched by the inner watch, its messages by the outer one (the launcher shows
-        ' it again once it closes: that showing is closed as it stands).
-        messages = EachDialog(Sub() EachDialog(Sub() LaunchModuleForm("JSSessionContracts", form, mode, code),
-                                             Sub(frm)
-                                                 If screen Is Nothing Then action(frm)
-                                                 screen = frm
-                                             End Sub), except:=form)
+        ' Its messages are watched while the action runs (the launcher shows the screen again once
+        ' it closes: that showing is closed as it stands).
+        OnDialog(Sub() LaunchModuleForm("JSSessionContracts", form, mode, code),
+                 Sub(frm)
+                     If screen Is Nothing Then messages = OnDialog(Sub() action(frm))
+                     screen = frm
+                 End Sub)
         ' A dialog is the shower's to dispose (here, not on the finalizer thread).
         screen.Dispose()
         Return messages
@@ -356,16 +315,16 @@ Partial Module Driver
                        CType(FindControl(frm, "cmdOK"), Button).PerformClick()
                    End Sub
         Result("inserted", OnScreen("frmPAYMIX", "I", "", Sub(frm) fill(frm, "ART")))
-        Dim code As String = SqlValue("SELECT CODE_ID FROM PAYMIX WHERE COURSE_ID = 'ART' AND SUBJECT_ID = 'POT'")
-        Result("row", SqlValue("SELECT CONCAT(CODE_ID, ' ', DESCRIPTION) FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
+        Dim code As String = Sql("SELECT CODE_ID FROM PAYMIX WHERE COURSE_ID = 'ART' AND SUBJECT_ID = 'POT'")
+        Result("row", Sql("SELECT CONCAT(CODE_ID, ' ', DESCRIPTION) FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
         Result("refused", OnScreen("frmPAYMIX", "I", "", Sub(frm) fill(frm, "")))
         OnScreen("frmPAYMIX", "A", code, Sub(frm)
                                 FindControl(frm, "txtDESCRIPTION").Text = "Art - Pottery and glazing"
                                 CType(FindControl(frm, "cmdOK"), Button).PerformClick()
                             End Sub)
-        Result("amended", SqlValue("SELECT DESCRIPTION FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
+        Result("amended", Sql("SELECT DESCRIPTION FROM PAYMIX WHERE CODE_ID = '" & code & "'"))
         OnScreen("frmPAYMIX", "D", code, Sub(frm) CType(FindControl(frm, "cmdOK"), Button).PerformClick())
-        Result("deleted", SqlValue("SELECT COUNT(*) FROM PAYMIX WHERE VARIATION_ID = 'SELV'"))
+        Result("deleted", Sql("SELECT COUNT(*) FROM PAYMIX WHERE VARIATION_ID = 'SELV'"))
     End Sub
 
 #End Region
@@ -382,14 +341,14 @@ Partial Module Driver
                                          CType(FindControl(frm, "cmdOK"), Button).PerformClick()
                                          Result("cleared", FindControl(frm, "txtDESCRIPTION").Text = String.Empty)
                                      End Sub)
-        Dim seqId As String = SqlValue("SELECT SEQ_ID FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'")
-        Result("inserted", SqlValue("SELECT CONCAT(VARIATION_ID, ' ', STATUS_ID, ' ', DESCRIPTION) FROM PNLEMPGRV WHERE SEQ_ID = '" & seqId & "'"))
+        Dim seqId As String = Sql("SELECT SEQ_ID FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'")
+        Result("inserted", Sql("SELECT CONCAT(VARIATION_ID, ' ', STATUS_ID, ' ', DESCRIPTION) FROM PNLEMPGRV WHERE SEQ_ID = '" & seqId & "'"))
         OnScreen("frmTest", "A", seqId, Sub(frm)
                                             Result("loaded", FindControl(frm, "txtSTATUS_ID").Text & " " & FindControl(frm, "txtDESCRIPTION").Text)
                                             FindControl(frm, "txtDESCRIPTION").Text = "Rota complaint upheld"
                                             CType(FindControl(frm, "cmdOK"), Button).PerformClick()
                                         End Sub)
-        Result("amended", SqlValue("SELECT CONCAT(COUNT(*), ' ', MAX(DESCRIPTION)) FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'"))
+        Result("amended", Sql("SELECT CONCAT(COUNT(*), ' ', MAX(DESCRIPTION)) FROM PNLEMPGRV WHERE REFERENCE_ID = 'G-1'"))
     End Sub
 
 #End Region

@@ -43,10 +43,6 @@ Partial Module Driver
         Return frm
     End Function
 
-    Private Function Sql(ByVal query As String) As String
-        Return HRDataFunctions.gfncGetDataItemFromSQL(query, "", "")
-    End Function
-
     ''' <summary>The Modules tab shows the Recruitment tree and the desktop stays responsive.</summary>
     Private Sub RecruitmentTree()
         Recruitment()
@@ -147,26 +143,6 @@ Partial Module Driver
                End Sub
     End Function
 
-    ''' <summary>Runs open; each modal window it shows in turn is handed to the next action, or closed when none is left. Returns their captions.</summary>
-    Private Function OnDialogs(ByVal open As Action, ByVal ParamArray actions() As Action(Of Form)) As String
-        Dim shown As New List(Of String), seen As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If frm.Modal AndAlso Not seen.Contains(frm) Then
-                                           seen.Add(frm)
-                                           shown.Add(frm.Text)
-                                           If shown.Count <= actions.Length Then actions(shown.Count - 1)(frm) Else frm.Close()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        open()
-        timer.Stop()
-        Return String.Join("|", shown)
-    End Function
-
     ''' <summary>The seeded vacancy's stages (01, 02) as the seed leaves them.</summary>
     Private Sub SeededStages()
         HRDataFunctions.gfncExecute("DELETE FROM PNLVACST WHERE VACANCY_ID = 'VAC001'", "")
@@ -221,7 +197,7 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_TITLE, CAN_FORENAME, CAN_SURNAME, STAGE_ID) VALUES ('SELV', 'VAC903', '0000000903', '!', 'MR', 'Dan', 'Hughes', '01')", "")
         Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC903")
         Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000903")
-        Result("screens", OnDialogs(Sub() Run(frm, "cmdAppoint_Click", Nothing, EventArgs.Empty), Answer("E900")))
+        Result("screens", OnDialog(Sub() Run(frm, "cmdAppoint_Click", Nothing, EventArgs.Empty), Answer("E900")))
         Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
         Result("location", Sql("SELECT LOC_ID FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
         Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '0000000903'"))
@@ -312,7 +288,7 @@ Partial Module Driver
     ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
     Private Sub Parameters()
         Recruitment()
-        Result("screens", OnDialogs(Sub() OpenNode("QuaneLia.frmParameters"), Sub(frm) frm.BeginInvoke(Sub() CType(FindControl(frm, "btnOk"), Button).PerformClick())))
+        Result("screens", OnDialog(Sub() OpenNode("QuaneLia.frmParameters"), Sub(frm) Result("notice", OnDialog(Sub() CType(FindControl(frm, "btnOk"), Button).PerformClick()))))
         Result("stillOpen", Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "frmParameters"))
     End Sub
 
@@ -335,7 +311,7 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE EXISTING_EMP_ID = 'E101'", "")
         Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
         Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
-        Result("screens", OnDialogs(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
+        Result("screens", OnDialog(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
             Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E101 - Sam Jones"), Answer()))
         Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
 
@@ -346,7 +322,7 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, '0000000904', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf')", "")
         For Each process As String In {"copy", "move"}
             frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
-            Result(process & "Screens", OnDialogs(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
+            Result(process & "Screens", OnDialog(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
                 Sub(box) box.DialogResult = DialogResult.Yes, Answer("0000000904 - VAC001 Eve Moss"), Sub(box) box.DialogResult = If(process = "copy", DialogResult.Yes, DialogResult.No)))
             ' Moss candidates (the source among them), and the attachments each of them holds.
             Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = LPAD(SEQ_ID, 10, '0') AND EMP_ID = TRN_SEQ_ID) ORDER BY SEQ_ID)) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'"))
@@ -356,7 +332,7 @@ Partial Module Driver
     ''' <summary>The Candidates tree node docks the candidate screen (no candidate chosen yet: it says the record is not found); Close closes it.</summary>
     Private Sub CandidatesNode()
         Recruitment()
-        Result("messages", OnDialogs(Sub()
+        Result("messages", OnDialog(Sub()
                                          OpenNode("QuaneLia.frmCandidate")
                                          Dim until As Date = Now.AddSeconds(2)
                                          Do While Now < until

@@ -35,11 +35,7 @@ Partial Module Driver
         Result("screen", OnDialog(Sub() OpenItem("FEW", "JSFEWorkforce.frmStaffData"), Sub(frm) action(frm)))
     End Sub
 
-    Private Function Db(ByVal sql As String) As String
-        Return HRDataFunctions.gfncGetDataItemFromSQL(sql, "", "")
-    End Function
-
-    ''' <summary>Answers the message box that the click shows.</summary>
+    ''' <summary>Answers each message box that the click shows with button; their messages.</summary>
     Private Function Answer(ByVal click As Action, Optional ByVal button As DialogResult = DialogResult.OK) As String
         Return OnDialog(click, Sub(box) box.DialogResult = button)
     End Function
@@ -57,7 +53,7 @@ Partial Module Driver
                       Result("fteError", Member(frm, "ErrProvider").GetError(Member(frm, "txtFullTimeEquivalent")))
                       Result("campusError", Member(frm, "ErrProvider").GetError(Member(frm, "txtCampusIdentifier")))
                   End Sub)
-        Result("savedCampus", Db("select CAMPUS_ID from PNLEMPFEW where EMP_ID = 'E210'"))
+        Result("savedCampus", Sql("select CAMPUS_ID from PNLEMPFEW where EMP_ID = 'E210'"))
         OpenStaffData(Sub(frm)
                       Result("loadedCampus", Member(frm, "txtCampusIdentifier").Text)
                       Result("loadedFte", Member(frm, "txtFullTimeEquivalent").Text)
@@ -70,12 +66,12 @@ Partial Module Driver
                       Member(frm, "tcFEWEmployeeDetails").SelectedTab = Member(frm, "tpDFEProgrammes")
                       Member(frm, "cmbDFEProgramme").SelectedIndex = 1
                       Member(frm, "btnAddDFEProgramme").PerformClick()
-                      Result("added", Db("select DFE_PROG_ID from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
+                      Result("added", Sql("select DFE_PROG_ID from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
                       Member(frm, "lstDFEProgrammes").SelectedIndex = 0
                       Answer(Sub() Member(frm, "btnRemoveDFEProgramme").PerformClick(), DialogResult.Yes)
                       Result("listed", Member(frm, "lstDFEProgrammes").Items.Count)
                   End Sub)
-        Result("stored", Db("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
+        Result("stored", Sql("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
     End Sub
 
     ''' <summary>A job role saved for E210, loaded again, then removed and saved.</summary>
@@ -84,14 +80,14 @@ Partial Module Driver
                       Member(frm, "cmbRole1").SelectedIndex = 1
                       Answer(Sub() Member(frm, "btnUpdate").PerformClick())
                   End Sub)
-        Result("savedRole", Db("select ROLE_ID from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
+        Result("savedRole", Sql("select ROLE_ID from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
         OpenStaffData(Sub(frm)
                       Result("loadedRole", Member(frm, "cmbRole1").Text)
                       Member(frm, "tcFEWEmployeeDetails").SelectedTab = Member(frm, "tpJobRoles")
                       Member(frm, "btnRemoveJobRole1").PerformClick()
                       Answer(Sub() Member(frm, "btnUpdate").PerformClick())
                   End Sub)
-        Result("roles", Db("select count(*) from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
+        Result("roles", Sql("select count(*) from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
     End Sub
 
     ''' <summary>E210's FE record saved, then deleted with its roles and programmes.</summary>
@@ -99,11 +95,11 @@ Partial Module Driver
         OpenStaffData(Sub(frm)
                       Member(frm, "txtCampusIdentifier").Text = "EAST"
                       Answer(Sub() Member(frm, "btnUpdate").PerformClick())
-                      Result("before", Db("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
+                      Result("before", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
                       Answer(Sub() Member(frm, "btnDelete").PerformClick(), DialogResult.Yes)
                       Result("closed", Not frm.Visible)
                   End Sub)
-        Result("after", Db("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
+        Result("after", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
     End Sub
 
     ''' <summary>The staff checks list each FE employee's errors; a row opens that employee's staff data.</summary>

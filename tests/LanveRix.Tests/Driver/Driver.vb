@@ -34,6 +34,8 @@ Module Driver
 
             desktop = New LanveRix.frmMain
             desktop.Show()
+            ' A HESA job is given the query engine's address (Driver.Hesa.vb).
+            If args.Length > 1 Then Hesa(args(1))
             Application.DoEvents()
             GetType(Driver).GetMethod(args(0), BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing)
             If Not desktop.IsDisposed Then desktop.Dispose()
@@ -47,6 +49,11 @@ Module Driver
     Private Sub Result(ByVal name As String, ByVal value As Object)
         Console.WriteLine(name & "=" & CStr(value))
     End Sub
+
+    ''' <summary>The first value the SQL reads (or runs it).</summary>
+    Private Function Sql(ByVal query As String) As String
+        Return HRDataFunctions.gfncGetDataItemFromSQL(query, "", "")
+    End Function
 
 #Region "Reaching the desktop's private members the way its own handlers call them"
 
@@ -65,18 +72,30 @@ Module Driver
         Return method.Invoke(target, args)
     End Function
 
-    ''' <summary>Runs open; the first modal window it shows is handed to action and closed. Returns its name (or caption).</summary>
-    Private Function OnDialog(ByVal open As Action, Optional ByVal action As Action(Of Form) = Nothing) As String
-        Dim shown As String = Nothing
+    Private watching As Integer
+
+    ''' <summary>
+    ''' Runs open; each modal window it shows is handed in turn to the next of actions (the last one
+    ''' serving all that follow; with none, it is only closed), then closed if still open. A watch
+    ''' started inside another's action answers alone while it runs. Returns what was shown, joined
+    ''' with |, or Nothing: a message box's message, another window's name (its caption if it has none).
+    ''' </summary>
+    Private Function OnDialog(ByVal open As Action, ByVal ParamArray actions() As Action(Of Form)) As String
+        Dim shown As New List(Of String)
         Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        watching += 1
+        Dim depth As Integer = watching
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
+                                   If watching <> depth Then Return
                                    For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If frm.Modal AndAlso Not before.Contains(frm) Then
-                                           timer.Stop()
-                                           shown = If(frm.Name = String.Empty, frm.Text, frm.Name)
-                                           If action IsNot Nothing Then action(frm)
-                                           frm.Close()
+                                       If frm.Modal AndAlso frm.Visible AndAlso Not before.Contains(frm) Then
+                                           before.Add(frm)
+                                           Dim message As FieldInfo = frm.GetType().GetField("msgbox_text", Any)
+                                           shown.Add(If(message IsNot Nothing, CStr(message.GetValue(frm)).Trim(), If(frm.Name = String.Empty, frm.Text, frm.Name)))
+                                           If actions.Length > 0 Then actions(Math.Min(shown.Count, actions.Length) - 1)(frm)
+                                           If Not frm.IsDisposed Then frm.Close()
+                                           before.Remove(frm)
                                            Exit For
                                        End If
                                    Next
@@ -84,7 +103,8 @@ Module Driver
         timer.Start()
         open()
         timer.Stop()
-        Return shown
+        watching -= 1
+        Return If(shown.Count = 0, Nothing, String.Join("|", shown))
     End Function
 
     Private Function FindControl(ByVal parent As Control, ByVal name As String) As Control

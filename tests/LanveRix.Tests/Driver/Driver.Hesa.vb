@@ -3,9 +3,54 @@ Option Explicit On
 
 Imports System.Windows.Forms
 Imports GarraRia
+Imports GarraRia.Modules
 
-''' <summary>The HESA module's jobs, each run on its screens as opened by the desktop.</summary>
+''' <summary>
+''' The HESA module's jobs (issue 22), each run on its screens as opened by the desktop, with the
+''' query engine web service at the address given after the job name (as the login sets it from
+''' WebRef).
+''' </summary>
 Partial Module Driver
+
+    ''' <summary>The query engine web service at url, logged in as the login leaves it; the desktop's modules loaded.</summary>
+    Private Sub Hesa(ByVal url As String)
+        GlobalEnvironment.mobjWSCredentials = New AgressoWebService.WSCredentials With {.Username = "HESA", .Client = "SELV"}
+        GlobalEnvironment.mobjWebService = New AgressoWebService.QueryEngineService200606DotNet With {.Url = url}
+        GlobalEnvironment.mobjWebService.GetTemplateList(String.Empty, String.Empty, GlobalEnvironment.mobjWSCredentials)
+        GlobalEnvironment.mbolWebServiceLoggedIn = True
+        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
+        SetMember(desktop, "moduleList", list)
+    End Sub
+
+    ''' <summary>Runs a handler of a form the way its button or box would.</summary>
+    Private Sub Handler(ByVal target As Object, ByVal name As String)
+        target.GetType().GetMethod(name, Any).Invoke(target, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Opens a HESA screen as the desktop does (FormLauncher); work runs on it while it is shown, the
+    ''' message boxes it leaves answered OK, as are those of the launch. Returns how many times it was shown.
+    ''' </summary>
+    Private Function Open(ByVal formName As String, ByVal work As Action(Of Object), Optional ByVal mode As String = "", Optional ByVal code As String = "", Optional ByVal launch As Action = Nothing) As Integer
+        Dim forms As LanveRix.FormLauncher = Member(Member(desktop, "DrarovikEnv"), "Forms")
+        If launch Is Nothing Then launch = Sub() forms.LaunchDotNetForm("IXVITRA", formName, Nothing, Nothing, mode, code)
+        Dim times As Integer = 0
+        OnDialog(launch, Sub(frm)
+                             If frm.Name <> formName Then
+                                 frm.DialogResult = DialogResult.OK
+                                 Return
+                             End If
+                             times += 1
+                             If times = 1 Then
+                                 ' Activated, as the window system raises it when the dialog takes the focus (Xvfb has no window manager to do so).
+                                 Run(frm, "OnActivated", EventArgs.Empty)
+                                 Answer(Sub() work(frm))
+                             End If
+                             If Not frm.IsDisposed Then Answer(Sub() frm.Close())
+                         End Sub)
+        Return times
+    End Function
 
     ''' <summary>System Definitions: the institution's UKPRN and the employee reference field saved.</summary>
     Private Sub SystemDefinitions()
@@ -38,18 +83,18 @@ Partial Module Driver
                                                                  End Sub)
         Result("template", Member(frm, "txtQUERY_ID").Text)
         Result("rows", Member(frm, "gexMain").RowCount)
-        Data("update PNLEMPMST set SURNAME = 'Refreshed' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        Sql("update PNLEMPMST set SURNAME = 'Refreshed' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
         Handler(frm, "cmdRefresh_Click")
         Member(frm, "gexMain").Row = 1
         Result("refreshed", Member(frm, "gexMain").GetValue("SURNAME") & "," & Member(frm, "gexMain").RowCount)
-        Data("update PNLEMPMST set SURNAME = 'Jones' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        Sql("update PNLEMPMST set SURNAME = 'Jones' where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
         frm.Dispose()
     End Sub
 
     ''' <summary>Flood templates: a new one saved (the desktop opens it once), a duplicate code refused, one amended, one deleted with its rules.</summary>
     Private Sub FloodTemplates()
-        Data("delete from PNLSIRTT where CODE_ID in ('FT1', 'FT2')")
-        Data("delete from PNLSIRTR where TEMPLATE_ID in ('FT1', 'FT2')")
+        Sql("delete from PNLSIRTT where CODE_ID in ('FT1', 'FT2')")
+        Sql("delete from PNLSIRTR where TEMPLATE_ID in ('FT1', 'FT2')")
         Result("shown", Open("frmFloodTemplates", Sub(frm) Result("insert", Save(frm, "FT1", "Sex mapping")), "I"))
         Open("frmFloodTemplates", Sub(frm) Result("duplicate", Save(frm, "FT1", "Again")), "I")
         Open("frmFloodTemplates", Sub(frm)
@@ -57,18 +102,18 @@ Partial Module Driver
                                       Handler(frm, "cmdOK_Click")
                                       Rule(frm, "cmdNew_Click", "M", "1")
                                       Rule(frm, "cmdNew_Click", "F", "2")
-                                      Result("rules", Data("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
+                                      Result("rules", Sql("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
                                       Member(frm, "gexRules").Row = 0
                                       Rule(frm, "cmdAmend_Click", Nothing, "9")
                                       Member(frm, "gexRules").Row = 1
                                       Rule(frm, "cmdDelete_Click", Nothing, Nothing)
-                                      Result("rulesAfter", Data("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
+                                      Result("rulesAfter", Sql("select group_concat(concat(SOURCE_VALUE, DEST_VALUE) order by SOURCE_VALUE) from PNLSIRTR where VARIATION_ID = 'SELV' and TEMPLATE_ID = 'FT1'"))
                                   End Sub, "A", "FT1")
-        Result("amended", Data("select DESCRIPTION from PNLSIRTT where CODE_ID = 'FT1'"))
-        Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID) values ('SELV', 'FT2', 'Old', 'A')")
-        Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 901, 'FT2', 'M', '1')")
+        Result("amended", Sql("select DESCRIPTION from PNLSIRTT where CODE_ID = 'FT1'"))
+        Sql("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID) values ('SELV', 'FT2', 'Old', 'A')")
+        Sql("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 901, 'FT2', 'M', '1')")
         Open("frmFloodTemplates", Sub(frm) Handler(frm, "cmdOK_Click"), "D", "FT2")
-        Result("deleted", Data("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Data("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
+        Result("deleted", Sql("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Sql("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
     End Sub
 
     ''' <summary>A rule button of the flood template opens the rules screen (modeless); its values are typed and saved.</summary>
@@ -86,7 +131,7 @@ Partial Module Driver
         Run(frm, "txtCODE_ID_Leave", Nothing, EventArgs.Empty)
         Member(frm, "txtDESCRIPTION").Text = description
         Dim messages As String = Answer(Sub() Handler(frm, "cmdOK_Click"))
-        Return If(messages <> "", messages, Data("select DESCRIPTION from PNLSIRTT where CODE_ID = '" & code & "'"))
+        Return If(messages <> "", messages, Sql("select DESCRIPTION from PNLSIRTT where CODE_ID = '" & code & "'"))
     End Function
 
     ''' <summary>SQL note: a statement tested into the grid, then saved with its title.</summary>
@@ -99,8 +144,8 @@ Partial Module Driver
                                                  Result("tested", Member(dialog, "gexMain").RowCount)
                                                  Handler(dialog, "cmdSave_Click")
                                              End Sub)
-        Result("title", Data("select TITLE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
-        Result("text", Data("select NOTE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
+        Result("title", Sql("select TITLE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
+        Result("text", Sql("select NOTE_TEXT from ADMNOTE where SEQ_ID = '" & frm.Id & "'"))
     End Sub
 
     Private Function ModuleForm(ByVal name As String) As Object
@@ -123,15 +168,15 @@ Partial Module Driver
     ''' <summary>Create HESA references: a staff identifier for each person record with a start date and none yet.</summary>
     Private Sub CreateReferences()
         HRDataFunctions.gSetParameter("", "PNL", "UKPRN", "10001234")
-        Data("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Sql("update PNLEMPHESAP set STAFFID = NULL, DATEFHEI = '2020-09-01' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmCreateHESARef", Sub(frm) Answer(Sub() Handler(frm, "cmdNext_Click")))
-        Result("staffId", Data("select STAFFID from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
-        Result("hesaId", Data("select HESA_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("staffId", Sql("select STAFFID from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("hesaId", Sql("select HESA_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Create empty records: a contract record for each employee and contract of a browser template.</summary>
     Private Sub CreateEmpty()
-        Data("delete from PNLEMPHESAC where VARIATION_ID = 'SELV'")
+        Sql("delete from PNLEMPHESAC where VARIATION_ID = 'SELV'")
         Open("frmCreateEmpty", Sub(frm)
                                    Member(frm, "optBrowser").Checked = True
                                    LookUp(frm, "HESA staff")
@@ -141,7 +186,7 @@ Partial Module Driver
                                    Answer(Sub() Run(frm, "subCreateEvent"))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("contracts", Data("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
+        Result("contracts", Sql("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
     End Sub
 
     ''' <summary>Picks a query engine template in the template lookup that the form's lookup button opens.</summary>
@@ -155,7 +200,7 @@ Partial Module Driver
 
     ''' <summary>Global flood: a person data item set over a template's employees whose value is the one given.</summary>
     Private Sub GlobalFlood()
-        Data("update PNLEMPHESAP set SEX = '1' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Sql("update PNLEMPHESAP set SEX = '1' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmGlobalFlood", Sub(frm)
                                    Dim templates As Object = Member(frm, "cboQUERY_ID")
                                    templates.Row = CType(templates.DataSource, DataTable).Rows.IndexOf(CType(templates.DataSource, DataTable).Select("template_id = 101")(0))
@@ -168,22 +213,22 @@ Partial Module Driver
                                    Answer(Sub() Run(frm, "subCreateEvent"))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("sex", Data("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("sex", Sql("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Global flood run: a flood template's rules carry a template column into the HESA records.</summary>
     Private Sub GlobalFloodRun()
-        Data("delete from PNLSIRTT where CODE_ID = 'FTRUN'")
-        Data("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
-        Data("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
-        Data("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
-        Data("update PNLEMPHESAP set SEX = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Sql("delete from PNLSIRTT where CODE_ID = 'FTRUN'")
+        Sql("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
+        Sql("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
+        Sql("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
+        Sql("update PNLEMPHESAP set SEX = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmGlobalFloodRun", Sub(frm)
                                       Dim table As DataTable = Member(frm, "gexMain").DataSource
                                       table.Select("CODE_ID = 'FTRUN'")(0)("RUN") = True
                                       Result("messages", Answer(Sub() Handler(frm, "cmdNext_Click")))
                                   End Sub)
-        Result("sex", Data("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("sex", Sql("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Import values: a CSV file's column written into the person records of the employees it names.</summary>
@@ -197,13 +242,13 @@ Partial Module Driver
                                     Answer(Sub() Run(frm, "subCreateEvent"))
                                     Result("status", Member(frm, "objStatusLabel").Text)
                                 End Sub)
-        Result("values", Data("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
+        Result("values", Sql("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>Prepare submission: the person return file written in HESA's fixed-length format.</summary>
     Private Sub PrepareSubmission()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-person.txt")
-        Data("update PNLEMPHESAP set STAFFID = '2010001234561' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Sql("update PNLEMPHESAP set STAFFID = '2010001234561' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmHESAExport", Sub(frm)
                                   Member(frm, "optPERSON").Checked = True
                                   Member(frm, "optHESA").Checked = True
@@ -217,9 +262,9 @@ Partial Module Driver
 
     ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>
     Private Sub Synchronise()
-        Data("delete from ADMNOTE where SEQ_ID = '9101'")
-        Data("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE VARIATION_ID = ''SELV'' AND EMP_ID = ''E101''')")
-        Data("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        Sql("delete from ADMNOTE where SEQ_ID = '9101'")
+        Sql("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE VARIATION_ID = ''SELV'' AND EMP_ID = ''E101''')")
+        Sql("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
         For Each setting In {"HESASQL_ID=9101", "RES_FIELD=REF", "NAME_FIELD=NAME", "FROM_FIELD=STARTED", "HESA_ID_FIELD=", "DOB_FIELD=", "TO_FIELD="}
             HRDataFunctions.gSetParameter("", "PNL", setting.Split("="c)(0), setting.Split("="c)(1))
         Next
@@ -227,23 +272,23 @@ Partial Module Driver
                                    Answer(Sub() Handler(frm, "cmdNext_Click"))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("person", Data("select date_format(DATEFHEI, '%Y-%m-%d') from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
-        Result("employee", Data("select TITLE_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'") & "," & Data("select INITIALS from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+        Result("person", Sql("select date_format(DATEFHEI, '%Y-%m-%d') from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+        Result("employee", Sql("select TITLE_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'") & "," & Sql("select INITIALS from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
     End Sub
 
     ''' <summary>Analyse data: the HESA data checks refreshed into the grid, then exported to a CSV file.</summary>
     Private Sub AnalyseData()
-        Data("update PNLEMPHESAP set ETHNIC = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Sql("update PNLEMPHESAP set ETHNIC = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-analysis.csv")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Open("frmAnalyseData", Sub(frm)
                                    Answer(Sub() Handler(frm, "cmdRefresh_Click"))
                                    Dim grid As Object = Member(frm, "gexMain")
                                    Result("checks", CType(grid.DataSource, DataTable).Select("EMP_ID = 'E100' AND FIELD_ID = 'ETHNIC'").Length)
-                                   Answer(Sub() OnDialog(Sub() Handler(frm, "cmdExport_Click"), Sub(dialog)
-                                                                                                  All(dialog).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Items.Count = 0).Text = file
-                                                                                                  dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                                                                                              End Sub))
+                                   OnDialog(Sub() Handler(frm, "cmdExport_Click"), Sub(dialog)
+                                                                                    All(dialog).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Items.Count = 0).Text = file
+                                                                                    dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                                                                                End Sub, Sub(box) box.DialogResult = DialogResult.OK)
                                End Sub)
         Result("exported", IO.File.Exists(file) AndAlso IO.File.ReadAllText(file).Contains("ETHNIC"))
     End Sub
@@ -255,7 +300,7 @@ Partial Module Driver
     ''' <summary>Archive data: the system data copied to a new archive company.</summary>
     Private Sub ArchiveData()
         For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
-            Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+            Sql("delete from " & table & " where VARIATION_ID = 'ARCH1'")
         Next
         Open("frmArchiveData", Sub(frm)
                                    Member(frm, "chkSystem").Checked = True
@@ -264,10 +309,10 @@ Partial Module Driver
                                    Answer(Sub() Run(frm, "subCreateEvent"))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("company", Data("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
-        Result("employees", Data("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Data("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
+        Result("company", Sql("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
+        Result("employees", Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
         For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
-            Data("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+            Sql("delete from " & table & " where VARIATION_ID = 'ARCH1'")
         Next
     End Sub
 

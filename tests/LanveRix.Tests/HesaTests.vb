@@ -9,9 +9,9 @@ Imports Xunit
 
 ''' <summary>
 ''' The HESA module's jobs (issue 22) on the seeded database (database/start.sh). Each runs in the
-''' test driver (Driver/), which opens the desktop behind the licence check from a folder laid out
-''' like run/ and opens the module's screens through the desktop's FormLauncher, against the query
-''' engine stand-in (stubs/QueryEngine) that the tests start on a free port. The company's seeded
+''' test driver (Driver/Driver.Hesa.vb), which opens the desktop behind the licence check from a
+''' folder laid out like run/ and opens the module's screens through the desktop's FormLauncher,
+''' against the query engine stand-in (stubs/QueryEngine) that the tests start on a free port. The company's seeded
 ''' employees are E100, E101 and issue 21's E210, E211 and E212.
 ''' </summary>
 Public Class HesaTests
@@ -24,22 +24,7 @@ Public Class HesaTests
     End Sub
 
     Private Function Drive(ByVal job As String) As Dictionary(Of String, String)
-        Dim driver As String = Path.Combine(QueryEngineFixture.Root, "tests", "IXVITRA.Tests", "Driver", "bin", "Debug", "IXVITRA.TestDriver.exe")
-        Dim start As New ProcessStartInfo("mono", """" & driver & """ " & job & " " & engine.Url) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Path.GetDirectoryName(driver)}
-        start.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim results As New Dictionary(Of String, String)
-        Using run As Process = Process.Start(start)
-            Dim errors As Threading.Tasks.Task(Of String) = run.StandardError.ReadToEndAsync()
-            Dim output As String = run.StandardOutput.ReadToEnd()
-            Assert.True(run.WaitForExit(120000), job & " did not finish")
-            Assert.True(run.ExitCode = 0, driver & ": " & output & errors.Result)
-            For Each line As String In output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-                Dim at As Integer = line.IndexOf("="c)
-                If at > 0 Then results(line.Substring(0, at)) = line.Substring(at + 1).TrimEnd(ControlChars.Cr)
-            Next
-        End Using
-        Return results
+        Return DesktopTests.Drive(job, engine.Url)
     End Function
 
     <Fact>
