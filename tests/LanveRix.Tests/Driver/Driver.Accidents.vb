@@ -15,9 +15,7 @@ Partial Module Driver
     Private Function LaunchModuleForm(ByVal library As String, ByVal form As String, ByVal mode As String, Optional ByVal key As String = "", Optional ByVal entity As String = "") As Control
         ' A UK school's desktop: dates typed and shown day first, as the screens hand them back.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
-        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
-        SetMember(desktop, "moduleList", list)
+        LoadModules()
         Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
         Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon
         ribbon.SelectedTab = ribbon.Tabs("Modules")

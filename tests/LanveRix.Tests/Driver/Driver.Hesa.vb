@@ -18,9 +18,7 @@ Partial Module Driver
         GlobalEnvironment.mobjWebService = New AgressoWebService.QueryEngineService200606DotNet With {.Url = url}
         GlobalEnvironment.mobjWebService.GetTemplateList(String.Empty, String.Empty, GlobalEnvironment.mobjWSCredentials)
         GlobalEnvironment.mbolWebServiceLoggedIn = True
-        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
-        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
-        SetMember(desktop, "moduleList", list)
+        LoadModules()
     End Sub
 
     ''' <summary>Runs a handler of a form the way its button or box would.</summary>
@@ -183,10 +181,15 @@ Partial Module Driver
                                    Run(frm, "subPopulateFieldLists")
                                    Member(frm, "ddlEMP_ID").Text = "EMP_ID"
                                    Member(frm, "ddlCONTRACT_ID").Text = "CONTRACT_ID"
-                                   Answer(Sub() Run(frm, "subCreateEvent"))
-                                   Result("status", Member(frm, "objStatusLabel").Text)
+                                   CreateEvent(frm)
                                End Sub)
         Result("contracts", Sql("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
+    End Sub
+
+    ''' <summary>Runs the screen's process as its Next button does, its messages answered; its status line is the result.</summary>
+    Private Sub CreateEvent(ByVal frm As Object)
+        Answer(Sub() Run(frm, "subCreateEvent"))
+        Result("status", Member(frm, "objStatusLabel").Text)
     End Sub
 
     ''' <summary>Picks a query engine template in the template lookup that the form's lookup button opens.</summary>
@@ -210,8 +213,7 @@ Partial Module Driver
                                    items.Row = CType(items.DataSource, DataTable).Rows.IndexOf(CType(items.DataSource, DataTable).Select("CODE_ID = 'SEX'")(0))
                                    Member(frm, "txtFROM").Text = "1"
                                    Member(frm, "txtTo").Text = "2"
-                                   Answer(Sub() Run(frm, "subCreateEvent"))
-                                   Result("status", Member(frm, "objStatusLabel").Text)
+                                   CreateEvent(frm)
                                End Sub)
         Result("sex", Sql("select SEX from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
@@ -239,8 +241,7 @@ Partial Module Driver
                                     Member(frm, "optPERSON").Checked = True
                                     Member(frm, "txtFile").Text = file
                                     Member(frm, "cboEMP_REF").Text = "STAFF"
-                                    Answer(Sub() Run(frm, "subCreateEvent"))
-                                    Result("status", Member(frm, "objStatusLabel").Text)
+                                    CreateEvent(frm)
                                 End Sub)
         Result("values", Sql("select concat(ETHNIC, ',', NATION) from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E100'"))
     End Sub
@@ -254,8 +255,7 @@ Partial Module Driver
                                   Member(frm, "optHESA").Checked = True
                                   Member(frm, "txtYEAR").Text = "25"
                                   Member(frm, "txtCREATE_FILE").Text = file
-                                  Answer(Sub() Run(frm, "subCreateEvent"))
-                                  Result("status", Member(frm, "objStatusLabel").Text)
+                                  CreateEvent(frm)
                               End Sub)
         Result("line", IO.File.ReadAllLines(file)(0).Substring(0, 23))
     End Sub
@@ -299,21 +299,22 @@ Partial Module Driver
 
     ''' <summary>Archive data: the system data copied to a new archive company.</summary>
     Private Sub ArchiveData()
-        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
-            Sql("delete from " & table & " where VARIATION_ID = 'ARCH1'")
-        Next
+        ' The archive company's rows go before and after (linked employees too: a desktop job links E101).
+        Dim clear As Action = Sub()
+                                  For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPMSTX", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
+                                      Sql("delete from " & table & " where VARIATION_ID = 'ARCH1'")
+                                  Next
+                              End Sub
+        clear()
         Open("frmArchiveData", Sub(frm)
                                    Member(frm, "chkSystem").Checked = True
                                    Member(frm, "txtReference").Text = "ARCH1"
                                    Member(frm, "txtDESCRIPTION").Text = "HESA 2025 archive"
-                                   Answer(Sub() Run(frm, "subCreateEvent"))
-                                   Result("status", Member(frm, "objStatusLabel").Text)
+                                   CreateEvent(frm)
                                End Sub)
         Result("company", Sql("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
         Result("employees", Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
-        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
-            Sql("delete from " & table & " where VARIATION_ID = 'ARCH1'")
-        Next
+        clear()
     End Sub
 
 End Module

@@ -12,9 +12,7 @@ Partial Module Driver
 
     ''' <summary>The desktop's modules, Recruitment among them, as the shell loads them; its form launcher.</summary>
     Private Function Recruitment() As LanveRix.FormLauncher
-        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
-        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
-        SetMember(desktop, "moduleList", list)
+        LoadModules()
         Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
         Application.DoEvents()
         Return Member(Member(desktop, "DrarovikEnv"), "Forms")
@@ -257,8 +255,8 @@ Partial Module Driver
             Result("candidates", fetched())
             frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
 
-            Result("shownWhenOn", TreeNode("QuaneLia.frmGetGotApplicants") IsNot Nothing)
-            OpenNode("QuaneLia.frmGetGotApplicants")
+            Result("shownWhenOn", TreeNode("Recruitment", "QuaneLia.frmGetGotApplicants") IsNot Nothing)
+            OpenNode("Recruitment", "QuaneLia.frmGetGotApplicants")
             Dim list As Form = Docked.Controls.OfType(Of Form).First()
             WaitFor(Function() list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).Any())
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
@@ -268,27 +266,13 @@ Partial Module Driver
             HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
             board.Stop()
         End Try
-        Result("hiddenWhenOff", TreeNode("QuaneLia.frmGetGotApplicants") Is Nothing)
-    End Sub
-
-    ''' <summary>A node of the Recruitment tree as the desktop builds it now (Nothing when the tree leaves it out).</summary>
-    Private Function TreeNode(ByVal key As String) As Infragistics.Win.UltraWinTree.UltraTreeNode
-        Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
-        bar.Groups.Clear()
-        Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")("Recruitment").BBL, bar)
-        Return FindNode(CType(bar.Groups(0).Container.Controls(0), Infragistics.Win.UltraWinTree.UltraTree).Nodes, key)
-    End Function
-
-    ''' <summary>A node of the Recruitment tree, opened as a click on it opens it.</summary>
-    Private Sub OpenNode(ByVal key As String)
-        Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = TreeNode(key)
-        Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("Modules"))
+        Result("hiddenWhenOff", TreeNode("Recruitment", "QuaneLia.frmGetGotApplicants") Is Nothing)
     End Sub
 
     ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
     Private Sub Parameters()
         Recruitment()
-        Result("screens", OnDialog(Sub() OpenNode("QuaneLia.frmParameters"), Sub(frm) Result("notice", OnDialog(Sub() CType(FindControl(frm, "btnOk"), Button).PerformClick()))))
+        Result("screens", OnDialog(Sub() OpenNode("Recruitment", "QuaneLia.frmParameters"), Sub(frm) Result("notice", OnDialog(Sub() CType(FindControl(frm, "btnOk"), Button).PerformClick()))))
         Result("stillOpen", Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "frmParameters"))
     End Sub
 
@@ -333,7 +317,7 @@ Partial Module Driver
     Private Sub CandidatesNode()
         Recruitment()
         Result("messages", OnDialog(Sub()
-                                         OpenNode("QuaneLia.frmCandidate")
+                                         OpenNode("Recruitment", "QuaneLia.frmCandidate")
                                          Dim until As Date = Now.AddSeconds(2)
                                          Do While Now < until
                                              Application.DoEvents()

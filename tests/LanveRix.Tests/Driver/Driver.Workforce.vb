@@ -17,13 +17,21 @@ Partial Module Driver
     ''' <summary>Opens the item key of the module's layout through the desktop's LoadOption; returns the screens' container.</summary>
     Private Function OpenItem(ByVal moduleId As String, ByVal key As String) As Control
         Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
-        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
-        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
-        SetMember(desktop, "moduleList", list)
+        LoadModules()
+        Return OpenNode(moduleId, key)
+    End Function
+
+    ''' <summary>A node of the module's tree as the desktop builds it now (Nothing when the tree leaves it out).</summary>
+    Private Function TreeNode(ByVal moduleId As String, ByVal key As String) As UltraTreeNode
         Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
         bar.Groups.Clear()
-        Run(desktop, "PopulateExplorerBar", list(moduleId).BBL, bar)
-        Dim node As UltraTreeNode = FindNode(CType(bar.Groups(0).Container.Controls(0), UltraTree).Nodes, key)
+        Run(desktop, "PopulateExplorerBar", Member(desktop, "moduleList")(moduleId).BBL, bar)
+        Return FindNode(CType(bar.Groups(0).Container.Controls(0), UltraTree).Nodes, key)
+    End Function
+
+    ''' <summary>A node of the module's tree, opened as a click on it opens it; returns the screens' container.</summary>
+    Private Function OpenNode(ByVal moduleId As String, ByVal key As String) As Control
+        Dim node As UltraTreeNode = TreeNode(moduleId, key)
         Dim ribbon As Object = Member(desktop, "ribbonScreenFactory")("Modules")
         Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, ribbon)
         Return ribbon.FormContainer

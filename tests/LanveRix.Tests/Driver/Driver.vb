@@ -107,6 +107,14 @@ Module Driver
         Return If(shown.Count = 0, Nothing, String.Join("|", shown))
     End Function
 
+    ''' <summary>The modules loaded from their layouts as the shell loads them, handed to the desktop.</summary>
+    Private Function LoadModules() As Dictionary(Of String, IDrarovikModule)
+        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
+        SetMember(desktop, "moduleList", list)
+        Return list
+    End Function
+
     Private Function FindControl(ByVal parent As Control, ByVal name As String) As Control
         Dim found As Control() = parent.Controls.Find(name, True)
         Return If(found.Length = 0, Nothing, found(0))
@@ -133,11 +141,9 @@ Module Driver
 
     ''' <summary>Modules from their layout files; a System tree node opens its screen docked.</summary>
     Private Sub ModuleTree()
-        Dim list As Dictionary(Of String, IDrarovikModule) = DrarovikModule.LoadModules("1")
+        Dim list As Dictionary(Of String, IDrarovikModule) = LoadModules()
         Result("recruitmentEnabled", list("Recruitment").BBL.IsEnabled)
         Result("systemName", list("SYSTEM").BBL.Name)
-        SetMember(Member(desktop, "DrarovikEnv"), "mModuleList", list)
-        SetMember(desktop, "moduleList", list)
 
         Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
         bar.Groups.Clear()
