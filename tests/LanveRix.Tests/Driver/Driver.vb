@@ -72,6 +72,7 @@ Module Driver
         Return method.Invoke(target, args)
     End Function
 
+    ' How many OnDialog watches are running: only the innermost one answers.
     Private watching As Integer
 
     ''' <summary>
