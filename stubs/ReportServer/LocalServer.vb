@@ -43,7 +43,11 @@ Public MustInherit Class LocalServer
             Try
                 Handle(ctx)
             Catch ex As Exception
-                Failed(ctx, ex)
+                ' A client that has gone cannot be answered: the server goes on with the next.
+                Try
+                    Failed(ctx, ex)
+                Catch
+                End Try
             End Try
         End While
     End Sub
