@@ -7,10 +7,7 @@ Namespace GPADMUO
 
     <ComVisible(True), ProgId("GPADMUO.ADMNOTES")>
     Public Class ADMNOTES
-
-        Public Function OpenObject(environment As Object) As Boolean
-            Return environment IsNot Nothing
-        End Function
+        Inherits UpdateObject
 
         Public Function GetNoteText(ByVal strNoteId As String) As String
             Return Scalar("", "SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = @S", "@S", Trim(strNoteId))

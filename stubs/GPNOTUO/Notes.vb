@@ -6,10 +6,7 @@ Namespace GPNOTUO
 
     <ComVisible(True), ProgId("GPNOTUO.Notes")>
     Public Class Notes
-
-        Public Function OpenObject(environment As Object) As Boolean
-            Return environment IsNot Nothing
-        End Function
+        Inherits UpdateObject
 
         ''' <summary>The note's text; "" when it is not on file.</summary>
         Public Function GetNoteText(ByVal strNoteId As String) As String

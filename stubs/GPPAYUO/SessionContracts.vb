@@ -11,14 +11,7 @@ Namespace GPPAYUO
 
     <ComVisible(True), ProgId("GPPAYUO.SessionContracts")>
     Public Class SessionContracts
-
-        Private mstrVariation As String = ""
-
-        Public Function OpenObject(environment As Object) As Boolean
-            If environment Is Nothing Then Return False
-            mstrVariation = Variation(environment)
-            Return True
-        End Function
+        Inherits UpdateObject
 
         Public Function Transaction(ByRef strData As String) As Boolean
             Dim args = Arguments(strData)
