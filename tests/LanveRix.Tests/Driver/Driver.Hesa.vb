@@ -250,14 +250,29 @@ Partial Module Driver
     Private Sub PrepareSubmission()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-person.txt")
         Sql("update PNLEMPHESAP set STAFFID = '2010001234561' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        Submission("optPERSON", file)
+        Result("line", IO.File.ReadAllLines(file)(0).Substring(0, 23))
+    End Sub
+
+    ''' <summary>Prepare submission of grades: the grade return file, one record per contract grade identifier.</summary>
+    Private Sub PrepareGradeSubmission()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-grade.txt")
+        Sql("delete from PNLEMPHESAC where VARIATION_ID = 'SELV' and SEQ_ID in (9331, 9332, 9333)")
+        Sql("insert into PNLEMPHESAC (VARIATION_ID, SEQ_ID, EMP_ID, CONTID, GRADID) values ('SELV', 9331, 'E100', 'G1', 'HE05'), ('SELV', 9332, 'E101', 'G2', 'HE02'), ('SELV', 9333, 'E210', 'G3', 'HE05')")
+        Submission("optGRADE", file)
+        Sql("delete from PNLEMPHESAC where VARIATION_ID = 'SELV' and SEQ_ID in (9331, 9332, 9333)")
+        Result("lines", String.Join("|", IO.File.ReadAllLines(file)))
+    End Sub
+
+    ''' <summary>The export screen's submission of the records its option names, in HESA's format for year 25, to file.</summary>
+    Private Sub Submission(ByVal records As String, ByVal file As String)
         Open("frmHESAExport", Sub(frm)
-                                  Member(frm, "optPERSON").Checked = True
+                                  Member(frm, records).Checked = True
                                   Member(frm, "optHESA").Checked = True
                                   Member(frm, "txtYEAR").Text = "25"
                                   Member(frm, "txtCREATE_FILE").Text = file
                                   CreateEvent(frm)
                               End Sub)
-        Result("line", IO.File.ReadAllLines(file)(0).Substring(0, 23))
     End Sub
 
     ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>
@@ -343,26 +358,6 @@ Partial Module Driver
             found.Add(node)
             AddNodes(node.Nodes, found)
         Next
-    End Sub
-
-End Module
-
-''' <summary>Prepare submission of grades: the grade return file, one record per contract grade identifier.</summary>
-Partial Module Driver
-
-    Private Sub PrepareGradeSubmission()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-grade.txt")
-        Sql("delete from PNLEMPHESAC where VARIATION_ID = 'SELV' and SEQ_ID in (9331, 9332, 9333)")
-        Sql("insert into PNLEMPHESAC (VARIATION_ID, SEQ_ID, EMP_ID, CONTID, GRADID) values ('SELV', 9331, 'E100', 'G1', 'HE05'), ('SELV', 9332, 'E101', 'G2', 'HE02'), ('SELV', 9333, 'E210', 'G3', 'HE05')")
-        Open("frmHESAExport", Sub(frm)
-                                  Member(frm, "optGRADE").Checked = True
-                                  Member(frm, "optHESA").Checked = True
-                                  Member(frm, "txtYEAR").Text = "25"
-                                  Member(frm, "txtCREATE_FILE").Text = file
-                                  CreateEvent(frm)
-                              End Sub)
-        Sql("delete from PNLEMPHESAC where VARIATION_ID = 'SELV' and SEQ_ID in (9331, 9332, 9333)")
-        Result("lines", String.Join("|", IO.File.ReadAllLines(file)))
     End Sub
 
 End Module
