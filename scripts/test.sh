@@ -3,6 +3,8 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
+# the program is written for UK dates (dd/MM/yyyy): run it under the UK culture, as on its desktops
+export LANG=en_GB.UTF-8
 dotnet build SelvoZa.sln
 bash database/start.sh
 # -noreset: the X server stays up between the test drivers, which open and close it one after another;

@@ -6,7 +6,6 @@ Public Class DiaryTests
     Implements IDisposable
 
     Public Sub New()
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         ' The session's environment, as the COM caller holds it (the desktop's start-up path is not the test host's).
         Dim appConfig As New Dictionary(Of String, String)
         GarraRia.HRGlobalFunctions.ReadAppConfig(Example.ConfigPath, appConfig)

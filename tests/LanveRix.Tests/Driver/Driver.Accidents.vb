@@ -13,8 +13,6 @@ Partial Module Driver
 
     ''' <summary>The desktop's modules as the shell loads them; a module screen launched into the Modules tab.</summary>
     Private Function LaunchModuleForm(ByVal library As String, ByVal form As String, ByVal mode As String, Optional ByVal key As String = "", Optional ByVal entity As String = "") As Control
-        ' A UK school's desktop: dates typed and shown day first, as the screens hand them back.
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         LoadModules()
         Member(desktop, "mainTabControl").SelectedTab = Member(desktop, "mainTabControl").Tabs("tabModules")
         Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon

@@ -278,7 +278,6 @@ Partial Module Driver
 
     ''' <summary>An applicants file (a header line, then one applicant a line) imported through the candidate class.</summary>
     Private Sub ApplicantImport()
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Okafor'", "")
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "applicants_h20.csv")
         IO.File.WriteAllText(file, "VACANCY,REF,DATE,SOURCE,TITLE,JOB,FORENAME,SURNAME,ADD1,ADD2,ADD3,ADD4,POSTCODE,EMAIL,HOME,OFFICE,DAY,MONTH,YEAR" & vbCrLf &
