@@ -196,6 +196,31 @@ Public Class frmHRFormBuilder
     End Sub
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
+        Dim objXML As New DrarovikXML(GlobalEnvironment.mobjEnvironment)
 
+        ' The definition is fetched again and only its header settings change, so the groups and
+        ' fields are saved as they are.
+        objXML.StartRequest("GET_CAPTURE_DEF")
+        objXML.AddRequestArg("CODE_ID", mFormReference)
+        Dim XMLThisCapture As String = gfncGetArgument(objXML.Request(), "CAPTURE_FORMAT")
+
+        gsubAddArgument(XMLThisCapture, "FORM_DESCRIPTION", txtFormName.Text)
+        gsubAddArgument(XMLThisCapture, "FORM_LABEL_WIDTH", txtLabelWidth.Text)
+        If cboFormType.SelectedValue IsNot Nothing Then
+            ' A Form Type key is the type and its level: "M_1" gives "M" and "1", "R" no level.
+            Dim formType() As String = CStr(cboFormType.SelectedValue).Split("_"c)
+            gsubAddArgument(XMLThisCapture, "FORM_TYPE", formType(0))
+            gsubAddArgument(XMLThisCapture, "FORM_AUTH_LEVEL", If(formType.Length > 1, formType(1), String.Empty))
+        End If
+        If cboUserRole.SelectedValue IsNot Nothing Then
+            gsubAddArgument(XMLThisCapture, "FORM_ROLE", cboUserRole.SelectedValue)
+        End If
+
+        objXML.StartRequest("SAVE_CAPTURE_DEF")
+        objXML.AddRequestArg("CODE_ID", mFormReference)
+        objXML.AddRequestArg("ACTIVITY", mEntity)
+        objXML.AddRequestArg("DESCRIPTION", txtFormName.Text)
+        objXML.AddRequestArg("CAPTURE_FORMAT", XMLThisCapture)
+        objXML.Request()
     End Sub
 End Class

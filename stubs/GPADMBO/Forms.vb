@@ -8,18 +8,21 @@ Namespace GPADMBO
     Friend Module Forms
 
         Friend Function FormRow(formId As String) As DataRow
-            Return FirstRow("SELECT FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD FROM WEBFORM WHERE FORM_ID = @F", "@F", formId)
+            Return FirstRow("SELECT FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD, FORM_DESCRIPTION, FORM_LABEL_WIDTH, FORM_ROLE, FORM_AUTH_LEVEL FROM WEBFORM WHERE FORM_ID = @F", "@F", formId)
         End Function
 
         Friend Function FormFields(formId As String) As DataTable
             Return Rows("SELECT GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY, CODE_LIST FROM WEBFORMFIELD WHERE FORM_ID = @F ORDER BY GROUP_NO, FIELD_NO", "@F", formId)
         End Function
 
-        ''' <summary>CAPTURE_FORMAT of a form: entity, type, then GROUP_nn titles and GROUP_nn_FIELD_mm_* entries.</summary>
+        ''' <summary>CAPTURE_FORMAT of a form: entity, type and the other header settings, then GROUP_nn titles and GROUP_nn_FIELD_mm_* entries.</summary>
         Friend Function CaptureFormat(formId As String) As String
             Dim form = FormRow(formId)
             If form Is Nothing Then Return ""
-            Dim sb As New StringBuilder("<ENTITY>" & Text(form("ENTITY")) & "</ENTITY><FORM_TYPE>" & Text(form("FORM_TYPE")) & "</FORM_TYPE>")
+            Dim sb As New StringBuilder("<ENTITY>" & Text(form("ENTITY")) & "</ENTITY>")
+            For Each tag In {"FORM_TYPE", "FORM_DESCRIPTION", "FORM_LABEL_WIDTH", "FORM_ROLE", "FORM_AUTH_LEVEL"}
+                sb.Append("<" & tag & ">" & Text(form(tag)) & "</" & tag & ">")
+            Next
             Dim lastGroup = 0
             For Each f As DataRow In FormFields(formId).Rows
                 Dim group = "GROUP_" & CInt(f("GROUP_NO")).ToString("00")
@@ -38,18 +41,23 @@ Namespace GPADMBO
 
         ''' <summary>
         ''' Saves a form of an entity from its CAPTURE_FORMAT (as CaptureFormat writes it): the form,
-        ''' with the table and key of the entity's other forms, and its fields in their groups.
+        ''' with the table and key of the entity's other forms and its header settings, and its fields
+        ''' in their groups, each with the code list the entity's forms give it.
         ''' </summary>
         Friend Sub SaveCaptureFormat(formId As String, entity As String, format As String)
             Dim table = FirstRow("SELECT TABLE_NAME, KEY_FIELD FROM WEBFORM WHERE ENTITY = @E", "@E", entity)
-            Execute("REPLACE INTO WEBFORM (FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD) VALUES (@F, @E, @T, @Y, @K)",
-                    "@F", formId, "@E", entity, "@T", table?("TABLE_NAME"), "@Y", GetTag(format, "FORM_TYPE"), "@K", table?("KEY_FIELD"))
+            Dim codeLists = Rows("SELECT f.FIELD_NAME, f.CODE_LIST FROM WEBFORMFIELD f JOIN WEBFORM w ON w.FORM_ID = f.FORM_ID WHERE w.ENTITY = @E AND f.CODE_LIST IS NOT NULL", "@E", entity).
+                Rows.Cast(Of DataRow).ToLookup(Function(f) Text(f("FIELD_NAME")), Function(f) f("CODE_LIST"))
+            Execute("REPLACE INTO WEBFORM (FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD, FORM_DESCRIPTION, FORM_LABEL_WIDTH, FORM_ROLE, FORM_AUTH_LEVEL) VALUES (@F, @E, @T, @Y, @K, @D, @W, @R, @A)",
+                    "@F", formId, "@E", entity, "@T", table?("TABLE_NAME"), "@Y", GetTag(format, "FORM_TYPE"), "@K", table?("KEY_FIELD"),
+                    "@D", GetTag(format, "FORM_DESCRIPTION"), "@W", GetTag(format, "FORM_LABEL_WIDTH"), "@R", GetTag(format, "FORM_ROLE"), "@A", GetTag(format, "FORM_AUTH_LEVEL"))
             Execute("DELETE FROM WEBFORMFIELD WHERE FORM_ID = @F", "@F", formId)
             For Each field As Match In Regex.Matches(format, "<((GROUP_(\d+))_FIELD_(\d+))_NAME>")
                 Dim value = Function(suffix As String) GetTag(format, field.Groups(1).Value & suffix)
-                Execute("INSERT INTO WEBFORMFIELD (FORM_ID, GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY) VALUES (@F, @G, @T, @N, @A, @L, @Y, @S, @M)",
+                Execute("INSERT INTO WEBFORMFIELD (FORM_ID, GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY, CODE_LIST) VALUES (@F, @G, @T, @N, @A, @L, @Y, @S, @M, @C)",
                         "@F", formId, "@G", CInt(field.Groups(3).Value), "@T", GetTag(format, field.Groups(2).Value), "@N", CInt(field.Groups(4).Value),
-                        "@A", value("_NAME"), "@L", value("_LABEL"), "@Y", value("_TYPE"), "@S", If(value("_SIZE") = "", Nothing, value("_SIZE")), "@M", value("_MANDATORY"))
+                        "@A", value("_NAME"), "@L", value("_LABEL"), "@Y", value("_TYPE"), "@S", If(value("_SIZE") = "", Nothing, value("_SIZE")), "@M", value("_MANDATORY"),
+                        "@C", codeLists(value("_NAME")).FirstOrDefault())
             Next
         End Sub
 

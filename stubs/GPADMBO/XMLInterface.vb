@@ -3,6 +3,7 @@
 ' tags set in it, read from or written to the local database.
 Imports System.Reflection
 Imports System.Runtime.InteropServices
+Imports System.Text.RegularExpressions
 
 Namespace GPADMBO
 
@@ -79,7 +80,14 @@ Namespace GPADMBO
                     Case "GET_WP"
                         SetTag(reply, "XML_DATA", AdoXml(Rows("SELECT CODE_ID, DESCRIPTION, FWP, START_DATE, END_DATE, NO_WEEKS, WEEK_ID FROM WEBPATTERN ORDER BY CODE_ID"), "PNLCAT"), True)
                     Case "UPDATE_WP"
-                        If Execute("UPDATE WEBPATTERN SET DESCRIPTION = @D, NO_WEEKS = @N WHERE CODE_ID = @C", "@D", GetTag(xml, "DESCRIPTION"), "@N", Val(GetTag(xml, "NO_WEEKS")), "@C", GetTag(xml, "CODE_ID")) = 0 Then
+                        ' The pattern's fields that the request carries, outside its week rows; dates as the UK writes them (or as GET_WP gives them).
+                        Dim fields = GetFields(Regex.Replace(xml, "<item>.*?</item>", "", RegexOptions.Singleline))
+                        Dim names = {"DESCRIPTION", "FWP", "START_DATE", "END_DATE", "NO_WEEKS", "WEEK_ID"}.Where(Function(n) fields.ContainsKey(n)).ToList()
+                        Dim args As New List(Of Object) From {"@C", GetTag(xml, "CODE_ID")}
+                        For i = 0 To names.Count - 1
+                            args.AddRange({"@P" & i, If(fields(names(i)) = "", Nothing, If(names(i).EndsWith("_DATE"), CObj(CDate(fields(names(i)))), fields(names(i))))})
+                        Next
+                        If Execute("UPDATE WEBPATTERN SET " & String.Join("", names.Select(Function(n, i) n & " = @P" & i & ", ")) & "CODE_ID = @C WHERE CODE_ID = @C", args.ToArray()) = 0 Then
                             SetTag(reply, "ERROR", "The working pattern was not found.")
                         Else
                             ' The request's week rows (its <item> rows) replace the pattern's weeks.

@@ -43,6 +43,26 @@ Public Class ShellScreenTests
         Assert.Equal("The form has been successfully duplicated.", results("duplicated"))
         Assert.Equal("1 USER_ID E-mail,1 CAN_FORENAME Forename,1 CAN_SURNAME Surname,1 CAN_PHONE Telephone", results("copyFields"))
         Assert.Equal("Personal details", results("frmHRFormBuilder.PNLCOPY.groups"))
+        ' Each screen shows the form's name: the seeded one, and the copy's new one.
+        For Each screen As String In {"frmHRFormBuilder", "frmHRFormEditorView", "frmHRFormEditorDuplicate"}
+            Assert.Equal("Candidate", results(screen & ".PNLCAND.name"))
+            Assert.Equal("Candidate copy", results(screen & ".PNLCOPY.name"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FormBuilderSavesTheChangedHeaderAndKeepsTheFields()
+        Dim results = DesktopTests.Drive("FormBuilderSave")
+        Assert.Equal("Vacancy summary", results("originalName"))
+        Assert.Equal("Vacancy overview", results("name"))
+        Assert.Equal("180", results("labelWidth"))
+        Assert.Equal("M_1", results("type"))
+        Assert.Equal("AU", results("role"))
+        ' Opened again, the builder shows the saved type and level while it loads.
+        Assert.Equal("M|Level = 1", results("reopened"))
+        Assert.Equal("Vacancy", results("groups"))
+        Assert.Contains("LOCATION Location C 10 N HQ=Head Office;NC=North Campus", results("fields"))
+        Assert.Equal(results("originalFields"), results("fields"))
     End Sub
 
     <Fact>

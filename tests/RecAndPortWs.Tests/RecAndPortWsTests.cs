@@ -227,11 +227,18 @@ namespace RecAndPortWs.Tests
         {
             var description = "Part time " + Guid.NewGuid().ToString("N").Substring(0, 6);
             var weeks = new JArray(new JObject { ["@WEEK_ID"] = "W1", ["@DAY_ID"] = "MON", ["@HOURS"] = "7.5" }, new JObject { ["@WEEK_ID"] = "W2", ["@DAY_ID"] = "TUE", ["@HOURS"] = "3" });
-            var response = Ws.Post("workingpatterns", Json(("REQUEST", "UPDATE_WP"), ("CODE_ID", "PT3"), ("DESCRIPTION", description), ("NO_WEEKS", "2"), ("WEEKS", weeks)));
+            // Dates as the UK writes them; the pattern's own WEEK_ID follows the weeks' ones.
+            var response = Ws.Post("workingpatterns", Json(("REQUEST", "UPDATE_WP"), ("CODE_ID", "PT3"), ("DESCRIPTION", description), ("FWP", "N"), ("START_DATE", "06/01/2025"),
+                ("END_DATE", "31/07/2025"), ("NO_WEEKS", "2"), ("WEEKS", weeks), ("WEEK_ID", "W2")));
             Assert.Contains("<RESULT>SUCCESS</RESULT>", response.Body);
 
             var patterns = Ws.Post("workingpatterns", Json(("REQUEST", "GET_WP"))).Body;
-            Assert.Contains("\"DESCRIPTION\":\"" + description + "\"", patterns);
+            var pattern = JObject.Parse(System.Text.RegularExpressions.Regex.Match(patterns, "{\"CODE_ID\":\"PT3\"[^}]*}").Value);
+            Assert.Equal(description, (string)pattern["DESCRIPTION"]);
+            Assert.Equal("N", (string)pattern["FWP"]);
+            Assert.Equal(new DateTime(2025, 1, 6), (DateTime)pattern["START_DATE"]);
+            Assert.Equal(new DateTime(2025, 7, 31), (DateTime)pattern["END_DATE"]);
+            Assert.Equal("W2", (string)pattern["WEEK_ID"]);
             Assert.Equal(2, HostFixture.Scalar("SELECT NO_WEEKS FROM WEBPATTERN WHERE CODE_ID = 'PT3'"));
             Assert.Equal("W1 MON 7.5,W2 TUE 3", HostFixture.Scalar("SELECT GROUP_CONCAT(CONCAT_WS(' ', WEEK_ID, DAY_ID, HOURS) ORDER BY WEEK_ID) FROM WEBPATTERNWEEK WHERE CODE_ID = 'PT3'"));
         }

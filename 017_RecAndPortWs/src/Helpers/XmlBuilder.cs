@@ -21,8 +21,10 @@ namespace RecAndPortWs.Helpers
             foreach (var tag in new[] { Tag.CONFIG_FILE, Tag.SOURCE, Tag.ROLE, Tag.VB6_DEBUG, Tag.VB6_DEBUG_LEVEL })
                 ExtractAndAddElement(xmlDocument, tag, ref xmlRequest);
             AddExtractedFields(xmlDocument, ref xmlRequest);
+            // Only the tags set above are left out: a name also used inside an element sent before goes along too.
+            var standardTags = xmlRequest;
             foreach (Match element in Regex.Matches(xmlDocument, @"<(\w+)>.*?</\1>", RegexOptions.Singleline))
-                if (!xmlRequest.Contains("<" + element.Groups[1].Value + ">"))
+                if (!standardTags.Contains("<" + element.Groups[1].Value + ">"))
                     xmlRequest += element.Value;
         }
 

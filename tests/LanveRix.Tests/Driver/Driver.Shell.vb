@@ -38,7 +38,8 @@ Partial Module Driver
     ''' <summary>
     ''' The form builder, view and duplicate screens on a web form's definition: each opens on a
     ''' known form (the builder with its groups) and closes itself while it loads on an unknown one.
-    ''' A known form duplicated under a new reference is saved with its fields and opens too.
+    ''' A known form duplicated under a new reference and name is saved with its fields and opens too,
+    ''' each screen showing the form's name.
     ''' </summary>
     Private Sub FormBuilder()
         HRDataFunctions.gDataUpdate("DELETE FROM WEBFORMFIELD WHERE FORM_ID = 'PNLCOPY'")
@@ -72,9 +73,15 @@ Partial Module Driver
                                           shown = True
                                           Dim screen As String = name & "." & reference
                                           Select Case name
-                                              Case "frmHRFormBuilder" : Result(screen & ".groups", String.Join(",", CType(FindControl(frm, "lstGroups"), ListBox).Items.Cast(Of Object).Select(Function(i) i.Value)))
-                                              Case "frmHRFormEditorView" : Result(screen & ".reference", FindControl(frm, "txtFormRef").Text)
-                                              Case Else : Result(screen & ".reference", FindControl(frm, "txtFormReferenceOriginal").Text)
+                                              Case "frmHRFormBuilder"
+                                                  Result(screen & ".groups", String.Join(",", CType(FindControl(frm, "lstGroups"), ListBox).Items.Cast(Of Object).Select(Function(i) i.Value)))
+                                                  Result(screen & ".name", FindControl(frm, "txtFormName").Text)
+                                              Case "frmHRFormEditorView"
+                                                  Result(screen & ".reference", FindControl(frm, "txtFormRef").Text)
+                                                  Result(screen & ".name", FindControl(frm, "txtFormDescription").Text)
+                                              Case Else
+                                                  Result(screen & ".reference", FindControl(frm, "txtFormReferenceOriginal").Text)
+                                                  Result(screen & ".name", FindControl(frm, "txtFormNameOriginal").Text)
                                           End Select
                                           If Not frm.IsDisposed Then frm.Close()
                                       End Sub
@@ -86,6 +93,43 @@ Partial Module Driver
                 Result(name & "." & reference & ".messages", boxes)
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The form builder's Save on a copy of a form with a code list: the changed name, label width,
+    ''' type and role are read back when the builder opens it again, the fields as they were.
+    ''' </summary>
+    Private Sub FormBuilderSave()
+        For Each table As String In {"WEBFORMFIELD", "WEBFORM"}
+            HRDataFunctions.gDataUpdate("DELETE FROM " & table & " WHERE FORM_ID = 'VACSAVE'")
+        Next
+        HRDataFunctions.gDataUpdate("INSERT INTO WEBFORM SELECT 'VACSAVE', ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD, FORM_DESCRIPTION, FORM_LABEL_WIDTH, FORM_AUTH_LEVEL, FORM_ROLE FROM WEBFORM WHERE FORM_ID = 'VAC_SUMMARY'")
+        HRDataFunctions.gDataUpdate("INSERT INTO WEBFORMFIELD SELECT 'VACSAVE', GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY, CODE_LIST FROM WEBFORMFIELD WHERE FORM_ID = 'VAC_SUMMARY'")
+        Dim fields As String = "select GROUP_CONCAT(CONCAT_WS(' ', GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, FIELD_SIZE, MANDATORY, CODE_LIST) ORDER BY GROUP_NO, FIELD_NO) from WEBFORMFIELD where FORM_ID = "
+        Result("originalFields", Sql(fields & "'VAC_SUMMARY'"))
+        ' The builder shows the form's type and level in message boxes while it loads.
+        Dim openBuilder As Func(Of String, Form) = Function(key)
+                                                       Dim builder As New frmHRFormBuilder
+                                                       builder.GetArguments("VACSAVE")
+                                                       Result(key, OnDialog(Sub() builder.Show()))
+                                                       Return builder
+                                                   End Function
+        Dim frm As Form = openBuilder("opened")
+        Result("originalName", FindControl(frm, "txtFormName").Text)
+        FindControl(frm, "txtFormName").Text = "Vacancy overview"
+        FindControl(frm, "txtLabelWidth").Text = "180"
+        CType(FindControl(frm, "cboFormType"), ComboBox).SelectedValue = "M_1"
+        CType(FindControl(frm, "cboUserRole"), ComboBox).SelectedValue = "AU"
+        Run(frm, "cmdSave_Click", Nothing, EventArgs.Empty)
+        frm.Close()
+        frm = openBuilder("reopened")
+        Result("name", FindControl(frm, "txtFormName").Text)
+        Result("labelWidth", FindControl(frm, "txtLabelWidth").Text)
+        Result("type", CType(FindControl(frm, "cboFormType"), ComboBox).SelectedValue)
+        Result("role", CType(FindControl(frm, "cboUserRole"), ComboBox).SelectedValue)
+        Result("groups", String.Join(",", CType(FindControl(frm, "lstGroups"), ListBox).Items.Cast(Of Object).Select(Function(i) i.Value)))
+        frm.Close()
+        Result("fields", Sql(fields & "'VACSAVE'"))
     End Sub
 
     ''' <summary>The FE workforce return is written for the year's staff; a missing birth date stops it.</summary>
