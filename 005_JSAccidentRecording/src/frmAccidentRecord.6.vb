@@ -201,8 +201,8 @@ Partial Public Class frmAccidentRecord
     End Function
 
     ''' <summary>
-    ''' Builds a multi-line injured person's address. Each part is tested on one set of boxes
-    ''' (txtaddN) but appended from another (txtadd_N). Empty parts add no line.
+    ''' Builds a multi-line injured person's address from the injured person's boxes (txtaddN and
+    ''' txtpcode). Empty parts add no line.
     ''' </summary>
     Private Function fncInjuredAddress() As String
 
@@ -212,24 +212,24 @@ Partial Public Class frmAccidentRecord
         fncInjuredAddress = ""
 
         If txtadd1.Text <> "" Then
-            strAddress = strAddress & txtadd_1.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd1.Text & Chr(13) & Chr(10)
         End If
 
         If txtadd2.Text <> "" Then
-            strAddress = strAddress & txtadd_2.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd2.Text & Chr(13) & Chr(10)
         End If
 
         If txtadd3.Text <> "" Then
-            strAddress = strAddress & txtadd_3.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd3.Text & Chr(13) & Chr(10)
         End If
 
 
         If txtadd4.Text <> "" Then
-            strAddress = strAddress & txtadd_4.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd4.Text & Chr(13) & Chr(10)
         End If
 
         If txtadd5.Text <> "" Then
-            strAddress = strAddress & txtadd_5.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd5.Text & Chr(13) & Chr(10)
         End If
 
         If txtpcode.Text <> "" Then

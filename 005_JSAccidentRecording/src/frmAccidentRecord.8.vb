@@ -338,6 +338,8 @@ Partial Public Class frmAccidentRecord
             If ListEntry.Key.ToString = strKey Then
                 'Remove it from the queue...
                 marrBODY_PART_ID.Remove(ListEntry)
+                ' The list raises no change of its own: its position is brought back within it.
+                CType(lstBODY_PART_ID.BindingContext(marrBODY_PART_ID), CurrencyManager).Refresh()
                 ' Now populate the list
                 lstBODY_PART_ID.DataSource = Nothing
                 lstBODY_PART_ID.DataSource = marrBODY_PART_ID

@@ -32,6 +32,13 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub TheLastBodyPartOfTheListIsRemovedAndTheAccidentSavedWithoutIt()
+        Dim results = Drive("AccidentBodyPartRemoved")
+        Assert.Equal("Arm", results("listed"))
+        Assert.Equal("ARM", results("bodyParts"))
+    End Sub
+
+    <Fact>
     Public Sub TheSixthAccidentIsRefusedByTheDemoLimit()
         Dim results = Drive("AccidentLimit")
         ' The accident class reports it, and the screen once more.

@@ -97,6 +97,20 @@ Partial Module Driver
         Result("deleted", String.Join(",", {"PNLEMPACD WHERE SEQ_ID", "PNLEMPABP WHERE ACC_SEQ_ID", "PNLEMPACT WHERE ACC_SEQ_ID", "PNLEMPAAT WHERE ACC_SEQ_ID", "PNLEMPACW WHERE ACC_SEQ_ID"}.Select(Function(t) Sql("SELECT COUNT(*) FROM " & t & " = '" & seqId & "'"))))
     End Sub
 
+    ''' <summary>The last body part of the list, selected, is removed with the body part toolbar's Delete; the accident is saved without it.</summary>
+    Private Sub AccidentBodyPartRemoved()
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        Dim seqId As String = frm.KeyValue
+        FillVisitorAccident(frm, "Gil Ward")
+        Dim list As ListBox = FindControl(frm, "lstBODY_PART_ID")
+        list.SelectedIndex = list.Items.Count - 1
+        Run(Member(frm, "tstMain"), "OnItemClicked", New ToolStripItemClickedEventArgs(Member(frm, "cmdDelete")))
+        Result("listed", String.Join(",", list.Items.Cast(Of EvriMex).Select(Function(i) i.Value)))
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save))
+        Result("bodyParts", Sql("SELECT GROUP_CONCAT(BODY_PART_ID) FROM PNLEMPABP WHERE ACC_SEQ_ID = '" & seqId & "'"))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
     ''' <summary>With five accidents on file (the demo limit) a sixth is refused with the code's message.</summary>
     Private Sub AccidentLimit()
         Dim stored As Integer = CInt(Sql("SELECT COUNT(*) FROM PNLEMPACD WHERE VARIATION_ID = 'SELV'"))
