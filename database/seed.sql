@@ -219,6 +219,8 @@ INSERT INTO PNLFEWEMPROLMAP (VARIATION_ID, MAP_ID, EMP_ID, ROLE_ID, SUBROLE_ID) 
 -- look up by salary and start date.
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME, KNOWNAS, DATE_BIRTH) VALUES ('SELV', 'E210', 'Robin', 'Hale', 'Robin Hale', '1979-02-11'), ('SELV', 'E211', 'Kim', 'Lowe', 'Kim Lowe', '1990-06-23'), ('SELV', 'E212', 'Pat', 'Reed', 'Pat Reed', '1984-10-02');
+-- Issue 29: the seeded employees' job, which the accident's RIDDOR form names.
+UPDATE PNLEMPMST SET JOB_ID = 'TEACH' WHERE VARIATION_ID = 'SELV';
 INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, U_VERSION, CAMPUS_ID, FTE, SALARY, WEEK_CON_HOURS, WEEKS_YEAR_CON_WORK, EMP_START_DATE) VALUES
   ('SELV', 'E211', '!', 'MAIN', '1.5', 28000, '37', NULL, '2021-09-01'), ('SELV', 'E212', '!', 'MAIN', '1', 38000, '37', '52', '2021-09-01');
 INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, SALARY) VALUES

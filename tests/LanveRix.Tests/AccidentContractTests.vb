@@ -63,8 +63,13 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub RiddorOutputWritesTheFilledF2508()
-        Assert.Equal("parta q1=Pat Reid; partb q1=10/12/2026; partb q2=09:30; partc q1=Fay Gold; part h signature=Administrator", Drive("AccidentRiddor")("filled"))
+    Public Sub RiddorOutputWritesTheFilledF2508WithTheInjuredPersonsAddress()
+        Assert.Equal("parta q1=Pat Reid; parta q2=; partb q1=10/12/2026; partb q2=09:30; partc q1=Fay Gold; partc q2=3 Mill Lane, YO8 2CC; partc q6=; part h signature=Administrator", Drive("AccidentRiddor")("filled"))
+    End Sub
+
+    <Fact>
+    Public Sub RiddorOutputNamesTheJobsOfAnEmployeeReporterAndInjuredEmployee()
+        Assert.Equal("parta q1=Sam Jones; parta q2=Teacher; partb q1=11/12/2026; partb q2=14:00; partc q1=Alex Taylor; partc q2=1 High Street, Selby, YO8 1AA; partc q6=Teacher; part h signature=Administrator", Drive("AccidentRiddorJobs")("filled"))
     End Sub
 
     <Fact>

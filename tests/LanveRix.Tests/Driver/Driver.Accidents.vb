@@ -155,23 +155,29 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
+    ''' <summary>A new accident of the current employee E100, reported by employee E101, its incident entered.</summary>
+    Private Function EmployeeAccident() As frmDrarovikMaint
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", String.Empty)
+        FindControl(frm, "txtREPORTED_EMP_ID").Text = "E101"
+        Run(frm, "txtREPORTED_EMP_ID_Leave", Nothing, EventArgs.Empty)
+        FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 11).ToShortDateString()
+        FindControl(frm, "txtINC_TIME").Text = "14:00"
+        CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
+        Return frm
+    End Function
+
     ''' <summary>
     ''' The lookups: a new accident of the current employee is filled from the employee master, a
     ''' reporter's employee id fills and locks the reporter, a student is typed in like a visitor
     ''' while students are not read from the college system (PNL ACCRECSTU); saved as the employee's.
     ''' </summary>
     Private Sub AccidentLookups()
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
-        Dim frm As frmDrarovikMaint = AccidentForm("I")
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", String.Empty)
+        Dim frm As frmDrarovikMaint = EmployeeAccident()
         Dim seqId As String = frm.KeyValue
         Result("employee", FindControl(frm, "txtNAME").Text & ", " & FindControl(frm, "txtadd1").Text & ", " & FindControl(frm, "txtpcode").Text)
-        FindControl(frm, "txtREPORTED_EMP_ID").Text = "E101"
-        Run(frm, "txtREPORTED_EMP_ID_Leave", Nothing, EventArgs.Empty)
         Result("reporter", FindControl(frm, "txtreported_by").Text & ", " & FindControl(frm, "txtadd_2").Text & ", " & CType(FindControl(frm, "txtreported_by"), TextBoxBase).ReadOnly)
-        FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 11).ToShortDateString()
-        FindControl(frm, "txtINC_TIME").Text = "14:00"
-        CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Result("saved", Sql("SELECT CONCAT(WHO_ID, ' ', EMP_ID, ' ', ACC_NAME, ' ', REPORTED_EMP_ID) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
@@ -183,17 +189,18 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
-    ''' Output on an accident fills the RIDDOR form F2508 (the template the code names, C:\F2508.pdf,
-    ''' made here with some of its text fields) and writes the filled copy; the F2058 setting names
-    ''' the form.
+    ''' Output on the accident seqId fills the RIDDOR form F2508 (the template the code names,
+    ''' C:\F2508.pdf, made here with some of its text fields) and writes the filled copy, whose
+    ''' fields are given (name=value, a value's lines joined with ", "); the F2058 setting names
+    ''' the form. The accident is deleted.
     ''' </summary>
-    Private Sub AccidentRiddor()
+    Private Function RiddorFilled(ByVal seqId As String) As String
         Dim template As String = "C:\F2508.pdf"
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.GetFullPath(template)))
         Using doc As New PdfSharp.Pdf.PdfDocument()
             doc.AddPage()
             Dim fields As New PdfSharp.Pdf.PdfArray(doc)
-            For Each name As String In {"parta q1", "partb q1", "partb q2", "partc q1", "part h signature"}
+            For Each name As String In {"parta q1", "parta q2", "partb q1", "partb q2", "partc q1", "partc q2", "partc q6", "part h signature"}
                 Dim field As New PdfSharp.Pdf.PdfDictionary(doc)
                 field.Elements.SetName("/FT", "/Tx")
                 field.Elements.SetString("/T", name)
@@ -218,19 +225,31 @@ Partial Module Driver
         Dim output As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetFileName(template))
         IO.File.Delete(output)
         Try
-            Dim seqId As String = NewAccident("Fay Gold")
             Dim frm As frmDrarovikMaint = AccidentForm("E", seqId)
             OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
+            HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
             Using filled = PdfSharp.Pdf.IO.PdfReader.Open(output, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
                 Dim fields = filled.Internals.Catalog.Elements.GetDictionary("/AcroForm").Elements.GetArray("/Fields")
-                Result("filled", String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V"))))
+                Return String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V").Replace(vbLf, ", ").Replace(vbCr, "")))
             End Using
-            HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
         Finally
             If original Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllText(config, original)
             IO.File.Delete(IO.Path.GetFullPath(template))
             IO.File.Delete("F2508.PDF")
         End Try
+    End Function
+
+    ''' <summary>A visitor's accident on the RIDDOR form: the reporter, the incident, and the injured person with their address.</summary>
+    Private Sub AccidentRiddor()
+        Result("filled", RiddorFilled(NewAccident("Fay Gold")))
+    End Sub
+
+    ''' <summary>An employee's accident reported by an employee, on the RIDDOR form: both their jobs.</summary>
+    Private Sub AccidentRiddorJobs()
+        Dim frm As frmDrarovikMaint = EmployeeAccident()
+        Dim seqId As String = frm.KeyValue
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("filled", RiddorFilled(seqId))
     End Sub
 
 #Region "Session Contracts"
