@@ -4,8 +4,9 @@
 ' connection: notes (frmMADM010), record locks (frmEADM012), the query chosen for the desktop
 ' (frmMADM001), the two queries of an exceptions run (frmMADM017), the employee and candidate
 ' chosen (frmEADM005, frmMPNL126), and Recruitment's stage change (frmMPNL312) and appointment
-' (frmMPNL303) through its candidate class; any other screen opens as a
-' plain window that shows what it was opened with.
+' (frmMPNL303) through its candidate class, and an accident's costs, actions and witnesses
+' (frmMPNL402, frmMPNL403, frmMPNL413); any other screen opens as a plain window that shows what
+' it was opened with.
 Imports System.Windows.Forms
 
 ''' <summary>What each library's FormLauncher does; the libraries differ only in their ProgId.</summary>
@@ -83,6 +84,12 @@ Friend Module Screens
                 StageChangeScreen(env, args)
             Case "FRMMPNL303"
                 AppointmentScreen(env, args)
+            Case "FRMMPNL402"
+                AccidentDetailScreen(env, args, "Accident Cost", "PNLEMPACT", "SUMMARY_DESC", "COST_AMT")
+            Case "FRMMPNL403"
+                AccidentDetailScreen(env, args, "Accident Action", "PNLEMPAAT", "SUMMARY_DESC", "TARGET_DATE")
+            Case "FRMMPNL413"
+                AccidentDetailScreen(env, args, "Accident Witness", "PNLEMPACW", "WHO_ID", "NAME")
             Case Else
                 PlainScreen(Arg(xml, "FORM_NAME"), args)
         End Select
@@ -233,6 +240,38 @@ Friend Module Screens
             If frm.ShowDialog() <> DialogResult.OK OrElse empId.Text = String.Empty Then Exit Sub
         End Using
         Candidate(env).Appoint("<VACANCY_ID>" & args(1) & "</VACANCY_ID><SEQ_ID>" & args(2) & "</SEQ_ID><EMP_ID>" & empId.Text & "</EMP_ID>")
+    End Sub
+
+    ''' <summary>
+    ''' frmMPNL402, frmMPNL403 and frmMPNL413 (mode, SEQ_ID, ACC_SEQ_ID as the accident form passes
+    ''' them): an accident's cost, action or witness, with the fields its grid on the accident form
+    ''' shows. I adds one to the accident, numbered after the table's last; A amends it, D deletes
+    ''' it, E only shows it.
+    ''' </summary>
+    Private Sub AccidentDetailScreen(env As Object, args As List(Of String), caption As String, table As String, ParamArray fields() As String)
+        Dim mode As String = UCase(args(0))
+        Dim keys() As Object = {CStr(env.CompanyCode), args(1)}
+        Dim rs As ADODB.Recordset = Run(env, "select " & String.Join(", ", fields) & " from " & table & " where VARIATION_ID = ? and SEQ_ID = ?", keys)
+        Dim boxes As New List(Of Control)
+        For Each field As String In fields
+            Dim value As Object = If(rs.EOF, String.Empty, rs.Fields(field).Value)
+            boxes.Add(New Label With {.Text = field, .Dock = DockStyle.Top})
+            boxes.Add(New TextBox With {.Name = field, .Dock = DockStyle.Top, .ReadOnly = mode = "E",
+                                        .Text = If(TypeOf value Is Date, CDate(value).ToShortDateString(), RTrim(If(IsDBNull(value), String.Empty, CStr(value))))})
+        Next
+        Using frm As Form = Dialog(caption, boxes.ToArray())
+            If frm.ShowDialog() <> DialogResult.OK OrElse mode = "E" Then Exit Sub
+        End Using
+        ' Dates are entered as the user's culture writes them.
+        Dim values As List(Of Object) = boxes.OfType(Of TextBox).Select(Function(box) If(box.Text = String.Empty, DBNull.Value, If(box.Name.EndsWith("_DATE"), CObj(CDate(box.Text)), box.Text))).ToList()
+        If mode = "D" Then
+            Run(env, "delete from " & table & " where VARIATION_ID = ? and SEQ_ID = ?", keys)
+        ElseIf mode = "A" Then
+            Run(env, "update " & table & " set " & String.Join(" = ?, ", fields) & " = ? where VARIATION_ID = ? and SEQ_ID = ?", values.Concat(keys).ToArray())
+        Else
+            Run(env, "insert into " & table & " (VARIATION_ID, SEQ_ID, ACC_SEQ_ID, " & String.Join(", ", fields) & ") select ?, coalesce(max(SEQ_ID), 0) + 1, ?" & String.Concat(fields.Select(Function(f) ", ?")) & " from " & table & " where VARIATION_ID = ?",
+                {keys(0), args(2)}.Concat(values).Concat({keys(0)}).ToArray())
+        End If
     End Sub
 
     ''' <summary>Any other screen: a window naming the screen and listing its arguments.</summary>

@@ -26,9 +26,18 @@ Partial Public Class DesktopTests
         Assert.Equal("Dana Fox 3 Mill Lane 10/12/2026", results("viewed"))
         Assert.Equal("Arm,Leg", results("viewedParts"))
         Assert.Equal("1,1,1", results("grids"))
-        Assert.Equal("frmMPNL402|frmMPNL413", results("screens"))
+        Assert.Equal("Accident Cost|Accident Witness", results("screens"))
         Assert.Equal("R-77 Dana Fox", results("amended"))
         Assert.Equal("0,0,0,0,0", results("deleted"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAccidentsCostActionAndWitnessAreEnteredAmendedViewedAndDeletedFromItsGrids()
+        Dim results = Drive("AccidentDetails")
+        Assert.Equal("First aid kit 12.50; Mop the floor 10/01/2027; V Lee Hart", results("entered"))
+        Assert.Equal("Lee Hart, True", results("viewed"))
+        Assert.Equal("First aid kit 15.00; ; V Lee Hart", results("changed"))
+        Assert.Equal("First aid kit 15.00, 0", results("stored"))
     End Sub
 
     <Fact>

@@ -155,6 +155,44 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
+    ''' <summary>A cost, action or witness screen: its boxes named in pairs (name, value) filled in, then confirmed.</summary>
+    Private Sub WriteDetail(ByVal box As Form, ByVal ParamArray namesAndValues() As String)
+        For i As Integer = 0 To namesAndValues.Length - 1 Step 2
+            FindControl(box, namesAndValues(i)).Text = namesAndValues(i + 1)
+        Next
+        box.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>The rows that the accident's cost, action and witness grids show (their two shown columns).</summary>
+    Private Function DetailRows(ByVal frm As Control) As String
+        Return String.Join("; ", {"gexCost", "gexAction", "gexWitness"}.Select(Function(name) CType(FindControl(frm, name), Janus.Windows.GridEX.GridEX)).Select(
+            Function(grid) String.Join(",", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRow(i).Cells(1).Value & " " & grid.GetRow(i).Cells(2).Value))))
+    End Function
+
+    ''' <summary>
+    ''' An accident's cost, action and witness entered through its grids' New (the screens opened
+    ''' with the accident's key) and shown in the grids; the cost amended through Edit, the witness
+    ''' seen through View, the action deleted through Delete.
+    ''' </summary>
+    Private Sub AccidentDetails()
+        Dim seqId As String = NewAccident("Hal Best")
+        Dim frm As frmDrarovikMaint = AccidentForm("A", seqId)
+        OnDialog(Sub() Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked), Sub(box) WriteDetail(box, "SUMMARY_DESC", "First aid kit", "COST_AMT", "12.50"))
+        OnDialog(Sub() Run(frm, "ActionGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked), Sub(box) WriteDetail(box, "SUMMARY_DESC", "Mop the floor", "TARGET_DATE", New Date(2027, 1, 10).ToShortDateString()))
+        OnDialog(Sub() Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked), Sub(box) WriteDetail(box, "WHO_ID", "V", "NAME", "Lee Hart"))
+        Result("entered", DetailRows(frm))
+        OnDialog(Sub() Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.EditClicked), Sub(box) WriteDetail(box, "COST_AMT", "15"))
+        OnDialog(Sub() Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.ViewClicked), Sub(box) Result("viewed", FindControl(box, "NAME").Text & ", " & CType(FindControl(box, "NAME"), TextBox).ReadOnly))
+        OnDialog(Sub() Run(frm, "ActionGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.DeleteClicked), Sub(box) box.DialogResult = DialogResult.OK)
+        Result("changed", DetailRows(frm))
+        Result("stored", Sql("SELECT CONCAT(SUMMARY_DESC, ' ', COST_AMT) FROM PNLEMPACT WHERE ACC_SEQ_ID = '" & seqId & "'") & ", " & Sql("SELECT COUNT(*) FROM PNLEMPAAT WHERE ACC_SEQ_ID = '" & seqId & "'"))
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        For Each table As String In {"PNLEMPACT", "PNLEMPACW"}
+            HRDataFunctions.gfncExecute("DELETE FROM " & table & " WHERE ACC_SEQ_ID = '" & seqId & "'", "")
+        Next
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
     ''' <summary>A new accident of the current employee E100, reported by employee E101, its incident entered.</summary>
     Private Function EmployeeAccident() As frmDrarovikMaint
         HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
