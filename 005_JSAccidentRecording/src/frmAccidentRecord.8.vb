@@ -338,7 +338,7 @@ Partial Public Class frmAccidentRecord
             If ListEntry.Key.ToString = strKey Then
                 'Remove it from the queue...
                 marrBODY_PART_ID.Remove(ListEntry)
-                ' The list raises no change of its own: its position is brought back within it.
+                ' An ArrayList tells its binding of no removal: refreshed, the binding's position stays within the list.
                 CType(lstBODY_PART_ID.BindingContext(marrBODY_PART_ID), CurrencyManager).Refresh()
                 ' Now populate the list
                 lstBODY_PART_ID.DataSource = Nothing
