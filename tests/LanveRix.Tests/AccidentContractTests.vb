@@ -26,9 +26,25 @@ Partial Public Class DesktopTests
         Assert.Equal("Dana Fox 3 Mill Lane 10/12/2026", results("viewed"))
         Assert.Equal("Arm,Leg", results("viewedParts"))
         Assert.Equal("1,1,1", results("grids"))
-        Assert.Equal("frmMPNL402|frmMPNL413", results("screens"))
+        Assert.Equal("Accident Cost|Accident Witness", results("screens"))
         Assert.Equal("R-77 Dana Fox", results("amended"))
         Assert.Equal("0,0,0,0,0", results("deleted"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAccidentsCostActionAndWitnessAreEnteredAmendedViewedAndDeletedFromItsGrids()
+        Dim results = Drive("AccidentDetails")
+        Assert.Equal("First aid kit 12.50; Mop the floor 10/01/2027; V Lee Hart", results("entered"))
+        Assert.Equal("Lee Hart, True", results("viewed"))
+        Assert.Equal("First aid kit 15.00; ; V Lee Hart", results("changed"))
+        Assert.Equal("First aid kit 15.00, 0", results("stored"))
+    End Sub
+
+    <Fact>
+    Public Sub TheLastBodyPartOfTheListIsRemovedAndTheAccidentSavedWithoutIt()
+        Dim results = Drive("AccidentBodyPartRemoved")
+        Assert.Equal("Arm", results("listed"))
+        Assert.Equal("ARM", results("bodyParts"))
     End Sub
 
     <Fact>
@@ -56,8 +72,13 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub RiddorOutputWritesTheFilledF2508()
-        Assert.Equal("parta q1=Pat Reid; partb q1=10/12/2026; partb q2=09:30; partc q1=Fay Gold; part h signature=Administrator", Drive("AccidentRiddor")("filled"))
+    Public Sub RiddorOutputWritesTheFilledF2508WithTheInjuredPersonsAddress()
+        Assert.Equal("parta q1=Pat Reid; parta q2=; partb q1=10/12/2026; partb q2=09:30; partc q1=Fay Gold; partc q2=3 Mill Lane, YO8 2CC; partc q6=; part h signature=Administrator", Drive("AccidentRiddor")("filled"))
+    End Sub
+
+    <Fact>
+    Public Sub RiddorOutputNamesTheJobsOfAnEmployeeReporterAndInjuredEmployee()
+        Assert.Equal("parta q1=Sam Jones; parta q2=Teacher; partb q1=11/12/2026; partb q2=14:00; partc q1=Alex Taylor; partc q2=1 High Street, Selby, YO8 1AA; partc q6=Teacher; part h signature=Administrator", Drive("AccidentRiddorJobs")("filled"))
     End Sub
 
     <Fact>

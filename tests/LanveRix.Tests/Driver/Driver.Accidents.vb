@@ -97,6 +97,20 @@ Partial Module Driver
         Result("deleted", String.Join(",", {"PNLEMPACD WHERE SEQ_ID", "PNLEMPABP WHERE ACC_SEQ_ID", "PNLEMPACT WHERE ACC_SEQ_ID", "PNLEMPAAT WHERE ACC_SEQ_ID", "PNLEMPACW WHERE ACC_SEQ_ID"}.Select(Function(t) Sql("SELECT COUNT(*) FROM " & t & " = '" & seqId & "'"))))
     End Sub
 
+    ''' <summary>The last body part of the list, selected, is removed with the body part toolbar's Delete; the accident is saved without it.</summary>
+    Private Sub AccidentBodyPartRemoved()
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        Dim seqId As String = frm.KeyValue
+        FillVisitorAccident(frm, "Gil Ward")
+        Dim list As ListBox = FindControl(frm, "lstBODY_PART_ID")
+        list.SelectedIndex = list.Items.Count - 1
+        Run(Member(frm, "tstMain"), "OnItemClicked", New ToolStripItemClickedEventArgs(Member(frm, "cmdDelete")))
+        Result("listed", String.Join(",", list.Items.Cast(Of EvriMex).Select(Function(i) i.Value)))
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save))
+        Result("bodyParts", Sql("SELECT GROUP_CONCAT(BODY_PART_ID) FROM PNLEMPABP WHERE ACC_SEQ_ID = '" & seqId & "'"))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
     ''' <summary>With five accidents on file (the demo limit) a sixth is refused with the code's message.</summary>
     Private Sub AccidentLimit()
         Dim stored As Integer = CInt(Sql("SELECT COUNT(*) FROM PNLEMPACD WHERE VARIATION_ID = 'SELV'"))
@@ -141,23 +155,67 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
+    ''' <summary>A cost, action or witness screen: its boxes named in pairs (name, value) filled in, then confirmed.</summary>
+    Private Sub WriteDetail(ByVal box As Form, ByVal ParamArray namesAndValues() As String)
+        For i As Integer = 0 To namesAndValues.Length - 1 Step 2
+            FindControl(box, namesAndValues(i)).Text = namesAndValues(i + 1)
+        Next
+        box.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>The rows that the accident's cost, action and witness grids show (their two shown columns).</summary>
+    Private Function DetailRows(ByVal frm As Control) As String
+        Return String.Join("; ", {"gexCost", "gexAction", "gexWitness"}.Select(Function(name) CType(FindControl(frm, name), Janus.Windows.GridEX.GridEX)).Select(
+            Function(grid) String.Join(",", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRow(i).Cells(1).Value & " " & grid.GetRow(i).Cells(2).Value))))
+    End Function
+
+    ''' <summary>
+    ''' An accident's cost, action and witness entered through its grids' New (the screens opened
+    ''' with the accident's key) and shown in the grids; the cost amended through Edit, the witness
+    ''' seen through View, the action deleted through Delete.
+    ''' </summary>
+    Private Sub AccidentDetails()
+        Dim seqId As String = NewAccident("Hal Best")
+        Dim frm As frmDrarovikMaint = AccidentForm("A", seqId)
+        OnDialog(Sub() Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked), Sub(box) WriteDetail(box, "SUMMARY_DESC", "First aid kit", "COST_AMT", "12.50"))
+        OnDialog(Sub() Run(frm, "ActionGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked), Sub(box) WriteDetail(box, "SUMMARY_DESC", "Mop the floor", "TARGET_DATE", New Date(2027, 1, 10).ToShortDateString()))
+        OnDialog(Sub() Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.NewClicked), Sub(box) WriteDetail(box, "WHO_ID", "V", "NAME", "Lee Hart"))
+        Result("entered", DetailRows(frm))
+        OnDialog(Sub() Run(frm, "CostGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.EditClicked), Sub(box) WriteDetail(box, "COST_AMT", "15"))
+        OnDialog(Sub() Run(frm, "WitnessGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.ViewClicked), Sub(box) Result("viewed", FindControl(box, "NAME").Text & ", " & CType(FindControl(box, "NAME"), TextBox).ReadOnly))
+        OnDialog(Sub() Run(frm, "ActionGridButtons_ButtonClick", DrarovikGridButtons.ButtonClicked.DeleteClicked), Sub(box) box.DialogResult = DialogResult.OK)
+        Result("changed", DetailRows(frm))
+        Result("stored", Sql("SELECT CONCAT(SUMMARY_DESC, ' ', COST_AMT) FROM PNLEMPACT WHERE ACC_SEQ_ID = '" & seqId & "'") & ", " & Sql("SELECT COUNT(*) FROM PNLEMPAAT WHERE ACC_SEQ_ID = '" & seqId & "'"))
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        For Each table As String In {"PNLEMPACT", "PNLEMPACW"}
+            HRDataFunctions.gfncExecute("DELETE FROM " & table & " WHERE ACC_SEQ_ID = '" & seqId & "'", "")
+        Next
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
+    ''' <summary>A new accident of the current employee E100, reported by employee E101, its incident entered.</summary>
+    Private Function EmployeeAccident() As frmDrarovikMaint
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
+        Dim frm As frmDrarovikMaint = AccidentForm("I")
+        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", String.Empty)
+        FindControl(frm, "txtREPORTED_EMP_ID").Text = "E101"
+        Run(frm, "txtREPORTED_EMP_ID_Leave", Nothing, EventArgs.Empty)
+        FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 11).ToShortDateString()
+        FindControl(frm, "txtINC_TIME").Text = "14:00"
+        CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
+        Return frm
+    End Function
+
     ''' <summary>
     ''' The lookups: a new accident of the current employee is filled from the employee master, a
     ''' reporter's employee id fills and locks the reporter, a student is typed in like a visitor
     ''' while students are not read from the college system (PNL ACCRECSTU); saved as the employee's.
     ''' </summary>
     Private Sub AccidentLookups()
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
-        Dim frm As frmDrarovikMaint = AccidentForm("I")
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", String.Empty)
+        Dim frm As frmDrarovikMaint = EmployeeAccident()
         Dim seqId As String = frm.KeyValue
         Result("employee", FindControl(frm, "txtNAME").Text & ", " & FindControl(frm, "txtadd1").Text & ", " & FindControl(frm, "txtpcode").Text)
-        FindControl(frm, "txtREPORTED_EMP_ID").Text = "E101"
-        Run(frm, "txtREPORTED_EMP_ID_Leave", Nothing, EventArgs.Empty)
         Result("reporter", FindControl(frm, "txtreported_by").Text & ", " & FindControl(frm, "txtadd_2").Text & ", " & CType(FindControl(frm, "txtreported_by"), TextBoxBase).ReadOnly)
-        FindControl(frm, "dtpINC_DATE").Text = New Date(2026, 12, 11).ToShortDateString()
-        FindControl(frm, "txtINC_TIME").Text = "14:00"
-        CType(FindControl(frm, "cboINC_TYPE_ID"), ComboBox).SelectedValue = "CUT"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Result("saved", Sql("SELECT CONCAT(WHO_ID, ' ', EMP_ID, ' ', ACC_NAME, ' ', REPORTED_EMP_ID) FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'"))
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
@@ -169,17 +227,18 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
-    ''' Output on an accident fills the RIDDOR form F2508 (the template the code names, C:\F2508.pdf,
-    ''' made here with some of its text fields) and writes the filled copy; the F2058 setting names
-    ''' the form.
+    ''' Output on the accident seqId fills the RIDDOR form F2508 (the template the code names,
+    ''' C:\F2508.pdf, made here with some of its text fields) and writes the filled copy, whose
+    ''' fields are given (name=value, a value's lines joined with ", "); the F2058 setting names
+    ''' the form. The accident is deleted.
     ''' </summary>
-    Private Sub AccidentRiddor()
+    Private Function RiddorFilled(ByVal seqId As String) As String
         Dim template As String = "C:\F2508.pdf"
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.GetFullPath(template)))
         Using doc As New PdfSharp.Pdf.PdfDocument()
             doc.AddPage()
             Dim fields As New PdfSharp.Pdf.PdfArray(doc)
-            For Each name As String In {"parta q1", "partb q1", "partb q2", "partc q1", "part h signature"}
+            For Each name As String In {"parta q1", "parta q2", "partb q1", "partb q2", "partc q1", "partc q2", "partc q6", "part h signature"}
                 Dim field As New PdfSharp.Pdf.PdfDictionary(doc)
                 field.Elements.SetName("/FT", "/Tx")
                 field.Elements.SetString("/T", name)
@@ -204,19 +263,31 @@ Partial Module Driver
         Dim output As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetFileName(template))
         IO.File.Delete(output)
         Try
-            Dim seqId As String = NewAccident("Fay Gold")
             Dim frm As frmDrarovikMaint = AccidentForm("E", seqId)
             OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Output))
+            HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
             Using filled = PdfSharp.Pdf.IO.PdfReader.Open(output, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
                 Dim fields = filled.Internals.Catalog.Elements.GetDictionary("/AcroForm").Elements.GetArray("/Fields")
-                Result("filled", String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V"))))
+                Return String.Join("; ", Enumerable.Range(0, fields.Elements.Count).Select(Function(i) fields.Elements.GetDictionary(i)).Select(Function(f) f.Elements.GetString("/T") & "=" & f.Elements.GetString("/V").Replace(vbLf, ", ").Replace(vbCr, "")))
             End Using
-            HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
         Finally
             If original Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllText(config, original)
             IO.File.Delete(IO.Path.GetFullPath(template))
             IO.File.Delete("F2508.PDF")
         End Try
+    End Function
+
+    ''' <summary>A visitor's accident on the RIDDOR form: the reporter, the incident, and the injured person with their address.</summary>
+    Private Sub AccidentRiddor()
+        Result("filled", RiddorFilled(NewAccident("Fay Gold")))
+    End Sub
+
+    ''' <summary>An employee's accident reported by an employee, on the RIDDOR form: both their jobs.</summary>
+    Private Sub AccidentRiddorJobs()
+        Dim frm As frmDrarovikMaint = EmployeeAccident()
+        Dim seqId As String = frm.KeyValue
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("filled", RiddorFilled(seqId))
     End Sub
 
 #Region "Session Contracts"
