@@ -90,9 +90,9 @@ Partial Public Class frmMain
             hesaGroup.Tools.AddTool("HESA").InstanceProps.PreferredSizeOnRibbon = RibbonToolSize.Large
             hesaGroup.Tools.AddTool("SYSTEM").InstanceProps.PreferredSizeOnRibbon = RibbonToolSize.Large
         Else
-            ' Walks the four Home groups from last to first so that RemoveAt(i) never shifts a
-            ' group that has not yet been checked.
-            For i = 3 To 0 Step -1
+            ' Walks the Home groups left (a reload finds some already removed) from last to first
+            ' so that RemoveAt(i) never shifts a group that has not yet been checked.
+            For i = MainToolbarManager.Ribbon.Tabs.Item("Home").Groups.Count - 1 To 0 Step -1
                 Dim remove = True
                 For Each tool In MainToolbarManager.Ribbon.Tabs.Item("Home").Groups(i).Tools
                     If tool.SharedProps.Visible = True Then

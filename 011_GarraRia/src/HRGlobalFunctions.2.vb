@@ -534,9 +534,9 @@ Partial Public Module HRGlobalFunctions
       If fileItem.EndsWith(".config") Then
         Dim file1 As String = fileItem
 
-        If fileItem.Contains("\") Then
-          ' Only the file name is kept, and it serves as both the text and the value.
-          file1 = fileItem.Split("\"c)(fileItem.Split("\"c).Length - 1)
+        If fileItem.IndexOfAny({"\"c, "/"c}) >= 0 Then
+          ' Only the file name (after either separator) is kept, as both the text and the value.
+          file1 = fileItem.Split("\"c, "/"c)(fileItem.Split("\"c, "/"c).Length - 1)
         End If
 
         arrConfigs.Add(New EvriMex(file1, file1))

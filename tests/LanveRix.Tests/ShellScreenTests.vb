@@ -75,4 +75,16 @@ Public Class ShellScreenTests
         Assert.Equal("E101", results("listAfter"))
     End Sub
 
+    <Fact>
+    Public Sub ChangeSchoolListsTheConfigurationsAndReloadsTheDesktopOnTheChosenOne()
+        Dim results = DesktopTests.Drive("ChangeSchool")
+        Assert.Equal("frmChangeSchool", results("shown"))
+        Assert.Equal("SelvoZa.exe.config,SelvoZa.York.config", results("schools"))
+        Assert.Equal("SelvoZa.York.config", results("config"))
+        Assert.StartsWith("Data Source=127.0.0.1,3306;", results("connection"))
+        ' Reloaded whole: the Home tab keeps its dashboard group, the school's name is shown.
+        Assert.Equal("homeDashboardGroup", results("home"))
+        Assert.Equal("Selvoza College", results("school"))
+    End Sub
+
 End Class

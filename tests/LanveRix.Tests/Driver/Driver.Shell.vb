@@ -149,4 +149,39 @@ Partial Module Driver
         Result("listAfter", If(list.ActiveRow Is Nothing, "", list.ActiveRow.GetCellValue("EMP_ID")))
     End Sub
 
+    ''' <summary>
+    ''' Change School from the application menu: the configurations of the common app-data folder
+    ''' are listed, a second one is chosen, and the desktop reloads on it. The files it adds go again.
+    ''' </summary>
+    Private Sub ChangeSchool()
+        Dim folder As String = DotNetFunctions.gfncGetCommonAppDataPath()
+        Dim added As New List(Of String)
+        For Each school As String() In {({"SelvoZa.exe.config", "127.0.0.1"}), ({"SelvoZa.York.config", "127.0.0.1,3306"})}
+            Dim file As String = Path.Combine(folder, school(0))
+            If IO.File.Exists(file) Then Continue For
+            Dim settings As String = String.Join("", {"DBType", "2", "Server", school(1), "Database", "SELVOZA", "User", "selvoza", "Password", "selvoza", "Provider", "SQLOLEDB"}.
+                Select(Function(v, i) If(i Mod 2 = 0, "<add key=""" & v & """", " value=""" & HRCryptoFunctions.EncryptSettings(v) & """ />")))
+            IO.File.WriteAllText(file, "<configuration><appSettings>" & settings & "</appSettings></configuration>")
+            added.Add(file)
+        Next
+        Try
+            ' The configuration the login applied.
+            GlobalEnvironment.mstrConfigFile = "SelvoZa.exe.config"
+            Dim manager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = Member(desktop, "MainToolbarManager")
+            Result("shown", OnDialog(Sub() Run(desktop, "mainToolBar_ToolClick", manager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(manager.Tools("ChangeSchool"))),
+                Sub(frm)
+                    Dim schools As ComboBox = FindControl(frm, "cboConfig")
+                    Result("schools", String.Join(",", schools.Items.Cast(Of Object).Select(Function(i) i.ToString()).OrderBy(Function(i) i)))
+                    schools.SelectedIndex = schools.FindStringExact("SelvoZa.York.config")
+                    Run(frm, "btnOK_Click", Nothing, EventArgs.Empty)
+                End Sub))
+            Result("config", GlobalEnvironment.mstrConfigFile)
+            Result("connection", GlobalEnvironment.mobjEnvironment.ConnectionString)
+            Result("home", String.Join(",", manager.Ribbon.Tabs("Home").Groups.Cast(Of Object).Select(Function(g) g.Key)))
+            Result("school", FindControl(desktop, "lblSchoolNameFullScreen").Text)
+        Finally
+            added.ForEach(AddressOf IO.File.Delete)
+        End Try
+    End Sub
+
 End Module
