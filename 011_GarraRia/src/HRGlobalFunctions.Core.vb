@@ -383,7 +383,8 @@ Partial Public Module HRGlobalFunctions
     ''' <summary>
     ''' The rows of an ADO XML rowset (xml/rs:data/z:row) held in a request's answer, raw or
     ''' escaped: the navigator stands on the first row, ready for MoveToNext. Nothing when the
-    ''' answer is an error or has no row; with bolDisplayError the error is shown.
+    ''' answer is an error or has no row; with bolDisplayError the error is shown. A rowset's schema
+    ''' without its data part (a grid's column schema) stands on its first column's s:AttributeType.
     ''' </summary>
     Public Function GetADODBXMLData(ByVal strXml As String, Optional ByVal bolDisplayError As Boolean = False) As XPathNavigator
         If String.IsNullOrEmpty(strXml) Then Return Nothing
@@ -397,6 +398,7 @@ Partial Public Module HRGlobalFunctions
         If Not objMatch.Success Then Return Nothing
         Try
             Dim objNav As XPathNavigator = New XPathDocument(New StringReader(objMatch.Value)).CreateNavigator
+            If objNav.SelectSingleNode("//*[local-name()='data']") Is Nothing Then Return objNav.SelectSingleNode("//*[local-name()='ElementType']/*[local-name()='AttributeType']")
             Return objNav.SelectSingleNode("//*[local-name()='data']/*[local-name()='row']")
         Catch ex As XmlException
             gsubDebug("GetADODBXMLData: " & ex.Message)

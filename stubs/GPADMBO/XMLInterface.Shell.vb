@@ -162,12 +162,20 @@ Namespace GPADMBO
             Dim selects As New List(Of String)
             Dim conditions As New List(Of String)
             Dim args As New List(Of Object)
+            Dim layout As New Dictionary(Of String, String)
             If header IsNot Nothing Then
-                For Each item As DataRow In Rows("SELECT ITEM_ID, INCLUDE_YN, QUERY_FUNCTION, QUERY_VALUE FROM ADMGRIDD WHERE CODE_ID = @Q ORDER BY COLUMN_POSITION", "@Q", Text(header("CODE_ID"))).Rows
+                For Each item As DataRow In Rows("SELECT * FROM ADMGRIDD WHERE CODE_ID = @Q ORDER BY COLUMN_POSITION", "@Q", Text(header("CODE_ID"))).Rows
                     Dim parts = Text(item("ITEM_ID")).Split("."c)
                     Dim column = UCase(parts(parts.Length - 1))
                     If UCase(parts(0)) <> entity OrElse Not names.Contains(column) Then Continue For
-                    If Text(item("INCLUDE_YN")) = "Y" Then selects.Add(column)
+                    If Text(item("INCLUDE_YN")) = "Y" Then
+                        selects.Add(column)
+                        ' The layout saved from the grid (Save grid) goes back as the rs: attributes the grid reads.
+                        layout(column) = ""
+                        For Each saved In {({"COLUMN_POSITION", "columnposition"}), ({"COLUMN_WIDTH", "columnwidth"}), ({"COLUMN_SORTING", "sorting"}), ({"COLUMN_GROUPING", "grouping"})}
+                            If Not IsDBNull(item(saved(0))) Then layout(column) &= " rs:" & saved(1) & "='" & SecurityElement.Escape(Text(item(saved(0)))) & "'"
+                        Next
+                    End If
                     AddCondition(conditions, args, column, Text(item("QUERY_FUNCTION")), Text(item("QUERY_VALUE")))
                 Next
             End If
@@ -180,7 +188,11 @@ Namespace GPADMBO
             SetTag(reply, "QUERYENTITY", entity)
             SetTag(reply, "QUERYREFERENCE", If(header Is Nothing, "", Text(header("CODE_ID"))))
             SetTag(reply, "QUERYTYPE", queryType)
-            SetTag(reply, "XML_DATA", AdoXml(Rows(sql, args.ToArray()), entity), True)
+            Dim data = AdoXml(Rows(sql, args.ToArray()), entity)
+            For Each saved In layout
+                data = data.Replace("<s:AttributeType name='" & saved.Key & "'", "<s:AttributeType name='" & saved.Key & "'" & saved.Value)
+            Next
+            SetTag(reply, "XML_DATA", data, True)
         End Sub
 
         Private Shared Sub AddCondition(conditions As List(Of String), args As List(Of Object), column As String, op As String, value As String)
@@ -243,7 +255,7 @@ Namespace GPADMBO
             SetTag(reply, "XML_DATA", "<Where>" & wheres.ToString() & "</Where><Select>" & selects.ToString() & "</Select>", True)
         End Sub
 
-        ''' <summary>Moves one of the user's queries to a group (NULL: the user's own group), renames it, or sets its columns.</summary>
+        ''' <summary>Moves one of the user's queries to a group (NULL: the user's own group), renames it, sets its columns or stores its grid's layout.</summary>
         Private Sub SaveQueryDef(xml As String, ByRef reply As String)
             Dim queryId = GetTag(xml, "QUERY_ID")
             If Scalar("SELECT CODE_ID FROM ADMGRIDH WHERE CODE_ID = @Q AND USER_ID = @U", "@Q", queryId, "@U", UserId) = "" Then
@@ -265,6 +277,12 @@ Namespace GPADMBO
                     End If
                 Next
             End If
+            ' The grid's layout (Save grid): an ADMGRIDD row of each column, its position, width, sorting and grouping.
+            For Each row As Match In Regex.Matches(GetRaw(xml, "XML_DATA"), "<z:row([^>]*)/>")
+                Dim saved = Regex.Matches(row.Groups(1).Value, "(\w+)=""([^""]*)""").Cast(Of Match).ToDictionary(Function(m) m.Groups(1).Value, Function(m) Net.WebUtility.HtmlDecode(m.Groups(2).Value))
+                Execute("UPDATE ADMGRIDD SET COLUMN_POSITION = @P, COLUMN_WIDTH = @W, COLUMN_SORTING = @S, COLUMN_GROUPING = @G WHERE CODE_ID = @Q AND ITEM_ID = @I",
+                        "@P", saved("COLUMN_POSITION"), "@W", CLng(Val(saved("COLUMN_WIDTH"))), "@S", saved("COLUMN_SORTING"), "@G", saved("COLUMN_GROUPING"), "@Q", queryId, "@I", saved("ITEM_ID"))
+            Next
         End Sub
 
         ''' <summary>The rows of the employee query (EMP_QUERY) whose employee the check query (CHECK_QUERY) does not return.</summary>

@@ -212,7 +212,21 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return If(Column.GridColumn Is Nothing, Column.Index, Column.GridColumn.DisplayIndex)
             End Get
             Set(ByVal value As Integer)
-                If Column.GridColumn IsNot Nothing AndAlso value >= 0 AndAlso value < Column.GridColumn.DataGridView.Columns.Count Then Column.GridColumn.DisplayIndex = value
+                If Column.GridColumn Is Nothing OrElse value < 0 Then Return
+                ' The column moves there (to the last place when beyond it) and the others shift. Each
+                ' column in the new order is sent to the end in turn: past it where the DataGridView
+                ' takes that (Mono's, which renumbers the display indexes on each change), else last.
+                Dim columns As DataGridViewColumnCollection = Column.GridColumn.DataGridView.Columns
+                Dim order As List(Of DataGridViewColumn) = columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).ToList()
+                order.Remove(Column.GridColumn)
+                order.Insert(Math.Min(value, order.Count), Column.GridColumn)
+                For Each c As DataGridViewColumn In order
+                    Try
+                        c.DisplayIndex = columns.Count
+                    Catch ex As ArgumentOutOfRangeException
+                        c.DisplayIndex = columns.Count - 1
+                    End Try
+                Next
             End Set
         End Property
     End Class

@@ -69,12 +69,28 @@ Partial Module Driver
         End Try
     End Sub
 
-    ''' <summary>Save Grid on a query's grid: the layout of the columns the query's ADMGRIDD rows show is saved.</summary>
+    ''' <summary>
+    ''' Save Grid on a query's grid: the columns' order, widths and sorting are stored in the query's
+    ''' ADMGRIDD rows, and a fresh grid loads the query with them.
+    ''' </summary>
     Private Sub GridSave()
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
         grid.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}
         Run(desktop, "LoadDataIntoGrid", grid)
-        Result("message", OnDialog(Sub() Run(desktop, "GridToolClick", "queriesGridSave", grid)))
+        Dim columns As Infragistics.Win.UltraWinGrid.ColumnsCollection = grid.DisplayLayout.Bands(0).Columns
+        columns("KNOWNAS").Header.VisiblePosition = 0
+        columns("KNOWNAS").Width = 180
+        columns("STATUS_ID").SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Descending
+        Try
+            Result("message", OnDialog(Sub() Run(desktop, "GridToolClick", "queriesGridSave", grid)))
+            Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION, ' ', COLUMN_WIDTH, ' ', COLUMN_SORTING) ORDER BY COLUMN_POSITION) from ADMGRIDD where CODE_ID = '1001'"))
+            Dim fresh As New Infragistics.Win.UltraWinGrid.UltraGrid With {.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}}
+            Run(desktop, "LoadDataIntoGrid", fresh)
+            Result("loaded", String.Join(",", fresh.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).
+                OrderBy(Function(c) c.Header.VisiblePosition).Select(Function(c) c.Key & " " & c.Width & " " & c.SortIndicator.ToString())))
+        Finally
+            HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_POSITION = CASE ITEM_ID WHEN 'PNLEMPMST.EMP_ID' THEN 1 WHEN 'PNLEMPMST.KNOWNAS' THEN 2 ELSE 3 END, COLUMN_WIDTH = NULL, COLUMN_SORTING = NULL, COLUMN_GROUPING = NULL WHERE CODE_ID = '1001'")
+        End Try
     End Sub
 
 End Module
