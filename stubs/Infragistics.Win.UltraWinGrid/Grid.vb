@@ -562,13 +562,19 @@ Namespace Infragistics.Win.UltraWinGrid
             BackgroundColor = Color.White
         End Sub
 
-        ' A grid not yet on a form gets its own binding context, so binding happens at once.
+        ' A grid not yet on a form gets its own binding context, so binding happens at once. A column
+        ' added to the band under a field's key is that field's column (no second one is made for it).
         Public Shadows Property DataSource As Object
             Get
                 Return MyBase.DataSource
             End Get
             Set(ByVal value As Object)
                 If BindingContext Is Nothing Then BindingContext = New BindingContext
+                Dim table As DataTable = If(TypeOf value Is DataView, CType(value, DataView).Table, TryCast(value, DataTable))
+                If table Is Nothing AndAlso TypeOf value Is DataSet AndAlso DataMember <> "" Then table = CType(value, DataSet).Tables(DataMember)
+                For Each c As DataGridViewColumn In Columns
+                    If table IsNot Nothing AndAlso c.DataPropertyName = "" AndAlso table.Columns.Contains(c.Name) Then c.DataPropertyName = c.Name
+                Next
                 MyBase.DataSource = value
             End Set
         End Property
