@@ -26,6 +26,9 @@ Partial Public Class DesktopTests
         Dim results = Drive("DiaryReview")
         Assert.Equal("1", results("rows"))
         Assert.Equal("Alex Taylor: Probation review", results("reminder"))
+        ' Each column once, the row's values in them.
+        Assert.Equal("Name,Description,Due Date", results("columns"))
+        Assert.Equal("Alex Taylor,Probation review", results("shown"))
     End Sub
 
     <Fact>
@@ -36,8 +39,12 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub GridLayoutIsSavedForTheQuerysColumns()
-        Assert.Equal("Grid definition saved.", Drive("GridSave")("message"))
+    Public Sub GridLayoutIsSavedForTheQuerysColumnsAndComesBackInAFreshLoad()
+        Dim results = Drive("GridSave")
+        Assert.Equal("Grid definition saved.", results("message"))
+        ' KNOWNAS moved first and widened to 180 pixels (2700 twips), STATUS_ID sorted descending.
+        Assert.Equal("PNLEMPMST.KNOWNAS 1 2700 N,PNLEMPMST.EMP_ID 2 1500 N,PNLEMPMST.STATUS_ID 3 1500 D", results("saved"))
+        Assert.Equal("KNOWNAS 180 None,EMP_ID 100 None,STATUS_ID 100 Descending", results("loaded"))
     End Sub
 
 End Class

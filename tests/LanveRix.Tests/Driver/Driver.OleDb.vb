@@ -42,6 +42,10 @@ Partial Module Driver
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = bar.Groups("KPI2").Container.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
         Result("rows", grid.Rows.Count)
         Result("reminder", grid.Rows(0).GetCellValue("KNOWNAS") & ": " & grid.Rows(0).GetCellValue("DESCRIPTION"))
+        ' What the grid shows: its visible columns in order, and the first row's name and description in them.
+        Dim shown = CType(grid, DataGridView).Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+        Result("columns", String.Join(",", shown.Select(Function(c) c.HeaderText)))
+        Result("shown", String.Join(",", shown.Take(2).Select(Function(c) CType(grid, DataGridView).Rows(0).Cells(c.Index).Value)))
     End Sub
 
     ''' <summary>
@@ -69,12 +73,28 @@ Partial Module Driver
         End Try
     End Sub
 
-    ''' <summary>Save Grid on a query's grid: the layout of the columns the query's ADMGRIDD rows show is saved.</summary>
+    ''' <summary>
+    ''' Save Grid on a query's grid: the columns' order, widths and sorting are stored in the query's
+    ''' ADMGRIDD rows, and a fresh grid loads the query with them.
+    ''' </summary>
     Private Sub GridSave()
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
         grid.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}
         Run(desktop, "LoadDataIntoGrid", grid)
-        Result("message", OnDialog(Sub() Run(desktop, "GridToolClick", "queriesGridSave", grid)))
+        Dim columns As Infragistics.Win.UltraWinGrid.ColumnsCollection = grid.DisplayLayout.Bands(0).Columns
+        columns("KNOWNAS").Header.VisiblePosition = 0
+        columns("KNOWNAS").Width = 180
+        columns("STATUS_ID").SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Descending
+        Try
+            Result("message", OnDialog(Sub() Run(desktop, "GridToolClick", "queriesGridSave", grid)))
+            Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION, ' ', COLUMN_WIDTH, ' ', COLUMN_SORTING) ORDER BY COLUMN_POSITION) from ADMGRIDD where CODE_ID = '1001'"))
+            Dim fresh As New Infragistics.Win.UltraWinGrid.UltraGrid With {.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}}
+            Run(desktop, "LoadDataIntoGrid", fresh)
+            Result("loaded", String.Join(",", fresh.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).
+                OrderBy(Function(c) c.Header.VisiblePosition).Select(Function(c) c.Key & " " & c.Width & " " & c.SortIndicator.ToString())))
+        Finally
+            HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_POSITION = CASE ITEM_ID WHEN 'PNLEMPMST.EMP_ID' THEN 1 WHEN 'PNLEMPMST.KNOWNAS' THEN 2 ELSE 3 END, COLUMN_WIDTH = NULL, COLUMN_SORTING = NULL, COLUMN_GROUPING = NULL WHERE CODE_ID = '1001'")
+        End Try
     End Sub
 
 End Module
