@@ -324,6 +324,8 @@ Namespace Infragistics.Win.UltraWinGrid
             If Header.Caption IsNot Nothing Then col.HeaderText = Header.Caption
             If mHidden Then col.Visible = False
             If mFormat IsNot Nothing Then col.DefaultCellStyle.Format = mFormat
+            ' A date column with no format of its own shows the date alone, as the grid's date editor does.
+            If mFormat Is Nothing AndAlso (col.ValueType Is GetType(Date) OrElse DataType Is GetType(Date)) Then col.DefaultCellStyle.Format = "d"
             If TypeOf col.DataGridView.DataSource Is Object AndAlso col.ValueType IsNot Nothing Then DataType = col.ValueType
         End Sub
     End Class

@@ -26,9 +26,9 @@ Partial Public Class DesktopTests
         Dim results = Drive("DiaryReview")
         Assert.Equal("1", results("rows"))
         Assert.Equal("Alex Taylor: Probation review", results("reminder"))
-        ' Each column once, the row's values in them.
+        ' Each column once, the row's values in them, the date as the UK writes it.
         Assert.Equal("Name,Description,Due Date", results("columns"))
-        Assert.Equal("Alex Taylor,Probation review", results("shown"))
+        Assert.Equal("Alex Taylor,Probation review," & Date.Today.ToString("dd/MM/yyyy"), results("shown"))
     End Sub
 
     <Fact>

@@ -42,10 +42,10 @@ Partial Module Driver
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = bar.Groups("KPI2").Container.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
         Result("rows", grid.Rows.Count)
         Result("reminder", grid.Rows(0).GetCellValue("KNOWNAS") & ": " & grid.Rows(0).GetCellValue("DESCRIPTION"))
-        ' What the grid shows: its visible columns in order, and the first row's name and description in them.
+        ' What the grid shows: its visible columns in order, and the first row's values as shown in them.
         Dim shown = CType(grid, DataGridView).Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
         Result("columns", String.Join(",", shown.Select(Function(c) c.HeaderText)))
-        Result("shown", String.Join(",", shown.Take(2).Select(Function(c) CType(grid, DataGridView).Rows(0).Cells(c.Index).Value)))
+        Result("shown", String.Join(",", shown.Select(Function(c) CType(grid, DataGridView).Rows(0).Cells(c.Index).FormattedValue)))
     End Sub
 
     ''' <summary>
