@@ -126,7 +126,8 @@ Public Class DrarovikDate
         End Get
         Set(value As DateTime)
             Dim d As DateTime = value
-            Me.txtMask.Text = d
+            ' DateTime.MinValue (as the designer sets it) is no date: the box stays empty, as Value reads it.
+            Me.txtMask.Text = If(d = DateTime.MinValue, String.Empty, CStr(d))
             ' Raised on every assignment, even when the date is unchanged.
             RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Set

@@ -503,7 +503,6 @@ Proc_Err:
 		Dim strFax As String = ""
 		Dim strCero As String = ""
 		Dim strRegion As String = ""
-		Dim objObject As New Object
 		Dim strCandEmailAddress As String = ""
 		Dim objADDR As Object = Nothing
 		Dim strCandNotesId As String
@@ -846,8 +845,6 @@ Proc_Err:
 								
 								objEMPMAST = Nothing
 								objEMPHST = Nothing
-								objObject.AutomatedActions("")
-								objObject = Nothing
 								Appoint = True
 								
 							End If

@@ -78,7 +78,7 @@ Friend Module Screens
             Case "FRMEADM005"
                 SelectScreen(env, "Select an employee", "select EMP_ID, KNOWNAS from PNLEMPMST where VARIATION_ID = ? order by EMP_ID", "EMP_ID")
             Case "FRMMPNL126"
-                SelectScreen(env, "Select a candidate", "select SEQ_ID, CONCAT(VACANCY_ID, ' ', CAN_FORENAME, ' ', CAN_SURNAME) from PNLCAND where VARIATION_ID = ? order by SEQ_ID", "CAND_ID")
+                SelectScreen(env, "Select a candidate", "select SEQ_ID, CONCAT_WS(' ', VACANCY_ID, CAN_FORENAME, CAN_SURNAME) from PNLCAND where VARIATION_ID = ? order by SEQ_ID", "CAND_ID")
             Case "FRMMPNL312"
                 StageChangeScreen(env, args)
             Case "FRMMPNL303"

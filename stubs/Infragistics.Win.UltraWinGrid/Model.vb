@@ -299,8 +299,15 @@ Namespace Infragistics.Win.UltraWinGrid
             End Select
         End Function
 
+        ' At least the width its header and values need (Mono's preferred width can be near zero).
         Public Sub PerformAutoResize()
-            If GridColumn IsNot Nothing Then GridColumn.Width = GridColumn.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, True)
+            If GridColumn Is Nothing Then Return
+            Dim grid As DataGridView = GridColumn.DataGridView
+            Dim need As Integer = TextRenderer.MeasureText(GridColumn.HeaderText, If(grid.ColumnHeadersDefaultCellStyle.Font, grid.Font)).Width
+            For Each r As DataGridViewRow In grid.Rows
+                If Not r.IsNewRow Then need = Math.Max(need, TextRenderer.MeasureText(CStr(r.Cells(GridColumn.Index).FormattedValue), grid.Font).Width)
+            Next
+            GridColumn.Width = Math.Max(GridColumn.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, True), need + 12)
         End Sub
 
         ' Binds this column to the grid column of its key.

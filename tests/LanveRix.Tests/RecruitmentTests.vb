@@ -66,11 +66,13 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
-    Public Sub AppointedCandidateBecomesAnEmployee()
+    Public Sub CandidateSavedWithoutABirthDateIsAppointedAsAnEmployeeWithoutOne()
         Dim results = DesktopTests.Drive("Appoint")
-        Assert.StartsWith("Appointment: new employee id", results("screens"))
-        Assert.Equal("Dan Hughes", results("employee"))
-        Assert.Equal("YORK", results("location"))
+        Assert.Equal("none", results("candidateBorn"))
+        Assert.Equal("Appointment: new employee id", results("screens"))
+        Assert.Equal("Dan Hughes none", results("employee"))
+        Assert.Equal("none", results("a75"))
+        Assert.Equal("TEACH YORK", results("history"))
         Assert.Equal("E900", results("linked"))
     End Sub
 
@@ -88,6 +90,7 @@ Public Class RecruitmentTests
         Assert.StartsWith("Teacher of Mathematics", results("job"))
         Assert.Equal("Priya,Tom", results("candidates"))
         Assert.Equal("1/1", results("listed"))
+        Assert.Equal("True", results("readable"))
         Assert.Equal("True", results("shownWhenOn"))
         Assert.Equal("True", results("hiddenWhenOff"))
     End Sub
@@ -114,6 +117,7 @@ Public Class RecruitmentTests
         Assert.Equal(copyCandidate & "|Do you want to copy the details of an existing HR Record ?|Select an employee|Are you sure you want to select the details from Sam Jones (E101) ?", results("screens"))
         Assert.Equal("Sam Jones", results("candidate"))
         Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("copyScreens"))
+        Assert.Equal("True", results("nameless"))
         Assert.Equal("2 1 1,1", results("copy"))
         Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("moveScreens"))
         Assert.Equal("2 0 1,1", results("move"))

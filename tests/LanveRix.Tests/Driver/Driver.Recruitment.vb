@@ -181,7 +181,7 @@ Partial Module Driver
         Result("defaults", String.Join(",", {"txtLOC_ID", "txtMAN_ID", "txtALT_MAN_ID", "txtSOC_ID", "txtJOB_GROUP_ID", "txtHOURS"}.Select(Function(name) FindControl(frm, name).Text)))
     End Sub
 
-    ''' <summary>A candidate appointed from the candidate screen becomes an employee.</summary>
+    ''' <summary>A candidate saved without a birth date, then appointed from the candidate screen, becomes an employee without one.</summary>
     Private Sub Appoint()
         Dim removeEmployee As Action = Sub()
                                            For Each table As String In {"PNLEMPMST", "PNLEMPHST", "PNLEMPA75"}
@@ -191,14 +191,22 @@ Partial Module Driver
         removeEmployee()
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC903'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC903'", "")
-        HRDataFunctions.gfncExecute("INSERT INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS, WEEKS_PER_YEAR) VALUES ('SELV', 'VAC903', 'Librarian', 'YORK', 30, 39)", "")
-        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_TITLE, CAN_FORENAME, CAN_SURNAME, STAGE_ID) VALUES ('SELV', 'VAC903', '0000000903', '!', 'MR', 'Dan', 'Hughes', '01')", "")
-        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC903")
-        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000903")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACANT (VARIATION_ID, CODE_ID, DESCRIPTION, JOB_ID, LOC_ID, HOURS, WEEKS_PER_YEAR) VALUES ('SELV', 'VAC903', 'Librarian', 'TEACH', 'YORK', 30, 39)", "")
+        Dim vacancy As frmDrarovikMaint = Nothing
+        OnDialog(Sub() vacancy = OpenDocked("frmVacancy", "A", "VAC903"), Sub(box) box.DialogResult = DialogResult.Cancel)
+        ' A new candidate saved with its birth date left empty.
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+        FindControl(frm, "txtCAN_FORENAME").Text = "Dan"
+        FindControl(frm, "txtCAN_SURNAME").Text = "Hughes"
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Dim seqId As String = Sql("SELECT SEQ_ID FROM PNLCAND WHERE VACANCY_ID = 'VAC903'")
+        Result("candidateBorn", Sql("SELECT IFNULL(CAN_DOB, 'none') FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+        frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, seqId)
         Result("screens", OnDialog(Sub() Run(frm, "cmdAppoint_Click", Nothing, EventArgs.Empty), Answer("E900")))
-        Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
-        Result("location", Sql("SELECT LOC_ID FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
-        Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '0000000903'"))
+        Result("employee", Sql("SELECT CONCAT(FORENAME, ' ', SURNAME, ' ', IFNULL(DATE_BIRTH, 'none')) FROM PNLEMPMST WHERE EMP_ID = 'E900'"))
+        Result("a75", Sql("SELECT IFNULL(DATE_BIRTH, 'none') FROM PNLEMPA75 WHERE EMP_ID = 'E900'"))
+        Result("history", Sql("SELECT CONCAT(JOB_ID, ' ', LOC_ID) FROM PNLEMPHST WHERE EMP_ID = 'E900'"))
+        Result("linked", Sql("SELECT EMP_ID FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
         ' The other tests count the seeded employees: the one appointed here does not stay.
         removeEmployee()
     End Sub
@@ -262,6 +270,8 @@ Partial Module Driver
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = list.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
             Dim row = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) CStr(r.GetCellValue("Vacancy")).StartsWith("VAC001"))
             Result("listed", row.GetCellValue("Complete  Applications").ToString() & "/" & row.GetCellValue("Incomplete  Applications").ToString())
+            ' Each column as wide as its header and values need, so that they can be read.
+            Result("readable", CType(grid, DataGridView).Columns.Cast(Of DataGridViewColumn).All(Function(c) c.Width >= TextRenderer.MeasureText(If(c.Index = 0, CStr(row.GetCellValue("Vacancy")), c.HeaderText), grid.Font).Width))
         Finally
             HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
             board.Stop()
@@ -299,14 +309,19 @@ Partial Module Driver
         Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
 
         ' A candidate with an attachment copied, then moved, onto new candidates of the vacancy.
-        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Moss'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Moss' OR SEQ_ID = '0000000905'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_DISPLAY_NAME = 'moss.pdf'", "")
-        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000904', '!', 'Eve', 'Moss')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000904', '!', 'Eve', 'Moss'), ('SELV', 'VAC001', '0000000905', '!', 'Zoe', NULL)", "")
         HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, '0000000904', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf')", "")
         For Each process As String In {"copy", "move"}
             frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
             Result(process & "Screens", OnDialog(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
-                Sub(box) box.DialogResult = DialogResult.Yes, Answer("0000000904 - VAC001 Eve Moss"), Sub(box) box.DialogResult = If(process = "copy", DialogResult.Yes, DialogResult.No)))
+                Sub(box) box.DialogResult = DialogResult.Yes,
+                Sub(box)
+                    ' The candidate without a surname is listed by the rest of the name.
+                    Result("nameless", box.Controls.OfType(Of ListBox).Any(Function(list) list.Items.Contains("0000000905 - VAC001 Zoe")))
+                    Answer("0000000904 - VAC001 Eve Moss")(box)
+                End Sub, Sub(box) box.DialogResult = If(process = "copy", DialogResult.Yes, DialogResult.No)))
             ' Moss candidates (the source among them), and the attachments each of them holds.
             Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = LPAD(SEQ_ID, 10, '0') AND EMP_ID = TRN_SEQ_ID) ORDER BY SEQ_ID)) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'"))
         Next
