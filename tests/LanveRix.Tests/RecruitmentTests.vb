@@ -37,7 +37,8 @@ Public Class RecruitmentTests
     Public Sub CandidateIsAddedAmendedAndDeletedFromTheVacancysGrid()
         Dim results = DesktopTests.Drive("CandidateInsertAmendDelete")
         Assert.Equal("Ben Carter", results("inserted"))
-        Assert.Equal("ben.carter@example.org 01904 123456", results("amended"))
+        Assert.Equal("29/02/1992", results("birthDate"))
+        Assert.Equal("ben.carter@example.org 01904 123456 1992-02-29", results("amended"))
         Assert.Equal("Are you sure you wish to delete this candidate?", results("confirm"))
         Assert.Equal("0", results("deleted"))
     End Sub

@@ -119,11 +119,14 @@ Partial Module Driver
         Dim seqId As String = Sql("SELECT MAX(SEQ_ID) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Carter'")
         Result("inserted", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
 
+        ' A birth date kept in the database shows day first, and stays through the next save.
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET CAN_DOB = '1992-02-29' WHERE SEQ_ID = '" & seqId & "'", "")
         frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, seqId)
+        Result("birthDate", FindControl(frm, "dtpCAN_DOB").Text)
         FindControl(frm, "txtE_MAIL").Text = "ben.carter@example.org"
         FindControl(frm, "txtPHONE_HOME").Text = "01904 123456"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
-        Result("amended", Sql("SELECT CONCAT(E_MAIL, ' ', PHONE_HOME) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+        Result("amended", Sql("SELECT CONCAT(E_MAIL, ' ', PHONE_HOME, ' ', DATE(CAN_DOB)) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
 
         frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.DeleteButton, seqId)
         Result("confirm", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save), Sub(box) box.DialogResult = DialogResult.Yes))
