@@ -53,6 +53,8 @@ Public Class FormLauncher
 
         ' This form always opens as a dialog, even when its module has docked forms.
         If library = "QuaneLia" And formName = "frmParameters" Then dockedPanel = False
+        ' Session Contracts' plain forms (frmPAYMIX, frmTest) have their own OK and open as dialogs.
+        If library = "JSSessionContracts" AndAlso Not TypeOf frmDotNet Is GarraRia.frmDrarovikMaint Then dockedPanel = False
 
         ' This form is checked before the docked-panel path, so it is never cast to
         ' frmDrarovikMaint and gets no mode, key or grid callback.

@@ -60,7 +60,7 @@ Public Module HRClassFunctions
 
     ''' <summary>
     ''' Opens the code record (VARIATION_ID, CODE_ID) of a definition table for the mode: "I"
-    ''' adds a new record and needs the code unused; "A" and "D" need it to exist.
+    ''' adds a new record and needs the code unused; "A", "D" and "E" (read) need it to exist.
     ''' </summary>
     Public Function gfncPrepDefinitionEntity(ByVal strEntity As String, ByVal strVariationId As String, ByVal strCodeId As String, ByVal strMode As String, ByRef rsData As Recordset) As Boolean
         Return fncPrepEntity("select * from " & strEntity & " where VARIATION_ID = '" & Replace(Trim(strVariationId), "'", "''") & "' and CODE_ID = '" & Replace(Trim(strCodeId), "'", "''") & "'", strMode, rsData, "")
@@ -88,7 +88,7 @@ Public Module HRClassFunctions
                 Case "I"
                     If Not rsData.EOF Then strError = "002" : Return False
                     rsData.AddNew()
-                Case "A", "D"
+                Case "A", "D", "E"
                     If rsData.EOF Then strError = "001" : Return False
             End Select
             Return True

@@ -1,9 +1,10 @@
 ' Stand-in for the VB6 update class of session contracts (ProgId GPPAYUO.SessionContracts, created
 ' by 014 frmSessionContracts): a contract is one PAYCON row (VARIATION_ID, CODE_ID), its dates the
 ' PAYCONDET rows of CONTRACT_ID. Transaction takes the form's argument list: MODE E reads the
-' contract into the list, I/A save it and lay out its open dates (status O) weekly from START_DATE
-' on DAY_NUMBER (1 Monday .. 7 Sunday) up to END_DATE, or OCCURENCES times; D deletes it with its
-' dates; DD deletes one open date (DELETE_DATE).
+' contract into the list, I/A save it and, when its schedule (dates, day, occurrences) is new or
+' changed, lay out its open dates (status O) weekly from START_DATE on DAY_NUMBER (1 Monday .. 7
+' Sunday) up to END_DATE, or OCCURENCES times; D deletes it with its dates; DD deletes one open date
+' (DELETE_DATE).
 Imports System.Globalization
 Imports System.Runtime.InteropServices
 
@@ -35,8 +36,10 @@ Namespace GPPAYUO
                     If strCode = "" Then strCode = CStr(CLng(Val(Scalar("", "SELECT MAX(CAST(CODE_ID AS SIGNED)) FROM PAYCON WHERE VARIATION_ID = @V", "@V", strVariation))) + 1)
                     key("CODE_ID") = strCode
                     args("U_VERSION") = "!"
+                    Const Schedule As String = "SELECT START_DATE, END_DATE, DAY_NUMBER, OCCURENCES FROM PAYCON" & Contract
+                    Dim before = Rows(Schedule, "@V", strVariation, "@C", strCode)
                     WriteRow("PAYCON", key, args)
-                    subLayOutDates(strVariation, strCode, args)
+                    If before.Rows.Count = 0 OrElse Not before.Rows(0).ItemArray.SequenceEqual(Rows(Schedule, "@V", strVariation, "@C", strCode).Rows(0).ItemArray) Then subLayOutDates(strVariation, strCode, args)
                     Return True
                 Case "D"
                     Execute("DELETE FROM PAYCONDET WHERE VARIATION_ID = @V AND CONTRACT_ID = @C", "@V", strVariation, "@C", strCode)
@@ -48,7 +51,7 @@ Namespace GPPAYUO
             Return False
         End Function
 
-        ''' <summary>Replaces the contract's open dates with those its days and dates give; booked dates stay.</summary>
+        ''' <summary>Makes the contract's open dates those its days and dates give: open dates that stay keep their rows (and notes); booked dates stay.</summary>
         Private Sub subLayOutDates(strVariation As String, strCode As String, args As Dictionary(Of String, String))
             Dim start = DbValue(Arg(args, "START_DATE"), "date")
             If IsDBNull(start) Then Return
@@ -57,16 +60,20 @@ Namespace GPPAYUO
             Dim d As Date = CDate(start)
             Dim intDay = CInt(Val(Arg(args, "DAY_NUMBER")))
             If intDay >= 1 AndAlso intDay <= 7 Then d = d.AddDays((intDay Mod 7 - d.DayOfWeek + 7) Mod 7)
-            Execute("DELETE FROM PAYCONDET WHERE VARIATION_ID = @V AND CONTRACT_ID = @C AND STATUS_ID = 'O'", "@V", strVariation, "@C", strCode)
-            Dim intCount = 0
-            Do While If(IsDBNull(finish), intCount < intTimes, d <= CDate(finish))
+            Dim dates As New List(Of Date)
+            Do While If(IsDBNull(finish), dates.Count < intTimes, d <= CDate(finish))
+                dates.Add(d)
+                d = d.AddDays(7)
+            Loop
+            For Each row As DataRow In Rows("SELECT SEQ_ID, CONT_DATE FROM PAYCONDET WHERE VARIATION_ID = @V AND CONTRACT_ID = @C AND STATUS_ID = 'O'", "@V", strVariation, "@C", strCode).Rows
+                If Not dates.Contains(CDate(row("CONT_DATE")).Date) Then Execute("DELETE FROM PAYCONDET WHERE VARIATION_ID = @V AND SEQ_ID = @S", "@V", strVariation, "@S", row("SEQ_ID"))
+            Next
+            For Each d In dates
                 If Rows("SELECT SEQ_ID FROM PAYCONDET WHERE VARIATION_ID = @V AND CONTRACT_ID = @C AND CONT_DATE = @D", "@V", strVariation, "@C", strCode, "@D", d).Rows.Count = 0 Then
                     Execute("INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES (@V, @S, @C, @D, 'O')",
                             "@V", strVariation, "@S", NextSeq("PAYCONDET", strVariation), "@C", strCode, "@D", d)
                 End If
-                d = d.AddDays(7)
-                intCount += 1
-            Loop
+            Next
         End Sub
 
     End Class

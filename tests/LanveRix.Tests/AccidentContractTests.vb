@@ -82,6 +82,42 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub NewOnTheContractsListOpensTheContractDockedAndItsSaveWritesIt()
+        Dim results = Drive("ContractNewFromDesktop")
+        Assert.Contains("Evening pottery", results("listed"))
+        Assert.Equal("frmSessionContracts True", results("new"))
+        Assert.Equal("Monday life drawing, E101, 2", results("inserted"))
+    End Sub
+
+    <Fact>
+    Public Sub EditOnTheContractsListOpensTheContractDockedAndItsSaveWritesTheAmendment()
+        Dim results = Drive("ContractEditFromDesktop")
+        Assert.Equal("frmSessionContracts True Evening pottery", results("edited"))
+        Assert.Equal("Evening pottery (advanced)", results("amended"))
+    End Sub
+
+    <Fact>
+    Public Sub AmendingAContractKeepsItsOpenDatesAndALongerScheduleKeepsTheRowsThatStay()
+        Dim results = Drive("ContractScheduleKept")
+        Assert.Equal("06/01 B -,13/01 O N-29", results("amended"))
+        Assert.Equal("06/01 B -,13/01 O N-29,20/01 O -,27/01 O -", results("extended"))
+    End Sub
+
+    <Fact>
+    Public Sub PayMixFromTheTreeOpensOnceAndSavesANewMix()
+        Dim results = Drive("PayMixFromTree")
+        Assert.Equal("frmPAYMIX", results("shown"))
+        Assert.Equal("Music - Piano", results("row"))
+    End Sub
+
+    <Fact>
+    Public Sub ARecordNotOnFileGivesTheCodesOwnMessage()
+        Dim results = Drive("RecordNotOnFile")
+        Assert.Equal("The required record could not be located.", results("grievance"))
+        Assert.Equal("The required record could not be located.", results("accident"))
+    End Sub
+
+    <Fact>
     Public Sub APayMixIsInsertedAmendedAndDeletedButNotWithoutACourse()
         Dim results = Drive("PayMix")
         Assert.StartsWith("Your details have been saved", results("inserted"))

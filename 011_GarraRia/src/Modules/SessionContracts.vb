@@ -2,7 +2,7 @@ Namespace Modules
 
 	''' <summary>
 	''' Layout comes from "Session Contracts\LayoutData". The assembly is JSSessionContracts.dll,
-	''' with report key CON.
+	''' with report key CON, and the module reports docked forms.
 	''' </summary>
 	Public Class SessionContracts
 		Inherits DrarovikModuleBase
@@ -22,6 +22,12 @@ Namespace Modules
 		Public Overrides Function GetReportKey() As String
 			Return "CON"
 		End Function
+
+		Public Overrides ReadOnly Property HasDockedForms As Boolean
+			Get
+				Return True
+			End Get
+		End Property
 
 	End Class
 

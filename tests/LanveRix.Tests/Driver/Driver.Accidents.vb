@@ -221,14 +221,11 @@ Partial Module Driver
 
 #Region "Session Contracts"
 
-    ''' <summary>The session contract screen opened by the launcher (a dialog) in a mode; action runs on it while it shows.</summary>
+    ''' <summary>The session contract screen opened by the launcher (docked) in a mode; action runs on it, then it is closed if still open.</summary>
     Private Sub OnContract(ByVal mode As String, ByVal key As String, ByVal action As Action(Of frmDrarovikMaint))
-        Dim screen As Form = Nothing
-        OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmSessionContracts", mode, key), Sub(frm)
-                                                                                                  screen = frm
-                                                                                                  action(frm)
-                                                                                              End Sub)
-        screen.Dispose()
+        Dim screen As frmDrarovikMaint = LaunchModuleForm("JSSessionContracts", "frmSessionContracts", mode, key)
+        action(screen)
+        If Not screen.IsDisposed Then screen.Dispose()
     End Sub
 
     ''' <summary>The seeded contract's dates as the seed leaves them: one booked, two open.</summary>
@@ -279,6 +276,103 @@ Partial Module Driver
                              End Sub)
         Result("dates", Sql("SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"))
         Result("note", Sql("SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = (SELECT NOTE_ID FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 2)"))
+    End Sub
+
+#End Region
+
+#Region "Session Contracts from the desktop (issue 29)"
+
+    ''' <summary>A click on a tool of a tab of the desktop's ribbon, as the toolbar raises it.</summary>
+    Private Sub ClickTool(ByVal tab As String, ByVal key As String)
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        For Each group As Object In manager.Ribbon.Tabs(tab).Groups
+            For Each tool As Object In group.Tools
+                If tool.Key = key Then Run(manager, "ToolClicked", tool) : Application.DoEvents() : Exit Sub
+            Next
+        Next
+    End Sub
+
+    ''' <summary>The contracts' list as the Session Contracts tree item opens it, the Modules tab selected; the screens' container.</summary>
+    Private Function ContractList() As Control
+        Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon
+        ribbon.SelectedTab = ribbon.Tabs("Modules")
+        Dim container As Control = OpenItem("SESSCON", "GarraRia.frmGrid.PAYCON.JSSessionContracts.frmSessionContracts")
+        Result("listed", String.Join(",", CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Cast(Of Object).Select(Function(r) r.GetCellValue("DESCRIPTION"))))
+        Return container
+    End Function
+
+    ''' <summary>New on the contracts' list opens an empty contract docked with the Form tab, whose Save writes it with its dates.</summary>
+    Private Sub ContractNewFromDesktop()
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '901'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '901'", "")
+        Dim container As Control = ContractList()
+        ClickTool("Modules", "modulesNew")
+        Dim frm As Control = container.Controls(0)
+        Result("new", frm.Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible)
+        FindControl(frm, "txtCODE_ID").Text = "901"
+        FindControl(frm, "txtEMP_ID").Text = "E101"
+        FindControl(frm, "txtDESCRIPTION").Text = "Monday life drawing"
+        FindControl(frm, "dtpSTART_DATE").Text = New Date(2026, 2, 2).ToShortDateString()
+        FindControl(frm, "dtpEND_DATE").Text = New Date(2026, 2, 9).ToShortDateString()
+        CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = "1"
+        ClickTool("Form", "formSave")
+        Result("inserted", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', (SELECT COUNT(*) FROM PAYCONDET WHERE CONTRACT_ID = '901')) FROM PAYCON WHERE CODE_ID = '901'"))
+    End Sub
+
+    ''' <summary>Edit on a contract's row opens it docked with its record and the Form tab, whose Save writes the amendment.</summary>
+    Private Sub ContractEditFromDesktop()
+        HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE CODE_ID = '1'", "")
+        Dim container As Control = ContractList()
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
+        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) CStr(r.GetCellValue("CODE_ID")).Trim() = "1")
+        ClickTool("Modules", "modulesEdit")
+        Dim frm As Control = container.Controls(0)
+        Result("edited", frm.Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible & " " & FindControl(frm, "txtDESCRIPTION").Text)
+        FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery (advanced)"
+        ClickTool("Form", "formSave")
+        Result("amended", Sql("SELECT DESCRIPTION FROM PAYCON WHERE CODE_ID = '1'"))
+    End Sub
+
+    ''' <summary>
+    ''' Amending a contract keeps its open dates as they stand (one deleted, one with a note); a
+    ''' longer schedule adds its new date and keeps the rows that stay in it.
+    ''' </summary>
+    Private Sub ContractScheduleKept()
+        SeededContractDates()
+        HRDataFunctions.gfncExecute("UPDATE PAYCON SET END_DATE = '2026-01-20' WHERE CODE_ID = '1'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 3", "")
+        HRDataFunctions.gfncExecute("UPDATE PAYCONDET SET NOTE_ID = 'N-29' WHERE CONTRACT_ID = '1' AND SEQ_ID = 2", "")
+        Dim dates As String = "SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID, ' ', COALESCE(NOTE_ID, '-')) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"
+        OnContract("A", "1", Sub(frm)
+                                 FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery for adults"
+                                 frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+                             End Sub)
+        Result("amended", Sql(dates))
+        OnContract("A", "1", Sub(frm)
+                                 FindControl(frm, "dtpEND_DATE").Text = New Date(2026, 1, 27).ToShortDateString()
+                                 frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+                             End Sub)
+        Result("extended", Sql(dates))
+    End Sub
+
+    ''' <summary>Pay Mix from the tree opens once for a new mix, which its OK saves.</summary>
+    Private Sub PayMixFromTree()
+        HRDataFunctions.gfncExecute("DELETE FROM PAYMIX WHERE COURSE_ID = 'MUS'", "")
+        Result("shown", OnDialog(Sub() OpenItem("SESSCON", "JSSessionContracts.frmPAYMIX.I"),
+                                 Sub(frm)
+                                     FindControl(frm, "txtCOURSE_ID").Text = "MUS"
+                                     FindControl(frm, "txtSUBJECT_ID").Text = "PNO"
+                                     FindControl(frm, "txtDESCRIPTION").Text = "Music - Piano"
+                                     Result("message", OnDialog(Sub() CType(FindControl(frm, "cmdOK"), Button).PerformClick()))
+                                 End Sub))
+        Result("row", Sql("SELECT DESCRIPTION FROM PAYMIX WHERE COURSE_ID = 'MUS' AND SUBJECT_ID = 'PNO'"))
+    End Sub
+
+    ''' <summary>A record that is not on file, viewed: the grievance test screen, and a deleted accident.</summary>
+    Private Sub RecordNotOnFile()
+        Result("grievance", OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmTest", "E", "99999")))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '99999'", "")
+        Result("accident", OnDialog(Sub() AccidentForm("E", "99999")))
     End Sub
 
 #End Region

@@ -89,7 +89,8 @@ Module Driver
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    If watching <> depth Then Return
-                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   ' The newest first: a message a screen gives as it loads is answered before the screen.
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
                                        If frm.Modal AndAlso frm.Visible AndAlso Not before.Contains(frm) Then
                                            before.Add(frm)
                                            Dim message As FieldInfo = frm.GetType().GetField("msgbox_text", Any)
