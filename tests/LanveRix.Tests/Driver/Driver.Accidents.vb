@@ -358,19 +358,26 @@ Partial Module Driver
     ''' <summary>Pay Mix from the tree opens once for a new mix, which its OK saves.</summary>
     Private Sub PayMixFromTree()
         HRDataFunctions.gfncExecute("DELETE FROM PAYMIX WHERE COURSE_ID = 'MUS'", "")
+        Dim screen As Form = Nothing
         Result("shown", OnDialog(Sub() OpenItem("SESSCON", "JSSessionContracts.frmPAYMIX.I"),
                                  Sub(frm)
+                                     screen = frm
                                      FindControl(frm, "txtCOURSE_ID").Text = "MUS"
                                      FindControl(frm, "txtSUBJECT_ID").Text = "PNO"
                                      FindControl(frm, "txtDESCRIPTION").Text = "Music - Piano"
                                      Result("message", OnDialog(Sub() CType(FindControl(frm, "cmdOK"), Button).PerformClick()))
                                  End Sub))
         Result("row", Sql("SELECT DESCRIPTION FROM PAYMIX WHERE COURSE_ID = 'MUS' AND SUBJECT_ID = 'PNO'"))
+        screen.Dispose()
     End Sub
 
     ''' <summary>A record that is not on file, viewed: the grievance test screen, and a deleted accident.</summary>
     Private Sub RecordNotOnFile()
-        Result("grievance", OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmTest", "E", "99999")))
+        Dim screen As Form = Nothing
+        Result("grievance", OnDialog(Sub() LaunchModuleForm("JSSessionContracts", "frmTest", "E", "99999"),
+                                     Sub(box) screen = Application.OpenForms.Cast(Of Form).First(Function(f) f.Name = "frmTest")))
+        ' A dialog is the shower's to dispose (here, not on the finalizer thread).
+        screen.Dispose()
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '99999'", "")
         Result("accident", OnDialog(Sub() AccidentForm("E", "99999")))
     End Sub
