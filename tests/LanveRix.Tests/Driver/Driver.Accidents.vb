@@ -461,8 +461,7 @@ Partial Module Driver
     Private Function OnScreen(ByVal form As String, ByVal mode As String, ByVal code As String, ByVal action As Action(Of Form)) As String
         Dim messages As String = Nothing
         Dim screen As Form = Nothing
-        ' Its messages are watched while the action runs (the launcher shows the screen again once
-        ' it closes: that showing is closed as it stands).
+        ' Its messages are watched while the action runs.
         OnDialog(Sub() LaunchModuleForm("JSSessionContracts", form, mode, code),
                  Sub(frm)
                      If screen Is Nothing Then messages = OnDialog(Sub() action(frm))
