@@ -1,8 +1,8 @@
 ' Stand-in for the Infragistics.Win.UltraWinGrid assembly: UltraGrid on a DataGridView. It binds
-' DataSource/DataMember, mirrors the grid columns as band 0's columns and the grid rows as
-' UltraGridRows, and raises InitializeLayout/InitializeRow on binding (a row bound while
-' InitializeRow is off is initialised when the rows are next read) and the row events when the
-' user acts.
+' DataSource/DataMember, mirrors the grid columns (and the bound table's hidden fields, hidden) as
+' band 0's columns and the grid rows as UltraGridRows, and raises InitializeLayout/InitializeRow on
+' binding (a row bound while InitializeRow is off is initialised when the rows are next read) and
+' the row events when the user acts.
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 Imports System.IO
@@ -31,7 +31,10 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Value As Object
             Get
                 Dim c As DataGridViewCell = GridCell
-                Return If(c Is Nothing, Nothing, c.Value)
+                If c IsNot Nothing Then Return c.Value
+                ' A hidden field of the bound table has no grid cell: its value is the bound row's.
+                Dim item As DataRowView = If(Row.GridRow Is Nothing, Nothing, TryCast(Row.GridRow.DataBoundItem, DataRowView))
+                Return If(item IsNot Nothing AndAlso item.Row.Table.Columns.Contains(Column.Key), item.Row(Column.Key), Nothing)
             End Get
             Set(ByVal value As Object)
                 Dim c As DataGridViewCell = GridCell
@@ -41,9 +44,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public ReadOnly Property Text As String
             Get
-                Dim c As DataGridViewCell = GridCell
-                If c Is Nothing Then Return ""
-                Dim v As Object = c.Value
+                Dim v As Object = Value
                 If v Is Nothing OrElse IsDBNull(v) Then Return ""
                 If Column.Format <> "" AndAlso TypeOf v Is IFormattable Then Return CType(v, IFormattable).ToString(Column.Format, Nothing)
                 Return v.ToString()
@@ -570,14 +571,20 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(ByVal value As Object)
                 If BindingContext Is Nothing Then BindingContext = New BindingContext
-                Dim table As DataTable = If(TypeOf value Is DataView, CType(value, DataView).Table, TryCast(value, DataTable))
-                If table Is Nothing AndAlso TypeOf value Is DataSet AndAlso DataMember <> "" Then table = CType(value, DataSet).Tables(DataMember)
+                Dim table As DataTable = TableOf(value)
                 For Each c As DataGridViewColumn In Columns
                     If table IsNot Nothing AndAlso c.DataPropertyName = "" AndAlso table.Columns.Contains(c.Name) Then c.DataPropertyName = c.Name
                 Next
                 MyBase.DataSource = value
             End Set
         End Property
+
+        ' The data table that a data source (table, view, or data set and member) shows.
+        Private Function TableOf(ByVal source As Object) As DataTable
+            Dim table As DataTable = If(TypeOf source Is DataView, CType(source, DataView).Table, TryCast(source, DataTable))
+            If table Is Nothing AndAlso TypeOf source Is DataSet AndAlso DataMember <> "" Then table = CType(source, DataSet).Tables(DataMember)
+            Return table
+        End Function
 
         Public Sub BeginUpdate()
             mUpdate += 1
@@ -705,6 +712,13 @@ Namespace Infragistics.Win.UltraWinGrid
                     Dim c As UltraGridColumn = If(band.Columns.Exists(key), band.Columns(key), band.Columns.Add(New UltraGridColumn(key)))
                     c.Attach(gc)
                 Next
+                ' A field the table maps as hidden makes no grid column; the band keeps it as a hidden column.
+                Dim table As DataTable = TableOf(DataSource)
+                If table IsNot Nothing Then
+                    For Each dc As DataColumn In table.Columns
+                        If dc.ColumnMapping = MappingType.Hidden AndAlso Not band.Columns.Exists(dc.ColumnName) Then band.Columns.Add(New UltraGridColumn(dc.ColumnName) With {.Hidden = True, .DataType = dc.DataType})
+                    Next
+                End If
                 ApplyOverride()
                 mActiveRow = Nothing
                 If EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(mLayout))

@@ -82,6 +82,13 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub TheAccidentRecordsItemListsTheAccidentsAndEditOpensTheAccidentDocked()
+        Dim results = Drive("AccidentEditFromDesktop")
+        Assert.Contains("Ivy Lane", results("listed").Split(","c))
+        Assert.Equal("frmAccidentRecord A True True Ivy Lane 10/12/2026", results("edited"))
+    End Sub
+
+    <Fact>
     Public Sub ASessionContractLoadsAndSavesAndANewOneGetsItsDates()
         Dim results = Drive("ContractLoadSave")
         Assert.Equal("Evening pottery, E100, 06/01/2026, 25.50", results("loaded"))
@@ -108,6 +115,7 @@ Partial Public Class DesktopTests
         Assert.Contains("Evening pottery", results("listed"))
         Assert.Equal("frmSessionContracts True", results("new"))
         Assert.Equal("Monday life drawing, E101, 2", results("inserted"))
+        Assert.Equal(results("listed") & ",Monday life drawing", results("relisted"))
     End Sub
 
     <Fact>

@@ -351,7 +351,7 @@ Partial Module Driver
 
 #End Region
 
-#Region "Session Contracts from the desktop (issue 29)"
+#Region "Session Contracts and Accident Records from the desktop (issue 29)"
 
     ''' <summary>A click on a tool of a tab of the desktop's ribbon, as the toolbar raises it.</summary>
     Private Sub ClickTool(ByVal tab As String, ByVal key As String)
@@ -363,16 +363,38 @@ Partial Module Driver
         Next
     End Sub
 
-    ''' <summary>The contracts' list as the Session Contracts tree item opens it, the Modules tab selected; the screens' container.</summary>
+    ''' <summary>
+    ''' A module's list as its tree item opens it, the module opened first from its entry in the
+    ''' application menu (which shows and selects the Modules tab); the screens' container.
+    ''' </summary>
+    Private Function OpenList(ByVal moduleId As String, ByVal key As String) As Control
+        LoadModules()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        Run(manager, "ToolClicked", manager.Ribbon.ApplicationMenu.ToolAreaLeft.Tools(moduleId))
+        Return OpenNode(moduleId, key)
+    End Function
+
+    ''' <summary>The values of a column that the modules grid lists, joined with commas.</summary>
+    Private Function Listed(ByVal column As String) As String
+        Return String.Join(",", CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Cast(Of Object).Select(Function(r) Convert.ToString(r.GetCellValue(column)).Trim()))
+    End Function
+
+    ''' <summary>Edit on the modules grid's row whose column holds value; the screen it docks in the container.</summary>
+    Private Function EditRow(ByVal container As Control, ByVal column As String, ByVal value As String) As Control
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
+        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue(column)).Trim() = value)
+        ClickTool("Modules", "modulesEdit")
+        Return container.Controls(0)
+    End Function
+
+    ''' <summary>The contracts' list as the Session Contracts tree item opens it; the screens' container.</summary>
     Private Function ContractList() As Control
-        Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon
-        ribbon.SelectedTab = ribbon.Tabs("Modules")
-        Dim container As Control = OpenItem("SESSCON", "GarraRia.frmGrid.PAYCON.JSSessionContracts.frmSessionContracts")
-        Result("listed", String.Join(",", CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Cast(Of Object).Select(Function(r) r.GetCellValue("DESCRIPTION"))))
+        Dim container As Control = OpenList("SESSCON", "GarraRia.frmGrid.PAYCON.JSSessionContracts.frmSessionContracts")
+        Result("listed", Listed("DESCRIPTION"))
         Return container
     End Function
 
-    ''' <summary>New on the contracts' list opens an empty contract docked with the Form tab, whose Save writes it with its dates.</summary>
+    ''' <summary>New on the contracts' list opens an empty contract docked with the Form tab, whose Save writes it with its dates and lists it.</summary>
     Private Sub ContractNewFromDesktop()
         HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '901'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '901'", "")
@@ -388,20 +410,28 @@ Partial Module Driver
         CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = "1"
         ClickTool("Form", "formSave")
         Result("inserted", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', (SELECT COUNT(*) FROM PAYCONDET WHERE CONTRACT_ID = '901')) FROM PAYCON WHERE CODE_ID = '901'"))
+        Result("relisted", Listed("DESCRIPTION"))
     End Sub
 
     ''' <summary>Edit on a contract's row opens it docked with its record and the Form tab, whose Save writes the amendment.</summary>
     Private Sub ContractEditFromDesktop()
         HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE CODE_ID = '1'", "")
-        Dim container As Control = ContractList()
-        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
-        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) CStr(r.GetCellValue("CODE_ID")).Trim() = "1")
-        ClickTool("Modules", "modulesEdit")
-        Dim frm As Control = container.Controls(0)
+        Dim frm As Control = EditRow(ContractList(), "CODE_ID", "1")
         Result("edited", frm.Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible & " " & FindControl(frm, "txtDESCRIPTION").Text)
         FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery (advanced)"
         ClickTool("Form", "formSave")
         Result("amended", Sql("SELECT DESCRIPTION FROM PAYCON WHERE CODE_ID = '1'"))
+    End Sub
+
+    ''' <summary>The Accident Records tree item lists the accidents; Edit on an accident's row opens it docked with its record.</summary>
+    Private Sub AccidentEditFromDesktop()
+        Dim seqId As String = NewAccident("Ivy Lane")
+        Dim container As Control = OpenList("Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord")
+        Result("listed", Listed("ACC_NAME"))
+        Dim frm As frmDrarovikMaint = EditRow(container, "SEQ_ID", seqId)
+        Result("edited", frm.Name & " " & frm.Mode & " " & (frm.KeyValue = seqId) & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible & " " & FindControl(frm, "txtNAME").Text & " " & FindControl(frm, "dtpINC_DATE").Text)
+        OnDialog(Sub() ClickTool("Form", "formClose"))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
     ''' <summary>
