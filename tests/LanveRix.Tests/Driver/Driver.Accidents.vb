@@ -301,7 +301,8 @@ Partial Module Driver
 
     ''' <summary>The seeded contract's dates as the seed leaves them: one booked, two open.</summary>
     Private Sub SeededContractDates()
-        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '1'", "")
+        ' (the ids it takes may have gone to another contract's dates in an earlier job)
+        HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '1' OR SEQ_ID IN (1, 2, 3)", "")
         HRDataFunctions.gfncExecute("INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O')", "")
     End Sub
 
