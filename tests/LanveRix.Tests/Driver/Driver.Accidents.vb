@@ -306,6 +306,16 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) VALUES ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O')", "")
     End Sub
 
+    ''' <summary>A contract of employee E101 typed into the contract screen: its code, description, dates and weekday.</summary>
+    Private Sub FillContract(ByVal frm As Control, ByVal code As String, ByVal description As String, ByVal first As Date, ByVal last As Date, ByVal day As String)
+        FindControl(frm, "txtCODE_ID").Text = code
+        FindControl(frm, "txtEMP_ID").Text = "E101"
+        FindControl(frm, "txtDESCRIPTION").Text = description
+        FindControl(frm, "dtpSTART_DATE").Text = first.ToShortDateString()
+        FindControl(frm, "dtpEND_DATE").Text = last.ToShortDateString()
+        CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = day
+    End Sub
+
     ''' <summary>The seeded contract loads with its dates and an amended description is saved; a new contract gets its weekly dates.</summary>
     Private Sub ContractLoadSave()
         HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE VARIATION_ID = 'SELV' AND CODE_ID = '1'", "")
@@ -320,12 +330,7 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '900'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '900'", "")
         OnContract("I", "", Sub(frm)
-                                FindControl(frm, "txtCODE_ID").Text = "900"
-                                FindControl(frm, "txtEMP_ID").Text = "E101"
-                                FindControl(frm, "txtDESCRIPTION").Text = "Saturday drawing"
-                                FindControl(frm, "dtpSTART_DATE").Text = New Date(2026, 1, 3).ToShortDateString()
-                                FindControl(frm, "dtpEND_DATE").Text = New Date(2026, 1, 17).ToShortDateString()
-                                CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = "6"
+                                FillContract(frm, "900", "Saturday drawing", New Date(2026, 1, 3), New Date(2026, 1, 17), "6")
                                 frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
                             End Sub)
         Result("inserted", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID) FROM PAYCON WHERE CODE_ID = '900'"))
@@ -403,12 +408,7 @@ Partial Module Driver
         ClickTool("Modules", "modulesNew")
         Dim frm As Control = container.Controls(0)
         Result("new", frm.Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible)
-        FindControl(frm, "txtCODE_ID").Text = "901"
-        FindControl(frm, "txtEMP_ID").Text = "E101"
-        FindControl(frm, "txtDESCRIPTION").Text = "Monday life drawing"
-        FindControl(frm, "dtpSTART_DATE").Text = New Date(2026, 2, 2).ToShortDateString()
-        FindControl(frm, "dtpEND_DATE").Text = New Date(2026, 2, 9).ToShortDateString()
-        CType(FindControl(frm, "cboDAY_NUMBER"), ComboBox).SelectedValue = "1"
+        FillContract(frm, "901", "Monday life drawing", New Date(2026, 2, 2), New Date(2026, 2, 9), "1")
         ClickTool("Form", "formSave")
         Result("inserted", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', (SELECT COUNT(*) FROM PAYCONDET WHERE CONTRACT_ID = '901')) FROM PAYCON WHERE CODE_ID = '901'"))
         Result("relisted", Listed("DESCRIPTION"))
