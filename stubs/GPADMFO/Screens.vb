@@ -257,7 +257,7 @@ Friend Module Screens
             Dim value As Object = If(rs.EOF, String.Empty, rs.Fields(field).Value)
             boxes.Add(New Label With {.Text = field, .Dock = DockStyle.Top})
             boxes.Add(New TextBox With {.Name = field, .Dock = DockStyle.Top, .ReadOnly = mode = "E",
-                                        .Text = If(TypeOf value Is Date, CDate(value).ToShortDateString(), RTrim(If(IsDBNull(value), String.Empty, CStr(value))))})
+                                        .Text = If(rs.EOF, String.Empty, If(TypeOf value Is Date, CDate(value).ToShortDateString(), Column(rs, field)))})
         Next
         Using frm As Form = Dialog(caption, boxes.ToArray())
             If frm.ShowDialog() <> DialogResult.OK OrElse mode = "E" Then Exit Sub
