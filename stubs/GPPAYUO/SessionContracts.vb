@@ -4,7 +4,7 @@
 ' contract into the list, I/A save it and, when its schedule (dates, day, occurrences) is new or
 ' changed, lay out its open dates (status O) weekly from START_DATE on DAY_NUMBER (1 Monday .. 7
 ' Sunday) up to END_DATE, or OCCURENCES times; D deletes it with its dates; DD deletes one open date
-' (DELETE_DATE).
+' (DELETE_DATE). I writes nothing and returns False when the contract exists.
 Imports System.Globalization
 Imports System.Runtime.InteropServices
 
@@ -38,6 +38,7 @@ Namespace GPPAYUO
                     args("U_VERSION") = "!"
                     Const Schedule As String = "SELECT START_DATE, END_DATE, DAY_NUMBER, OCCURENCES FROM PAYCON" & Contract
                     Dim before = Rows(Schedule, "@V", strVariation, "@C", strCode)
+                    If before.Rows.Count > 0 AndAlso UCase(Trim(Arg(args, "MODE"))) = "I" Then Return False
                     WriteRow("PAYCON", key, args)
                     If before.Rows.Count = 0 OrElse Not before.Rows(0).ItemArray.SequenceEqual(Rows(Schedule, "@V", strVariation, "@C", strCode).Rows(0).ItemArray) Then subLayOutDates(strVariation, strCode, args)
                     Return True

@@ -110,6 +110,15 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub NewWithAnExistingContractsCodeWritesNothing()
+        Dim results = Drive("ContractNewWithATakenCode")
+        Assert.Equal("", results("shown"))
+        Assert.Equal("True", results("open"))
+        Assert.Equal("Evening pottery", results("contract"))
+        Assert.Equal("06/01 B,13/01 O,20/01 O", results("dates"))
+    End Sub
+
+    <Fact>
     Public Sub NewOnTheContractsListOpensTheContractDockedAndItsSaveWritesIt()
         Dim results = Drive("ContractNewFromDesktop")
         Assert.Contains("Evening pottery", results("listed"))

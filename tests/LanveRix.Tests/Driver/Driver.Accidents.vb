@@ -355,6 +355,20 @@ Partial Module Driver
         Result("note", Sql("SELECT NOTE_TEXT FROM ADMNOTE WHERE SEQ_ID = (SELECT NOTE_ID FROM PAYCONDET WHERE CONTRACT_ID = '1' AND SEQ_ID = 2)"))
     End Sub
 
+    ''' <summary>New on the contracts' list typed with the seeded contract's code: its Save writes nothing and the screen stays.</summary>
+    Private Sub ContractNewWithATakenCode()
+        HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE CODE_ID = '1'", "")
+        SeededContractDates()
+        Dim container As Control = ContractList()
+        ClickTool("Modules", "modulesNew")
+        Dim frm As Control = container.Controls(0)
+        FillContract(frm, "1", "Friday printmaking", New Date(2026, 3, 6), New Date(2026, 3, 20), "5")
+        Result("shown", OnDialog(Sub() ClickTool("Form", "formSave")))
+        Result("open", container.Controls.Contains(frm))
+        Result("contract", Sql("SELECT DESCRIPTION FROM PAYCON WHERE CODE_ID = '1'"))
+        Result("dates", Sql("SELECT GROUP_CONCAT(CONCAT(DATE_FORMAT(CONT_DATE, '%d/%m'), ' ', STATUS_ID) ORDER BY CONT_DATE) FROM PAYCONDET WHERE CONTRACT_ID = '1'"))
+    End Sub
+
 #End Region
 
 #Region "Session Contracts and Accident Records from the desktop (issue 29)"
