@@ -216,10 +216,9 @@ Partial Public Class frmMain
                 MainToolbarManager.Ribbon.SelectedTab = MainToolbarManager.Ribbon.Tabs("Form")
             End With
 
-            ' Disables every tab except the last one, so the Form tab must be the last tab in the
-            ' ribbon.
-            For n As Integer = 0 To MainToolbarManager.Ribbon.Tabs.Count - 2
-                MainToolbarManager.Ribbon.Tabs(n).UIElement.Enabled = False
+            ' Disables every tab except the Form tab, wherever it stands in the ribbon.
+            For n As Integer = 0 To MainToolbarManager.Ribbon.Tabs.Count - 1
+                If MainToolbarManager.Ribbon.Tabs(n).Key <> "Form" Then MainToolbarManager.Ribbon.Tabs(n).UIElement.Enabled = False
             Next n
 
             Me.modulesExplorerBar.Enabled = False
@@ -422,8 +421,8 @@ Partial Public Class frmMain
             ' A form docked from the tree (not from a grid) opened no Form tab: nothing to restore.
             If .Tag Is Nothing Then Exit Sub
 
-            For n As Integer = 0 To MainToolbarManager.Ribbon.Tabs.Count - 2
-                MainToolbarManager.Ribbon.Tabs(n).UIElement.Enabled = True
+            For n As Integer = 0 To MainToolbarManager.Ribbon.Tabs.Count - 1
+                If MainToolbarManager.Ribbon.Tabs(n).Key <> "Form" Then MainToolbarManager.Ribbon.Tabs(n).UIElement.Enabled = True
             Next n
 
             ribbonScreenFactory(.Tag).ExplorerBar.Enabled = True

@@ -123,6 +123,7 @@ Partial Public Class DesktopTests
         Dim results = Drive("ContractEditFromDesktop")
         Assert.Equal("frmSessionContracts True Evening pottery", results("edited"))
         Assert.Equal("Evening pottery (advanced)", results("amended"))
+        Assert.Equal("SplitContainer2 False", results("closed"))
     End Sub
 
     <Fact>

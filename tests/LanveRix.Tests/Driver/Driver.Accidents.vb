@@ -359,12 +359,21 @@ Partial Module Driver
 
 #Region "Session Contracts and Accident Records from the desktop (issue 29)"
 
-    ''' <summary>A click on a tool of a tab of the desktop's ribbon, as the toolbar raises it.</summary>
+    ''' <summary>
+    ''' A user's click on a tool of a tab of the desktop's ribbon: the mouse moved, pressed and let
+    ''' go over its button shown on the tab's page, which a greyed page or button ignores (Mono's
+    ''' PerformClick clicks it all the same).
+    ''' </summary>
     Private Sub ClickTool(ByVal tab As String, ByVal key As String)
-        Dim manager As Object = Member(desktop, "MainToolbarManager")
-        For Each group As Object In manager.Ribbon.Tabs(tab).Groups
+        For Each group As Object In Member(desktop, "MainToolbarManager").Ribbon.Tabs(tab).Groups
             For Each tool As Object In group.Tools
-                If tool.Key = key Then Run(manager, "ToolClicked", tool) : Application.DoEvents() : Exit Sub
+                If tool.Key <> key Then Continue For
+                Dim item As ToolStripItem = Member(tool, "Item")
+                Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
+                For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                    Run(item.Owner, name, mouse)
+                Next
+                Application.DoEvents() : Exit Sub
             Next
         Next
     End Sub
@@ -414,14 +423,18 @@ Partial Module Driver
         Result("relisted", Listed("DESCRIPTION"))
     End Sub
 
-    ''' <summary>Edit on a contract's row opens it docked with its record and the Form tab, whose Save writes the amendment.</summary>
+    ''' <summary>Edit on a contract's row opens it docked with its record and the Form tab, whose Save writes the amendment and whose Close returns to the list.</summary>
     Private Sub ContractEditFromDesktop()
         HRDataFunctions.gfncExecute("UPDATE PAYCON SET DESCRIPTION = 'Evening pottery' WHERE CODE_ID = '1'", "")
-        Dim frm As Control = EditRow(ContractList(), "CODE_ID", "1")
+        Dim container As Control = ContractList()
+        Dim frm As Control = EditRow(container, "CODE_ID", "1")
         Result("edited", frm.Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible & " " & FindControl(frm, "txtDESCRIPTION").Text)
         FindControl(frm, "txtDESCRIPTION").Text = "Evening pottery (advanced)"
         ClickTool("Form", "formSave")
         Result("amended", Sql("SELECT DESCRIPTION FROM PAYCON WHERE CODE_ID = '1'"))
+        EditRow(container, "CODE_ID", "1")
+        ClickTool("Form", "formClose")
+        Result("closed", container.Controls(0).Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible)
     End Sub
 
     ''' <summary>The Accident Records tree item lists the accidents; Edit on an accident's row opens it docked with its record.</summary>
