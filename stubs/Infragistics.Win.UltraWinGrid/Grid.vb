@@ -803,7 +803,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 For Each c As UltraGridColumn In band.SortedColumns.Cast(Of UltraGridColumn).ToList()
                     If c IsNot col AndAlso Not c.IsGroupByColumn Then band.SortedColumns.Remove(c)
                 Next
-                If Not band.SortedColumns.Exists(col.Key) Then band.SortedColumns.Add(col, SortOrder = SortOrder.Descending)
+                If Not band.SortedColumns.Exists(col.Key) OrElse (col.SortIndicator = SortIndicator.Descending) <> (SortOrder = SortOrder.Descending) Then band.SortedColumns.Add(col, SortOrder = SortOrder.Descending)
             End If
             If EventManager.IsEnabled(GridEventIds.AfterSortChange) Then RaiseEvent AfterSortChange(Me, New BandEventArgs(band))
         End Sub

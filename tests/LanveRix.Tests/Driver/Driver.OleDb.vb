@@ -74,17 +74,26 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
-    ''' Save Grid on a query's grid: the columns' order, widths and sorting are stored in the query's
-    ''' ADMGRIDD rows, and a fresh grid loads the query with them.
+    ''' Save Grid on a query's grid in the Queries tab: the columns' order, widths and sorting (a header
+    ''' clicked twice sorts descending) are stored in the query's ADMGRIDD rows, and a fresh grid loads
+    ''' the query with them.
     ''' </summary>
     Private Sub GridSave()
+        Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon
+        ribbon.SelectedTab = ribbon.Tabs("Queries")
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
         grid.Tag = New Dictionary(Of String, String) From {{"queryId", "1001"}}
         Run(desktop, "LoadDataIntoGrid", grid)
         Dim columns As Infragistics.Win.UltraWinGrid.ColumnsCollection = grid.DisplayLayout.Bands(0).Columns
         columns("KNOWNAS").Header.VisiblePosition = 0
         columns("KNOWNAS").Width = 180
-        columns("STATUS_ID").SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Descending
+        ' STATUS_ID sorted descending by two clicks on its header, sent as the user's clicks reach the grid.
+        Dim header As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("STATUS_ID").Index, -1, False)
+        Dim at As New IntPtr((header.Y + 5) << 16 Or (header.X + 5))
+        For click As Integer = 1 To 2
+            Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at))
+            Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
+        Next
         Try
             Result("message", OnDialog(Sub() Run(desktop, "GridToolClick", "queriesGridSave", grid)))
             Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION, ' ', COLUMN_WIDTH, ' ', COLUMN_SORTING) ORDER BY COLUMN_POSITION) from ADMGRIDD where CODE_ID = '1001'"))
