@@ -697,7 +697,8 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ' Band 0 takes the bound columns; InitializeLayout then InitializeRow for each row follow.
+        ' Band 0 keeps the bound columns of the new data source alone (no other column, nor its sort
+        ' entry); InitializeLayout then InitializeRow for each row follow.
         Protected Overrides Sub OnDataBindingComplete(ByVal e As DataGridViewBindingCompleteEventArgs)
             MyBase.OnDataBindingComplete(e)
             If mBinding OrElse e.ListChangedType <> ComponentModel.ListChangedType.Reset Then Return
@@ -705,7 +706,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Try
                 Dim band As UltraGridBand = mLayout.Bands(0)
                 For Each c As UltraGridColumn In band.Columns.ToList()
-                    If c.GridColumn Is Nothing OrElse c.GridColumn.DataGridView Is Nothing Then band.Columns.Remove(c)
+                    If c.GridColumn Is Nothing OrElse c.GridColumn.DataPropertyName = "" OrElse Not Columns.Contains(c.GridColumn) Then band.Columns.Remove(c) : band.SortedColumns.Remove(c)
                 Next
                 For Each gc As DataGridViewColumn In Columns
                     Dim key As String = If(gc.DataPropertyName <> "", gc.DataPropertyName, gc.Name)

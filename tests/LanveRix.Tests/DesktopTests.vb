@@ -84,6 +84,15 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub QueryWithoutTheSortedColumnOpensWithItsOwnColumns()
+        Dim results = Drive("QueriesSortThenOther")
+        Assert.Equal("Ascending", results("sorted"))
+        Assert.Equal("Emp Id,Surname", results("columns"))
+        Assert.Equal("E100,E101", results("rows"))
+        Assert.Equal("PNLEMPMST.EMP_ID 1,PNLEMPMST.SURNAME 2", results("saved"))
+    End Sub
+
+    <Fact>
     Public Sub QueryExportsAreListed()
         Assert.Equal("Staff list", Drive("Exports")("exports"))
     End Sub

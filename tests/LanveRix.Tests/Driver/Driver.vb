@@ -233,6 +233,45 @@ Module Driver
         Result("advancedOptions", OnDialog(Sub() forms.LaunchDotNetForm("GarraRia", "frmAdvancedQueryOptions", Nothing, Nothing, "A", "ADMIN", "1001")))
     End Sub
 
+    ''' <summary>A left click on the Queries bar's item of that text (the bar acts on the button's release).</summary>
+    Private Sub ClickQuery(ByVal bar As UltraExplorerBar, ByVal text As String)
+        Run(All(bar).First(Function(c) TypeOf c Is Label AndAlso c.Text = text), "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' On the Queries tab a column of a saved query is sorted by a click on its header, then a second
+    ''' query without that column is opened: the grid shows that query's rows and columns alone, and
+    ''' Save Grid stores its columns' positions with no gap.
+    ''' </summary>
+    Private Sub QueriesSortThenOther()
+        ' A second query of 1001's table without its KNOWNAS column, under a code drawn as the program draws one.
+        Dim code As String = HRGlobalDefinitions.GRID_ID()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE, ACCESS_BY_ALL, APPLY_ACCESS_FILTER, GROUP_CODE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST', 'Staff names', 'Q', 'N', 'N', 'STD')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST.EMP_ID', 'Y', 1, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.SURNAME', 'Y', 2, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.STATUS_ID', 'N', 3, '=', 'A')")
+        Try
+            Dim manager As Object = Member(desktop, "MainToolbarManager")
+            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+            Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+            bar.SelectedGroup = bar.Groups("STD ADMIN")
+            ClickQuery(bar, "All staff")
+            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
+            Dim header As Rectangle = grid.GetCellDisplayRectangle(grid.Columns("KNOWNAS").Index, -1, False)
+            Dim click As New MouseEventArgs(MouseButtons.Left, 1, header.X + header.Width \ 2, header.Y + header.Height \ 2, 0)
+            Run(grid, "OnMouseDown", click) : Run(grid, "OnMouseUp", click) : Run(grid, "OnMouseClick", click)
+            Result("sorted", grid.DisplayLayout.Bands(0).Columns("KNOWNAS").SortIndicator.ToString())
+
+            ClickQuery(bar, "Staff names")
+            Result("columns", String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText)))
+            Result("rows", String.Join(",", grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.GetCellValue("EMP_ID"))))
+            OnDialog(Sub() ClickTool("Queries", "queriesGridSave"))
+            Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION) ORDER BY ITEM_ID) from ADMGRIDD where CODE_ID = '" & code & "' and INCLUDE_YN = 'Y'"))
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDD WHERE CODE_ID = '" & code & "'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDH WHERE CODE_ID = '" & code & "'")
+        End Try
+    End Sub
+
     ''' <summary>A query's saved exports listed in the export screen.</summary>
     Private Sub Exports()
         Using frm As New LanveRix.frmQueryExportList
