@@ -42,9 +42,10 @@ Partial Public Class DesktopTests
     Public Sub GridLayoutIsSavedForTheQuerysColumnsAndComesBackInAFreshLoad()
         Dim results = Drive("GridSave")
         Assert.Equal("Grid definition saved.", results("message"))
-        ' KNOWNAS moved first and widened to 180 pixels (2700 twips), STATUS_ID sorted descending by two header clicks.
-        Assert.Equal("PNLEMPMST.KNOWNAS 1 2700 N,PNLEMPMST.EMP_ID 2 1500 N,PNLEMPMST.STATUS_ID 3 1500 D", results("saved"))
-        Assert.Equal("KNOWNAS 180 None,EMP_ID 100 None,STATUS_ID 100 Descending", results("loaded"))
+        ' KNOWNAS moved first and widened to 180 pixels (2700 twips), EMP_ID sorted descending by two header clicks.
+        Assert.Equal("PNLEMPMST.KNOWNAS 1 2700 N,PNLEMPMST.EMP_ID 2 1500 D,PNLEMPMST.STATUS_ID 3 1500 N", results("saved"))
+        Assert.Equal("KNOWNAS 180 None,EMP_ID 100 Descending,STATUS_ID 100 None", results("loaded"))
+        Assert.Equal("E101,E100", results("rows"))
     End Sub
 
 End Class

@@ -87,13 +87,9 @@ Partial Module Driver
         Dim columns As Infragistics.Win.UltraWinGrid.ColumnsCollection = grid.DisplayLayout.Bands(0).Columns
         columns("KNOWNAS").Header.VisiblePosition = 0
         columns("KNOWNAS").Width = 180
-        ' STATUS_ID sorted descending by two clicks on its header, sent as the user's clicks reach the grid.
-        Dim header As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("STATUS_ID").Index, -1, False)
-        Dim at As New IntPtr((header.Y + 5) << 16 Or (header.X + 5))
-        For click As Integer = 1 To 2
-            Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at))
-            Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
-        Next
+        ' EMP_ID sorted descending by two clicks on its header.
+        ClickHeader(grid, "EMP_ID")
+        ClickHeader(grid, "EMP_ID")
         Try
             Result("message", OnDialog(Sub() Run(desktop, "GridToolClick", "queriesGridSave", grid)))
             Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION, ' ', COLUMN_WIDTH, ' ', COLUMN_SORTING) ORDER BY COLUMN_POSITION) from ADMGRIDD where CODE_ID = '1001'"))
@@ -101,6 +97,7 @@ Partial Module Driver
             Run(desktop, "LoadDataIntoGrid", fresh)
             Result("loaded", String.Join(",", fresh.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).
                 OrderBy(Function(c) c.Header.VisiblePosition).Select(Function(c) c.Key & " " & c.Width & " " & c.SortIndicator.ToString())))
+            Result("rows", String.Join(",", fresh.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.GetCellValue("EMP_ID"))))
         Finally
             HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_POSITION = CASE ITEM_ID WHEN 'PNLEMPMST.EMP_ID' THEN 1 WHEN 'PNLEMPMST.KNOWNAS' THEN 2 ELSE 3 END, COLUMN_WIDTH = NULL, COLUMN_SORTING = NULL, COLUMN_GROUPING = NULL WHERE CODE_ID = '1001'")
         End Try

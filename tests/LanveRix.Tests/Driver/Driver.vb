@@ -131,6 +131,14 @@ Module Driver
         Return Nothing
     End Function
 
+    ''' <summary>A left click on a grid's column header, sent to the grid as the user's click reaches it.</summary>
+    Private Sub ClickHeader(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal column As String)
+        Dim header As Rectangle = grid.GetCellDisplayRectangle(grid.Columns(column).Index, -1, False)
+        Dim at As New IntPtr((header.Y + 5) << 16 Or (header.X + 5))
+        Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at))
+        Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
+    End Sub
+
     Private ReadOnly Property Xml As LanveRix.XmlQueries
         Get
             Return Member(Member(desktop, "DrarovikEnv"), "Xml")
@@ -256,9 +264,7 @@ Module Driver
             bar.SelectedGroup = bar.Groups("STD ADMIN")
             ClickQuery(bar, "All staff")
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
-            Dim header As Rectangle = grid.GetCellDisplayRectangle(grid.Columns("KNOWNAS").Index, -1, False)
-            Dim click As New MouseEventArgs(MouseButtons.Left, 1, header.X + header.Width \ 2, header.Y + header.Height \ 2, 0)
-            Run(grid, "OnMouseDown", click) : Run(grid, "OnMouseUp", click) : Run(grid, "OnMouseClick", click)
+            ClickHeader(grid, "KNOWNAS")
             Result("sorted", grid.DisplayLayout.Bands(0).Columns("KNOWNAS").SortIndicator.ToString())
 
             ClickQuery(bar, "Staff names")
