@@ -403,9 +403,9 @@ Partial Module Driver
         Return OpenNode(moduleId, key)
     End Function
 
-    ''' <summary>The values of a column that the modules grid lists, joined with commas.</summary>
-    Private Function Listed(ByVal column As String) As String
-        Return String.Join(",", CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Cast(Of Object).Select(Function(r) Convert.ToString(r.GetCellValue(column)).Trim()))
+    ''' <summary>The values of a column that the modules grid (or the grid given) lists, joined with commas.</summary>
+    Private Function Listed(ByVal column As String, Optional ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid = Nothing) As String
+        Return String.Join(",", If(grid, CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid)).Rows.Cast(Of Object).Select(Function(r) Convert.ToString(r.GetCellValue(column)).Trim()))
     End Function
 
     ''' <summary>Edit on the modules grid's row whose column holds value; the screen it docks in the container.</summary>

@@ -97,7 +97,7 @@ Partial Module Driver
             Run(desktop, "LoadDataIntoGrid", fresh)
             Result("loaded", String.Join(",", fresh.DisplayLayout.Bands(0).Columns.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridColumn).Where(Function(c) Not c.Hidden).
                 OrderBy(Function(c) c.Header.VisiblePosition).Select(Function(c) c.Key & " " & c.Width & " " & c.SortIndicator.ToString())))
-            Result("rows", String.Join(",", fresh.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.GetCellValue("EMP_ID"))))
+            Result("rows", Listed("EMP_ID", fresh))
         Finally
             HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_POSITION = CASE ITEM_ID WHEN 'PNLEMPMST.EMP_ID' THEN 1 WHEN 'PNLEMPMST.KNOWNAS' THEN 2 ELSE 3 END, COLUMN_WIDTH = NULL, COLUMN_SORTING = NULL, COLUMN_GROUPING = NULL WHERE CODE_ID = '1001'")
         End Try

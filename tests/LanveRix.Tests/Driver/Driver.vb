@@ -269,7 +269,7 @@ Module Driver
 
             ClickQuery(bar, "Staff names")
             Result("columns", String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText)))
-            Result("rows", String.Join(",", grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.GetCellValue("EMP_ID"))))
+            Result("rows", Listed("EMP_ID", grid))
             OnDialog(Sub() ClickTool("Queries", "queriesGridSave"))
             Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION) ORDER BY ITEM_ID) from ADMGRIDD where CODE_ID = '" & code & "' and INCLUDE_YN = 'Y'"))
         Finally
