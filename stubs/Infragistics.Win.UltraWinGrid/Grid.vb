@@ -697,16 +697,19 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ' Band 0 keeps the bound columns of the new data source alone (no other column, nor its sort
-        ' entry); InitializeLayout then InitializeRow for each row follow.
+        ' Band 0 keeps the bound columns of the new data source; the unbound columns added to it stay
+        ' while the source has the same fields (a reload) and go when they differ. A column that goes
+        ' takes its sort entry. InitializeLayout then InitializeRow for each row follow.
         Protected Overrides Sub OnDataBindingComplete(ByVal e As DataGridViewBindingCompleteEventArgs)
             MyBase.OnDataBindingComplete(e)
             If mBinding OrElse e.ListChangedType <> ComponentModel.ListChangedType.Reset Then Return
             mBinding = True
             Try
                 Dim band As UltraGridBand = mLayout.Bands(0)
+                Dim fields As List(Of String) = Columns.Cast(Of DataGridViewColumn).Select(Function(g) g.DataPropertyName).ToList()
+                Dim reload As Boolean = band.Columns.All(Function(c) c.GridColumn Is Nothing OrElse c.GridColumn.DataPropertyName = "" OrElse fields.Contains(c.GridColumn.DataPropertyName))
                 For Each c As UltraGridColumn In band.Columns.ToList()
-                    If c.GridColumn Is Nothing OrElse c.GridColumn.DataPropertyName = "" OrElse Not Columns.Contains(c.GridColumn) Then band.Columns.Remove(c) : band.SortedColumns.Remove(c)
+                    If c.GridColumn Is Nothing OrElse (c.GridColumn.DataPropertyName = "" AndAlso Not reload) OrElse Not Columns.Contains(c.GridColumn) Then band.Columns.Remove(c) : band.SortedColumns.Remove(c)
                 Next
                 For Each gc As DataGridViewColumn In Columns
                     Dim key As String = If(gc.DataPropertyName <> "", gc.DataPropertyName, gc.Name)
