@@ -86,6 +86,8 @@ Partial Public Class DesktopTests
         Dim results = Drive("AccidentEditFromDesktop")
         Assert.Contains("Ivy Lane", results("listed").Split(","c))
         Assert.Equal("frmAccidentRecord A True True Ivy Lane 10/12/2026", results("edited"))
+        ' Save closes the screen (the Form tab goes) and the reloaded list has the edited row active.
+        Assert.Equal("True False", results("saved"))
     End Sub
 
     <Fact>

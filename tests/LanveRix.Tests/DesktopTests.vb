@@ -57,6 +57,14 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub EmploymentHistoryReloadedAfterEditAndCancelTakesAClickOnAnotherRow()
+        Dim results = Drive("EmploymentHistoryEditCancel")
+        Assert.Equal("Teacher,Tutor", results("listed"))
+        Assert.Equal("frmMPNL105", results("screen"))
+        Assert.Equal("Tutor", results("active"))
+    End Sub
+
+    <Fact>
     Public Sub EmployeeSummaryShowsTheSelectedEmployee()
         Dim results = Drive("Summary")
         Assert.Equal("1", results("rows"))

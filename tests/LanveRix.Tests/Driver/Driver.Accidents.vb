@@ -408,10 +408,10 @@ Partial Module Driver
         Return String.Join(",", If(grid, CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid)).Rows.Cast(Of Object).Select(Function(r) Convert.ToString(r.GetCellValue(column)).Trim()))
     End Function
 
-    ''' <summary>Edit on the modules grid's row whose column holds value; the screen it docks in the container.</summary>
+    ''' <summary>Edit on the modules grid's row whose column holds value, the row clicked; the screen it docks in the container.</summary>
     Private Function EditRow(ByVal container As Control, ByVal column As String, ByVal value As String) As Control
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
-        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue(column)).Trim() = value)
+        ClickHeader(grid, grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key, grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue(column)).Trim() = value).Index)
         ClickTool("Modules", "modulesEdit")
         Return container.Controls(0)
     End Function
@@ -451,14 +451,15 @@ Partial Module Driver
         Result("closed", container.Controls(0).Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible)
     End Sub
 
-    ''' <summary>The Accident Records tree item lists the accidents; Edit on an accident's row opens it docked with its record.</summary>
+    ''' <summary>The Accident Records tree item lists the accidents; Edit on an accident's row (clicked) opens it docked with its record, whose Save closes it and reloads the list with that row active.</summary>
     Private Sub AccidentEditFromDesktop()
         Dim seqId As String = NewAccident("Ivy Lane")
         Dim container As Control = OpenList("Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord")
         Result("listed", Listed("ACC_NAME"))
         Dim frm As frmDrarovikMaint = EditRow(container, "SEQ_ID", seqId)
         Result("edited", frm.Name & " " & frm.Mode & " " & (frm.KeyValue = seqId) & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible & " " & FindControl(frm, "txtNAME").Text & " " & FindControl(frm, "dtpINC_DATE").Text)
-        OnDialog(Sub() ClickTool("Form", "formClose"))
+        ClickTool("Form", "formSave")
+        Result("saved", (CType(Member(desktop, "modulesGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).ActiveRow.GetCellValue("SEQ_ID") = seqId) & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible)
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 

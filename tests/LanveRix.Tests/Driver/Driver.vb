@@ -131,10 +131,10 @@ Module Driver
         Return Nothing
     End Function
 
-    ''' <summary>A left click on a grid's column header, sent to the grid as the user's click reaches it.</summary>
-    Private Sub ClickHeader(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal column As String)
-        Dim header As Rectangle = grid.GetCellDisplayRectangle(grid.Columns(column).Index, -1, False)
-        Dim at As New IntPtr((header.Y + 5) << 16 Or (header.X + 5))
+    ''' <summary>A left click on a grid's column header (or on that column's cell of the row given), sent to the grid as the user's click reaches it.</summary>
+    Private Sub ClickHeader(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal column As String, Optional ByVal row As Integer = -1)
+        Dim cell As Rectangle = grid.GetCellDisplayRectangle(grid.Columns(column).Index, row, False)
+        Dim at As New IntPtr((cell.Y + 5) << 16 Or (cell.X + 5))
         Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at))
         Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
     End Sub
@@ -193,6 +193,35 @@ Module Driver
         Dim card As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "empCard")
         Result("rows", card.Rows.Count)
         Result("employee", card.Rows(0).GetCellValue("EMP_ID"))
+    End Sub
+
+    ''' <summary>
+    ''' HR Record > Employment History of an employee with two jobs: Edit on the first row (clicked)
+    ''' opens its screen, whose Cancel reloads the list; a click on the second row then makes it active.
+    ''' </summary>
+    Private Sub EmploymentHistoryEditCancel()
+        ' The personnel module (ADM APPMODPNL) offers Employment History; set as the program sets it.
+        Dim personnel As String = HRDataFunctions.gGetParameter(String.Empty, "ADM", "APPMODPNL", "", "")
+        HRDataFunctions.gSetParameter(String.Empty, "ADM", "APPMODPNL", "Yes")
+        Try
+            Dim manager As Object = Member(desktop, "MainToolbarManager")
+            ' The HR Record tab shown as the desktop shows it when the HR record module is allowed.
+            manager.Ribbon.Tabs("HRRecord").Visible = LoadModules()("HRRecord").BBL.IsEnabled
+            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("HRRecord")
+            desktop.SelectEmployee("E211")
+            Run(desktop, "PopulateHRRecordExplorerBar")
+            Dim node As UltraTreeNode = FindNode(CType(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), UltraTree).Nodes, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+            Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("HRRecord"))
+            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
+            Result("listed", Listed("DESCRIPTION", grid))
+            Dim column As String = grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key
+            ClickHeader(grid, column, 0)
+            Result("screen", OnDialog(Sub() ClickTool("HRRecord", "hrRecordEdit"), Sub(frm) CType(frm.CancelButton, Button).PerformClick()))
+            ClickHeader(grid, column, 1)
+            Result("active", grid.ActiveRow.GetCellValue("DESCRIPTION"))
+        Finally
+            HRDataFunctions.gSetParameter(String.Empty, "ADM", "APPMODPNL", personnel)
+        End Try
     End Sub
 
     ''' <summary>The custom fields of a selected record are saved; a missing mandatory one stops the save.</summary>
