@@ -787,7 +787,7 @@ Public Module DotNetFunctions
         mfbAttachments = Attachment
         mfbSubmit = ETeach
         mfbPostGotVacancy = GetGot
-        KeySelection = Application
+        KeySelection = Defaults
         NewButtonVisible = 128
     End Enum
 

@@ -125,10 +125,25 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
-    Public Sub CandidatesNodeDocksTheCandidateScreen()
-        Dim results = DesktopTests.Drive("CandidatesNode")
-        Assert.Equal("frmCandidate E", results("docked"))
-        Assert.Equal("True", results("closed"))
+    Public Sub VacanciesAndCandidatesListsOpenTheirScreensFromTheModulesRibbon()
+        Dim results = DesktopTests.Drive("RecruitmentFromDesktop")
+        Assert.Contains("VAC001", results("vacancies").Split(","c))
+        Assert.Equal("frmVacancy I True True True", results("new"))
+        Assert.Equal("Teacher of Music", results("inserted"))
+        Assert.Equal("SplitContainer2", results("after"))
+        Assert.DoesNotContain("VAC904", results("vacancies").Split(","c))
+        Assert.Contains("VAC904", results("relisted").Split(","c))
+        Assert.Equal("frmVacancy A Teacher of Music", results("edited"))
+        Assert.Equal("Teacher of Music and Drama", results("amended"))
+        Assert.Equal("Kit Marsh", results("candidate"))
+        Assert.Equal("frmVacancy", results("back"))
+        Assert.Equal("SplitContainer2 False", results("closed"))
+        Assert.Contains("Marsh", results("candidates").Split(","c))
+        Assert.Contains("Walker", results("candidates").Split(","c))
+        Assert.Equal("True False", results("newShown"))
+        Assert.Equal("SplitContainer2", results("afterNew"))
+        Assert.Equal("frmCandidate A Marsh", results("candidateEdited"))
+        Assert.Equal("VAC904 kit.marsh@example.org", results("candidateAmended"))
     End Sub
 
 End Class

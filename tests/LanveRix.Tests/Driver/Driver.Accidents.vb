@@ -379,18 +379,23 @@ Partial Module Driver
     ''' PerformClick clicks it all the same).
     ''' </summary>
     Private Sub ClickTool(ByVal tab As String, ByVal key As String)
+        Dim item As ToolStripItem = ToolButton(tab, key)
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
+        For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            Run(item.Owner, name, mouse)
+        Next
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The button that shows a tool of a tab of the desktop's ribbon on the tab's page.</summary>
+    Private Function ToolButton(ByVal tab As String, ByVal key As String) As ToolStripItem
         For Each group As Object In Member(desktop, "MainToolbarManager").Ribbon.Tabs(tab).Groups
             For Each tool As Object In group.Tools
-                If tool.Key <> key Then Continue For
-                Dim item As ToolStripItem = Member(tool, "Item")
-                Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
-                For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-                    Run(item.Owner, name, mouse)
-                Next
-                Application.DoEvents() : Exit Sub
+                If tool.Key = key Then Return Member(tool, "Item")
             Next
         Next
-    End Sub
+        Return Nothing
+    End Function
 
     ''' <summary>
     ''' A module's list as its tree item opens it, the module opened first from its entry in the

@@ -330,20 +330,57 @@ Partial Module Driver
         Next
     End Sub
 
-    ''' <summary>The Candidates tree node docks the candidate screen (no candidate chosen yet: it says the record is not found); Close closes it.</summary>
-    Private Sub CandidatesNode()
-        Recruitment()
-        Result("messages", OnDialog(Sub()
-                                         OpenNode("Recruitment", "QuaneLia.frmCandidate")
-                                         Dim until As Date = Now.AddSeconds(2)
-                                         Do While Now < until
-                                             Application.DoEvents()
-                                         Loop
-                                     End Sub))
-        Dim frm As frmDrarovikMaint = Docked.Controls.OfType(Of frmDrarovikMaint).First()
-        Result("docked", frm.Name & " " & frm.Mode)
-        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
-        Result("closed", frm.IsDisposed)
+    ''' <summary>
+    ''' Recruitment's lists from the Modules tab by mouse: Vacancies lists the vacancies; New docks an empty
+    ''' vacancy whose Save writes it and returns to the list; Edit amends one; a candidate added on its
+    ''' candidate grid is saved from the Form tab, whose Close then returns to the list; Candidates lists
+    ''' the candidates with New greyed (its click docks nothing), and Edit amends one.
+    ''' </summary>
+    Private Sub RecruitmentFromDesktop()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC904'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACANT WHERE CODE_ID = 'VAC904'", "")
+        Dim ribbon As Object = Member(desktop, "MainToolbarManager").Ribbon
+        Dim container As Control = OpenList("Recruitment", "GarraRia.frmGrid.PNLVACANT.QuaneLia.frmVacancy")
+        Result("vacancies", Listed("CODE_ID"))
+        ClickTool("Modules", "modulesNew")
+        Dim frm As frmDrarovikMaint = container.Controls(0)
+        Result("new", frm.Name & " " & frm.Mode & " " & ribbon.Tabs("Form").Visible & " " & ToolButton("Form", "formSave").Enabled & " " & ToolButton("Form", "formClose").Enabled)
+        FindControl(frm, "txtCODE_ID").Text = "VAC904"
+        FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Music"
+        ClickTool("Form", "formSave")
+        Result("inserted", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC904'"))
+        Result("after", container.Controls(0).Name)
+        Result("relisted", Listed("CODE_ID"))
+
+        frm = EditRow(container, "CODE_ID", "VAC904")
+        WaitFor(Function() FindControl(frm, "txtCODE_ID").Text <> String.Empty)
+        Result("edited", frm.Name & " " & frm.Mode & " " & FindControl(frm, "txtDESCRIPTION").Text)
+        FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Music and Drama"
+        ClickTool("Form", "formSave")
+        Result("amended", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE CODE_ID = 'VAC904'"))
+
+        Dim vacancy As frmDrarovikMaint = EditRow(container, "CODE_ID", "VAC904")
+        Dim candidate As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
+        FindControl(candidate, "txtCAN_FORENAME").Text = "Kit"
+        FindControl(candidate, "txtCAN_SURNAME").Text = "Marsh"
+        ClickTool("Form", "formSave")
+        Dim seqId As String = Sql("SELECT SEQ_ID FROM PNLCAND WHERE VACANCY_ID = 'VAC904'")
+        Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC904'"))
+        Result("back", container.Controls(0).Name)
+        ClickTool("Form", "formClose")
+        Result("closed", container.Controls(0).Name & " " & ribbon.Tabs("Form").Visible)
+
+        container = OpenNode("Recruitment", "GarraRia.frmGrid.PNLCAND.QuaneLia.frmCandidate")
+        Result("candidates", Listed("CAN_SURNAME"))
+        Result("newShown", ToolButton("Modules", "modulesNew").Visible & " " & ToolButton("Modules", "modulesNew").Enabled)
+        ClickTool("Modules", "modulesNew")
+        Result("afterNew", container.Controls(0).Name)
+        frm = EditRow(container, "SEQ_ID", seqId)
+        WaitFor(Function() FindControl(frm, "txtCAN_SURNAME").Text <> String.Empty)
+        Result("candidateEdited", frm.Name & " " & frm.Mode & " " & FindControl(frm, "txtCAN_SURNAME").Text)
+        FindControl(frm, "txtE_MAIL").Text = "kit.marsh@example.org"
+        ClickTool("Form", "formSave")
+        Result("candidateAmended", Sql("SELECT CONCAT(VACANCY_ID, ' ', E_MAIL) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
     End Sub
 
 End Module
