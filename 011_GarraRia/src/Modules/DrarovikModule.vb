@@ -152,10 +152,12 @@ Namespace Modules
 			' Keyed by the literal "HRRecord", not by its BBL id.
 			retModuleClasses.Add("HRRecord", New HRRecord(allowedModules))
 			AddModule(retModuleClasses, New OccupationalSick(allowedModules))
+			AddModule(retModuleClasses, New P11(allowedModules))
 			AddModule(retModuleClasses, New Payroll(allowedModules))
 			AddModule(retModuleClasses, New PDF(allowedModules))
 			AddModule(retModuleClasses, New Personnel(allowedModules))
 			AddModule(retModuleClasses, New Recruitment(allowedModules))
+			AddModule(retModuleClasses, New SecurityBadges(allowedModules))
 			AddModule(retModuleClasses, New SessionContracts(allowedModules))
 			AddModule(retModuleClasses, New SIR(allowedModules))
 			AddModule(retModuleClasses, New StaffDevelopment(allowedModules))
