@@ -52,6 +52,20 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub FileMenuOffersSecurityBadgesAndP11AndNoModuleItemOpensAnotherModulesScreen()
+        Dim results = Drive("FileMenuModules")
+        For Each id As String In {"Security Badges", "P11 Management", "Personnel", "Staff Development"}
+            Assert.Equal(id, results(id & ".tab"))
+        Next
+        Assert.Equal("Security Badges", results("Security Badges.group"))
+        Assert.Equal("P11 Management", results("P11 Management.group"))
+        Assert.Equal("", results("Security Badges.items"))
+        Assert.Equal("", results("P11 Management.items"))
+        Assert.Equal("Employee List,Employee Details,Working Patterns,Categories", results("Personnel.items"))
+        Assert.Equal("Training Events", results("Staff Development.items"))
+    End Sub
+
+    <Fact>
     Public Sub EmployeeDiaryShowsTheMonthsEntries()
         Assert.Equal("2", Drive("Diary")("appointments"))
     End Sub

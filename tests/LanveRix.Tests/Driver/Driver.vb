@@ -139,6 +139,15 @@ Module Driver
         Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
     End Sub
 
+    ''' <summary>A left click on a strip's or menu's item where it is drawn: the mouse moved, pressed and let go over it.</summary>
+    Private Sub ClickItem(ByVal item As ToolStripItem)
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
+        For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            Run(item.Owner, name, mouse)
+        Next
+        Application.DoEvents()
+    End Sub
+
     Private ReadOnly Property Xml As LanveRix.XmlQueries
         Get
             Return Member(Member(desktop, "DrarovikEnv"), "Xml")
@@ -176,6 +185,38 @@ Module Driver
         Result("hrRecordNotes", FindNode(hrTree.Nodes, ".frmMADM010.A") IsNot Nothing)
         Result("hrRecordPersonal", FindNode(hrTree.Nodes, ".frmMPNL010.A") IsNot Nothing)
     End Sub
+
+    ''' <summary>
+    ''' Security Badges and P11 Management, then Personnel and Staff Development, each chosen by the
+    ''' user's clicks on the File menu, its entry shown as the desktop's start shows a module that
+    ''' the licence allows: the tab it opens, the tree's group and the tree's items.
+    ''' </summary>
+    Private Sub FileMenuModules()
+        LoadModules()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        Dim modules As String() = {"Security Badges", "P11 Management", "Personnel", "Staff Development"}
+        For Each id As String In modules
+            manager.Tools(id).SharedProps.Enabled = True
+            manager.Tools(id).SharedProps.Visible = True
+            manager.Ribbon.ApplicationMenu.ToolAreaLeft.Tools(id).InstanceProps.Visible = Infragistics.Win.DefaultableBoolean.True
+        Next
+        For Each id As String In modules
+            Dim file As ToolStripDropDownButton = CType(Member(manager, "mMenuStrip"), ToolStrip).Items(0)
+            ClickItem(file)
+            ClickItem(file.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Visible AndAlso i.Text = id))
+            Result(id & ".tab", manager.Ribbon.SelectedTab.Caption)
+            Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
+            Result(id & ".group", bar.Groups(0).Text)
+            Dim tree As UltraTree = bar.Groups(0).Container.Controls(0)
+            Result(id & ".items", String.Join(",", tree.Nodes.Cast(Of UltraTreeNode).SelectMany(Function(n) Leaves(n)).Select(Function(n) n.Text)))
+        Next
+    End Sub
+
+    ''' <summary>The nodes under node (or node itself) that hold no others: a tree's items.</summary>
+    Private Function Leaves(ByVal node As UltraTreeNode) As IEnumerable(Of UltraTreeNode)
+        If Not node.HasNodes Then Return {node}
+        Return node.Nodes.Cast(Of UltraTreeNode).SelectMany(Function(n) Leaves(n))
+    End Function
 
     ''' <summary>The selected employee's diary entries of a month fill the HR record calendar.</summary>
     Private Sub Diary()
