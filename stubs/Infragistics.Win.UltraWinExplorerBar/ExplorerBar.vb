@@ -419,6 +419,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Public ReadOnly Property EventManager As New ExplorerBarEventManager
         Private ReadOnly mOwn As New List(Of Control)
         Private mDragItem As UltraExplorerBarItem
+        Private mDragBox As Rectangle
 
         Public ReadOnly Property Groups As UltraExplorerBarGroupsCollection
         Public ReadOnly Property GroupSettings As New GroupSettings
@@ -608,7 +609,9 @@ Namespace Infragistics.Win.UltraWinExplorerBar
                 If img IsNot Nothing Then lbl.Image = img : lbl.ImageAlign = ContentAlignment.MiddleLeft : lbl.Padding = New Padding(img.Width + 2, 0, 0, 0)
                 If item Is mActiveItem OrElse item Is mCheckedItem Then lbl.Font = New Font(lbl.Font, FontStyle.Bold)
                 AddHandler lbl.MouseUp, Sub(s, e) ItemMouseUp(item, lbl, e)
-                AddHandler lbl.MouseDown, Sub(s, e) If e.Button = MouseButtons.Left AndAlso list.AllowDrop Then mDragItem = item : lbl.DoDragDrop(item, DragDropEffects.Move)
+                AddHandler lbl.MouseDown, Sub(s, e) If e.Button = MouseButtons.Left AndAlso list.AllowDrop Then mDragItem = item : mDragBox = New Rectangle(e.X - SystemInformation.DragSize.Width \ 2, e.Y - SystemInformation.DragSize.Height \ 2, SystemInformation.DragSize.Width, SystemInformation.DragSize.Height)
+                ' The drag starts once the pointer has moved beyond the drag size with the button held: a click stays a click.
+                AddHandler lbl.MouseMove, Sub(s, e) If e.Button = MouseButtons.Left AndAlso mDragItem Is item AndAlso Not mDragBox.Contains(e.Location) Then mDragItem = Nothing : lbl.DoDragDrop(item, DragDropEffects.Move)
                 list.Controls.Add(lbl)
             Next
             AddHandler list.DragEnter, Sub(s, e) e.Effect = If(e.Data.GetDataPresent(GetType(UltraExplorerBarItem)), DragDropEffects.Move, DragDropEffects.None)

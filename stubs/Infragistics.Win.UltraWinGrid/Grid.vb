@@ -541,6 +541,9 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property SyncWithCurrencyManager As Boolean = True
         Private mFilterBox As TextBox
         Private mUpdate As Integer
+        Private mHeaderPressed As DataGridViewColumn
+        Private mHeaderDragged As Boolean
+        Private mDragBox As Rectangle
 
         Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
         Public Event InitializeRow As EventHandler(Of InitializeRowEventArgs)
@@ -751,6 +754,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Me.ReadOnly = o.AllowUpdate = DefaultableBoolean.False
             AllowUserToAddRows = o.AllowAddNew = AllowAddNew.Yes OrElse o.AllowAddNew = AllowAddNew.TemplateOnBottom
             AllowUserToDeleteRows = o.AllowDelete = DefaultableBoolean.True
+            AllowUserToOrderColumns = o.AllowColMoving <> AllowColMoving.NotAllowed
             RowHeadersVisible = o.RowSelectors <> DefaultableBoolean.False
             MultiSelect = o.SelectTypeRow <> SelectType.Single AndAlso o.SelectTypeRow <> SelectType.None
             SelectionMode = If(o.CellClickAction = CellClickAction.CellSelect OrElse o.CellClickAction = CellClickAction.Edit, DataGridViewSelectionMode.CellSelect, DataGridViewSelectionMode.FullRowSelect)
@@ -794,6 +798,30 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
             MyBase.OnSelectionChanged(e)
             If EventManager.IsEnabled(GridEventIds.AfterSelectChange) Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs(GetType(UltraGridRow)))
+        End Sub
+
+        ' Mono's DataGridView moves no column by the mouse. A header pressed with the left button, dragged
+        ' beyond the drag size and let go on another column's header takes that place, unsorted, where
+        ' the layout allows column moving.
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            Dim hit As HitTestInfo = HitTest(e.X, e.Y)
+            mHeaderPressed = If(e.Button = MouseButtons.Left AndAlso hit.Type = DataGridViewHitTestType.ColumnHeader, Columns(hit.ColumnIndex), Nothing)
+            mHeaderDragged = False
+            mDragBox = New Rectangle(e.X - SystemInformation.DragSize.Width \ 2, e.Y - SystemInformation.DragSize.Height \ 2, SystemInformation.DragSize.Width, SystemInformation.DragSize.Height)
+            MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
+            If mHeaderPressed IsNot Nothing AndAlso e.Button = MouseButtons.Left AndAlso Not mDragBox.Contains(e.Location) Then mHeaderDragged = True
+            MyBase.OnMouseMove(e)
+        End Sub
+
+        Protected Overrides Sub OnColumnHeaderMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
+            If mHeaderDragged AndAlso AllowUserToOrderColumns Then
+                If Columns(e.ColumnIndex) IsNot mHeaderPressed Then CType(mHeaderPressed.Tag, UltraGridColumn).Header.VisiblePosition = Columns(e.ColumnIndex).DisplayIndex
+                Return
+            End If
+            MyBase.OnColumnHeaderMouseClick(e)
         End Sub
 
         Protected Overrides Sub OnSorted(ByVal e As EventArgs)

@@ -291,6 +291,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(ByVal value As SortIndicator)
                 mSort = value
+                If Owner IsNot Nothing Then Owner.SortedColumns.Enter(Me, value = SortIndicator.Ascending OrElse value = SortIndicator.Descending)
                 If Owner IsNot Nothing Then Owner.ApplySort()
             End Set
         End Property
@@ -451,6 +452,15 @@ Namespace Infragistics.Win.UltraWinGrid
             column.SortIndicator = If(descending, SortIndicator.Descending, SortIndicator.Ascending)
             Return column
         End Function
+
+        ' A column whose sort is set enters the list (as a header click enters it); one left unsorted leaves it.
+        Friend Sub Enter(ByVal column As UltraGridColumn, ByVal sorted As Boolean)
+            If Not sorted Then
+                mList.Remove(column)
+            ElseIf Not mList.Contains(column) Then
+                mList.Add(column)
+            End If
+        End Sub
 
         Public Sub Remove(ByVal column As UltraGridColumn)
             mList.Remove(column)

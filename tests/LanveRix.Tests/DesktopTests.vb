@@ -84,12 +84,18 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub QueryWithoutTheSortedColumnOpensWithItsOwnColumns()
+    Public Sub QueriesOpenByAClickAndKeepAMovedColumnAndTheNewSort()
         Dim results = Drive("QueriesSortThenOther")
+        ' The saved descending sort is shown; SURNAME dragged first and clicked replaces it.
+        Assert.Equal("Emp Id,Knownas Descending,Status Id,Surname", results("opened"))
+        Assert.Equal("PNLEMPMST.SURNAME 1 A,PNLEMPMST.EMP_ID 2 N,PNLEMPMST.KNOWNAS 3 N,PNLEMPMST.STATUS_ID 4 N", results("savedLayout"))
         Assert.Equal("Ascending", results("sorted"))
+        ' A query without the sorted column opens with its own columns.
         Assert.Equal("Emp Id,Surname", results("columns"))
         Assert.Equal("E100,E101", results("rows"))
         Assert.Equal("PNLEMPMST.EMP_ID 1,PNLEMPMST.SURNAME 2", results("saved"))
+        Assert.Equal("Surname Ascending,Emp Id,Knownas,Status Id", results("reopened"))
+        Assert.Equal("E101,E100", results("reopenedRows"))
     End Sub
 
     <Fact>

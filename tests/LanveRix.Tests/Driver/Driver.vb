@@ -131,12 +131,18 @@ Module Driver
         Return Nothing
     End Function
 
-    ''' <summary>A left click on a grid's column header, sent to the grid as the user's click reaches it.</summary>
-    Private Sub ClickHeader(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal column As String)
-        Dim header As Rectangle = grid.GetCellDisplayRectangle(grid.Columns(column).Index, -1, False)
-        Dim at As New IntPtr((header.Y + 5) << 16 Or (header.X + 5))
-        Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at))
-        Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at))
+    ''' <summary>
+    ''' A left click on a grid's column header, or with onto a drag of it to that column's header (pressed,
+    ''' moved there and let go), sent to the grid as the user's mouse reaches it.
+    ''' </summary>
+    Private Sub ClickHeader(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal column As String, Optional ByVal onto As String = Nothing)
+        Dim at As Func(Of String, IntPtr) = Function(c)
+                                                Dim header As Rectangle = grid.GetCellDisplayRectangle(grid.Columns(c).Index, -1, False)
+                                                Return New IntPtr((header.Y + 5) << 16 Or (header.X + 5))
+                                            End Function
+        Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at(column)))
+        Run(grid, "WndProc", Message.Create(grid.Handle, &H200, New IntPtr(1), at(If(onto, column))))
+        Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at(If(onto, column))))
     End Sub
 
     Private ReadOnly Property Xml As LanveRix.XmlQueries
@@ -241,22 +247,29 @@ Module Driver
         Result("advancedOptions", OnDialog(Sub() forms.LaunchDotNetForm("GarraRia", "frmAdvancedQueryOptions", Nothing, Nothing, "A", "ADMIN", "1001")))
     End Sub
 
-    ''' <summary>A left click on the Queries bar's item of that text (the bar acts on the button's release).</summary>
+    ''' <summary>A left click on the Queries bar's item of that text: the button pressed and let go on its label.</summary>
     Private Sub ClickQuery(ByVal bar As UltraExplorerBar, ByVal text As String)
-        Run(All(bar).First(Function(c) TypeOf c Is Label AndAlso c.Text = text), "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+        Dim label As Control = All(bar).First(Function(c) TypeOf c Is Label AndAlso c.Text = text)
+        Run(label, "WndProc", Message.Create(label.Handle, &H201, New IntPtr(1), New IntPtr(2 << 16 Or 2)))
+        Run(label, "WndProc", Message.Create(label.Handle, &H202, IntPtr.Zero, New IntPtr(2 << 16 Or 2)))
         Application.DoEvents()
     End Sub
 
     ''' <summary>
-    ''' On the Queries tab a column of a saved query is sorted by a click on its header, then a second
-    ''' query without that column is opened: the grid shows that query's rows and columns alone, and
-    ''' Save Grid stores its columns' positions with no gap.
+    ''' On the Queries tab, by the mouse: a saved query opens with its saved descending sort shown; its
+    ''' SURNAME header is dragged to the first place and clicked, and Save Grid stores that order and
+    ''' that sort alone. A column is sorted by a click on its header, then a second query without that
+    ''' column is opened: the grid shows that query's rows and columns alone, and Save Grid stores its
+    ''' columns' positions with no gap. The first query opened again shows what was saved.
     ''' </summary>
     Private Sub QueriesSortThenOther()
         ' A second query of 1001's table without its KNOWNAS column, under a code drawn as the program draws one.
         Dim code As String = HRGlobalDefinitions.GRID_ID()
         HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE, ACCESS_BY_ALL, APPLY_ACCESS_FILTER, GROUP_CODE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST', 'Staff names', 'Q', 'N', 'N', 'STD')")
         HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST.EMP_ID', 'Y', 1, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.SURNAME', 'Y', 2, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.STATUS_ID', 'N', 3, '=', 'A')")
+        ' 1001 shows SURNAME last, its KNOWNAS saved sorted descending.
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '1001', 'PNLEMPMST.SURNAME', 'Y', 4, '', '')")
+        HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_SORTING = 'D' WHERE CODE_ID = '1001' AND ITEM_ID = 'PNLEMPMST.KNOWNAS'")
         Try
             Dim manager As Object = Member(desktop, "MainToolbarManager")
             manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
@@ -264,17 +277,30 @@ Module Driver
             bar.SelectedGroup = bar.Groups("STD ADMIN")
             ClickQuery(bar, "All staff")
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
+            ' The headers in their shown order, each with the sort arrow it shows.
+            Dim headers As Func(Of String) = Function() String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).
+                Select(Function(c) c.HeaderText & If(c.HeaderCell.SortGlyphDirection = SortOrder.None, "", " " & c.HeaderCell.SortGlyphDirection.ToString())))
+            Result("opened", headers())
+            ClickHeader(grid, "SURNAME", "EMP_ID")
+            ClickHeader(grid, "SURNAME")
+            OnDialog(Sub() ClickTool("Queries", "queriesGridSave"))
+            Result("savedLayout", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION, ' ', COLUMN_SORTING) ORDER BY COLUMN_POSITION) from ADMGRIDD where CODE_ID = '1001'"))
             ClickHeader(grid, "KNOWNAS")
             Result("sorted", grid.DisplayLayout.Bands(0).Columns("KNOWNAS").SortIndicator.ToString())
 
             ClickQuery(bar, "Staff names")
-            Result("columns", String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText)))
+            Result("columns", headers())
             Result("rows", Listed("EMP_ID", grid))
             OnDialog(Sub() ClickTool("Queries", "queriesGridSave"))
             Result("saved", Sql("select GROUP_CONCAT(CONCAT(ITEM_ID, ' ', COLUMN_POSITION) ORDER BY ITEM_ID) from ADMGRIDD where CODE_ID = '" & code & "' and INCLUDE_YN = 'Y'"))
+
+            ClickQuery(bar, "All staff")
+            Result("reopened", headers())
+            Result("reopenedRows", Listed("EMP_ID", grid))
         Finally
-            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDD WHERE CODE_ID = '" & code & "'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDD WHERE CODE_ID = '" & code & "' OR (CODE_ID = '1001' AND ITEM_ID = 'PNLEMPMST.SURNAME')")
             HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDH WHERE CODE_ID = '" & code & "'")
+            HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_POSITION = CASE ITEM_ID WHEN 'PNLEMPMST.EMP_ID' THEN 1 WHEN 'PNLEMPMST.KNOWNAS' THEN 2 ELSE 3 END, COLUMN_WIDTH = NULL, COLUMN_SORTING = NULL, COLUMN_GROUPING = NULL WHERE CODE_ID = '1001'")
         End Try
     End Sub
 
