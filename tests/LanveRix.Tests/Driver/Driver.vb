@@ -142,7 +142,7 @@ Module Driver
                                                 Return New IntPtr((cell.Y + 5) << 16 Or (cell.X + 5))
                                             End Function
         Run(grid, "WndProc", Message.Create(grid.Handle, &H201, New IntPtr(1), at(column)))
-        Run(grid, "WndProc", Message.Create(grid.Handle, &H200, New IntPtr(1), at(If(onto, column))))
+        If onto IsNot Nothing Then Run(grid, "WndProc", Message.Create(grid.Handle, &H200, New IntPtr(1), at(onto)))
         Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at(If(onto, column))))
     End Sub
 
