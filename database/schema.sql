@@ -507,3 +507,8 @@ ALTER TABLE PNLLOCS ADD COLUMN IF NOT EXISTS URL VARCHAR(255), ADD COLUMN IF NOT
 -- HESA grade submission (frmHESAExport, GRADE): the contract's grade identifier, whose values the
 -- grade records of the return file list.
 ALTER TABLE PNLEMPHESAC ADD COLUMN IF NOT EXISTS GRADID VARCHAR(20);
+
+-- ---------------------------------------------------------------------------------------------
+-- Issue 39: the employee list's search also matches the employee's sort name.
+-- ---------------------------------------------------------------------------------------------
+ALTER TABLE PNLEMPMST ADD COLUMN IF NOT EXISTS SORT_ID VARCHAR(60);

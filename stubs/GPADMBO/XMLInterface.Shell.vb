@@ -80,7 +80,7 @@ Namespace GPADMBO
                     Case "EXPORT_QUERY_DATA"
                         ExportQueryData(xml, reply)
                     Case "EMP_LIST"
-                        SetTag(reply, "XML_DATA", AdoXml(Rows("SELECT EMP_ID, KNOWNAS, FORENAME, SURNAME, STATUS_ID FROM PNLEMPMST WHERE VARIATION_ID = @V ORDER BY SURNAME, FORENAME", "@V", Company), "PNLEMPMST"), True)
+                        SetTag(reply, "XML_DATA", AdoXml(Rows("SELECT EMP_ID, KNOWNAS, FORENAME, SURNAME, STATUS_ID, HESA_ID, SORT_ID FROM PNLEMPMST WHERE VARIATION_ID = @V ORDER BY SURNAME, FORENAME", "@V", Company), "PNLEMPMST"), True)
                     Case "WEBCARD"
                         WebCard(xml, reply)
                     Case "RECORD"

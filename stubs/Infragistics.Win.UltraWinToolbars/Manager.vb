@@ -491,7 +491,9 @@ Namespace Infragistics.Win.UltraWinToolbars
                 For Each tab As RibbonTab In Ribbon.Tabs
                     If Not tab.Shown Then Continue For
                     Dim page As New TabPage(If(tab.Caption, tab.Key)) With {.Tag = tab, .Enabled = tab.UIElement.Enabled}
-                    Dim strip As New ToolStrip With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden, .ImageScalingSize = New Size(32, 32)}
+                    ' The tools flow onto further rows, and the ribbon grows to show every row of the selected tab.
+                    Dim strip As New ToolStrip With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden, .ImageScalingSize = New Size(32, 32), .LayoutStyle = ToolStripLayoutStyle.Flow}
+                    AddHandler strip.Layout, Sub() If strip.Visible Then mHost.Height = Math.Max(130, mHost.Height + strip.GetPreferredSize(strip.Size).Height - strip.Height)
                     For Each g As RibbonGroup In tab.Groups
                         If Not g.Visible Then Continue For
                         If strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator)

@@ -390,7 +390,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Friend Overrides Function CreateItem(ByVal inMenu As Boolean) As ToolStripItem
             Dim box As New ToolStripTextBox()
-            If InstanceProps.Width > 0 Then box.Width = InstanceProps.Width
+            If InstanceProps.Width > 0 Then box.AutoSize = False : box.Width = InstanceProps.Width
             AddHandler box.TextChanged, Sub() If box.Text <> Text Then Text = box.Text
             AddHandler box.KeyUp, Sub(s, e) If Manager IsNot Nothing Then Manager.OnToolKeyUp(New ToolKeyEventArgs(Me, e))
             Return box

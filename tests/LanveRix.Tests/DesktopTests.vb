@@ -134,4 +134,12 @@ Public Class DesktopTests
         Assert.Equal("0", results("loggedIn"))
     End Sub
 
+    <Fact>
+    Public Sub TheSearchBoxFiltersTheEmployeesAndExceptionsOpensItsScreen()
+        Dim results = Drive("SearchAndExceptions")
+        Assert.Equal("Taylor", results("found"))
+        Assert.Equal("Exceptions: employee query (left), check query (right)", results("exceptions"))
+        Assert.Contains("1001 - All staff", results("queries"))
+    End Sub
+
 End Class

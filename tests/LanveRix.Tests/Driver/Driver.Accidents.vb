@@ -376,21 +376,26 @@ Partial Module Driver
     ''' <summary>
     ''' A user's click on a tool of a tab of the desktop's ribbon: the mouse moved, pressed and let
     ''' go over its button shown on the tab's page, which a greyed page or button ignores (Mono's
-    ''' PerformClick clicks it all the same).
+    ''' PerformClick clicks it all the same); a box shown there (a text box tool) takes the click
+    ''' itself. Returns the item that the mouse reached.
     ''' </summary>
-    Private Sub ClickTool(ByVal tab As String, ByVal key As String)
+    Private Function ClickTool(ByVal tab As String, ByVal key As String) As ToolStripItem
         For Each group As Object In Member(desktop, "MainToolbarManager").Ribbon.Tabs(tab).Groups
             For Each tool As Object In group.Tools
                 If tool.Key <> key Then Continue For
                 Dim item As ToolStripItem = Member(tool, "Item")
-                Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
+                Dim at As New Point(item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2)
+                Dim hit As ToolStripItem = item.Owner.GetItemAt(at)
+                Dim target As Control = item.Owner
+                If TypeOf hit Is ToolStripControlHost Then target = CType(hit, ToolStripControlHost).Control : at.Offset(-target.Left, -target.Top)
                 For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-                    Run(item.Owner, name, mouse)
+                    Run(target, name, New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0))
                 Next
-                Application.DoEvents() : Exit Sub
+                Application.DoEvents() : Return hit
             Next
         Next
-    End Sub
+        Return Nothing
+    End Function
 
     ''' <summary>
     ''' A module's list as its tree item opens it, the module opened first from its entry in the

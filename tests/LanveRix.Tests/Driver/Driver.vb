@@ -362,4 +362,39 @@ Module Driver
 
 #End Region
 
+#Region "HR Record and the ribbon (issue 39)"
+
+    ''' <summary>The HR Record tab selected, shown as the desktop shows it for its module, allowed by the job's own call.</summary>
+    Private Sub ShowHRRecord()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Ribbon.Tabs("HRRecord").Visible = LoadModules()("HRRecord").BBL.IsEnabled
+        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("HRRecord")
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The employee search box of the HR Record tab is clicked, a surname typed and Enter pressed:
+    ''' the employee list shows the employees found. Queries' Exceptions, clicked on a query, opens
+    ''' its screen of the two queries.
+    ''' </summary>
+    Private Sub SearchAndExceptions()
+        ShowHRRecord()
+        Dim box As ToolStripTextBox = ClickTool("HRRecord", "hrRecordEmployeeFilter")
+        box.Text = "Taylor"
+        For Each key As Integer In {&H100, &H101}
+            Run(box.Control, "WndProc", Message.Create(box.Control.Handle, key, New IntPtr(Keys.Enter), IntPtr.Zero))
+        Next
+        Result("found", Listed("SURNAME", Member(desktop, "hrRecordGrid")))
+
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+        bar.SelectedGroup = bar.Groups("STD ADMIN")
+        ClickQuery(bar, "All staff")
+        Result("exceptions", OnDialog(Sub() ClickTool("Queries", "queriesExceptions"),
+            Sub(screen) Result("queries", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
+    End Sub
+
+#End Region
+
 End Module
