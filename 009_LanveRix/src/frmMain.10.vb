@@ -250,7 +250,7 @@ Partial Public Class frmMain
                             GarraRia.HRGlobalFunctions.gsubError(lerrmsg, True)
                         Else
                             ' "entity,id"
-                            drarovikEnv.Forms.LaunchVB6Form("frmMADM011", cargs("entity"), grid.ActiveRow.GetCellValue(cargs("primaryKey")).ToString())
+                            drarovikEnv.Forms.LaunchVB6Form("frmMADM011", {cargs("entity"), grid.ActiveRow.GetCellValue(cargs("primaryKey")).ToString()})
                             ' The grid is reloaded so diary changes show in the rows.
                             ReloadGrid(grid)
                         End If
@@ -302,9 +302,9 @@ Partial Public Class frmMain
                             End If
 
                             If Not (grid.ActiveRow Is Nothing) Then
-                                ' pass lineid
+                                ' pass the entity, employee and lineid, as for the employee's own workflow above
                                 Dim lineId As String = grid.ActiveRow.GetCellValue(cargs("primaryKey")).ToString()
-                                drarovikEnv.Forms.LaunchVB6Form("frmEADM027", empId, lineId)
+                                drarovikEnv.Forms.LaunchVB6Form("frmEADM027", {attachLevel, empId, lineId})
                             End If
                         End If
 

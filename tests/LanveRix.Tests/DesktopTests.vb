@@ -142,4 +142,12 @@ Public Class DesktopTests
         Assert.Contains("1001 - All staff", results("queries"))
     End Sub
 
+    <Fact>
+    Public Sub WorkflowOnADiaryRowOpensWithTheRowsValues()
+        Dim results = Drive("DiaryWorkflow")
+        Assert.Equal("First aid course,Annual leave", results("diary"))
+        Assert.Equal("frmEADM027", results("workflow"))
+        Assert.Equal("PNLEMPDAY,E100,2", results("arguments"))
+    End Sub
+
 End Class

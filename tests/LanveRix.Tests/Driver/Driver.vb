@@ -372,6 +372,16 @@ Module Driver
         Application.DoEvents()
     End Sub
 
+    ''' <summary>A left click on the node of that key in the tree, shown with its parents opened.</summary>
+    Private Sub ClickNode(ByVal tree As UltraTree, ByVal key As String)
+        Dim node As UltraTreeNode = FindNode(tree.Nodes, key)
+        node.EnsureVisible()
+        Dim at As New IntPtr((node.Bounds.Y + node.Bounds.Height \ 2) << 16 Or (node.Bounds.X + 5))
+        Run(tree, "WndProc", Message.Create(tree.Handle, &H201, New IntPtr(1), at))
+        Run(tree, "WndProc", Message.Create(tree.Handle, &H202, IntPtr.Zero, at))
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>
     ''' The employee search box of the HR Record tab is clicked, a surname typed and Enter pressed:
     ''' the employee list shows the employees found. Queries' Exceptions, clicked on a query, opens
@@ -393,6 +403,18 @@ Module Driver
         ClickQuery(bar, "All staff")
         Result("exceptions", OnDialog(Sub() ClickTool("Queries", "queriesExceptions"),
             Sub(screen) Result("queries", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
+    End Sub
+
+    ''' <summary>Workflow on a row of the employee's Diary opens the workflow screen with the row's entity, employee and line.</summary>
+    Private Sub DiaryWorkflow()
+        ShowHRRecord()
+        Run(desktop, "SelectEmployee", "E100", True)
+        ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPDAY..frmMPNL109.A")
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
+        Result("diary", Listed("DESCRIPTION", grid))
+        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue("DESCRIPTION")) = "Annual leave")
+        Result("workflow", OnDialog(Sub() ClickTool("HRRecord", "hrRecordWorkflow"),
+            Sub(screen) Result("arguments", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
     End Sub
 
 #End Region
