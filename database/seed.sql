@@ -225,3 +225,12 @@ INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, U_VERSION, CAMPUS_ID, FTE, SALARY, 
   ('SELV', 'E211', '!', 'MAIN', '1.5', 28000, '37', NULL, '2021-09-01'), ('SELV', 'E212', '!', 'MAIN', '1', 38000, '37', '52', '2021-09-01');
 INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, SALARY) VALUES
   ('SELV', 211, 'E211', 'Teacher', '2021-09-01', '28000'), ('SELV', 212, 'E212', 'Teacher', '2021-09-01', '38000'), ('SELV', 213, 'E211', 'Tutor', '2022-09-01', NULL);
+
+-- ---------------------------------------------------------------------------------------------
+-- Issue 39: the Personnel, Payroll and Session Contracts modules in use by the company, as
+-- gsubSetModule writes them through gSetParameter (the HR record then offers their items).
+-- ---------------------------------------------------------------------------------------------
+INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
+  ('P', 'SELV', 'UK', 'ADM', 'APPMODPNL',  'APPMODPNL',  0, '', 'YES', 'B'),
+  ('P', 'SELV', 'UK', 'PAY', 'PAYROLCALC', 'PAYROLCALC', 0, '', 'YES', 'B'),
+  ('P', 'SELV', 'UK', 'PAY', 'USESESSCON', 'USESESSCON', 0, '', 'YES', 'B');

@@ -46,9 +46,9 @@ Public Class DesktopTests
         Assert.Contains("frmDataImportCheck", results("docked"))
         Assert.Equal("Record Locks: tick the locks to release", results("vb6Screen"))
         ' HR record items without a resource group are always offered; Personal Details needs the
-        ' personnel module (ADM APPMODPNL), which the seed leaves off.
+        ' personnel module (ADM APPMODPNL), which the seed turns on.
         Assert.Equal("True", results("hrRecordNotes"))
-        Assert.Equal("False", results("hrRecordPersonal"))
+        Assert.Equal("True", results("hrRecordPersonal"))
     End Sub
 
     <Fact>
@@ -148,6 +148,16 @@ Public Class DesktopTests
         Assert.Equal("First aid course,Annual leave", results("diary"))
         Assert.Equal("frmEADM027", results("workflow"))
         Assert.Equal("PNLEMPDAY,E100,2", results("arguments"))
+    End Sub
+
+    <Fact>
+    Public Sub EveryHRRecordItemOpensWhatItNames()
+        Dim results = Drive("HRRecordItems")
+        Assert.Equal("frmMPNL010", results(".frmMPNL010.A"))
+        Assert.Equal("frmMPNL102", results(".frmMPNL102.A"))
+        Assert.Equal("frmMPAY020", results(".frmMPAY020.A"))
+        Assert.Equal("frmMPAY227", results(".frmMPAY227.A"))
+        Assert.Equal("Lecturer", results("history"))
     End Sub
 
 End Class

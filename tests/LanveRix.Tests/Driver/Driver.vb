@@ -417,6 +417,18 @@ Module Driver
             Sub(screen) Result("arguments", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
     End Sub
 
+    ''' <summary>Each item of the HR Record tree, clicked for the selected employee, opens what it names.</summary>
+    Private Sub HRRecordItems()
+        ShowHRRecord()
+        Run(desktop, "SelectEmployee", "E100", True)
+        Dim tree As UltraTree = Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0)
+        For Each key As String In {".frmMPNL010.A", ".frmMPNL102.A", ".frmMPAY020.A", ".frmMPAY227.A"}
+            Result(key, OnDialog(Sub() ClickNode(tree, key)))
+        Next
+        ClickNode(tree, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+        Result("history", Listed("DESCRIPTION", Member(desktop, "hrRecordGrid")))
+    End Sub
+
 #End Region
 
 End Module
