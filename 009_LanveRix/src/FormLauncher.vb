@@ -96,9 +96,12 @@ Public Class FormLauncher
             Exit Sub
         End If
 
-        ' This form is docked but not shown here.
+        ' This form is docked and shown, as the two above.
         If library = "GarraRia" And formName = "frmDataImportCheck" Then
             GarraRia.DotNetFunctions.gsubDockForm(frmDotNet, dock)
+            frmDotNet.Show()
+            frmDotNet.BringToFront()
+            frmDotNet.Invalidate()
             Exit Sub
         End If
 

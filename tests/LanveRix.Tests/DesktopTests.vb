@@ -160,4 +160,9 @@ Public Class DesktopTests
         Assert.Equal("Lecturer", results("history"))
     End Sub
 
+    <Fact>
+    Public Sub DataImportCheckIsShownFromItsTreeItem()
+        Assert.Equal("Data Import Check True", Drive("DataImportCheck")("shown"))
+    End Sub
+
 End Class

@@ -429,6 +429,16 @@ Module Driver
         Result("history", Listed("DESCRIPTION", Member(desktop, "hrRecordGrid")))
     End Sub
 
+    ''' <summary>System's Data Import Check, clicked in its tree, is shown in the screens' container.</summary>
+    Private Sub DataImportCheck()
+        LoadModules()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        Run(manager, "ToolClicked", manager.Ribbon.ApplicationMenu.ToolAreaLeft.Tools("SYSTEM"))
+        ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmDataImportCheck")
+        Dim frm As Form = CType(Member(desktop, "ribbonScreenFactory")("Modules").FormContainer, Control).Controls.OfType(Of GarraRia.frmDataImportCheck).First()
+        Result("shown", frm.Text & " " & frm.Visible)
+    End Sub
+
 #End Region
 
 End Module
