@@ -46,9 +46,9 @@ Public Class DesktopTests
         Assert.Contains("frmDataImportCheck", results("docked"))
         Assert.Equal("Record Locks: tick the locks to release", results("vb6Screen"))
         ' HR record items without a resource group are always offered; Personal Details needs the
-        ' personnel module (ADM APPMODPNL), which the seed leaves off.
+        ' personnel module (ADM APPMODPNL), which the seed turns on.
         Assert.Equal("True", results("hrRecordNotes"))
-        Assert.Equal("False", results("hrRecordPersonal"))
+        Assert.Equal("True", results("hrRecordPersonal"))
     End Sub
 
     <Fact>
@@ -59,8 +59,10 @@ Public Class DesktopTests
         Next
         Assert.Equal("Security Badges", results("Security Badges.group"))
         Assert.Equal("P11 Management", results("P11 Management.group"))
-        Assert.Equal("", results("Security Badges.items"))
-        Assert.Equal("", results("P11 Management.items"))
+        Assert.Equal("Security Badges", results("Security Badges.items"))
+        Assert.Equal("P11 Enquiry", results("P11 Management.items"))
+        Assert.Equal("frmMADM011", results("Security Badges.opened"))
+        Assert.Equal("frmEPAY007", results("P11 Management.opened"))
         Assert.Equal("Employee List,Employee Details,Working Patterns,Categories", results("Personnel.items"))
         Assert.Equal("Training Events", results("Staff Development.items"))
     End Sub
@@ -160,6 +162,37 @@ Public Class DesktopTests
         Assert.Equal("1", results("loggedInBefore"))
         Assert.Equal("260", results("width"))
         Assert.Equal("0", results("loggedIn"))
+    End Sub
+
+    <Fact>
+    Public Sub TheSearchBoxFiltersTheEmployeesAndExceptionsOpensItsScreen()
+        Dim results = Drive("SearchAndExceptions")
+        Assert.Equal("Taylor", results("found"))
+        Assert.Equal("Exceptions: employee query (left), check query (right)", results("exceptions"))
+        Assert.Contains("1001 - All staff", results("queries"))
+    End Sub
+
+    <Fact>
+    Public Sub WorkflowOnADiaryRowOpensWithTheRowsValues()
+        Dim results = Drive("DiaryWorkflow")
+        Assert.Equal("First aid course,Annual leave", results("diary"))
+        Assert.Equal("frmEADM027", results("workflow"))
+        Assert.Equal("PNLEMPDAY,E100,2", results("arguments"))
+    End Sub
+
+    <Fact>
+    Public Sub EveryHRRecordItemOpensWhatItNames()
+        Dim results = Drive("HRRecordItems")
+        Assert.Equal("frmMPNL010", results(".frmMPNL010.A"))
+        Assert.Equal("frmMPNL102", results(".frmMPNL102.A"))
+        Assert.Equal("frmMPAY020", results(".frmMPAY020.A"))
+        Assert.Equal("frmMPAY227", results(".frmMPAY227.A"))
+        Assert.Equal("Lecturer", results("history"))
+    End Sub
+
+    <Fact>
+    Public Sub DataImportCheckIsShownFromItsTreeItem()
+        Assert.Equal("Data Import Check True", Drive("DataImportCheck")("shown"))
     End Sub
 
 End Class

@@ -373,19 +373,10 @@ Partial Module Driver
 
 #Region "Session Contracts and Accident Records from the desktop (issue 29)"
 
-    ''' <summary>
-    ''' A user's click on a tool of a tab of the desktop's ribbon: the mouse moved, pressed and let
-    ''' go over its button shown on the tab's page, which a greyed page or button ignores (Mono's
-    ''' PerformClick clicks it all the same).
-    ''' </summary>
-    Private Sub ClickTool(ByVal tab As String, ByVal key As String)
-        Dim item As ToolStripItem = ToolButton(tab, key)
-        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
-        For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-            Run(item.Owner, name, mouse)
-        Next
-        Application.DoEvents()
-    End Sub
+    ''' <summary>A user's click (ClickItem) on a tool of a tab of the desktop's ribbon, on its button shown on the tab's page; the item that the mouse reached.</summary>
+    Private Function ClickTool(ByVal tab As String, ByVal key As String) As ToolStripItem
+        Return ClickItem(ToolButton(tab, key))
+    End Function
 
     ''' <summary>The button that shows a tool of a tab of the desktop's ribbon on the tab's page.</summary>
     Private Function ToolButton(ByVal tab As String, ByVal key As String) As ToolStripItem

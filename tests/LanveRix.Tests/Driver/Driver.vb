@@ -146,14 +146,22 @@ Module Driver
         Run(grid, "WndProc", Message.Create(grid.Handle, &H202, IntPtr.Zero, at(If(onto, column))))
     End Sub
 
-    ''' <summary>A left click on a strip's or menu's item where it is drawn: the mouse moved, pressed and let go over it.</summary>
-    Private Sub ClickItem(ByVal item As ToolStripItem)
-        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2, 0)
+    ''' <summary>
+    ''' A left click on a strip's or menu's item where it is drawn: the mouse moved, pressed and let go
+    ''' over it, which a greyed strip or item ignores (Mono's PerformClick clicks it all the same); a box
+    ''' shown there (a text box tool) takes the click itself. Returns the item that the mouse reached.
+    ''' </summary>
+    Private Function ClickItem(ByVal item As ToolStripItem) As ToolStripItem
+        Dim at As New Point(item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2)
+        Dim hit As ToolStripItem = item.Owner.GetItemAt(at)
+        Dim target As Control = item.Owner
+        If TypeOf hit Is ToolStripControlHost Then target = CType(hit, ToolStripControlHost).Control : at.Offset(-target.Left, -target.Top)
         For Each name As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-            Run(item.Owner, name, mouse)
+            Run(target, name, New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0))
         Next
         Application.DoEvents()
-    End Sub
+        Return hit
+    End Function
 
     Private ReadOnly Property Xml As LanveRix.XmlQueries
         Get
@@ -196,7 +204,8 @@ Module Driver
     ''' <summary>
     ''' Security Badges and P11 Management, then Personnel and Staff Development, each chosen by the
     ''' user's clicks on the File menu, its entry shown as the desktop's start shows a module that
-    ''' the licence allows: the tab it opens, the tree's group and the tree's items.
+    ''' the licence allows: the tab it opens, the tree's group and the tree's items, and the screen
+    ''' that the first item of each new module opens.
     ''' </summary>
     Private Sub FileMenuModules()
         LoadModules()
@@ -215,7 +224,10 @@ Module Driver
             Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
             Result(id & ".group", bar.Groups(0).Text)
             Dim tree As UltraTree = bar.Groups(0).Container.Controls(0)
-            Result(id & ".items", String.Join(",", tree.Nodes.Cast(Of UltraTreeNode).SelectMany(Function(n) Leaves(n)).Select(Function(n) n.Text)))
+            Dim items As List(Of UltraTreeNode) = tree.Nodes.Cast(Of UltraTreeNode).SelectMany(Function(n) Leaves(n)).ToList()
+            Result(id & ".items", String.Join(",", items.Select(Function(n) n.Text)))
+            ' The two new modules' items, clicked, open their screens.
+            If Array.IndexOf(modules, id) < 2 Then Result(id & ".opened", OnDialog(Sub() ClickNode(tree, items(0).Key)))
         Next
     End Sub
 
@@ -248,28 +260,16 @@ Module Driver
     ''' opens its screen, whose Cancel reloads the list; a click on the second row then makes it active.
     ''' </summary>
     Private Sub EmploymentHistoryEditCancel()
-        ' The personnel module (ADM APPMODPNL) offers Employment History; set as the program sets it.
-        Dim personnel As String = HRDataFunctions.gGetParameter(String.Empty, "ADM", "APPMODPNL", "", "")
-        HRDataFunctions.gSetParameter(String.Empty, "ADM", "APPMODPNL", "Yes")
-        Try
-            Dim manager As Object = Member(desktop, "MainToolbarManager")
-            ' The HR Record tab shown as the desktop shows it when the HR record module is allowed.
-            manager.Ribbon.Tabs("HRRecord").Visible = LoadModules()("HRRecord").BBL.IsEnabled
-            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("HRRecord")
-            desktop.SelectEmployee("E211")
-            Run(desktop, "PopulateHRRecordExplorerBar")
-            Dim node As UltraTreeNode = FindNode(CType(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), UltraTree).Nodes, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
-            Run(desktop, "LoadOption", node.Key, node.Tag, node.Text, Member(desktop, "ribbonScreenFactory")("HRRecord"))
-            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
-            Result("listed", Listed("DESCRIPTION", grid))
-            Dim column As String = grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key
-            ClickHeader(grid, column, 0)
-            Result("screen", OnDialog(Sub() ClickTool("HRRecord", "hrRecordEdit"), Sub(frm) CType(frm.CancelButton, Button).PerformClick()))
-            ClickHeader(grid, column, 1)
-            Result("active", grid.ActiveRow.GetCellValue("DESCRIPTION"))
-        Finally
-            HRDataFunctions.gSetParameter(String.Empty, "ADM", "APPMODPNL", personnel)
-        End Try
+        ShowHRRecord()
+        desktop.SelectEmployee("E211")
+        ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
+        Result("listed", Listed("DESCRIPTION", grid))
+        Dim column As String = grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key
+        ClickHeader(grid, column, 0)
+        Result("screen", OnDialog(Sub() ClickTool("HRRecord", "hrRecordEdit"), Sub(frm) CType(frm.CancelButton, Button).PerformClick()))
+        ClickHeader(grid, column, 1)
+        Result("active", grid.ActiveRow.GetCellValue("DESCRIPTION"))
     End Sub
 
     ''' <summary>The custom fields of a selected record are saved; a missing mandatory one stops the save.</summary>
@@ -455,6 +455,85 @@ Module Driver
         Result("item", bar.Groups("KPI1").Text)
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = bar.Groups("KPI1").Container.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First()
         Result("rows", grid.Rows.Count)
+    End Sub
+
+#End Region
+
+#Region "HR Record and the ribbon (issue 39)"
+
+    ''' <summary>The HR Record tab selected, shown as the desktop shows it for its module, allowed by the job's own call.</summary>
+    Private Sub ShowHRRecord()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Ribbon.Tabs("HRRecord").Visible = LoadModules()("HRRecord").BBL.IsEnabled
+        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("HRRecord")
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A left click on the node of that key in the tree, shown with its parents opened.</summary>
+    Private Sub ClickNode(ByVal tree As UltraTree, ByVal key As String)
+        Dim node As UltraTreeNode = FindNode(tree.Nodes, key)
+        node.EnsureVisible()
+        Dim at As New IntPtr((node.Bounds.Y + node.Bounds.Height \ 2) << 16 Or (node.Bounds.X + 5))
+        Run(tree, "WndProc", Message.Create(tree.Handle, &H201, New IntPtr(1), at))
+        Run(tree, "WndProc", Message.Create(tree.Handle, &H202, IntPtr.Zero, at))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The employee search box of the HR Record tab is clicked, a surname typed and Enter pressed:
+    ''' the employee list shows the employees found. Queries' Exceptions, clicked on a query, opens
+    ''' its screen of the two queries.
+    ''' </summary>
+    Private Sub SearchAndExceptions()
+        ShowHRRecord()
+        Dim box As ToolStripTextBox = ClickTool("HRRecord", "hrRecordEmployeeFilter")
+        box.Text = "Taylor"
+        For Each key As Integer In {&H100, &H101}
+            Run(box.Control, "WndProc", Message.Create(box.Control.Handle, key, New IntPtr(Keys.Enter), IntPtr.Zero))
+        Next
+        Result("found", Listed("SURNAME", Member(desktop, "hrRecordGrid")))
+
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+        bar.SelectedGroup = bar.Groups("STD ADMIN")
+        ClickQuery(bar, "All staff")
+        Result("exceptions", OnDialog(Sub() ClickTool("Queries", "queriesExceptions"),
+            Sub(screen) Result("queries", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
+    End Sub
+
+    ''' <summary>Workflow on a row of the employee's Diary opens the workflow screen with the row's entity, employee and line.</summary>
+    Private Sub DiaryWorkflow()
+        ShowHRRecord()
+        Run(desktop, "SelectEmployee", "E100", True)
+        ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPDAY..frmMPNL109.A")
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
+        Result("diary", Listed("DESCRIPTION", grid))
+        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue("DESCRIPTION")) = "Annual leave")
+        Result("workflow", OnDialog(Sub() ClickTool("HRRecord", "hrRecordWorkflow"),
+            Sub(screen) Result("arguments", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
+    End Sub
+
+    ''' <summary>Each item of the HR Record tree, clicked for the selected employee, opens what it names.</summary>
+    Private Sub HRRecordItems()
+        ShowHRRecord()
+        Run(desktop, "SelectEmployee", "E100", True)
+        Dim tree As UltraTree = Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0)
+        For Each key As String In {".frmMPNL010.A", ".frmMPNL102.A", ".frmMPAY020.A", ".frmMPAY227.A"}
+            Result(key, OnDialog(Sub() ClickNode(tree, key)))
+        Next
+        ClickNode(tree, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+        Result("history", Listed("DESCRIPTION", Member(desktop, "hrRecordGrid")))
+    End Sub
+
+    ''' <summary>System's Data Import Check, clicked in its tree, is shown in the screens' container.</summary>
+    Private Sub DataImportCheck()
+        LoadModules()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        Run(manager, "ToolClicked", manager.Ribbon.ApplicationMenu.ToolAreaLeft.Tools("SYSTEM"))
+        ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmDataImportCheck")
+        Dim frm As Form = CType(Member(desktop, "ribbonScreenFactory")("Modules").FormContainer, Control).Controls.OfType(Of GarraRia.frmDataImportCheck).First()
+        Result("shown", frm.Text & " " & frm.Visible)
     End Sub
 
 #End Region
