@@ -487,7 +487,12 @@ Namespace Infragistics.Win.UltraWinToolbars
                     mMenuStrip.Items.Add(item)
                 Next
 
+                ' The old pages are disposed with their strips once the event that rebuilt the ribbon is over,
+                ' not on the finalizer thread, where a text box leaving its strip lays the strip out.
+                Dim old As List(Of TabPage) = mTabs.TabPages.Cast(Of TabPage).ToList()
                 mTabs.TabPages.Clear()
+                Dim dispose As Action = Sub() old.ForEach(Sub(p) p.Dispose())
+                If mHost.IsHandleCreated Then mHost.BeginInvoke(dispose) Else dispose()
                 For Each tab As RibbonTab In Ribbon.Tabs
                     If Not tab.Shown Then Continue For
                     Dim page As New TabPage(If(tab.Caption, tab.Key)) With {.Tag = tab, .Enabled = tab.UIElement.Enabled}

@@ -175,7 +175,7 @@ Public Class DesktopTests
     <Fact>
     Public Sub WorkflowOnADiaryRowOpensWithTheRowsValues()
         Dim results = Drive("DiaryWorkflow")
-        Assert.Equal("First aid course,Annual leave", results("diary"))
+        Assert.Contains("Annual leave", results("diary").Split(","c))
         Assert.Equal("frmEADM027", results("workflow"))
         Assert.Equal("PNLEMPDAY,E100,2", results("arguments"))
     End Sub

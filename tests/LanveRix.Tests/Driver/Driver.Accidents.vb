@@ -406,11 +406,15 @@ Partial Module Driver
 
     ''' <summary>Edit on the modules grid's row whose column holds value, the row clicked; the screen it docks in the container.</summary>
     Private Function EditRow(ByVal container As Control, ByVal column As String, ByVal value As String) As Control
-        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
-        ClickHeader(grid, grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key, grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue(column)).Trim() = value).Index)
+        ClickRow(Member(desktop, "modulesGrid"), column, value)
         ClickTool("Modules", "modulesEdit")
         Return container.Controls(0)
     End Function
+
+    ''' <summary>A click on the first shown cell of the grid's row whose column holds value, as the user selects the row.</summary>
+    Private Sub ClickRow(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal column As String, ByVal value As String)
+        ClickHeader(grid, grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key, grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue(column)).Trim() = value).Index)
+    End Sub
 
     ''' <summary>The contracts' list as the Session Contracts tree item opens it; the screens' container.</summary>
     Private Function ContractList() As Control
@@ -495,6 +499,8 @@ Partial Module Driver
                                  End Sub))
         Result("row", Sql("SELECT DESCRIPTION FROM PAYMIX WHERE COURSE_ID = 'MUS' AND SUBJECT_ID = 'PNO'"))
         screen.Dispose()
+        ' The mix's code is freed for the pay mix job, which numbers from an empty table.
+        HRDataFunctions.gfncExecute("DELETE FROM PAYMIX WHERE COURSE_ID = 'MUS'", "")
     End Sub
 
     ''' <summary>A record that is not on file, viewed: the grievance test screen, and a deleted accident.</summary>

@@ -265,10 +265,9 @@ Module Driver
         ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
         Result("listed", Listed("DESCRIPTION", grid))
-        Dim column As String = grid.DisplayLayout.Bands(0).GetFirstVisibleCol().Key
-        ClickHeader(grid, column, 0)
+        ClickRow(grid, "DESCRIPTION", "Teacher")
         Result("screen", OnDialog(Sub() ClickTool("HRRecord", "hrRecordEdit"), Sub(frm) CType(frm.CancelButton, Button).PerformClick()))
-        ClickHeader(grid, column, 1)
+        ClickRow(grid, "DESCRIPTION", "Tutor")
         Result("active", grid.ActiveRow.GetCellValue("DESCRIPTION"))
     End Sub
 
@@ -509,7 +508,7 @@ Module Driver
         ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPDAY..frmMPNL109.A")
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
         Result("diary", Listed("DESCRIPTION", grid))
-        grid.ActiveRow = grid.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) Convert.ToString(r.GetCellValue("DESCRIPTION")) = "Annual leave")
+        ClickRow(grid, "DESCRIPTION", "Annual leave")
         Result("workflow", OnDialog(Sub() ClickTool("HRRecord", "hrRecordWorkflow"),
             Sub(screen) Result("arguments", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
     End Sub
