@@ -497,9 +497,13 @@ Module Driver
         Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
         bar.SelectedGroup = bar.Groups("STD ADMIN")
         ClickQuery(bar, "All staff")
-        Result("exceptions", OnDialog(Sub() ClickTool("Queries", "queriesExceptions"),
-            Sub(screen) Result("queries", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
+        Result("exceptions", ToolScreen("Queries", "queriesExceptions", "queries"))
     End Sub
+
+    ''' <summary>The screen that a click on a ribbon tool opens; its list's lines are given as the result name, joined with commas.</summary>
+    Private Function ToolScreen(ByVal tab As String, ByVal key As String, ByVal name As String) As String
+        Return OnDialog(Sub() ClickTool(tab, key), Sub(screen) Result(name, String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String))))
+    End Function
 
     ''' <summary>Workflow on a row of the employee's Diary opens the workflow screen with the row's entity, employee and line.</summary>
     Private Sub DiaryWorkflow()
@@ -509,8 +513,7 @@ Module Driver
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "hrRecordGrid")
         Result("diary", Listed("DESCRIPTION", grid))
         ClickRow(grid, "DESCRIPTION", "Annual leave")
-        Result("workflow", OnDialog(Sub() ClickTool("HRRecord", "hrRecordWorkflow"),
-            Sub(screen) Result("arguments", String.Join(",", All(screen).OfType(Of ListBox).First().Items.Cast(Of String)))))
+        Result("workflow", ToolScreen("HRRecord", "hrRecordWorkflow", "arguments"))
     End Sub
 
     ''' <summary>Each item of the HR Record tree, clicked for the selected employee, opens what it names.</summary>
