@@ -163,6 +163,20 @@ Module Driver
         Return hit
     End Function
 
+    ''' <summary>A click on the box, then each character typed into it as the keyboard sends it to the box (key down, the character, key up).</summary>
+    Private Sub TypeInto(ByVal box As Control, ByVal text As String)
+        Dim at As New IntPtr((box.Height \ 2) << 16 Or 5)
+        Run(box, "WndProc", Message.Create(box.Handle, &H201, New IntPtr(1), at))
+        Run(box, "WndProc", Message.Create(box.Handle, &H202, IntPtr.Zero, at))
+        For Each c As Char In text
+            Dim key As New IntPtr(AscW(Char.ToUpper(c)))
+            Run(box, "WndProc", Message.Create(box.Handle, &H100, key, IntPtr.Zero))
+            Run(box, "WndProc", Message.Create(box.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero))
+            Run(box, "WndProc", Message.Create(box.Handle, &H101, key, IntPtr.Zero))
+        Next
+        Application.DoEvents()
+    End Sub
+
     Private ReadOnly Property Xml As LanveRix.XmlQueries
         Get
             Return Member(Member(desktop, "DrarovikEnv"), "Xml")
