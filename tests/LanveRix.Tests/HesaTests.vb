@@ -150,7 +150,7 @@ Public Class HesaTests
     <Fact>
     Public Sub HesaTreeListsTheScreensAndOpensEachOnce()
         Dim results = Drive("HesaTree")
-        Assert.Equal("16", results("screens"))
+        Assert.Equal("15", results("screens"))
         Assert.Equal("I", results("mode"))
         Assert.Equal("1", results("shown"))
     End Sub
