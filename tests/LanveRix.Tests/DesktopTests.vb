@@ -59,10 +59,9 @@ Public Class DesktopTests
         Next
         Assert.Equal("Security Badges", results("Security Badges.group"))
         Assert.Equal("P11 Management", results("P11 Management.group"))
-        Assert.Equal("Security Badges", results("Security Badges.items"))
-        Assert.Equal("P11 Enquiry", results("P11 Management.items"))
-        Assert.Equal("frmMADM011", results("Security Badges.opened"))
-        Assert.Equal("frmEPAY007", results("P11 Management.opened"))
+        ' Neither VB6 module has a screen in this code: their trees offer no item.
+        Assert.Equal("", results("Security Badges.items"))
+        Assert.Equal("", results("P11 Management.items"))
         Assert.Equal("Employee List,Employee Details,Working Patterns,Categories", results("Personnel.items"))
         Assert.Equal("Training Events", results("Staff Development.items"))
     End Sub

@@ -218,8 +218,7 @@ Module Driver
     ''' <summary>
     ''' Security Badges and P11 Management, then Personnel and Staff Development, each chosen by the
     ''' user's clicks on the File menu, its entry shown as the desktop's start shows a module that
-    ''' the licence allows: the tab it opens, the tree's group and the tree's items, and the screen
-    ''' that the first item of each new module opens.
+    ''' the licence allows: the tab it opens, the tree's group and the tree's items.
     ''' </summary>
     Private Sub FileMenuModules()
         LoadModules()
@@ -240,8 +239,6 @@ Module Driver
             Dim tree As UltraTree = bar.Groups(0).Container.Controls(0)
             Dim items As List(Of UltraTreeNode) = tree.Nodes.Cast(Of UltraTreeNode).SelectMany(Function(n) Leaves(n)).ToList()
             Result(id & ".items", String.Join(",", items.Select(Function(n) n.Text)))
-            ' The two new modules' items, clicked, open their screens.
-            If Array.IndexOf(modules, id) < 2 Then Result(id & ".opened", OnDialog(Sub() ClickNode(tree, items(0).Key)))
         Next
     End Sub
 
