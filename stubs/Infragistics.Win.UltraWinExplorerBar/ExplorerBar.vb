@@ -630,7 +630,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         End Sub
 
         ' An item dragged onto another group moves there and ItemDropped is raised.
-        Private Sub DropItem(ByVal item As UltraExplorerBarItem, ByVal target As UltraExplorerBarGroup)
+        Friend Sub DropItem(ByVal item As UltraExplorerBarItem, ByVal target As UltraExplorerBarGroup)
             mDragItem = Nothing
             If item Is Nothing OrElse item.Group Is target Then Return
             item.Group.Items.Remove(item)
@@ -679,6 +679,10 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             mGroup = group
             Height = 24
             SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+            ' An item dropped on the header moves to its group, as on the group's item list; after the drag, as the move lays the bar out again.
+            AllowDrop = bar.GroupSettings.AllowItemDrop <> DefaultableBoolean.False
+            AddHandler DragEnter, Sub(s, e) e.Effect = If(e.Data.GetDataPresent(GetType(UltraExplorerBarItem)), DragDropEffects.Move, DragDropEffects.None)
+            AddHandler DragDrop, Sub(s, e) bar.BeginInvoke(New Action(Of UltraExplorerBarItem)(Sub(item) bar.DropItem(item, group)), e.Data.GetData(GetType(UltraExplorerBarItem)))
         End Sub
 
         Private Function CreateElement() As UltraExplorerBarGroupHeaderUIElement

@@ -1,0 +1,50 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Windows.Forms
+Imports GarraRia
+Imports Infragistics.Win.UltraWinExplorerBar
+
+''' <summary>The Queries bar's groups (issue 46), used as the user uses them on the Queries tab.</summary>
+Partial Module Driver
+
+    ''' <summary>
+    ''' A query is dragged from its group onto the header of a group added as Add Group adds one, and let
+    ''' go there as Mono's drag loop delivers it (DragEnter, then DragDrop with the dragged item): that
+    ''' group, clicked, lists the query, its group is stored, and the bar loaded afresh lists it there.
+    ''' </summary>
+    Private Sub QueryToOtherGroup()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+        Dim code As String = Xml.QueryGroupUpdate(String.Empty, "Leavers")
+        bar.Groups.Add(code, "Leavers")
+        Try
+            bar.SelectedGroup = bar.Groups("STD ADMIN")
+            Application.DoEvents()
+            Dim header As Func(Of String, Control) = Function(text) All(bar).First(Function(c) c.GetType().Name = "GroupHeader" AndAlso Member(c, "mGroup").Text = text)
+            ' The queries the bar lists once the group's header is clicked.
+            Dim shown As Func(Of String, String) = Function(text)
+                                                       Dim clicked As Control = header(text)
+                                                       Run(clicked, "WndProc", Message.Create(clicked.Handle, &H201, New IntPtr(1), New IntPtr(5 << 16 Or 5)))
+                                                       Run(clicked, "WndProc", Message.Create(clicked.Handle, &H202, IntPtr.Zero, New IntPtr(5 << 16 Or 5)))
+                                                       Application.DoEvents()
+                                                       Return String.Join(",", All(bar).OfType(Of Label).Select(Function(l) l.Text))
+                                                   End Function
+            Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
+            Run(header("Leavers"), "OnDragEnter", drag)
+            Result("effect", drag.Effect.ToString())
+            Run(header("Leavers"), "OnDragDrop", drag)
+            Application.DoEvents()
+            Result("listed", shown("Leavers"))
+            Result("stored", Sql("select GROUP_CODE from ADMGRIDH where CODE_ID = '1001'"))
+            Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
+            Result("reloaded", shown("Leavers"))
+            Result("standard", shown("Standard"))
+        Finally
+            HRDataFunctions.gDataUpdate("UPDATE ADMGRIDH SET GROUP_CODE = 'STD' WHERE CODE_ID = '1001'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMQGROUP WHERE CODE_ID = '" & code & "'")
+        End Try
+    End Sub
+
+End Module
