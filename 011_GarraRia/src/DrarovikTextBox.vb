@@ -69,7 +69,7 @@ Public Class DrarovikTextBox
     Private Sub DrarovikTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim iKeyAsc As Short
 
-        If TextBoxState = HRGlobalVariables.DrarovikTextBoxState.Alpha Then
+        If TextBoxState <> HRGlobalVariables.DrarovikTextBoxState.Numeric AndAlso TextBoxState <> HRGlobalVariables.DrarovikTextBoxState.DateType Then
             iKeyAsc = HRFieldFunctions.gfncAlphaNumeric(e.KeyChar.ToString(),
                 UpperCase, "", True, True)
             ' The typed key is replaced by whatever code the filter returns, so the filter can
@@ -77,8 +77,8 @@ Public Class DrarovikTextBox
             e.KeyChar = Chr(iKeyAsc)
 
         Else
-            ' Every state other than Alpha, DateType included, goes through the numeric filter
-            ' with the Decimals and Negatives settings.
+            ' Numeric and DateType boxes go through the numeric filter with the Decimals and
+            ' Negatives settings; every other state takes text as an Alpha box does.
             iKeyAsc = Asc(e.KeyChar)
             iKeyAsc = HRFieldFunctions.gfncNumeric(iKeyAsc, Decimals, Negatives, Me, "")
             e.KeyChar = Chr(iKeyAsc)
