@@ -100,7 +100,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Property PreferredToolSize As RibbonToolSize
         Public Property LayoutAlignment As RibbonGroupLayoutAlignment
         Public Property LayoutDirection As RibbonGroupToolLayoutDirection
-        Public Property Visible As Boolean = True
+        Private mVisible As Boolean = True
         Public ReadOnly Property Tools As ToolsCollection
 
         Public Sub New(ByVal key As String)
@@ -117,6 +117,16 @@ Namespace Infragistics.Win.UltraWinToolbars
             Get
                 Return Owner
             End Get
+        End Property
+
+        Public Property Visible As Boolean
+            Get
+                Return mVisible
+            End Get
+            Set(ByVal value As Boolean)
+                mVisible = value
+                UltraToolbarsManager.InvalidateOf(Owner)
+            End Set
         End Property
     End Class
 
@@ -448,7 +458,9 @@ Namespace Infragistics.Win.UltraWinToolbars
             If EventManager.IsEnabled(ToolbarEventIds.ToolClick) Then RaiseEvent ToolClick(Me, New ToolClickEventArgs(tool))
         End Sub
 
+        ' A selected tab that is hidden hands the selection on as a user's choice would.
         Private Sub Rebuild()
+            Dim hidden As Boolean = Ribbon.SelectedTab IsNot Nothing AndAlso Not Ribbon.SelectedTab.Shown
             mBuilding = True
             Try
                 If mHost Is Nothing Then
@@ -516,6 +528,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             Finally
                 mBuilding = False
             End Try
+            If hidden AndAlso Ribbon.SelectedTab IsNot Nothing Then OnAfterRibbonTabSelected(New RibbonTabEventArgs(Ribbon.SelectedTab))
         End Sub
 
         Friend Sub SyncTabs()

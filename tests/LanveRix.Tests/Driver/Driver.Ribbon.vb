@@ -1,0 +1,45 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Windows.Forms
+Imports Infragistics.Win.UltraWinTree
+
+''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issue 44).</summary>
+Partial Module Driver
+
+    ''' <summary>
+    ''' The module chosen by the user's clicks on the File menu (its entry shown as the desktop shows
+    ''' a module that the licence allows), then its tree's item of that key clicked.
+    ''' </summary>
+    Private Sub ClickList(ByVal moduleId As String, ByVal key As String)
+        LoadModules()
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Tools(moduleId).SharedProps.Enabled = True
+        manager.Tools(moduleId).SharedProps.Visible = True
+        manager.Ribbon.ApplicationMenu.ToolAreaLeft.Tools(moduleId).InstanceProps.Visible = Infragistics.Win.DefaultableBoolean.True
+        Dim file As ToolStripDropDownButton = CType(Member(manager, "mMenuStrip"), ToolStrip).Items(0)
+        ClickItem(file)
+        ClickItem(file.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Visible AndAlso i.Text = manager.Tools(moduleId).SharedProps.Caption))
+        ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), key)
+    End Sub
+
+    ''' <summary>
+    ''' Vacancies opened and a vacancy clicked: its Notes and Attachments tools, each shown, enabled and under the mouse on
+    ''' the ribbon's shown page; then Close on the Modules tab: the ribbon's tab and the desktop's shown page.
+    ''' </summary>
+    Private Sub ListRibbonThenClose()
+        ClickList("Recruitment", "GarraRia.frmGrid.PNLVACANT.QuaneLia.frmVacancy")
+        ClickRow(Member(desktop, "modulesGrid"), "CODE_ID", "VAC001")
+        Dim page As TabPage = CType(Member(Member(desktop, "MainToolbarManager"), "mTabs"), TabControl).SelectedTab
+        For Each key As String In {"modulesNotesShow", "modulesNotesEdit", "modulesAttach"}
+            Dim item As ToolStripItem = ToolButton("Modules", key)
+            Result(key, item IsNot Nothing AndAlso item.Visible AndAlso item.Enabled AndAlso page.Contains(item.Owner) AndAlso
+                   item.Owner.GetItemAt(item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2) Is item)
+        Next
+        ClickTool("Modules", "modulesClose")
+        Result("ribbon", Member(desktop, "MainToolbarManager").Ribbon.SelectedTab.Key)
+        Dim pages As TabControl = Member(desktop, "mainTabControl")
+        Result("shown", String.Join(",", pages.TabPages.Cast(Of TabPage).Where(Function(p) p.Visible).Select(Function(p) p.Tag.Key)))
+    End Sub
+
+End Module
