@@ -401,11 +401,11 @@ Partial Public Class frmMain
 
         If entity = "PAYAUDDET" Then entity = "PAYINPDET"
 
-        ' primaryKey here is the key value, not a column name, and it must parse as an Integer.
-        ' Example: "0000020235" gives stripped "20235" and padded "0000020235", so a match is
-        ' found whichever form was stored.
-        Dim strippedSequenceId = CInt(primaryKey).ToString
-        Dim paddedSequenceId = CInt(primaryKey).ToString.PadLeft(10, "0"c)
+        ' primaryKey here is the key value, not a column name. A numeric one is also matched in its
+        ' stripped and padded forms ("0000020235" gives "20235" and "0000020235"), whichever form
+        ' was stored; any other key (a vacancy's CODE_ID) only as it is.
+        Dim strippedSequenceId = If(IsNumeric(primaryKey), CInt(primaryKey).ToString, primaryKey)
+        Dim paddedSequenceId = If(IsNumeric(primaryKey), CInt(primaryKey).ToString.PadLeft(10, "0"c), primaryKey)
 
         ' COUNT without GROUP BY returns exactly one row, so a successful request always yields a
         ' count, 0 when nothing matches.

@@ -57,7 +57,7 @@ Partial Public Class frmMain
                     ' For entities other than vacancies and candidates, the employee id stays
                     ' empty when there is no EMP_ID column.
                     If ultraGrid.ActiveRow.Cells.Exists("EMP_ID") Then
-                        empId = ultraGrid.ActiveRow.GetCellValue("EMP_ID")
+                        empId = Convert.ToString(ultraGrid.ActiveRow.GetCellValue("EMP_ID"))
                     ElseIf modulesEntity = "PNLVACANT" Then
                         empId = "VACANCY"
                     ElseIf modulesEntity = "PNLCAND" Then

@@ -16,4 +16,12 @@ Public Class RibbonTests
         Assert.Equal("tabDashboard", results("shown"))
     End Sub
 
+    <Fact>
+    Public Sub AttachmentsOpenOnAVacancyACandidateAndAVisitorsAccident()
+        Dim results = DesktopTests.Drive("ListAttachments")
+        For Each key As String In {"VAC001", "Walker", "1"}
+            Assert.Equal("Attachments", results(key))
+        Next
+    End Sub
+
 End Class

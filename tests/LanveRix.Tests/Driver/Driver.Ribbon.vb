@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Windows.Forms
+Imports GarraRia
 Imports Infragistics.Win.UltraWinTree
 
 ''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issue 44).</summary>
@@ -40,6 +41,24 @@ Partial Module Driver
         Result("ribbon", Member(desktop, "MainToolbarManager").Ribbon.SelectedTab.Key)
         Dim pages As TabControl = Member(desktop, "mainTabControl")
         Result("shown", String.Join(",", pages.TabPages.Cast(Of TabPage).Where(Function(p) p.Visible).Select(Function(p) p.Tag.Key)))
+    End Sub
+
+    ''' <summary>
+    ''' Attachments clicked on a vacancy, a candidate not appointed and a visitor's accident, each row
+    ''' clicked in its list: the screen that each opens; the job stops on an error as the screen closes.
+    ''' </summary>
+    Private Sub ListAttachments()
+        Dim seqId As String = NewAccident("Ivy Lane")
+        Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
+        Dim rows As String(,) = {{"Recruitment", "GarraRia.frmGrid.PNLVACANT.QuaneLia.frmVacancy", "CODE_ID", "VAC001"},
+                                 {"Recruitment", "GarraRia.frmGrid.PNLCAND.QuaneLia.frmCandidate", "CAN_SURNAME", "Walker"},
+                                 {"Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord", "SEQ_ID", seqId}}
+        For n As Integer = 0 To 2
+            ClickList(rows(n, 0), rows(n, 1))
+            ClickRow(grid, rows(n, 2), rows(n, 3))
+            Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach")))
+        Next
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
 End Module
