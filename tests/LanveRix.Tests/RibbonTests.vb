@@ -19,7 +19,7 @@ Public Class RibbonTests
     <Fact>
     Public Sub AttachmentsOpenOnAVacancyACandidateAndAVisitorsAccident()
         Dim results = DesktopTests.Drive("ListAttachments")
-        For Each key As String In {"VAC001", "Walker", "1"}
+        For Each key As String In {"VAC001", "Walker", "Una Reed"}
             Assert.Equal("Attachments", results(key))
         Next
     End Sub

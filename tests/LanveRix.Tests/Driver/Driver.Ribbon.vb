@@ -48,11 +48,11 @@ Partial Module Driver
     ''' clicked in its list: the screen that each opens; the job stops on an error as the screen closes.
     ''' </summary>
     Private Sub ListAttachments()
-        Dim seqId As String = NewAccident("Ivy Lane")
+        Dim seqId As String = NewAccident("Una Reed")
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
         Dim rows As String(,) = {{"Recruitment", "GarraRia.frmGrid.PNLVACANT.QuaneLia.frmVacancy", "CODE_ID", "VAC001"},
                                  {"Recruitment", "GarraRia.frmGrid.PNLCAND.QuaneLia.frmCandidate", "CAN_SURNAME", "Walker"},
-                                 {"Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord", "SEQ_ID", seqId}}
+                                 {"Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord", "ACC_NAME", "Una Reed"}}
         For n As Integer = 0 To 2
             ClickList(rows(n, 0), rows(n, 1))
             ClickRow(grid, rows(n, 2), rows(n, 3))
