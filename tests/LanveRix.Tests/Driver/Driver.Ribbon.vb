@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.Windows.Forms
 Imports GarraRia
-Imports Infragistics.Win.UltraWinTree
 
 ''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issue 44).</summary>
 Partial Module Driver
