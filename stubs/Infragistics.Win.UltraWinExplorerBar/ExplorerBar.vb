@@ -580,7 +580,8 @@ Namespace Infragistics.Win.UltraWinExplorerBar
                 Else
                     content.Dock = DockStyle.Top
                     Dim h As Integer = If(g.Settings.ContainerHeight > 0, g.Settings.ContainerHeight, GroupSettings.ContainerHeight)
-                    If h > 0 Then content.Height = h
+                    ' The designer's height, or the container's own where the form's font scaled it up.
+                    If h > 0 Then content.Height = Math.Max(h, content.Height)
                 End If
                 order.Add(content)
             Next
@@ -595,6 +596,8 @@ Namespace Infragistics.Win.UltraWinExplorerBar
                 Controls.SetChildIndex(c, 0)
             Next
             ResumeLayout(True)
+            ' Mono sizes the scroll range before it docks the children: a second layout sizes it on where they now lie.
+            PerformLayout()
             mRebuilding = False
         End Sub
 
@@ -679,6 +682,9 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             mGroup = group
             Height = 24
             SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+            ' A click leaves the keyboard focus where it was: a focused header, dropped as the bar is laid
+            ' out again, left the fields unable to take the focus back.
+            SetStyle(ControlStyles.Selectable, False)
         End Sub
 
         Private Function CreateElement() As UltraExplorerBarGroupHeaderUIElement
