@@ -4,8 +4,9 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' Text typed by a user (issue 43) into the accident, vacancy, candidate and session contract
-''' screens, each saved from the desktop (Driver/Driver.Typing.vb).
+''' Text typed by a user (issue 43) into the accident screen, saved from the desktop
+''' (Driver/Driver.Typing.vb); the vacancy's, the candidate's and the contract's boxes are typed into
+''' in RecruitmentFromDesktop and ContractNewFromDesktop.
 ''' </summary>
 Public Class TypingTests
 
@@ -14,20 +15,6 @@ Public Class TypingTests
         Dim results = DesktopTests.Drive("TypedAccident")
         Assert.Equal("Sid Visitor", results("typed"))
         Assert.Equal("Sid Visitor, 3 Mill Lane Selby", results("saved"))
-    End Sub
-
-    <Fact>
-    Public Sub VacancyCodeTitleAndCandidateNameAndAddressAreTypedAndSavedAndHoursRefuseALetter()
-        Dim results = DesktopTests.Drive("TypedVacancyAndCandidate")
-        Assert.Equal("R5V1, Head of Art, 3", results("vacancyTyped"))
-        Assert.Equal("R5V1, Head of Art, 3.00000", results("vacancy"))
-        Assert.Equal("Rowe", results("candidateTyped"))
-        Assert.Equal("Rae Rowe, 7 Dale Road", results("candidate"))
-    End Sub
-
-    <Fact>
-    Public Sub SessionContractDescriptionIsTypedAndSaved()
-        Assert.Equal("Tuesday life drawing", DesktopTests.Drive("TypedContract")("contract"))
     End Sub
 
 End Class

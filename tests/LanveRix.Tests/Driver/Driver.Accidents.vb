@@ -423,7 +423,7 @@ Partial Module Driver
         Return container
     End Function
 
-    ''' <summary>New on the contracts' list opens an empty contract docked with the Form tab, whose Save writes it with its dates and lists it.</summary>
+    ''' <summary>New on the contracts' list opens an empty contract docked with the Form tab; its description typed, Save writes it with its dates and lists it.</summary>
     Private Sub ContractNewFromDesktop()
         HRDataFunctions.gfncExecute("DELETE FROM PAYCONDET WHERE CONTRACT_ID = '901'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PAYCON WHERE CODE_ID = '901'", "")
@@ -431,7 +431,8 @@ Partial Module Driver
         ClickTool("Modules", "modulesNew")
         Dim frm As Control = container.Controls(0)
         Result("new", frm.Name & " " & Member(desktop, "MainToolbarManager").Ribbon.Tabs("Form").Visible)
-        FillContract(frm, "901", "Monday life drawing", New Date(2026, 2, 2), New Date(2026, 2, 9), "1")
+        FillContract(frm, "901", String.Empty, New Date(2026, 2, 2), New Date(2026, 2, 9), "1")
+        TypeInto(FindControl(frm, "txtDESCRIPTION"), "Monday life drawing")
         ClickTool("Form", "formSave")
         Result("inserted", Sql("SELECT CONCAT(DESCRIPTION, ', ', EMP_ID, ', ', (SELECT COUNT(*) FROM PAYCONDET WHERE CONTRACT_ID = '901')) FROM PAYCON WHERE CODE_ID = '901'"))
         Result("relisted", Listed("DESCRIPTION"))

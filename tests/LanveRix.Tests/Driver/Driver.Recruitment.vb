@@ -331,10 +331,11 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
-    ''' Recruitment's lists from the Modules tab by mouse: Vacancies lists the vacancies; New docks an empty
-    ''' vacancy whose Save writes it and returns to the list; Edit amends one; a candidate added on its
-    ''' candidate grid is saved from the Form tab, whose Close then returns to the list; Candidates lists
-    ''' the candidates with New greyed (its click docks nothing), and Edit amends one.
+    ''' Recruitment's lists from the Modules tab by mouse and keyboard: Vacancies lists the vacancies; New
+    ''' docks an empty vacancy, typed into, whose Save writes it and returns to the list; Edit amends one; a
+    ''' candidate added on its candidate grid, typed into, is saved from the Form tab, whose Close then
+    ''' returns to the list; Candidates lists the candidates with New greyed (its click docks nothing), and
+    ''' Edit amends one.
     ''' </summary>
     Private Sub RecruitmentFromDesktop()
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE VACANCY_ID = 'VAC904'", "")
@@ -345,10 +346,11 @@ Partial Module Driver
         ClickTool("Modules", "modulesNew")
         Dim frm As frmDrarovikMaint = container.Controls(0)
         Result("new", frm.Name & " " & frm.Mode & " " & ribbon.Tabs("Form").Visible & " " & ToolButton("Form", "formSave").Enabled & " " & ToolButton("Form", "formClose").Enabled)
-        FindControl(frm, "txtCODE_ID").Text = "VAC904"
-        FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Music"
+        TypeInto(FindControl(frm, "txtCODE_ID"), "vac904")
+        TypeInto(FindControl(frm, "txtDESCRIPTION"), "Teacher of Music")
+        TypeInto(FindControl(frm, "txtHOURS"), "3x")
         ClickTool("Form", "formSave")
-        Result("inserted", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC904'"))
+        Result("inserted", Sql("SELECT CONCAT(CODE_ID, ', ', DESCRIPTION, ', ', HOURS) FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC904'"))
         Result("after", container.Controls(0).Name)
         Result("relisted", Listed("CODE_ID"))
 
@@ -361,11 +363,12 @@ Partial Module Driver
 
         Dim vacancy As frmDrarovikMaint = EditRow(container, "CODE_ID", "VAC904")
         Dim candidate As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
-        FindControl(candidate, "txtCAN_FORENAME").Text = "Kit"
-        FindControl(candidate, "txtCAN_SURNAME").Text = "Marsh"
+        TypeInto(FindControl(candidate, "txtCAN_FORENAME"), "Kit")
+        TypeInto(FindControl(candidate, "txtCAN_SURNAME"), "Marsh")
+        TypeInto(FindControl(candidate, "txtADD_1"), "7 Dale Road")
         ClickTool("Form", "formSave")
         Dim seqId As String = Sql("SELECT SEQ_ID FROM PNLCAND WHERE VACANCY_ID = 'VAC904'")
-        Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC904'"))
+        Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME, ', ', ADD_1) FROM PNLCAND WHERE VACANCY_ID = 'VAC904'"))
         Result("back", container.Controls(0).Name)
         ClickTool("Form", "formClose")
         Result("closed", container.Controls(0).Name & " " & ribbon.Tabs("Form").Visible)
@@ -378,7 +381,7 @@ Partial Module Driver
         frm = EditRow(container, "SEQ_ID", seqId)
         WaitFor(Function() FindControl(frm, "txtCAN_SURNAME").Text <> String.Empty)
         Result("candidateEdited", frm.Name & " " & frm.Mode & " " & FindControl(frm, "txtCAN_SURNAME").Text)
-        FindControl(frm, "txtE_MAIL").Text = "kit.marsh@example.org"
+        TypeInto(FindControl(frm, "txtE_MAIL"), "kit.marsh@example.org")
         ClickTool("Form", "formSave")
         Result("candidateAmended", Sql("SELECT CONCAT(VACANCY_ID, ' ', E_MAIL) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
     End Sub
