@@ -323,6 +323,7 @@ Public Class frmCompanyMaint
         txtVARIATION_ID.Text = String.Empty
         txtDESCRIPTION.Text = String.Empty
         cboMAP_TO_COMPANY_ID.SelectedValue = String.Empty
+        txtCompany_ID.Text = String.Empty
         txtVARIATION_ID.Enabled = True
         txtWEB_SERVICE_ID.Text = String.Empty
         'close the recordset

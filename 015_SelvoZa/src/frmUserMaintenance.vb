@@ -13,7 +13,7 @@ Public Class frmUserMaintenance
 
     ''' <summary>
     ''' Order matters. The combos and grid must be filled before ShowDialog, because the Load
-    ''' handler then sets SelectedValue and grid ticks against them. ShowDialog blocks until Dispose
+    ''' handler then sets SelectedValue and grid ticks against them. ShowDialog blocks until Close
     ''' closes the form.
     ''' </summary>
     Public Sub GetArguments(ByVal strModeID As String, ByVal strUSER_ID As String)
@@ -298,7 +298,7 @@ Public Class frmUserMaintenance
 
 
     ''' <summary>
-    ''' Removes the user row and then all its company rows. Dispose then ends the ShowDialog in
+    ''' Removes the user row and then all its company rows. Close then ends the ShowDialog in
     ''' GetArguments.
     ''' </summary>
     Private Sub DeleteRecord()
@@ -315,7 +315,7 @@ Public Class frmUserMaintenance
             ocmdTemp.Parameters.AddWithValue("@USER_ID", mstrUSER_ID)
             DBOperations.Delete(ocmdTemp)
 
-            Me.Dispose()
+            Me.Close()
         End If
 
     End Sub
@@ -447,7 +447,7 @@ Public Class frmUserMaintenance
         End Select
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -525,7 +525,7 @@ Public Class frmUserMaintenance
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
 
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 

@@ -411,13 +411,39 @@ Namespace Janus.Windows.GridEX
             If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(mRootTable.PreviewRowMember) Then e.ToolTipText = drv(mRootTable.PreviewRowMember).ToString()
         End Sub
 
-        ' New rows take the columns' default values.
-        Protected Overrides Sub OnDefaultValuesNeeded(e As DataGridViewRowEventArgs)
-            MyBase.OnDefaultValuesNeeded(e)
+        ' New rows take the columns' default values. Mono's DataGridView raises no DefaultValuesNeeded, and
+        ' calls this again while it adds the row, when the row is entered again and when the row is ended
+        ' (then adding the next row would end this one, after dropping it from the grid). So the row is
+        ' added once and given its defaults, and an ended row is ended here and the grid shown anew.
+        Private mAddingRow As Boolean
+
+        Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
+            Dim cm As CurrencyManager = If(MyBase.DataSource Is Nothing, Nothing, BindingContext(MyBase.DataSource))
+            Dim drv As DataRowView = If(cm IsNot Nothing AndAlso cm.Position >= 0, TryCast(cm.Current, DataRowView), Nothing)
+            If mAddingRow OrElse (drv IsNot Nothing AndAlso drv.IsNew AndAlso e.Row.Index = cm.Position) Then Return
+            If drv IsNot Nothing AndAlso drv.IsNew Then
+                cm.EndCurrentEdit()
+                cm.Refresh()
+                Return
+            End If
+            mAddingRow = True
+            MyBase.OnUserAddedRow(e)
+            mAddingRow = False
+            drv = If(cm IsNot Nothing AndAlso cm.Position >= 0, TryCast(cm.Current, DataRowView), Nothing)
             For Each c As GridEXColumn In mRootTable.Columns
-                If c.DefaultValue IsNot Nothing AndAlso c.GridColumn IsNot Nothing Then e.Row.Cells(c.GridColumn.Index).Value = c.DefaultValue
+                If c.DefaultValue IsNot Nothing AndAlso drv IsNot Nothing Then drv(c.DataMember) = c.DefaultValue
             Next
         End Sub
+
+        ' Escape on the new row when it is the grid's only row: Mono's CancelEdit drops the row, and with
+        ' it its current cell, then moves to the new row from that cell.
+        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            Try
+                Return MyBase.ProcessDataGridViewKey(e)
+            Catch ex As NullReferenceException When e.KeyCode = Keys.Escape AndAlso CurrentCell Is Nothing
+                Return True
+            End Try
+        End Function
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
             MyBase.OnDataError(False, e)

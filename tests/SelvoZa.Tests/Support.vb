@@ -58,6 +58,25 @@ Public Module Ui
         Return Sub(f) CType(f.Controls.Find(strButton, True)(0), Button).PerformClick()
     End Function
 
+    ''' <summary>A left click at (x, y) on the control (by default its middle), sent to it as the mouse sends it.</summary>
+    Public Sub ClickOn(ByVal ctl As Control, Optional ByVal x As Integer = -1, Optional ByVal y As Integer = -1)
+        Dim at As New IntPtr(If(y < 0, ctl.Height \ 2, y) << 16 Or If(x < 0, ctl.Width \ 2, x))
+        Invoke(ctl, "WndProc", Message.Create(ctl.Handle, &H201, New IntPtr(1), at))
+        Invoke(ctl, "WndProc", Message.Create(ctl.Handle, &H202, IntPtr.Zero, at))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Each key typed into the control as the keyboard sends it: key down, the character, key up (vbTab, vbCr, ChrW(27) are Tab, Enter, Escape).</summary>
+    Public Sub TypeKeys(ByVal ctl As Control, ByVal strText As String)
+        For Each c As Char In strText
+            Dim key As New IntPtr(AscW(Char.ToUpper(c)))
+            Invoke(ctl, "WndProc", Message.Create(ctl.Handle, &H100, key, IntPtr.Zero))
+            Invoke(ctl, "WndProc", Message.Create(ctl.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero))
+            Invoke(ctl, "WndProc", Message.Create(ctl.Handle, &H101, key, IntPtr.Zero))
+        Next
+        Application.DoEvents()
+    End Sub
+
     Public Function Data(ByVal strSQL As String) As String
         Return HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
     End Function
