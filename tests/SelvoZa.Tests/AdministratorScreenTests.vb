@@ -33,7 +33,6 @@ Public Class AdministratorScreenTests
 
     <Fact>
     Public Sub AdministratorIsUsableAfterAUserIsSaved()
-        HRDataFunctions.gDataUpdate("UPDATE ADMUSER SET NAME = 'Administrator' WHERE USER_ID = 'ADMIN'")
         Dim frmAdmin As SelvoZa.frmAdministrator = ShowAdministrator(1)
         Answer(Sub(f)
                    Fill(f, "txtName", " Two")
@@ -47,7 +46,9 @@ Public Class AdministratorScreenTests
                                  End Sub
         ClickOn(Member(frmAdmin, "cmdEditUser"))
         tmrWait.Dispose()
-        Assert.Equal("Administrator Two", Data("SELECT NAME FROM ADMUSER WHERE USER_ID = 'ADMIN'"))
+        Dim strName As String = Data("SELECT NAME FROM ADMUSER WHERE USER_ID = 'ADMIN'")
+        HRDataFunctions.gDataUpdate("UPDATE ADMUSER SET NAME = 'Administrator' WHERE USER_ID = 'ADMIN'")
+        Assert.Equal("Administrator Two", strName)
         Assert.True(Member(frmAdmin, "cmdNewUser").Enabled)
         Assert.True(Member(frmAdmin, "cmdEditUser").Enabled)
         frmAdmin.Close()
@@ -94,7 +95,9 @@ Public Class AdministratorScreenTests
                End Sub)
         ClickOn(Member(frmAdmin, "cmdNewCompany"))
         frmAdmin.Close()
-        Assert.Equal("TCA 4001,TCB ", Data("SELECT GROUP_CONCAT(CONCAT(VARIATION_ID, ' ', COALESCE(MAP_TO_COMPANY_ID, '')) ORDER BY VARIATION_ID) FROM ADMCOMP WHERE VARIATION_ID IN ('TCA', 'TCB')"))
+        Dim strSaved As String = Data("SELECT GROUP_CONCAT(CONCAT(VARIATION_ID, ' ', COALESCE(MAP_TO_COMPANY_ID, '')) ORDER BY VARIATION_ID) FROM ADMCOMP WHERE VARIATION_ID IN ('TCA', 'TCB')")
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMCOMP WHERE VARIATION_ID IN ('TCA', 'TCB')")
+        Assert.Equal("TCA 4001,TCB ", strSaved)
     End Sub
 
 End Class
