@@ -411,10 +411,11 @@ Namespace Janus.Windows.GridEX
             If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(mRootTable.PreviewRowMember) Then e.ToolTipText = drv(mRootTable.PreviewRowMember).ToString()
         End Sub
 
-        ' New rows take the columns' default values. Mono's DataGridView raises no DefaultValuesNeeded, and
-        ' calls this again while it adds the row, when the row is entered again and when the row is ended
-        ' (then adding the next row would end this one, after dropping it from the grid). So the row is
-        ' added once and given its defaults, and an ended row is ended here and the grid shown anew.
+        ' New rows take the columns' default values. Mono's DataGridView raises no DefaultValuesNeeded, and it
+        ' calls this again while it adds the row (a second AddNew, which would end the first row empty),
+        ' when the row being added is entered again, and when that row is ended (where it would drop the
+        ' row from the grid before the next AddNew ends it). So a row is added once and given its defaults,
+        ' and an ended row is ended here and the rows shown again from the list.
         Private mAddingRow As Boolean
 
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
