@@ -7,12 +7,15 @@ Imports GarraRia
 ''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issue 44).</summary>
 Partial Module Driver
 
-    ''' <summary>
-    ''' The module chosen by the user's clicks on the File menu (its entry shown as the desktop shows
-    ''' a module that the licence allows), then its tree's item of that key clicked.
-    ''' </summary>
+    ''' <summary>The module chosen by the user's clicks on the File menu, then its tree's item of that key clicked.</summary>
     Private Sub ClickList(ByVal moduleId As String, ByVal key As String)
         LoadModules()
+        ClickModule(moduleId)
+        ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), key)
+    End Sub
+
+    ''' <summary>The module chosen by the user's clicks on the File menu, its entry shown as the desktop shows a module that the licence allows.</summary>
+    Private Sub ClickModule(ByVal moduleId As String)
         Dim manager As Object = Member(desktop, "MainToolbarManager")
         manager.Tools(moduleId).SharedProps.Enabled = True
         manager.Tools(moduleId).SharedProps.Visible = True
@@ -20,7 +23,6 @@ Partial Module Driver
         Dim file As ToolStripDropDownButton = CType(Member(manager, "mMenuStrip"), ToolStrip).Items(0)
         ClickItem(file)
         ClickItem(file.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Visible AndAlso i.Text = manager.Tools(moduleId).SharedProps.Caption))
-        ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), key)
     End Sub
 
     ''' <summary>

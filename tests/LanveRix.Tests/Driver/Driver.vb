@@ -223,16 +223,8 @@ Module Driver
     Private Sub FileMenuModules()
         LoadModules()
         Dim manager As Object = Member(desktop, "MainToolbarManager")
-        Dim modules As String() = {"Security Badges", "P11 Management", "Personnel", "Staff Development"}
-        For Each id As String In modules
-            manager.Tools(id).SharedProps.Enabled = True
-            manager.Tools(id).SharedProps.Visible = True
-            manager.Ribbon.ApplicationMenu.ToolAreaLeft.Tools(id).InstanceProps.Visible = Infragistics.Win.DefaultableBoolean.True
-        Next
-        For Each id As String In modules
-            Dim file As ToolStripDropDownButton = CType(Member(manager, "mMenuStrip"), ToolStrip).Items(0)
-            ClickItem(file)
-            ClickItem(file.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Visible AndAlso i.Text = id))
+        For Each id As String In {"Security Badges", "P11 Management", "Personnel", "Staff Development"}
+            ClickModule(id)
             Result(id & ".tab", manager.Ribbon.SelectedTab.Caption)
             Dim bar As UltraExplorerBar = Member(desktop, "modulesExplorerBar")
             Result(id & ".group", bar.Groups(0).Text)
