@@ -11,13 +11,19 @@ Partial Module Driver
     ''' <summary>The screen's group of that caption opened, if it is closed, by a click on its header.</summary>
     Private Sub OpenGroup(ByVal frm As Control, ByVal caption As String)
         Dim bar As UltraExplorerBar = FindControl(frm, "ControlGroups")
-        If bar.Groups.Cast(Of UltraExplorerBarGroup).First(Function(g) g.Text = caption).Expanded Then Return
-        Dim header As Control = bar.Controls.Cast(Of Control).First(Function(c) c.GetType().Name = "GroupHeader" AndAlso Member(c, "mGroup").Text = caption)
+        If Not bar.Groups.Cast(Of UltraExplorerBarGroup).First(Function(g) g.Text = caption).Expanded Then GroupHeader(bar, caption, True)
+    End Sub
+
+    ''' <summary>The header that the bar shows for its group of that caption, clicked if asked.</summary>
+    Private Function GroupHeader(ByVal bar As UltraExplorerBar, ByVal caption As String, Optional ByVal click As Boolean = False) As Control
+        Dim header As Control = All(bar).First(Function(c) c.GetType().Name = "GroupHeader" AndAlso Member(c, "mGroup").Text = caption)
+        If Not click Then Return header
         Dim at As New IntPtr((header.Height \ 2) << 16 Or 10)
         Run(header, "WndProc", Message.Create(header.Handle, &H201, New IntPtr(1), at))
         Run(header, "WndProc", Message.Create(header.Handle, &H202, IntPtr.Zero, at))
         Application.DoEvents()
-    End Sub
+        Return header
+    End Function
 
     ''' <summary>
     ''' The control groups scrolled to show the box near their top, the box clicked where TypeInto

@@ -22,19 +22,15 @@ Partial Module Driver
         Try
             bar.SelectedGroup = bar.Groups("STD ADMIN")
             Application.DoEvents()
-            Dim header As Func(Of String, Control) = Function(text) All(bar).First(Function(c) c.GetType().Name = "GroupHeader" AndAlso Member(c, "mGroup").Text = text)
             ' The queries the bar lists once the group's header is clicked.
             Dim shown As Func(Of String, String) = Function(text)
-                                                       Dim clicked As Control = header(text)
-                                                       Run(clicked, "WndProc", Message.Create(clicked.Handle, &H201, New IntPtr(1), New IntPtr(5 << 16 Or 5)))
-                                                       Run(clicked, "WndProc", Message.Create(clicked.Handle, &H202, IntPtr.Zero, New IntPtr(5 << 16 Or 5)))
-                                                       Application.DoEvents()
+                                                       GroupHeader(bar, text, True)
                                                        Return String.Join(",", All(bar).OfType(Of Label).Select(Function(l) l.Text))
                                                    End Function
             Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
-            Run(header("Leavers"), "OnDragEnter", drag)
+            Run(GroupHeader(bar, "Leavers"), "OnDragEnter", drag)
             Result("effect", drag.Effect.ToString())
-            Run(header("Leavers"), "OnDragDrop", drag)
+            Run(GroupHeader(bar, "Leavers"), "OnDragDrop", drag)
             Application.DoEvents()
             Result("listed", shown("Leavers"))
             Result("stored", Sql("select GROUP_CODE from ADMGRIDH where CODE_ID = '1001'"))
