@@ -346,6 +346,13 @@ Partial Public Class frmMain
 
     Private Sub queriesExplorerBar_ItemDropped(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemDroppedEventArgs) Handles queriesExplorerBar.ItemDropped
         Dim groupId As String
+        ' Reporting Services lists the report server's reports, not saved queries: a query dropped
+        ' there goes back to its own group and nothing is stored.
+        If e.Item.Group.Key = "SSRS" Then
+            e.Item.Group.Items.Remove(e.Item)
+            e.OriginalGroup.Items.Add(e.Item)
+            Exit Sub
+        End If
         ' The group keyed by the user's id is stored as group "NULL".
         If e.Item.Group.Key = DrarovikEnv.UserId Then
             groupId = "NULL"

@@ -374,9 +374,11 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Class ItemDroppedEventArgs
         Inherits ItemEventArgs
+        Public ReadOnly Property OriginalGroup As UltraExplorerBarGroup
 
-        Public Sub New(ByVal item As UltraExplorerBarItem)
+        Public Sub New(ByVal item As UltraExplorerBarItem, ByVal originalGroup As UltraExplorerBarGroup)
             MyBase.New(item)
+            Me.OriginalGroup = originalGroup
         End Sub
     End Class
 
@@ -632,13 +634,14 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             End If
         End Sub
 
-        ' An item dragged onto another group moves there and ItemDropped is raised.
+        ' An item dragged onto another group moves there and ItemDropped is raised with the group it came from.
         Friend Sub DropItem(ByVal item As UltraExplorerBarItem, ByVal target As UltraExplorerBarGroup)
             mDragItem = Nothing
             If item Is Nothing OrElse item.Group Is target Then Return
-            item.Group.Items.Remove(item)
+            Dim original As UltraExplorerBarGroup = item.Group
+            original.Items.Remove(item)
             target.Items.Add(item)
-            If EventManager.AllEventsEnabled Then RaiseEvent ItemDropped(Me, New ItemDroppedEventArgs(item))
+            If EventManager.AllEventsEnabled Then RaiseEvent ItemDropped(Me, New ItemDroppedEventArgs(item, original))
         End Sub
 
         Friend Sub ShowContextMenu(ByVal area As ClickArea, ByVal g As UltraExplorerBarGroup, ByVal item As UltraExplorerBarItem, ByVal ctl As Control, ByVal p As Point)

@@ -19,4 +19,12 @@ Public Class QueryGroupTests
         Assert.Equal("", results("standard"))
     End Sub
 
+    <Fact>
+    Public Sub AQueryDroppedOnTheReportingServicesHeaderKeepsItsGroup()
+        Dim results = DesktopTests.Drive("QueryToReportingServices")
+        Assert.Equal("All staff", results("listed"))
+        Assert.Equal("STD", results("stored"))
+        Assert.Equal("All staff", results("reloaded"))
+    End Sub
+
 End Class

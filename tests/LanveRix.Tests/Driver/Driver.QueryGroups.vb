@@ -22,24 +22,48 @@ Partial Module Driver
         Try
             bar.SelectedGroup = bar.Groups("STD ADMIN")
             Application.DoEvents()
-            ' The queries the bar lists once the group's header is clicked.
-            Dim shown As Func(Of String, String) = Function(text)
-                                                       GroupHeader(bar, text, True)
-                                                       Return String.Join(",", All(bar).OfType(Of Label).Select(Function(l) l.Text))
-                                                   End Function
             Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
             Run(GroupHeader(bar, "Leavers"), "OnDragEnter", drag)
             Result("effect", drag.Effect.ToString())
             Run(GroupHeader(bar, "Leavers"), "OnDragDrop", drag)
             Application.DoEvents()
-            Result("listed", shown("Leavers"))
+            Result("listed", Listed(bar, "Leavers"))
             Result("stored", Sql("select GROUP_CODE from ADMGRIDH where CODE_ID = '1001'"))
             Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
-            Result("reloaded", shown("Leavers"))
-            Result("standard", shown("Standard"))
+            Result("reloaded", Listed(bar, "Leavers"))
+            Result("standard", Listed(bar, "Standard"))
         Finally
             HRDataFunctions.gDataUpdate("UPDATE ADMGRIDH SET GROUP_CODE = 'STD' WHERE CODE_ID = '1001'")
             HRDataFunctions.gDataUpdate("DELETE FROM ADMQGROUP WHERE CODE_ID = '" & code & "'")
+        End Try
+    End Sub
+
+    ''' <summary>The queries the bar lists once the group's header of that caption is clicked.</summary>
+    Private Function Listed(ByVal bar As UltraExplorerBar, ByVal caption As String) As String
+        GroupHeader(bar, caption, True)
+        Return String.Join(",", All(bar).OfType(Of Label).Select(Function(l) l.Text))
+    End Function
+
+    ''' <summary>
+    ''' With the report server set, the bar loads its Reporting Services group; a query dropped on that
+    ''' header as above: its own group lists it, its stored group stays, and the bar loaded afresh lists it there.
+    ''' </summary>
+    Private Sub QueryToReportingServices()
+        Dim server As ReportServer.ReportServerHost = StartReportServer()
+        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+        Try
+            Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
+            Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
+            Run(GroupHeader(bar, "Reporting Services"), "OnDragEnter", drag)
+            Run(GroupHeader(bar, "Reporting Services"), "OnDragDrop", drag)
+            Application.DoEvents()
+            Result("listed", Listed(bar, "Standard"))
+            Result("stored", Sql("select GROUP_CODE from ADMGRIDH where CODE_ID = '1001'"))
+            Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
+            Result("reloaded", Listed(bar, "Standard"))
+        Finally
+            server.Stop()
+            HRDataFunctions.gDataUpdate("UPDATE ADMGRIDH SET GROUP_CODE = 'STD' WHERE CODE_ID = '1001'")
         End Try
     End Sub
 
