@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 Imports Infragistics.Win.UltraWinExplorerBar
 
-''' <summary>The Queries bar's groups (issue 46), used as the user uses them on the Queries tab.</summary>
+''' <summary>The Queries bar's groups (issues 46 and 55), used as the user uses them on the Queries tab.</summary>
 Partial Module Driver
 
     ''' <summary>
@@ -22,11 +22,7 @@ Partial Module Driver
         Try
             bar.SelectedGroup = bar.Groups("STD ADMIN")
             Application.DoEvents()
-            Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
-            Run(GroupHeader(bar, "Leavers"), "OnDragEnter", drag)
-            Result("effect", drag.Effect.ToString())
-            Run(GroupHeader(bar, "Leavers"), "OnDragDrop", drag)
-            Application.DoEvents()
+            Result("effect", DropQuery(bar, "Leavers"))
             Result("listed", Listed(bar, "Leavers"))
             Result("stored", Sql("select GROUP_CODE from ADMGRIDH where CODE_ID = '1001'"))
             Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
@@ -37,6 +33,16 @@ Partial Module Driver
             HRDataFunctions.gDataUpdate("DELETE FROM ADMQGROUP WHERE CODE_ID = '" & code & "'")
         End Try
     End Sub
+
+    ''' <summary>The seeded query 1001 dragged from its group onto the header of that caption and let go there as Mono's
+    ''' drag loop delivers it (DragEnter, then DragDrop with the dragged item); the effect the header took it with.</summary>
+    Private Function DropQuery(ByVal bar As UltraExplorerBar, ByVal caption As String) As String
+        Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
+        Run(GroupHeader(bar, caption), "OnDragEnter", drag)
+        Run(GroupHeader(bar, caption), "OnDragDrop", drag)
+        Application.DoEvents()
+        Return drag.Effect.ToString()
+    End Function
 
     ''' <summary>The queries the bar lists once the group's header of that caption is clicked.</summary>
     Private Function Listed(ByVal bar As UltraExplorerBar, ByVal caption As String) As String
@@ -53,10 +59,7 @@ Partial Module Driver
         Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
         Try
             Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
-            Dim drag As New DragEventArgs(New DataObject(bar.Groups("STD ADMIN").Items("1001")), 1, 0, 0, DragDropEffects.Move, DragDropEffects.None)
-            Run(GroupHeader(bar, "Reporting Services"), "OnDragEnter", drag)
-            Run(GroupHeader(bar, "Reporting Services"), "OnDragDrop", drag)
-            Application.DoEvents()
+            DropQuery(bar, "Reporting Services")
             Result("listed", Listed(bar, "Standard"))
             Result("stored", Sql("select GROUP_CODE from ADMGRIDH where CODE_ID = '1001'"))
             Run(desktop, "PopulateQueriesExplorerBar", Xml.QueryList("ME", "Q"))
