@@ -20,14 +20,6 @@ Public Class frmAnalyseData
 	Private mbolDisplayGrid As Boolean = True
 #End Region
 	
-#Region "Events"
-	Private Sub frmAnalyseData_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-		' Disposing on close means an instance cannot be shown again once closed, even when it was
-		' opened with ShowDialog.
-		MyBase.Dispose()
-	End Sub
-#End Region
-	
 #Region "Sub routines"
 	''' <summary>
 	''' Passing a dataset shows it as given and clears mbolDisplayGrid, which disables Refresh and
@@ -68,8 +60,9 @@ Public Class frmAnalyseData
 		End If
 		
 		Me.BringToFront()
-		' Blocks until the form closes.
+		' Blocks until the form closes, then disposes it: an instance cannot be shown again once closed.
 		Me.ShowDialog()
+		Me.Dispose()
 	End Sub
 	Private Sub frmContracts_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
 		If mbolDisplayGrid Then

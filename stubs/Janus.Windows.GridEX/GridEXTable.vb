@@ -179,7 +179,7 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>Widens or narrows the column to fit its header and values.</summary>
         Public Sub AutoSize()
-            If mColumn IsNot Nothing Then Width = mColumn.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, True)
+            If mColumn IsNot Nothing Then mColumn.DataGridView.AutoResizeColumn(mColumn.Index, DataGridViewAutoSizeColumnMode.AllCells)
         End Sub
 
         Private Shared Function ToAlignment(value As TextAlignment) As DataGridViewContentAlignment

@@ -140,6 +140,13 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub AnalyseDataFromTheTreeShowsItsColumnsAndClosesToTheDesktop()
+        Dim results = Drive("AnalyseDataFromTree")
+        Assert.Equal("", results("narrow"))
+        Assert.Equal("frmAnalyseData", results("again"))
+    End Sub
+
+    <Fact>
     Public Sub ArchiveCopiesTheSystemDataToANewCompany()
         Dim results = Drive("ArchiveData")
         Assert.Equal("Process Completed!", results("status"))

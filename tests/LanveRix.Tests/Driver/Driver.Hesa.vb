@@ -308,6 +308,21 @@ Partial Module Driver
         Result("exported", IO.File.Exists(file) AndAlso IO.File.ReadAllText(file).Contains("ETHNIC"))
     End Sub
 
+    ''' <summary>
+    ''' Analyse Data clicked in the HESA tree, its Refresh clicked: the shown columns narrower than their
+    ''' captions; its Close clicked: the desktop's click returns, and a click there opens the screen again.
+    ''' </summary>
+    Private Sub AnalyseDataFromTree()
+        Dim key As String = "IXVITRA.frmAnalyseData"
+        OnDialog(Sub() ClickList("HESA", key), Sub(frm)
+                                                   Answer(Sub() TypeInto(Member(frm, "cmdRefresh"), ""))
+                                                   Dim grid As DataGridView = Member(frm, "gexMain")
+                                                   Result("narrow", String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Width < TextRenderer.MeasureText(c.HeaderText, grid.Font).Width).Select(Function(c) c.HeaderText)))
+                                                   TypeInto(Member(frm, "cmdClose"), "")
+                                               End Sub)
+        Result("again", OnDialog(Sub() ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), key)))
+    End Sub
+
     Private Function All(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(All(c)))
     End Function
