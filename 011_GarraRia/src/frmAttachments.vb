@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The attachments of one record (PNLEMPDOC rows of an entity and record key), opened by name
 ''' with mode, key and entity. Employee attachments (PNLEMPMST) belong to the current employee,
-''' company ones to "COMPANY"; other entities keep the record key as owner.
+''' company ones to "COMPANY", a vacancy's to "VACANCY"; another record's to its employee, as the
+''' desktop counts them (a candidate with none to "CANDIDATE", other records to their key).
 ''' </summary>
 Public Class frmAttachments
     Inherits System.Windows.Forms.Form
@@ -34,7 +35,12 @@ Public Class frmAttachments
         Select Case mstrEntity.ToUpper
             Case "PNLEMPMST" : mstrOwner = EMP_ID()
             Case "COMPANY" : mstrOwner = "COMPANY"
-            Case Else : mstrOwner = mstrKey
+            Case "PNLVACANT" : mstrOwner = "VACANCY"
+            Case Else
+                ' As the desktop counts a row's documents: under the employee the record holds (its
+                ' key SEQ_ID, else CODE_ID); with none, a candidate's under CANDIDATE, another's under its key.
+                mstrOwner = gfncGetDataItem(mstrEntity, mstrKey, "EMP_ID", If(gfncFieldExists(mstrEntity & ".SEQ_ID"), "SEQ_ID", "CODE_ID"))
+                If mstrOwner = String.Empty Then mstrOwner = If(mstrEntity.ToUpper = "PNLCAND", "CANDIDATE", mstrKey)
         End Select
         ' Mode E only shows the list.
         cmdAdd.Enabled = mstrMode <> "E"

@@ -1191,13 +1191,14 @@ Proc_Err:
 					End If
 					
 					' The source's attachments (PNLEMPDOC rows of PNLCAND keyed by the ten-digit sequence
-					' id, as frmAttachments keeps them) go with a move, or are copied with a copy.
+					' id) go with a move, or are copied with a copy, under CANDIDATE as frmAttachments keeps
+					' a candidate's with no employee (the new one has none).
 					If blnAttachs Then
 						strSQL = " where VARIATION_ID = ? and ENTITY_ID = 'PNLCAND' and TRN_SEQ_ID = ?"
 						If blnMove Then
-							HRDataFunctions.gfncExecute("update PNLEMPDOC set EMP_ID = ?, TRN_SEQ_ID = ?" & strSQL, "", Format(CLng(strToSEQ_ID), "0000000000"), Format(CLng(strToSEQ_ID), "0000000000"), GarraRia.HRGlobalVariables.VARIATION_ID, Format(CLng(strFromSEQ_ID), "0000000000"))
+							HRDataFunctions.gfncExecute("update PNLEMPDOC set EMP_ID = ?, TRN_SEQ_ID = ?" & strSQL, "", "CANDIDATE", Format(CLng(strToSEQ_ID), "0000000000"), GarraRia.HRGlobalVariables.VARIATION_ID, Format(CLng(strFromSEQ_ID), "0000000000"))
 						Else
-							HRDataFunctions.gfncExecute("insert into PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT) select VARIATION_ID, SEQ_ID + (select MAX(SEQ_ID) from PNLEMPDOC), ?, ENTITY_ID, ?, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT from PNLEMPDOC" & strSQL, "", Format(CLng(strToSEQ_ID), "0000000000"), Format(CLng(strToSEQ_ID), "0000000000"), GarraRia.HRGlobalVariables.VARIATION_ID, Format(CLng(strFromSEQ_ID), "0000000000"))
+							HRDataFunctions.gfncExecute("insert into PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT) select VARIATION_ID, SEQ_ID + (select MAX(SEQ_ID) from PNLEMPDOC), ?, ENTITY_ID, ?, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT from PNLEMPDOC" & strSQL, "", "CANDIDATE", Format(CLng(strToSEQ_ID), "0000000000"), GarraRia.HRGlobalVariables.VARIATION_ID, Format(CLng(strFromSEQ_ID), "0000000000"))
 						End If
 					End If
 					' A move removes the source candidate through the class's own delete.
