@@ -81,7 +81,7 @@ Public Class ScreenTests
     <Fact>
     Public Sub AttachmentsListOnlyTheRecordsOwnFiles()
         HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID IN (901, 902)")
-        HRDataFunctions.gDataUpdate("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID) VALUES ('SELV', 901, '0000000042', 'PNLCAND', '0000000042', '/tmp/cv.txt', 'cv.txt', 'ALL'), ('SELV', 902, '0000000043', 'PNLCAND', '0000000043', '/tmp/other.txt', 'other.txt', 'ALL')")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID) VALUES ('SELV', 901, 'CANDIDATE', 'PNLCAND', '0000000042', '/tmp/cv.txt', 'cv.txt', 'ALL'), ('SELV', 902, 'CANDIDATE', 'PNLCAND', '0000000043', '/tmp/other.txt', 'other.txt', 'ALL')")
 
         Dim frm As Form = Launch("frmAttachments")
         CObj(frm).GetArguments("A", "0000000042", "PNLCAND")

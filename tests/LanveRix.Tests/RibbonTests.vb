@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports Xunit
 
-''' <summary>A module list on the Modules tab, by the mouse: its ribbon (issue 45) and its Attachments (issue 44).</summary>
+''' <summary>A module list on the Modules tab, by the mouse: its ribbon (issue 45) and its Attachments (issues 44, 54).</summary>
 Public Class RibbonTests
 
     <Fact>
@@ -17,11 +17,16 @@ Public Class RibbonTests
     End Sub
 
     <Fact>
-    Public Sub AttachmentsOpenOnAVacancyACandidateAndAVisitorsAccident()
+    Public Sub AttachmentsAddedOnAVacancyACandidateAndAccidentsAreCountedOnTheRowUnderTheDesktopsOwner()
         Dim results = DesktopTests.Drive("ListAttachments")
-        For Each key As String In {"VAC001", "Walker", "Una Reed"}
+        For Each key As String In {"VAC001", "Walker", "Una Reed", "E100"}
             Assert.Equal("Attachments", results(key))
+            Assert.Equal("Attachments (1)", results(key & ".caption"))
+            Assert.Equal("1", results(key & ".listed"))
         Next
+        Assert.Equal("VACANCY", results("VAC001.owner"))
+        Assert.Equal("CANDIDATE", results("Walker.owner"))
+        Assert.Equal("E100", results("E100.owner"))
     End Sub
 
 End Class

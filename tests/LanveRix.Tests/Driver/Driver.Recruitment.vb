@@ -315,7 +315,7 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Moss' OR SEQ_ID = '0000000905'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_DISPLAY_NAME = 'moss.pdf'", "")
         HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000904', '!', 'Eve', 'Moss'), ('SELV', 'VAC001', '0000000905', '!', 'Zoe', NULL)", "")
-        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, '0000000904', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, 'CANDIDATE', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf')", "")
         For Each process As String In {"copy", "move"}
             frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
             Result(process & "Screens", OnDialog(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
@@ -326,7 +326,7 @@ Partial Module Driver
                     Answer("0000000904 - VAC001 Eve Moss")(box)
                 End Sub, Sub(box) box.DialogResult = If(process = "copy", DialogResult.Yes, DialogResult.No)))
             ' Moss candidates (the source among them), and the attachments each of them holds.
-            Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = LPAD(SEQ_ID, 10, '0') AND EMP_ID = TRN_SEQ_ID) ORDER BY SEQ_ID)) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'"))
+            Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = LPAD(SEQ_ID, 10, '0') AND EMP_ID = 'CANDIDATE') ORDER BY SEQ_ID)) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'"))
         Next
     End Sub
 

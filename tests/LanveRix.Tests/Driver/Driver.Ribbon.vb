@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Windows.Forms
 Imports GarraRia
 
-''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issue 44).</summary>
+''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issues 44, 54).</summary>
 Partial Module Driver
 
     ''' <summary>The module chosen by the user's clicks on the File menu, then its tree's item of that key clicked.</summary>
@@ -45,21 +45,37 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
-    ''' Attachments clicked on a vacancy, a candidate not appointed and a visitor's accident, each row
-    ''' clicked in its list: the screen that each opens; the job stops on an error as the screen closes.
+    ''' Attachments clicked on a vacancy, a candidate not appointed, a visitor's accident and E100's accident, each row
+    ''' clicked in its list: the screen that each opens, where Add takes a file from its file dialog and Close is
+    ''' clicked; then the row's caption, the document's owner and what the screen lists as it opens again. The job stops on an error as a screen closes.
     ''' </summary>
     Private Sub ListAttachments()
         Dim seqId As String = NewAccident("Una Reed")
+        EmployeeAccident().Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Dim file As String = IO.Path.GetTempFileName()
         Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "modulesGrid")
         Dim rows As String(,) = {{"Recruitment", "GarraRia.frmGrid.PNLVACANT.QuaneLia.frmVacancy", "CODE_ID", "VAC001"},
                                  {"Recruitment", "GarraRia.frmGrid.PNLCAND.QuaneLia.frmCandidate", "CAN_SURNAME", "Walker"},
-                                 {"Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord", "ACC_NAME", "Una Reed"}}
-        For n As Integer = 0 To 2
+                                 {"Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord", "ACC_NAME", "Una Reed"},
+                                 {"Accident Recording", "GarraRia.frmGrid.PNLEMPACD.JSAccidentRecording.frmAccidentRecord", "EMP_ID", "E100"}}
+        For n As Integer = 0 To 3
             ClickList(rows(n, 0), rows(n, 1))
             ClickRow(grid, rows(n, 2), rows(n, 3))
-            Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach")))
+            ' Add and Close clicked where TypeInto clicks; the file's path typed into the dialog's name box, then Open.
+            Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
+                OnDialog(Sub() TypeInto(Member(screen, "cmdAdd"), ""), Sub(dialog)
+                    TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
+                    TypeInto(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"), "")
+                End Sub)
+                TypeInto(Member(screen, "cmdClose"), "")
+            End Sub))
+            Result(rows(n, 3) & ".caption", ToolButton("Modules", "modulesAttach").Text)
+            Result(rows(n, 3) & ".owner", Sql("SELECT EMP_ID FROM PNLEMPDOC ORDER BY SEQ_ID DESC"))
+            OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen) Result(rows(n, 3) & ".listed", Member(screen, "grdMain").Rows.Count))
         Next
-        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "' OR EMP_ID = 'E100'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_NAME = ?", "", file)
+        IO.File.Delete(file)
     End Sub
 
 End Module
