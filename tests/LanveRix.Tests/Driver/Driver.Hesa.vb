@@ -301,7 +301,7 @@ Partial Module Driver
                                    Dim grid As Object = Member(frm, "gexMain")
                                    Result("checks", CType(grid.DataSource, DataTable).Select("EMP_ID = 'E100' AND FIELD_ID = 'ETHNIC'").Length)
                                    OnDialog(Sub() Handler(frm, "cmdExport_Click"), Sub(dialog)
-                                                                                    All(dialog).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Items.Count = 0).Text = file
+                                                                                    All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                                                                     dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
                                                                                 End Sub, Sub(box) box.DialogResult = DialogResult.OK)
                                End Sub)
