@@ -65,7 +65,7 @@ Public Class frmFeatureToggles
                                               WHERE (TOGGLE_CODE Like '%" & safeText & "%' OR TOGGLE_DESC Like '%" & safeText & "%' 
                                               OR ACTIVATION_CODE like '%" & safeText & "%'OR TEMPLATE_ID LIKE'%" & safeText & "%') 
                                               AND f.IS_ACTIVE = 1 ORDER BY s.STATUS_ID"
-                If gfncEnquiryRecordSet(strSQL, rs, "") Then
+                If gfncEnquiryRecordSet(strSQL, rs, "") OrElse rs.State = ObjectStateEnum.adStateOpen Then
                     lstToggles = GetToggleList(rs)
                 End If
             End If

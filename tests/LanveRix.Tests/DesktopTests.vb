@@ -156,6 +156,13 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub FeatureToggleSearchListsOnlyWhatMatches()
+        Dim results = Drive("FeatureToggleSearch")
+        Assert.Equal("NEWDESK", results("desk"))
+        Assert.Equal("", results("zzz"))
+    End Sub
+
+    <Fact>
     Public Sub ExitSavesPreferencesAndLogsTheUserOut()
         Dim results = Drive("ExitDesktop")
         Assert.Equal("1", results("loggedInBefore"))

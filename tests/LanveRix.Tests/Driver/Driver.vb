@@ -163,11 +163,17 @@ Module Driver
         Return hit
     End Function
 
-    ''' <summary>A click on the box, then each character typed into it as the keyboard sends it to the box (key down, the character, key up).</summary>
+    ''' <summary>A left click near the control's left edge, halfway down, sent to it as the mouse sends it.</summary>
+    Private Sub ClickOn(ByVal ctl As Control)
+        Dim at As New IntPtr((ctl.Height \ 2) << 16 Or 5)
+        Run(ctl, "WndProc", Message.Create(ctl.Handle, &H201, New IntPtr(1), at))
+        Run(ctl, "WndProc", Message.Create(ctl.Handle, &H202, IntPtr.Zero, at))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A click on the box (ClickOn), then each character typed into it as the keyboard sends it to the box (key down, the character, key up).</summary>
     Private Sub TypeInto(ByVal box As Control, ByVal text As String)
-        Dim at As New IntPtr((box.Height \ 2) << 16 Or 5)
-        Run(box, "WndProc", Message.Create(box.Handle, &H201, New IntPtr(1), at))
-        Run(box, "WndProc", Message.Create(box.Handle, &H202, IntPtr.Zero, at))
+        ClickOn(box)
         For Each c As Char In text
             Dim key As New IntPtr(AscW(Char.ToUpper(c)))
             Run(box, "WndProc", Message.Create(box.Handle, &H100, key, IntPtr.Zero))
@@ -432,6 +438,18 @@ Module Driver
             Result("message", FindControl(frm, "lblError").Text)
             Result("open", frm.Visible)
         End Using
+    End Sub
+
+    ''' <summary>The feature toggles screen, opened as its gate opens it: what each search lists, named by the text the search box then holds.</summary>
+    Private Sub FeatureToggleSearch()
+        OnDialog(Sub() Member(desktop, "DrarovikEnv").Forms.LaunchDotNetForm("GarraRia", "frmFeatureToggles", Nothing, Nothing, "", "", ""),
+            Sub(screen)
+                For Each text As String In {"desk", "zzz"}
+                    TypeInto(FindControl(screen, "txtSearch"), text)
+                    ClickOn(FindControl(screen, "btnSearch"))
+                    Result(FindControl(screen, "txtSearch").Text, String.Join(",", CType(FindControl(screen, "grdToggles"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value)))
+                Next
+            End Sub)
     End Sub
 
     ''' <summary>Closing the desktop saves the preferences and marks the user logged out.</summary>
