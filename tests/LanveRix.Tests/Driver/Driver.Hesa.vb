@@ -315,10 +315,10 @@ Partial Module Driver
     Private Sub AnalyseDataFromTree()
         Dim key As String = "IXVITRA.frmAnalyseData"
         OnDialog(Sub() ClickList("HESA", key), Sub(frm)
-                                                   Answer(Sub() TypeInto(Member(frm, "cmdRefresh"), ""))
+                                                   Answer(Sub() ClickOn(Member(frm, "cmdRefresh")))
                                                    Dim grid As DataGridView = Member(frm, "gexMain")
                                                    Result("narrow", String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Width < TextRenderer.MeasureText(c.HeaderText, grid.Font).Width).Select(Function(c) c.HeaderText)))
-                                                   TypeInto(Member(frm, "cmdClose"), "")
+                                                   ClickOn(Member(frm, "cmdClose"))
                                                End Sub)
         Result("again", OnDialog(Sub() ClickNode(Member(desktop, "modulesExplorerBar").Groups(0).Container.Controls(0), key)))
     End Sub

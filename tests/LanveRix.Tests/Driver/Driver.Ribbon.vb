@@ -61,13 +61,13 @@ Partial Module Driver
         For n As Integer = 0 To 3
             ClickList(rows(n, 0), rows(n, 1))
             ClickRow(grid, rows(n, 2), rows(n, 3))
-            ' Add and Close clicked where TypeInto clicks; the file's path typed into the dialog's name box, then Open.
+            ' Add and Close clicked with the mouse; the file's path typed into the dialog's name box, then Open.
             Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
-                OnDialog(Sub() TypeInto(Member(screen, "cmdAdd"), ""), Sub(dialog)
+                OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), Sub(dialog)
                     TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
-                    TypeInto(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"), "")
+                    ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"))
                 End Sub)
-                TypeInto(Member(screen, "cmdClose"), "")
+                ClickOn(Member(screen, "cmdClose"))
             End Sub))
             Result(rows(n, 3) & ".caption", ToolButton("Modules", "modulesAttach").Text)
             Result(rows(n, 3) & ".owner", Sql("SELECT EMP_ID FROM PNLEMPDOC ORDER BY SEQ_ID DESC"))
