@@ -17,11 +17,7 @@ Partial Module Driver
     ''' <summary>The header that the bar shows for its group of that caption, clicked if asked.</summary>
     Private Function GroupHeader(ByVal bar As UltraExplorerBar, ByVal caption As String, Optional ByVal click As Boolean = False) As Control
         Dim header As Control = All(bar).First(Function(c) c.GetType().Name = "GroupHeader" AndAlso Member(c, "mGroup").Text = caption)
-        If Not click Then Return header
-        Dim at As New IntPtr((header.Height \ 2) << 16 Or 10)
-        Run(header, "WndProc", Message.Create(header.Handle, &H201, New IntPtr(1), at))
-        Run(header, "WndProc", Message.Create(header.Handle, &H202, IntPtr.Zero, at))
-        Application.DoEvents()
+        If click Then ClickOn(header)
         Return header
     End Function
 

@@ -328,10 +328,7 @@ Module Driver
 
     ''' <summary>A left click on the Queries bar's item of that text: the button pressed and let go on its label.</summary>
     Private Sub ClickQuery(ByVal bar As UltraExplorerBar, ByVal text As String)
-        Dim label As Control = All(bar).First(Function(c) TypeOf c Is Label AndAlso c.Text = text)
-        Run(label, "WndProc", Message.Create(label.Handle, &H201, New IntPtr(1), New IntPtr(2 << 16 Or 2)))
-        Run(label, "WndProc", Message.Create(label.Handle, &H202, IntPtr.Zero, New IntPtr(2 << 16 Or 2)))
-        Application.DoEvents()
+        ClickOn(All(bar).First(Function(c) TypeOf c Is Label AndAlso c.Text = text))
     End Sub
 
     ''' <summary>
