@@ -202,7 +202,7 @@ Friend Module Screens
         Dim checks As ListBox = QueryList(env)
         employees.Dock = DockStyle.Left : employees.Width = 200
         Dim display As New CheckBox With {.Text = "Show the check query's columns", .Dock = DockStyle.Bottom}
-        Using frm As Form = Dialog("Exceptions: employee query (left), check query (right)", checks, employees, display)
+        Using frm As Form = Dialog("Exceptions: employee query (left), check query (right)", display, employees, checks)
             If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
         End Using
         xml &= "<EMP_QUERY>" & QueryCode(employees) & "</EMP_QUERY><CHECK_QUERY>" & QueryCode(checks) & "</CHECK_QUERY>" &
