@@ -183,7 +183,7 @@ Public Class frmHESAExport
 
 			' Get the path part of the file path
 			strVerifyPath = Trim(mstrPath)
-			While Not strVerifyPath = "" And Not Mid(strVerifyPath, Len(strVerifyPath), 1) = "\"
+			While Not strVerifyPath = "" AndAlso Not Mid(strVerifyPath, Len(strVerifyPath), 1) = "\" AndAlso Not Mid(strVerifyPath, Len(strVerifyPath), 1) = IO.Path.DirectorySeparatorChar
 				strVerifyPath = Mid(strVerifyPath, 1, Len(strVerifyPath) - 1)
 			End While
 
