@@ -76,6 +76,13 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub ExportWithValidateShowsTheToolkitsErrorsInAnalyseData()
+        Dim results = Drive("ExportValidate")
+        Assert.Equal("E100 ETHNIC Field is empty|E101 DISABLE Field is empty", results("rows"))
+        Assert.Equal("Export completed successfully.", results("status"))
+    End Sub
+
+    <Fact>
     Public Sub HesaReferencesAreCreatedFromTheStartYearAndUkprn()
         Dim results = Drive("CreateReferences")
         Assert.Matches("^201234\d{7}$", results("staffId"))

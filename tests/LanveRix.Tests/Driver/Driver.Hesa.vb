@@ -154,13 +154,32 @@ Partial Module Driver
     Private Sub ToolkitRegistration()
         Dim toolkit As String = IO.Path.Combine(IO.Path.GetTempPath(), "25025.exe")
         IO.File.WriteAllText(toolkit, "")
-        Open("frmImportVTK", Sub(frm)
-                                 Member(frm, "txtPersonToolkit").Text = toolkit
-                                 Member(frm, "txtPersonArgs").Text = "-v"
-                                 Handler(frm, "cmdNext_Click")
-                             End Sub)
-        Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
-        Result("args", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "PersonArgs", ""))
+        Registered(toolkit, "-v", Sub()
+                                      Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
+                                      Result("args", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "PersonArgs", ""))
+                                  End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Set Up, Validation Toolkits: the person toolkit chosen with its button (the file dialog answered),
+    ''' its arguments typed, Next clicked, which saves them in the registry; work runs with them registered,
+    ''' then the user's earlier values are put back.
+    ''' </summary>
+    Private Sub Registered(ByVal toolkit As String, ByVal args As String, ByVal work As Action)
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Agresso HESA\ToolKit")
+        Dim earlier = {"Person", "PersonArgs", "Contract", "ContractArgs", "Grade", "GradeArgs"}.ToDictionary(Function(name) name, Function(name) key.GetValue(name))
+        Try
+            Open("frmImportVTK", Sub(frm)
+                                     OnDialog(Sub() ClickOn(Member(frm, "cmdPerson")), OpenFile(toolkit))
+                                     TypeInto(Member(frm, "txtPersonArgs"), args)
+                                     ClickOn(Member(frm, "cmdNext"))
+                                 End Sub)
+            work()
+        Finally
+            For Each value In earlier
+                If value.Value Is Nothing Then key.DeleteValue(value.Key, False) Else key.SetValue(value.Key, value.Value)
+            Next
+        End Try
     End Sub
 
     ''' <summary>Create HESA references: a staff identifier for each person record with a start date and none yet.</summary>
@@ -273,6 +292,39 @@ Partial Module Driver
                                   Member(frm, "txtCREATE_FILE").Text = file
                                   CreateEvent(frm)
                               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' HESA Export by the user's clicks, of the person records of two employees with staff ids (Create HESA
+    ''' References) and an empty field each, in HESA's format with Validate ticked, the toolkit stand-in
+    ''' (stubs/QLS, in HESA/Toolkit) registered: Analyse Data's rows (employee, field, error); its Close returns to the export.
+    ''' </summary>
+    Private Sub ExportValidate()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-validate.txt")
+        Sql("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        Sql("insert into PNLEMPHESAP (VARIATION_ID, EMP_ID, BIRTHDTE, DATEFHEI, DATELEFT, SEX, ETHNIC, NATION) values ('SELV', 'E101', '1985-03-02', '2021-09-01', '2025-07-31', '2', '10', 'GB')")
+        Sql("update PNLEMPHESAP set BIRTHDTE = '1980-05-01', DATELEFT = '2025-07-31', SEX = '1', ETHNIC = NULL, NATION = 'GB', DISABLE = '0' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        CreateReferences()
+        Registered(IO.Path.GetFullPath(IO.Path.Combine(Application.StartupPath, "..", "HESA", "Toolkit", "25qls.exe")), "", Sub()
+            Open("frmHESAExport", Sub(frm)
+                                      ClickOn(Member(frm, "optPERSON"))
+                                      ClickOn(Member(frm, "cmdNext"))
+                                      TypeInto(Member(frm, "txtYEAR"), "25")
+                                      ClickOn(Member(frm, "cmdNext"))
+                                      ClickOn(Member(frm, "cmdNext"))
+                                      ClickOn(Member(frm, "optHESA"))
+                                      ClickOn(Member(frm, "cmdNext"))
+                                      ClickOn(Member(frm, "cbxValidate"))
+                                      ClickOn(Member(frm, "cmdNext"))
+                                      TypeInto(Member(frm, "txtCREATE_FILE"), file)
+                                      OnDialog(Sub() ClickOn(Member(frm, "cmdNext")), Sub(box) box.DialogResult = DialogResult.OK, Sub(analysis)
+                                          Dim grid As DataGridView = Member(analysis, "gexMain")
+                                          Result("rows", String.Join("|", grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) {"E100", "E101"}.Contains(r.Cells("EMP_ID").Value)).Select(Function(r) r.Cells("EMP_ID").Value & " " & r.Cells("FIELD_DESC").Value & " " & r.Cells("ERROR").Value)))
+                                          ClickOn(Member(analysis, "cmdClose"))
+                                      End Sub)
+                                      Result("status", If(frm.Visible, Member(frm, "objStatusLabel").Text, ""))
+                                  End Sub)
+        End Sub)
     End Sub
 
     ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>

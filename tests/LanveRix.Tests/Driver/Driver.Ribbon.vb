@@ -63,10 +63,7 @@ Partial Module Driver
             ClickRow(grid, rows(n, 2), rows(n, 3))
             ' Add and Close clicked with the mouse; the file's path typed into the dialog's name box, then Open.
             Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
-                OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), Sub(dialog)
-                    TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
-                    ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"))
-                End Sub)
+                OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), OpenFile(file))
                 ClickOn(Member(screen, "cmdClose"))
             End Sub))
             Result(rows(n, 3) & ".caption", ToolButton("Modules", "modulesAttach").Text)
@@ -77,5 +74,13 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_NAME = ?", "", file)
         IO.File.Delete(file)
     End Sub
+
+    ''' <summary>A file dialog answered as the user answers it: the file's path typed into its name box, then Open clicked.</summary>
+    Private Function OpenFile(ByVal file As String) As Action(Of Form)
+        Return Sub(dialog)
+                   TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
+                   ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"))
+               End Sub
+    End Function
 
 End Module
