@@ -128,7 +128,7 @@ Public Class ScreenTests
     Public Sub FeatureToggleIsActivatedFromTheTogglesScreen()
         HRDataFunctions.gDataUpdate("UPDATE ADMFEATSTATUS SET STATUS = 0 WHERE TOGGLE_ID = 1")
 
-        ' The desktop opens it by name (System.bbl "GarraRia.frmFeatureToggles") with no arguments.
+        ' Its password gate opens it by name (LaunchDotNetForm "GarraRia", "frmFeatureToggles") with no arguments.
         Dim frm As Form = Launch("frmFeatureToggles")
         OnShown(frm, Sub()
                          Dim grd As DataGridView = Member(frm, "grdToggles")
