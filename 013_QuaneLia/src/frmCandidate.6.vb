@@ -456,7 +456,7 @@ Partial Public Class frmCandidate
 
         ' Uses the same ten-digit zero-padded form as the attachments key for a candidate with no
         ' employee number.
-        strTrnSeq = Format(strCandSeqId, "0000000000")
+        strTrnSeq = Format(CLng(strCandSeqId), "0000000000")
 
         strSqlStatement = "SELECT * FROM PNLEMPDOC " + _
                             VARIATION_WHERE() + _
