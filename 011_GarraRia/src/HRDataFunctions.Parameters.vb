@@ -113,13 +113,13 @@ Partial Public Module HRDataFunctions
     End Function
 
     ''' <summary>
-    ''' A new record number from the ADM counter (EVENT by default); with a table, numbers that
-    ''' it already holds as SEQ_ID are passed over.
+    ''' A new record number from the ADM counter (EVENT by default) in its ten-digit form ("0000000008");
+    ''' with a table, numbers that it already holds as SEQ_ID are passed over.
     ''' </summary>
     Public Function SEQ_ID(Optional ByVal strEntity As String = "", Optional ByVal strParamId As String = "EVENT") As String
         Dim strSeqId As String
         Do
-            strSeqId = strNextSeq("ADM", strParamId)
+            strSeqId = Format(CLng(strNextSeq("ADM", strParamId)), "0000000000")
         Loop While Trim(strEntity) <> String.Empty AndAlso strDataExists("select SEQ_ID from " & strEntity & " where SEQ_ID = '" & strSeqId & "'") = "Y"
         Return strSeqId
     End Function
