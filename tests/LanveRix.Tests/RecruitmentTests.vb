@@ -119,9 +119,10 @@ Public Class RecruitmentTests
         Assert.Equal("Sam Jones", results("candidate"))
         Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("copyScreens"))
         Assert.Equal("True", results("nameless"))
-        Assert.Equal("2 1 1,1", results("copy"))
+        Assert.Equal("2 1 2,2 2", results("copy"))
         Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("moveScreens"))
-        Assert.Equal("2 0 1,1", results("move"))
+        Assert.Equal("2 0 2,2 0", results("move"))
+        Assert.Equal("Attachments (2), Attach (2)|Attachments (2), Attach (2)", results("counted"))
     End Sub
 
     <Fact>
@@ -144,6 +145,7 @@ Public Class RecruitmentTests
         Assert.Equal("True False", results("newShown"))
         Assert.Equal("SplitContainer2", results("afterNew"))
         Assert.Equal("frmCandidate A Marsh", results("candidateEdited"))
+        Assert.Equal("Attach (1)", results("candidateAttach"))
         Assert.Equal("VAC904 kit.marsh@example.org", results("candidateAmended"))
     End Sub
 

@@ -311,11 +311,11 @@ Partial Module Driver
             Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E101 - Sam Jones"), Answer()))
         Result("candidate", Sql("SELECT CONCAT(CAN_FORENAME, ' ', CAN_SURNAME) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND EXISTING_EMP_ID = 'E101'"))
 
-        ' A candidate with an attachment copied, then moved, onto new candidates of the vacancy.
+        ' A candidate with two attachments copied, then moved, onto new candidates of the vacancy.
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Moss' OR SEQ_ID = '0000000905'", "")
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_DISPLAY_NAME = 'moss.pdf'", "")
         HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000904', '!', 'Eve', 'Moss'), ('SELV', 'VAC001', '0000000905', '!', 'Zoe', NULL)", "")
-        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, 'CANDIDATE', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME) VALUES ('SELV', 904, 'CANDIDATE', 'PNLCAND', '0000000904', 'moss.pdf', 'moss.pdf'), ('SELV', 905, 'CANDIDATE', 'PNLCAND', '0000000904', 'cv.pdf', 'moss.pdf')", "")
         For Each process As String In {"copy", "move"}
             frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton)
             Result(process & "Screens", OnDialog(Sub() Run(frm, "cmdSelect_Click", Nothing, EventArgs.Empty),
@@ -325,9 +325,19 @@ Partial Module Driver
                     Result("nameless", box.Controls.OfType(Of ListBox).Any(Function(list) list.Items.Contains("0000000905 - VAC001 Zoe")))
                     Answer("0000000904 - VAC001 Eve Moss")(box)
                 End Sub, Sub(box) box.DialogResult = If(process = "copy", DialogResult.Yes, DialogResult.No)))
-            ' Moss candidates (the source among them), and the attachments each of them holds.
-            Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = LPAD(SEQ_ID, 10, '0') AND EMP_ID = 'CANDIDATE') ORDER BY SEQ_ID)) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'"))
+            ' Moss candidates (the source among them), the attachments each of them holds, and those left under the source's key.
+            Result(process, Sql("SELECT CONCAT(COUNT(*), ' ', SUM(SEQ_ID = '0000000904'), ' ', GROUP_CONCAT((SELECT COUNT(*) FROM PNLEMPDOC WHERE ENTITY_ID = 'PNLCAND' AND TRN_SEQ_ID = c.SEQ_ID AND EMP_ID = 'CANDIDATE') ORDER BY SEQ_ID), ' ', (SELECT COUNT(*) FROM PNLEMPDOC WHERE TRN_SEQ_ID = '0000000904')) FROM PNLCAND c WHERE CAN_SURNAME = 'Moss'"))
         Next
+        ' The new candidates' rows in the candidates list and their screens' buttons.
+        Dim container As Control = OpenList("Recruitment", "GarraRia.frmGrid.PNLCAND.QuaneLia.frmCandidate")
+        Dim shown As New List(Of String)
+        For Each seqId As String In Sql("SELECT GROUP_CONCAT(SEQ_ID ORDER BY SEQ_ID) FROM PNLCAND WHERE CAN_SURNAME = 'Moss'").Split(","c)
+            frm = EditRow(container, "SEQ_ID", seqId)
+            WaitFor(Function() FindControl(frm, "txtCAN_SURNAME").Text <> String.Empty)
+            shown.Add(ToolButton("Modules", "modulesAttach").Text & ", " & FindControl(frm, "cmdAttachs").Text)
+            ClickTool("Form", "formClose")
+        Next
+        Result("counted", String.Join("|", shown))
     End Sub
 
     ''' <summary>
@@ -378,9 +388,16 @@ Partial Module Driver
         Result("newShown", ToolButton("Modules", "modulesNew").Visible & " " & ToolButton("Modules", "modulesNew").Enabled)
         ClickTool("Modules", "modulesNew")
         Result("afterNew", container.Controls(0).Name)
+        ' A document added from the row of the candidate that the program made is counted on its screen's button.
+        Dim file As String = IO.Path.GetTempFileName()
+        ClickRow(Member(desktop, "modulesGrid"), "SEQ_ID", seqId)
+        AttachFile(file)
         frm = EditRow(container, "SEQ_ID", seqId)
         WaitFor(Function() FindControl(frm, "txtCAN_SURNAME").Text <> String.Empty)
         Result("candidateEdited", frm.Name & " " & frm.Mode & " " & FindControl(frm, "txtCAN_SURNAME").Text)
+        Result("candidateAttach", FindControl(frm, "cmdAttachs").Text)
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_NAME = ?", "", file)
+        IO.File.Delete(file)
         TypeInto(FindControl(frm, "txtE_MAIL"), "kit.marsh@example.org")
         ClickTool("Form", "formSave")
         Result("candidateAmended", Sql("SELECT CONCAT(VACANCY_ID, ' ', E_MAIL) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))

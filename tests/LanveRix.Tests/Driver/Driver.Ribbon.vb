@@ -61,14 +61,7 @@ Partial Module Driver
         For n As Integer = 0 To 3
             ClickList(rows(n, 0), rows(n, 1))
             ClickRow(grid, rows(n, 2), rows(n, 3))
-            ' Add and Close clicked with the mouse; the file's path typed into the dialog's name box, then Open.
-            Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
-                OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), Sub(dialog)
-                    TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
-                    ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"))
-                End Sub)
-                ClickOn(Member(screen, "cmdClose"))
-            End Sub))
+            Result(rows(n, 3), AttachFile(file))
             Result(rows(n, 3) & ".caption", ToolButton("Modules", "modulesAttach").Text)
             Result(rows(n, 3) & ".owner", Sql("SELECT EMP_ID FROM PNLEMPDOC ORDER BY SEQ_ID DESC"))
             OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen) Result(rows(n, 3) & ".listed", Member(screen, "grdMain").Rows.Count))
@@ -77,5 +70,16 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_NAME = ?", "", file)
         IO.File.Delete(file)
     End Sub
+
+    ''' <summary>Attachments clicked on the row selected: Add and Close clicked with the mouse; the file's path typed into the dialog's name box, then Open. What was shown.</summary>
+    Private Function AttachFile(ByVal file As String) As String
+        Return OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
+            OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), Sub(dialog)
+                TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
+                ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"))
+            End Sub)
+            ClickOn(Member(screen, "cmdClose"))
+        End Sub)
+    End Function
 
 End Module
