@@ -61,11 +61,7 @@ Partial Module Driver
         For n As Integer = 0 To 3
             ClickList(rows(n, 0), rows(n, 1))
             ClickRow(grid, rows(n, 2), rows(n, 3))
-            ' Add and Close clicked with the mouse; the file's path typed into the dialog's name box, then Open.
-            Result(rows(n, 3), OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
-                OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), OpenFile(file))
-                ClickOn(Member(screen, "cmdClose"))
-            End Sub))
+            Result(rows(n, 3), AttachFile(file))
             Result(rows(n, 3) & ".caption", ToolButton("Modules", "modulesAttach").Text)
             Result(rows(n, 3) & ".owner", Sql("SELECT EMP_ID FROM PNLEMPDOC ORDER BY SEQ_ID DESC"))
             OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen) Result(rows(n, 3) & ".listed", Member(screen, "grdMain").Rows.Count))
@@ -74,6 +70,14 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPDOC WHERE DOCUMENT_NAME = ?", "", file)
         IO.File.Delete(file)
     End Sub
+
+    ''' <summary>Attachments clicked on the row selected: Add and Close clicked with the mouse, the file opened in the dialog. What was shown.</summary>
+    Private Function AttachFile(ByVal file As String) As String
+        Return OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
+            OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), OpenFile(file))
+            ClickOn(Member(screen, "cmdClose"))
+        End Sub)
+    End Function
 
     ''' <summary>A file dialog answered as the user answers it: the file's path typed into its name box, then Open clicked.</summary>
     Private Function OpenFile(ByVal file As String) As Action(Of Form)
