@@ -90,6 +90,8 @@ Public Class ScreenTests
         Assert.Equal(1, tbl.Rows.Count)
         Assert.Equal("cv.txt", tbl.Rows(0)("DOCUMENT_DISPLAY_NAME").ToString())
         frm.Dispose()
+        ' the counter hands new candidates keys of this form: leave no documents under them
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID IN (901, 902)")
     End Sub
 
     <Fact>
