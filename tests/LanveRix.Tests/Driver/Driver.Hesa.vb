@@ -170,7 +170,7 @@ Partial Module Driver
         Dim earlier = {"Person", "PersonArgs", "Contract", "ContractArgs", "Grade", "GradeArgs"}.ToDictionary(Function(name) name, Function(name) key.GetValue(name))
         Try
             Open("frmImportVTK", Sub(frm)
-                                     OnDialog(Sub() ClickOn(Member(frm, "cmdPerson")), OpenFile(toolkit))
+                                     OnDialog(Sub() ClickOn(Member(frm, "cmdPerson")), ChooseFile(toolkit, "Open"))
                                      TypeInto(Member(frm, "txtPersonArgs"), args)
                                      ClickOn(Member(frm, "cmdNext"))
                                  End Sub)
@@ -352,10 +352,7 @@ Partial Module Driver
                                    Answer(Sub() Handler(frm, "cmdRefresh_Click"))
                                    Dim grid As Object = Member(frm, "gexMain")
                                    Result("checks", CType(grid.DataSource, DataTable).Select("EMP_ID = 'E100' AND FIELD_ID = 'ETHNIC'").Length)
-                                   OnDialog(Sub() Handler(frm, "cmdExport_Click"), Sub(dialog)
-                                                                                    All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                                                                    dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                                                                                End Sub, Sub(box) box.DialogResult = DialogResult.OK)
+                                   OnDialog(Sub() Handler(frm, "cmdExport_Click"), ChooseFile(file, "Save"), Sub(box) box.DialogResult = DialogResult.OK)
                                End Sub)
         Result("exported", IO.File.Exists(file) AndAlso IO.File.ReadAllText(file).Contains("ETHNIC"))
     End Sub

@@ -74,16 +74,16 @@ Partial Module Driver
     ''' <summary>Attachments clicked on the row selected: Add and Close clicked with the mouse, the file opened in the dialog. What was shown.</summary>
     Private Function AttachFile(ByVal file As String) As String
         Return OnDialog(Sub() ClickTool("Modules", "modulesAttach"), Sub(screen)
-            OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), OpenFile(file))
+            OnDialog(Sub() ClickOn(Member(screen, "cmdAdd")), ChooseFile(file, "Open"))
             ClickOn(Member(screen, "cmdClose"))
         End Sub)
     End Function
 
-    ''' <summary>A file dialog answered as the user answers it: the file's path typed into its name box, then Open clicked.</summary>
-    Private Function OpenFile(ByVal file As String) As Action(Of Form)
+    ''' <summary>A file dialog answered as the user answers it: the file's path typed into its name box, then its button (Open, Save) clicked.</summary>
+    Private Function ChooseFile(ByVal file As String, ByVal button As String) As Action(Of Form)
         Return Sub(dialog)
                    TypeInto(All(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown), file)
-                   ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open"))
+                   ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = button))
                End Sub
     End Function
 
