@@ -41,7 +41,7 @@ Module Program
         Next
         If letter = "" Then Return
         Dim self As String = Reflection.Assembly.GetEntryAssembly().Location
-        File.WriteAllText(Path.Combine(Path.GetDirectoryName(self), Left(Path.GetFileName(self), 2) & Codes(letter) & ".err"), String.Join(vbCrLf, lines) & vbCrLf)
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(self), Left(Path.GetFileName(self), 2) & Codes(letter) & ".err"), String.Join(vbCrLf, lines))
     End Sub
 
 End Module

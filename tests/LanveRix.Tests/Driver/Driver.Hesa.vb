@@ -301,7 +301,7 @@ Partial Module Driver
     ''' </summary>
     Private Sub ExportValidate()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hesa-validate.txt")
-        Sql("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        Sql("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID <> 'E100'")
         Sql("insert into PNLEMPHESAP (VARIATION_ID, EMP_ID, BIRTHDTE, DATEFHEI, DATELEFT, SEX, ETHNIC, NATION) values ('SELV', 'E101', '1985-03-02', '2021-09-01', '2025-07-31', '2', '10', 'GB')")
         Sql("update PNLEMPHESAP set BIRTHDTE = '1980-05-01', DATELEFT = '2025-07-31', SEX = '1', ETHNIC = NULL, NATION = 'GB', DISABLE = '0' where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         CreateReferences()
@@ -319,7 +319,7 @@ Partial Module Driver
                                       TypeInto(Member(frm, "txtCREATE_FILE"), file)
                                       OnDialog(Sub() ClickOn(Member(frm, "cmdNext")), Sub(box) box.DialogResult = DialogResult.OK, Sub(analysis)
                                           Dim grid As DataGridView = Member(analysis, "gexMain")
-                                          Result("rows", String.Join("|", grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) {"E100", "E101"}.Contains(r.Cells("EMP_ID").Value)).Select(Function(r) r.Cells("EMP_ID").Value & " " & r.Cells("FIELD_DESC").Value & " " & r.Cells("ERROR").Value)))
+                                          Result("rows", String.Join("|", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("EMP_ID").Value & " " & r.Cells("FIELD_DESC").Value & " " & r.Cells("ERROR").Value)))
                                           ClickOn(Member(analysis, "cmdClose"))
                                       End Sub)
                                       Result("status", If(frm.Visible, Member(frm, "objStatusLabel").Text, ""))
