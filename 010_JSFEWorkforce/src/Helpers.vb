@@ -1,8 +1,8 @@
-''' <summary>Combo boxes filled from code lists: each shows a blank first, then the descriptions.</summary>
+''' <summary>Combo boxes filled from code lists: each shows a blank first (chosen, it clears the field), unless blank is False, then the descriptions.</summary>
 Public Class UiHelper
-  Public Shared Sub InitialiseComboBox(cmb As ComboBox, list As List(Of XRefEntity))
+  Public Shared Sub InitialiseComboBox(cmb As ComboBox, list As List(Of XRefEntity), Optional blank As Boolean = True)
     cmb.Items.Clear()
-    cmb.Items.Add("")
+    If blank Then cmb.Items.Add("")
     For Each item As XRefEntity In list
       cmb.Items.Add(item.description)
     Next

@@ -350,7 +350,7 @@ Public Class frmStaffData
 
   Private Sub InitialiseComboBoxes()
     'Initialise combo boxes.
-    UiHelper.InitialiseComboBox(cmbDFEProgramme, _DfeProgrammes)
+    UiHelper.InitialiseComboBox(cmbDFEProgramme, _DfeProgrammes, False)
     UiHelper.InitialiseComboBox(cmbGender, _Genders)
     UiHelper.InitialiseComboBox(cmbEthnicity, _Ethnicities)
     UiHelper.InitialiseComboBox(cmbDisability, _Disabilities)

@@ -22,6 +22,7 @@ Partial Public Class DesktopTests
     <Fact>
     Public Sub FEDfeProgrammeIsStoredWhenAddedAndGoneWhenRemoved()
         Dim results = Drive("FEWDfeProgramme")
+        Assert.Equal("0", results("blank"))
         Assert.Equal("1", results("added"))
         Assert.Equal("0", results("listed"))
         Assert.Equal("0", results("stored"))

@@ -68,15 +68,24 @@ Partial Module Driver
                   End Sub)
     End Sub
 
-    ''' <summary>A DfE programme added to E210 (stored at once), then removed.</summary>
+    ''' <summary>The blank DfE programme Added to E210 (stores nothing), then a programme added (stored at once) and removed.</summary>
     Private Sub FEWDfeProgramme()
         OpenStaffData(Sub(frm)
                       Member(frm, "tcFEWEmployeeDetails").SelectedTab = Member(frm, "tpDFEProgrammes")
-                      Member(frm, "cmbDFEProgramme").SelectedIndex = 1
-                      Member(frm, "btnAddDFEProgramme").PerformClick()
+                      Dim list As ComboBox = Member(frm, "cmbDFEProgramme")
+                      ' Down pressed in the list until it shows the programme (not at all where the list has none such), then Add clicked.
+                      Dim add = Sub(programme As String)
+                                    For i As Integer = 0 To list.FindStringExact(programme)
+                                        Run(list, "WndProc", Message.Create(list.Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero))
+                                    Next
+                                    ClickOn(Member(frm, "btnAddDFEProgramme"))
+                                End Sub
+                      add("")
+                      Result("blank", Sql("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
+                      add("Dfeprog one")
                       Result("added", Sql("select DFE_PROG_ID from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
-                      Member(frm, "lstDFEProgrammes").SelectedIndex = 0
-                      Answer(Sub() Member(frm, "btnRemoveDFEProgramme").PerformClick(), DialogResult.Yes)
+                      Run(Member(frm, "lstDFEProgrammes"), "WndProc", Message.Create(Member(frm, "lstDFEProgrammes").Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero))
+                      Answer(Sub() ClickOn(Member(frm, "btnRemoveDFEProgramme")), DialogResult.Yes)
                       Result("listed", Member(frm, "lstDFEProgrammes").Items.Count)
                   End Sub)
         Result("stored", Sql("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
