@@ -62,7 +62,7 @@ Public Class DesktopTests
         ' Neither VB6 module has a screen in this code: their trees offer no item.
         Assert.Equal("", results("Security Badges.items"))
         Assert.Equal("", results("P11 Management.items"))
-        Assert.Equal("Employee List,Employee Details,Working Patterns,Categories", results("Personnel.items"))
+        Assert.Equal("Employee List,Employee Details,Working Patterns,Categories,FE Workforce Staff Checks,Census Checks", results("Personnel.items"))
         Assert.Equal("Training Events", results("Staff Development.items"))
     End Sub
 

@@ -110,9 +110,10 @@ Partial Module Driver
         Result("after", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
     End Sub
 
-    ''' <summary>The staff checks list each FE employee's errors; a row opens that employee's staff data.</summary>
+    ''' <summary>The staff checks, clicked in Personnel's Enquiries, list each FE employee's errors; a row opens that employee's staff data.</summary>
     Private Sub FEWStaffChecks()
-        Dim checks As Form = OpenItem("FEW", "JSFEWorkforce.frmStaffChecks").Controls.OfType(Of Form).First()
+        ClickList("Personnel", "JSFEWorkforce.frmStaffChecks")
+        Dim checks As Form = Docked.Controls.OfType(Of Form).First()
         Application.DoEvents()
         Result("docked", checks.GetType().Name)
         Dim list As ListView = FindControl(checks, "lvwErrors")
@@ -123,7 +124,7 @@ Partial Module Driver
         Result("opened", OnDialog(Sub() Run(checks, "lvwErrors_ItemActivate", list, EventArgs.Empty), Sub(frm) Result("openedName", Member(frm, "txtFirstName").Text)))
     End Sub
 
-    ''' <summary>The census checks of a census file: its issues with their contracts' SEQ_IDs; a row opens its update screen.</summary>
+    ''' <summary>The census checks, clicked in Personnel's Enquiries, of a census file: its issues with their contracts' SEQ_IDs; a row opens its update screen.</summary>
     Private Sub CensusChecks()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "census-h21.xml")
         IO.File.WriteAllText(file, "<Message><SchoolWorkforceMembers>" &
@@ -131,7 +132,8 @@ Partial Module Driver
             CensusMember("E211", "Kim", "Lowe", "false", "<Payment><ContractStart>2021-09-01</ContractStart><BasePay>28000</BasePay><PayRange>TE</PayRange></Payment>" &
                    "<Payment><ContractStart>2022-09-01</ContractStart><BasePay></BasePay><PayRange></PayRange></Payment>") &
             "</SchoolWorkforceMembers></Message>")
-        Dim checks As Form = OpenItem("WFC", "JSWorkforceCensus.frmCheckData").Controls.OfType(Of Form).First()
+        ClickList("Personnel", "JSWorkforceCensus.frmCheckData")
+        Dim checks As Form = Docked.Controls.OfType(Of Form).First()
         Application.DoEvents()
         Result("docked", checks.GetType().Name)
         FindControl(checks, "txtFile").Text = file
