@@ -59,26 +59,6 @@ Public Class ScreenTests
     End Function
 
     <Fact>
-    Public Sub FewMaintenanceShowsTheEmployeeAndSavesTheWorkforceRecord()
-        HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPFEW WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'")
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
-
-        Dim frm As Form = Launch("frmPersonFewMaintenance")
-        CObj(frm).GetArguments("A", "E100")
-        OnShown(frm, Sub()
-                         Member(frm, "txtCampusId").Text = "CAMP01"
-                         Member(frm, "cmbGender").SelectedIndex = 2
-                         Member(frm, "cmdOK").PerformClick()
-                     End Sub)
-        frm.ShowDialog()
-
-        Assert.Equal("Taylor", Member(frm, "txtLastName").Text)
-        Assert.Equal("CAMP01", Data("SELECT CAMPUS_ID FROM PNLEMPFEW WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
-        Assert.Equal("2", Data("SELECT GEN_ID FROM PNLEMPFEW WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
-        frm.Dispose()
-    End Sub
-
-    <Fact>
     Public Sub AttachmentsListOnlyTheRecordsOwnFiles()
         HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID IN (901, 902)")
         HRDataFunctions.gDataUpdate("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID) VALUES ('SELV', 901, 'CANDIDATE', 'PNLCAND', '0000000042', '/tmp/cv.txt', 'cv.txt', 'ALL'), ('SELV', 902, 'CANDIDATE', 'PNLCAND', '0000000043', '/tmp/other.txt', 'other.txt', 'ALL')")

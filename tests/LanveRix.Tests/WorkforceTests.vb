@@ -44,6 +44,14 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub FEWorkforceDetailsShowTheEmployeeAndSaveTheWorkforceRecord()
+        Dim results = Drive("FEWDetails")
+        Assert.Equal("Taylor", results("surname"))
+        Assert.Equal("CAMP01", results("campus"))
+        Assert.Equal("2", results("gender"))
+    End Sub
+
+    <Fact>
     Public Sub FEStaffChecksListEachEmployeesErrorsAndOpenItsStaffData()
         Dim results = Drive("FEWStaffChecks")
         Assert.Equal("frmStaffChecks", results("docked"))

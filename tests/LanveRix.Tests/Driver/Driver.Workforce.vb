@@ -37,10 +37,16 @@ Partial Module Driver
         Return ribbon.FormContainer
     End Function
 
-    ''' <summary>Opens E210's staff data screen from the FE Workforce layout and hands it to action.</summary>
+    ''' <summary>The employee selected on the HR Record tab and the node of that key clicked in its tree; the screen it opens handed to action.</summary>
+    Private Sub OpenHRRecordItem(ByVal empId As String, ByVal key As String, ByVal action As Action(Of Object))
+        ShowHRRecord()
+        Run(desktop, "SelectEmployee", empId, True)
+        Result("screen", OnDialog(Sub() ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), key), Sub(frm) action(frm)))
+    End Sub
+
+    ''' <summary>E210's staff data screen, opened from the HR Record tree, handed to action.</summary>
     Private Sub OpenStaffData(ByVal action As Action(Of Object))
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E210")
-        Result("screen", OnDialog(Sub() OpenItem("FEW", "JSFEWorkforce.frmStaffData"), Sub(frm) action(frm)))
+        OpenHRRecordItem("E210", "JSFEWorkforce.frmStaffData", action)
     End Sub
 
     ''' <summary>Answers each message box that the click shows with button; their messages.</summary>
@@ -108,6 +114,25 @@ Partial Module Driver
                       Result("closed", Not frm.Visible)
                   End Sub)
         Result("after", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
+    End Sub
+
+    ''' <summary>E100's FE Workforce Details from the HR Record tree: the surname shown, a campus typed and a gender chosen, saved by OK.</summary>
+    Private Sub FEWDetails()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPFEW WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'")
+        OpenHRRecordItem("E100", "GarraRia.frmPersonFewMaintenance.A",
+                         Sub(frm)
+                             Result("surname", Member(frm, "txtLastName").Text)
+                             TypeInto(Member(frm, "txtCampusId"), "CAMP01")
+                             ' The gender list clicked, then Down pressed three times: past its blank entry and "Gen one" to "Gen two".
+                             Dim box As Control = Member(frm, "cmbGender")
+                             ClickOn(box)
+                             For Each msg As Integer In {&H100, &H101, &H100, &H101, &H100, &H101}
+                                 Run(box, "WndProc", Message.Create(box.Handle, msg, New IntPtr(Keys.Down), IntPtr.Zero))
+                             Next
+                             ClickOn(Member(frm, "cmdOK"))
+                         End Sub)
+        Result("campus", Sql("select CAMPUS_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
+        Result("gender", Sql("select GEN_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>The staff checks list each FE employee's errors; a row opens that employee's staff data.</summary>
