@@ -4,8 +4,8 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' The FE Workforce and Workforce Census screens (issue 21), opened from their modules' layouts in
-''' the test driver (Driver/Driver.Workforce.vb) on the seeded employees E210, E211 and E212.
+''' The FE Workforce and Workforce Census screens (issue 21), opened by clicks on the HR Record and
+''' Personnel trees in the test driver (Driver/Driver.Workforce.vb) on the seeded employees E210, E211 and E212.
 ''' </summary>
 Partial Public Class DesktopTests
 
@@ -42,6 +42,14 @@ Partial Public Class DesktopTests
         Assert.Equal("1", results("before"))
         Assert.Equal("True", results("closed"))
         Assert.Equal("0", results("after"))
+    End Sub
+
+    <Fact>
+    Public Sub FEWorkforceDetailsShowTheEmployeeAndSaveTheWorkforceRecord()
+        Dim results = Drive("FEWDetails")
+        Assert.Equal("Taylor", results("surname"))
+        Assert.Equal("CAMP01", results("campus"))
+        Assert.Equal("2", results("gender"))
     End Sub
 
     <Fact>

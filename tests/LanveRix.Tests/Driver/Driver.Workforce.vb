@@ -8,8 +8,8 @@ Imports Infragistics.Win.UltraWinExplorerBar
 Imports Infragistics.Win.UltraWinTree
 
 ''' <summary>
-''' The jobs of FE Workforce and Workforce Census (issue 21): each screen opened from its module's
-''' layout as a click on its tree node opens it. Seeded employees: E210 (HR record only), E211 (FE
+''' The jobs of FE Workforce and Workforce Census (issue 21): each screen opened by a click on its
+''' node in a tree the desktop shows (HR Record; Personnel, Enquiries). Seeded employees: E210 (HR record only), E211 (FE
 ''' record with errors), E212 (clean FE record).
 ''' </summary>
 Partial Module Driver
@@ -37,10 +37,16 @@ Partial Module Driver
         Return ribbon.FormContainer
     End Function
 
-    ''' <summary>Opens E210's staff data screen from the FE Workforce layout and hands it to action.</summary>
+    ''' <summary>The employee selected on the HR Record tab and the node of that key clicked in its tree; the screen it opens handed to action.</summary>
+    Private Sub OpenHRRecordItem(ByVal empId As String, ByVal key As String, ByVal action As Action(Of Object))
+        ShowHRRecord()
+        Run(desktop, "SelectEmployee", empId, True)
+        Result("screen", OnDialog(Sub() ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), key), Sub(frm) action(frm)))
+    End Sub
+
+    ''' <summary>E210's staff data screen, opened from the HR Record tree, handed to action.</summary>
     Private Sub OpenStaffData(ByVal action As Action(Of Object))
-        HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E210")
-        Result("screen", OnDialog(Sub() OpenItem("FEW", "JSFEWorkforce.frmStaffData"), Sub(frm) action(frm)))
+        OpenHRRecordItem("E210", "JSFEWorkforce.frmStaffData", action)
     End Sub
 
     ''' <summary>Answers each message box that the click shows with button; their messages.</summary>
@@ -75,16 +81,14 @@ Partial Module Driver
                       Dim list As ComboBox = Member(frm, "cmbDFEProgramme")
                       ' Down pressed in the list until it shows the programme (not at all where the list has none such), then Add clicked.
                       Dim add = Sub(programme As String)
-                                    For i As Integer = 0 To list.FindStringExact(programme)
-                                        Run(list, "WndProc", Message.Create(list.Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero))
-                                    Next
+                                    PressDown(list, list.FindStringExact(programme) + 1)
                                     ClickOn(Member(frm, "btnAddDFEProgramme"))
                                 End Sub
                       add("")
                       Result("blank", Sql("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
                       add("Dfeprog one")
                       Result("added", Sql("select DFE_PROG_ID from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
-                      Run(Member(frm, "lstDFEProgrammes"), "WndProc", Message.Create(Member(frm, "lstDFEProgrammes").Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero))
+                      PressDown(Member(frm, "lstDFEProgrammes"), 1)
                       Answer(Sub() ClickOn(Member(frm, "btnRemoveDFEProgramme")), DialogResult.Yes)
                       Result("listed", Member(frm, "lstDFEProgrammes").Items.Count)
                   End Sub)
@@ -117,6 +121,22 @@ Partial Module Driver
                       Result("closed", Not frm.Visible)
                   End Sub)
         Result("after", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
+    End Sub
+
+    ''' <summary>E100's FE Workforce Details from the HR Record tree: the surname shown, a campus typed and a gender chosen, saved by OK.</summary>
+    Private Sub FEWDetails()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPFEW WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'")
+        OpenHRRecordItem("E100", "GarraRia.frmPersonFewMaintenance.A",
+                         Sub(frm)
+                             Result("surname", Member(frm, "txtLastName").Text)
+                             TypeInto(Member(frm, "txtCampusId"), "CAMP01")
+                             ' The gender list clicked, then Down pressed three times: past its blank entry and "Gen one" to "Gen two".
+                             ClickOn(Member(frm, "cmbGender"))
+                             PressDown(Member(frm, "cmbGender"), 3)
+                             ClickOn(Member(frm, "cmdOK"))
+                         End Sub)
+        Result("campus", Sql("select CAMPUS_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
+        Result("gender", Sql("select GEN_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
     End Sub
 
     ''' <summary>The staff checks, clicked in Personnel's Enquiries, list each FE employee's errors; a row opens that employee's staff data.</summary>

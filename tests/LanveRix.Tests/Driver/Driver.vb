@@ -183,6 +183,15 @@ Module Driver
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Down pressed on the control times times, as the keyboard sends it (key down, key up).</summary>
+    Private Sub PressDown(ByVal ctl As Control, ByVal times As Integer)
+        For i As Integer = 1 To times
+            Run(ctl, "WndProc", Message.Create(ctl.Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero))
+            Run(ctl, "WndProc", Message.Create(ctl.Handle, &H101, New IntPtr(Keys.Down), IntPtr.Zero))
+        Next
+        Application.DoEvents()
+    End Sub
+
     Private ReadOnly Property Xml As LanveRix.XmlQueries
         Get
             Return Member(Member(desktop, "DrarovikEnv"), "Xml")
