@@ -139,7 +139,7 @@ Partial Module Driver
         Result("gender", Sql("select GEN_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
     End Sub
 
-    ''' <summary>The staff checks, clicked in Personnel's Enquiries, list each FE employee's errors; a row opens that employee's staff data.</summary>
+    ''' <summary>The staff checks, clicked in Personnel's Enquiries, list each FE employee's errors; a row double-clicked opens that employee's staff data.</summary>
     Private Sub FEWStaffChecks()
         ClickList("Personnel", "JSFEWorkforce.frmStaffChecks")
         Dim checks As Form = Docked.Controls.OfType(Of Form).First()
@@ -149,11 +149,10 @@ Partial Module Driver
         For Each empId As String In {"E211", "E212"}
             Result(empId, String.Join(",", list.Items.Cast(Of ListViewItem).Where(Function(i) i.Text = empId).Select(Function(i) i.SubItems(2).Text)))
         Next
-        list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "E211").Selected = True
-        Result("opened", OnDialog(Sub() Run(checks, "lvwErrors_ItemActivate", list, EventArgs.Empty), Sub(frm) Result("openedName", Member(frm, "txtFirstName").Text)))
+        Result("opened", OnDialog(Sub() DoubleClickRow(list, list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "E211")), Sub(frm) Result("openedName", Member(frm, "txtFirstName").Text)))
     End Sub
 
-    ''' <summary>The census checks, clicked in Personnel's Enquiries, of a census file: its issues with their contracts' SEQ_IDs; a row opens its update screen.</summary>
+    ''' <summary>The census checks, clicked in Personnel's Enquiries, of a census file (its name typed, Check clicked): its issues with their contracts' SEQ_IDs; a row double-clicked opens its update screen.</summary>
     Private Sub CensusChecks()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "census-h21.xml")
         IO.File.WriteAllText(file, "<Message><SchoolWorkforceMembers>" &
@@ -165,12 +164,11 @@ Partial Module Driver
         Dim checks As Form = Docked.Controls.OfType(Of Form).First()
         Application.DoEvents()
         Result("docked", checks.GetType().Name)
-        FindControl(checks, "txtFile").Text = file
-        Run(checks, "btnCheck_Click", Nothing, EventArgs.Empty)
+        TypeInto(FindControl(checks, "txtFile"), file)
+        ClickOn(FindControl(checks, "btnCheck"))
         Dim list As ListView = FindControl(checks, "lvwIssues")
         Result("issues", String.Join(";", list.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.Text, i.SubItems(1).Text, i.SubItems(2).Text, i.SubItems(3).Text, i.Tag.SeqID))))
-        list.Items(0).Selected = True
-        Result("opened", OnDialog(Sub() Run(checks, "lvwIssues_ItemActivate", list, EventArgs.Empty)))
+        Result("opened", OnDialog(Sub() DoubleClickRow(list, list.Items(0))))
     End Sub
 
     Private Function CensusMember(ByVal empId As String, ByVal forename As String, ByVal surname As String, ByVal qualified As String, ByVal payments As String) As String

@@ -171,6 +171,16 @@ Module Driver
         Application.DoEvents()
     End Sub
 
+    ''' <summary>A double click on the list's row, sent as the mouse sends it to the window that Mono's list takes the mouse in over its rows (its whole client area).</summary>
+    Private Sub DoubleClickRow(ByVal list As ListView, ByVal row As ListViewItem)
+        Dim target As Control = Member(list, "item_control")
+        Dim at As New IntPtr((row.Bounds.Y + row.Bounds.Height \ 2) << 16 Or (row.Bounds.X + 5))
+        For Each msg As Integer In {&H201, &H202, &H203, &H202}
+            Run(target, "WndProc", Message.Create(target.Handle, msg, New IntPtr(If(msg = &H202, 0, 1)), at))
+        Next
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A click on the box (ClickOn), then each character typed into it as the keyboard sends it to the box (key down, the character, key up).</summary>
     Private Sub TypeInto(ByVal box As Control, ByVal text As String)
         ClickOn(box)
