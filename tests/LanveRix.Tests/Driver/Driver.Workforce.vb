@@ -54,16 +54,17 @@ Partial Module Driver
         Return OnDialog(click, Sub(box) box.DialogResult = button)
     End Function
 
-    ''' <summary>E210's FE details amended and saved (an FTE over 1 flagged on its field), then loaded again.</summary>
+    ''' <summary>E210's FE details typed over what they hold, the start date ticked and Update clicked (an FTE over 1 flagged on its field), then loaded again.</summary>
     Private Sub FEWSave()
         OpenStaffData(Sub(frm)
-                      Member(frm, "txtCampusIdentifier").Text = "NORTH"
-                      Member(frm, "txtAnnualSalary").Text = "30000"
-                      Member(frm, "txtFullTimeEquivalent").Text = "1.5"
-                      Member(frm, "txtWeekContractedHours").Text = "37"
-                      Member(frm, "txtWeeksAYearContractedToWork").Text = "52"
-                      Member(frm, "dtEmploymentStartDate").Checked = True
-                      Result("message", Answer(Sub() Member(frm, "btnUpdate").PerformClick()))
+                      TypeInto(Member(frm, "txtCampusIdentifier"), "NORTH", True)
+                      TypeInto(Member(frm, "txtFullTimeEquivalent"), "1.5", True)
+                      ClickOn(Member(frm, "dtEmploymentStartDate"))
+                      ClickTab(Member(frm, "tpMainContract"))
+                      TypeInto(Member(frm, "txtAnnualSalary"), "30000", True)
+                      TypeInto(Member(frm, "txtWeekContractedHours"), "37", True)
+                      TypeInto(Member(frm, "txtWeeksAYearContractedToWork"), "52", True)
+                      Result("message", Answer(Sub() ClickOn(Member(frm, "btnUpdate"))))
                       Result("fteError", Member(frm, "ErrProvider").GetError(Member(frm, "txtFullTimeEquivalent")))
                       Result("campusError", Member(frm, "ErrProvider").GetError(Member(frm, "txtCampusIdentifier")))
                   End Sub)
@@ -95,29 +96,32 @@ Partial Module Driver
         Result("stored", Sql("select count(*) from PNLFEWEMPDFEMAP where EMP_ID = 'E210'"))
     End Sub
 
-    ''' <summary>A job role saved for E210, loaded again, then removed and saved.</summary>
+    ''' <summary>A job role chosen on the Job Role(s) tab and saved for E210, loaded again, then removed and saved.</summary>
     Private Sub FEWJobRole()
         OpenStaffData(Sub(frm)
-                      Member(frm, "cmbRole1").SelectedIndex = 1
-                      Answer(Sub() Member(frm, "btnUpdate").PerformClick())
+                      ' The role list clicked, then Down pressed twice: past its blank entry to "Rol one".
+                      ClickTab(Member(frm, "tpJobRoles"))
+                      ClickOn(Member(frm, "cmbRole1"))
+                      PressDown(Member(frm, "cmbRole1"), 2)
+                      Answer(Sub() ClickOn(Member(frm, "btnUpdate")))
                   End Sub)
         Result("savedRole", Sql("select ROLE_ID from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
         OpenStaffData(Sub(frm)
                       Result("loadedRole", Member(frm, "cmbRole1").Text)
-                      Member(frm, "tcFEWEmployeeDetails").SelectedTab = Member(frm, "tpJobRoles")
-                      Member(frm, "btnRemoveJobRole1").PerformClick()
-                      Answer(Sub() Member(frm, "btnUpdate").PerformClick())
+                      ClickTab(Member(frm, "tpJobRoles"))
+                      ClickOn(Member(frm, "btnRemoveJobRole1"))
+                      Answer(Sub() ClickOn(Member(frm, "btnUpdate")))
                   End Sub)
         Result("roles", Sql("select count(*) from PNLFEWEMPROLMAP where EMP_ID = 'E210'"))
     End Sub
 
-    ''' <summary>E210's FE record saved, then deleted with its roles and programmes.</summary>
+    ''' <summary>E210's FE record saved by Update, then deleted by Delete with its roles and programmes.</summary>
     Private Sub FEWDelete()
         OpenStaffData(Sub(frm)
-                      Member(frm, "txtCampusIdentifier").Text = "EAST"
-                      Answer(Sub() Member(frm, "btnUpdate").PerformClick())
+                      TypeInto(Member(frm, "txtCampusIdentifier"), "EAST", True)
+                      Answer(Sub() ClickOn(Member(frm, "btnUpdate")))
                       Result("before", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))
-                      Answer(Sub() Member(frm, "btnDelete").PerformClick(), DialogResult.Yes)
+                      Answer(Sub() ClickOn(Member(frm, "btnDelete")), DialogResult.Yes)
                       Result("closed", Not frm.Visible)
                   End Sub)
         Result("after", Sql("select count(*) from PNLEMPFEW where EMP_ID = 'E210'"))

@@ -163,17 +163,26 @@ Module Driver
         Return hit
     End Function
 
-    ''' <summary>A left click near the control's left edge, halfway down, sent to it as the mouse sends it.</summary>
-    Private Sub ClickOn(ByVal ctl As Control)
-        Dim at As New IntPtr((ctl.Height \ 2) << 16 Or 5)
+    ''' <summary>A left click near the left edge of the control (or of its part given, e.g. a tab's header), halfway down, sent to it as the mouse sends it; a greyed control takes none.</summary>
+    Private Sub ClickOn(ByVal ctl As Control, Optional ByVal part As Rectangle = Nothing)
+        If Not ctl.Enabled Then Return
+        If part.IsEmpty Then part.Height = ctl.Height
+        Dim at As New IntPtr((part.Y + part.Height \ 2) << 16 Or (part.X + 5))
         Run(ctl, "WndProc", Message.Create(ctl.Handle, &H201, New IntPtr(1), at))
         Run(ctl, "WndProc", Message.Create(ctl.Handle, &H202, IntPtr.Zero, at))
         Application.DoEvents()
     End Sub
 
-    ''' <summary>A click on the box (ClickOn), then each character typed into it as the keyboard sends it to the box (key down, the character, key up).</summary>
-    Private Sub TypeInto(ByVal box As Control, ByVal text As String)
+    ''' <summary>A left click on the header of the tab page (ClickOn its tab control there).</summary>
+    Private Sub ClickTab(ByVal page As TabPage)
+        Dim tabs As TabControl = page.Parent
+        ClickOn(tabs, tabs.GetTabRect(tabs.TabPages.IndexOf(page)))
+    End Sub
+
+    ''' <summary>A click on the box (ClickOn), with over Home then Delete pressed over what it holds, then each character typed into it as the keyboard sends it to the box (key down, the character, key up).</summary>
+    Private Sub TypeInto(ByVal box As Control, ByVal text As String, Optional ByVal over As Boolean = False)
         ClickOn(box)
+        If over Then PressDown(box, 1, Keys.Home) : PressDown(box, box.Text.Length, Keys.Delete)
         For Each c As Char In text
             Dim key As New IntPtr(AscW(Char.ToUpper(c)))
             Run(box, "WndProc", Message.Create(box.Handle, &H100, key, IntPtr.Zero))
@@ -183,11 +192,11 @@ Module Driver
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Down pressed on the control times times, as the keyboard sends it (key down, key up).</summary>
-    Private Sub PressDown(ByVal ctl As Control, ByVal times As Integer)
+    ''' <summary>Down (or the key given) pressed on the control times times, as the keyboard sends it (key down, key up).</summary>
+    Private Sub PressDown(ByVal ctl As Control, ByVal times As Integer, Optional ByVal key As Keys = Keys.Down)
         For i As Integer = 1 To times
-            Run(ctl, "WndProc", Message.Create(ctl.Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero))
-            Run(ctl, "WndProc", Message.Create(ctl.Handle, &H101, New IntPtr(Keys.Down), IntPtr.Zero))
+            Run(ctl, "WndProc", Message.Create(ctl.Handle, &H100, New IntPtr(key), IntPtr.Zero))
+            Run(ctl, "WndProc", Message.Create(ctl.Handle, &H101, New IntPtr(key), IntPtr.Zero))
         Next
         Application.DoEvents()
     End Sub
