@@ -1,4 +1,4 @@
-' Stand-in for the VB6 request object GPADMBO.XMLInterface: the desktop shell's requests (issue 7).
+' Stand-in for the VB6 request object GPADMBO.XMLInterface: the desktop shell's requests.
 ' The desktop opens the object on its environment (OpenObject) before each XMLRequest; the request
 ' then runs for that environment's company and user: saved queries and their groups and exports,
 ' entity grids, records, the employee list, summary and diary, SQL, notes, workflow steps and
