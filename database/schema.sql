@@ -1,9 +1,9 @@
 -- Tables of the MariaDB database that stands in for SQL Server (database/start.sh loads this,
 -- then seed.sql). Only the tables and columns that the code uses, in their plainest form.
--- Each part's issue appends its own tables under a header naming the part.
+-- Parts append their own tables under a header naming the part.
 
 -- ---------------------------------------------------------------------------------------------
--- Core (issue 4): login, the shell's start and the GarraRia data helpers
+-- Core: login, the shell's start and the GarraRia data helpers
 -- ---------------------------------------------------------------------------------------------
 
 CREATE TABLE ADMCOMP (
@@ -189,7 +189,7 @@ CREATE TABLE PNLEMPMSTX (
 );
 
 -- ---------------------------------------------------------------------------------------------
--- 017_RecAndPortWs (issue 10)
+-- 017_RecAndPortWs
 -- ---------------------------------------------------------------------------------------------
 -- Tables the GPADMBO request stand-in (stubs/GPADMBO) answers the portal web service from: portal
 -- users with their API keys, query and form definitions, and the records the portal shows.
@@ -212,7 +212,7 @@ CREATE TABLE WEBEMAIL (EMAIL_ID INT AUTO_INCREMENT PRIMARY KEY, EMAIL_ADDRESS VA
 CREATE TABLE WEBVARIABLE (WINDOWS_ID VARCHAR(100) NOT NULL, VARIABLE_NAME VARCHAR(30) NOT NULL, VARIABLE_VALUE VARCHAR(2000), PRIMARY KEY (WINDOWS_ID, VARIABLE_NAME));
 
 -- ---------------------------------------------------------------------------------------------
--- 011_GarraRia screens (issue 6)
+-- 011_GarraRia screens
 -- ---------------------------------------------------------------------------------------------
 -- Employee master: the HR details the FE workforce screen shows (other parts may define it too).
 CREATE TABLE IF NOT EXISTS PNLEMPMST (VARIATION_ID VARCHAR(10) NOT NULL, EMP_ID VARCHAR(20) NOT NULL, FORENAME VARCHAR(50), SURNAME VARCHAR(50), DATE_BIRTH DATETIME, SEX_ID VARCHAR(10), ETH_ORIG_ID VARCHAR(10), PRIMARY KEY (VARIATION_ID, EMP_ID));
@@ -257,7 +257,7 @@ CREATE TABLE PNLCATFWP (VARIATION_ID VARCHAR(10) NOT NULL, CAT_ID VARCHAR(10) NO
 CREATE TABLE PNLCATNW (VARIATION_ID VARCHAR(10) NOT NULL, CAT_ID VARCHAR(10) NOT NULL, NW_DATE DATETIME NOT NULL, U_VERSION VARCHAR(1), PRIMARY KEY (VARIATION_ID, CAT_ID, NW_DATE));
 
 -- ---------------------------------------------------------------------------------------------
--- 009_LanveRix (issue 7): the desktop shell (HR record, queries, bureau) and the GPADMBO
+-- 009_LanveRix: the desktop shell (HR record, queries, bureau) and the GPADMBO
 -- requests it sends
 -- ---------------------------------------------------------------------------------------------
 -- Employee master: the columns the HR record summary, employee list and Word letter read.
@@ -283,7 +283,7 @@ CREATE TABLE ADMQGROUP (USER_ID VARCHAR(20) NOT NULL, CODE_ID VARCHAR(20) NOT NU
 CREATE TABLE ADMQEXPORT (QUERY_ID VARCHAR(20) NOT NULL, EXPORT_REFERENCE VARCHAR(20) NOT NULL, DESCRIPTION VARCHAR(100), CREATE_FILE VARCHAR(260), DOCUMENT_NAME VARCHAR(260), PRIMARY KEY (QUERY_ID, EXPORT_REFERENCE));
 
 -- ---------------------------------------------------------------------------------------------
--- 011_GarraRia core (issue 5): employees' mobile passwords (gsubUpdateMobilePasswords)
+-- 011_GarraRia core: employees' mobile passwords (gsubUpdateMobilePasswords)
 -- ---------------------------------------------------------------------------------------------
 ALTER TABLE PNLEMPMSTX ADD COLUMN IF NOT EXISTS MOBILE_PASSWORD VARCHAR(100), ADD COLUMN IF NOT EXISTS MOBILE_SALT VARCHAR(40);
 
@@ -421,25 +421,25 @@ CREATE TABLE PNLHESACLINICAL (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR
 CREATE TABLE PNLHESACLINSUB (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(10) NOT NULL, DESCRIPTION VARCHAR(100), PRIMARY KEY (VARIATION_ID, CODE_ID));
 CREATE TABLE PNLHESAACTSOC (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(10) NOT NULL, DESCRIPTION VARCHAR(100), PRIMARY KEY (VARIATION_ID, CODE_ID));
 CREATE TABLE PNLHESACCENTRE (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(10) NOT NULL, DESCRIPTION VARCHAR(100), PRIMARY KEY (VARIATION_ID, CODE_ID));
--- issue 19: 001_VelveTix report packs: the pack, its reports (SEQ_ID names a report's parameters) and their parameters
+-- 001_VelveTix report packs: the pack, its reports (SEQ_ID names a report's parameters) and their parameters
 CREATE TABLE ADMRPPACKS (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(10) NOT NULL, DESCRIPTION VARCHAR(100), TEMPLATE_ID VARCHAR(10) NOT NULL DEFAULT '', OUTPUT_ID VARCHAR(10) NOT NULL DEFAULT '', OUTPUT VARCHAR(255) NOT NULL DEFAULT '', PRIMARY KEY (VARIATION_ID, CODE_ID));
 CREATE TABLE ADMRPITEMS (VARIATION_ID VARCHAR(10) NOT NULL, SEQ_ID VARCHAR(10) NOT NULL, PACK_ID VARCHAR(10) NOT NULL, REPORT_ID VARCHAR(100) NOT NULL, TEMPLATE_ID VARCHAR(10) NOT NULL DEFAULT '', FORMAT_ID VARCHAR(20) NOT NULL DEFAULT '', OUTPUT VARCHAR(255) NOT NULL DEFAULT '', PRIMARY KEY (VARIATION_ID, SEQ_ID));
 CREATE TABLE ADMRPPARAMS (VARIATION_ID VARCHAR(10) NOT NULL, ITEM_ID VARCHAR(10) NOT NULL, PARAM_ID VARCHAR(50) NOT NULL, PARAM_VALUE VARCHAR(255), PRIMARY KEY (VARIATION_ID, ITEM_ID, PARAM_ID));
 
--- Session Contracts (014): the course and subject mixes of frmPAYMIX (issue 23).
+-- Session Contracts (014): the course and subject mixes of frmPAYMIX.
 CREATE TABLE PAYMIX (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(10) NOT NULL, COURSE_ID VARCHAR(20), SUBJECT_ID VARCHAR(20), DESCRIPTION VARCHAR(100), PAYROLL_ID VARCHAR(10), GEN_CODE VARCHAR(20), YEAR_ID VARCHAR(10), U_VERSION VARCHAR(1), PRIMARY KEY (VARIATION_ID, CODE_ID));
 -- Session contracts (014 frmSessionContracts, stubs/GPPAYUO): the contract, its dates and the cover reasons.
 CREATE TABLE PAYCON (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(20) NOT NULL, U_VERSION VARCHAR(1), EMP_ID VARCHAR(20), DES_ID VARCHAR(20), DESCRIPTION VARCHAR(100), SUBJECT_ID VARCHAR(20), COURSE_ID VARCHAR(20), DEPT_ID VARCHAR(10), PAYROLL_ID VARCHAR(10), DAY_NUMBER VARCHAR(1), START_DATE DATETIME, START_TIME VARCHAR(8), END_DATE DATETIME, END_TIME VARCHAR(8), OCCURENCES INT, DURATION DECIMAL(8,2), CALENDAR VARCHAR(10), STATUS_ID VARCHAR(10), YEAR_ID VARCHAR(10), LOC_ID VARCHAR(10), LOC_DESC VARCHAR(100), ROOM_ID VARCHAR(20), COVER_YN VARCHAR(1) DEFAULT 'N', COVER_REASON VARCHAR(10), STATUS_NAME VARCHAR(60), GEN_ANAL VARCHAR(40), CONT_RATE DECIMAL(12,2) DEFAULT 0, CONT_VALUE DECIMAL(12,2) DEFAULT 0, EMP_NI_VALUE DECIMAL(12,2) DEFAULT 0, CLAIMED_VALUE DECIMAL(12,2) DEFAULT 0, NI_CLAIMED_VALUE DECIMAL(12,2) DEFAULT 0, PRINTED_YN VARCHAR(1) DEFAULT 'N', CON_PRINT_REF VARCHAR(20), REGISTER_ID VARCHAR(20), PRIMARY KEY (VARIATION_ID, CODE_ID));
 CREATE TABLE PAYCONDET (VARIATION_ID VARCHAR(10) NOT NULL, SEQ_ID INT NOT NULL, CONTRACT_ID VARCHAR(20), CONT_DATE DATETIME, STATUS_ID VARCHAR(10), NOTE_ID VARCHAR(20), PRIMARY KEY (VARIATION_ID, SEQ_ID));
 CREATE TABLE PAYCOVER (VARIATION_ID VARCHAR(10) NOT NULL, CODE_ID VARCHAR(10) NOT NULL, DESCRIPTION VARCHAR(100), PRIMARY KEY (VARIATION_ID, CODE_ID));
 
--- Issue 20 (Recruitment): a candidate's existing employee and the details appointing copies; the defaults a vacancy takes from its job.
+-- Recruitment: a candidate's existing employee and the details appointing copies; the defaults a vacancy takes from its job.
 ALTER TABLE PNLCAND ADD COLUMN IF NOT EXISTS EXISTING_EMP_ID VARCHAR(20), ADD COLUMN IF NOT EXISTS ADD_ID VARCHAR(20), ADD COLUMN IF NOT EXISTS RELIGION_ID VARCHAR(10),
   ADD COLUMN IF NOT EXISTS REC_METHOD_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS POLITICAL_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS RACIAL_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS DISABILITY_ID VARCHAR(10),
   ADD COLUMN IF NOT EXISTS DEPENDENTS_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS SEXUAL_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS REL_BELIEF_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS REL_DIS VARCHAR(1);
 ALTER TABLE PNLJOB ADD COLUMN IF NOT EXISTS HOURS_PER_WEEK DECIMAL(12,5), ADD COLUMN IF NOT EXISTS MAN_ID VARCHAR(20), ADD COLUMN IF NOT EXISTS ALT_MAN_ID VARCHAR(20), ADD COLUMN IF NOT EXISTS SOC_ID VARCHAR(10), ADD COLUMN IF NOT EXISTS JOB_GROUP_ID VARCHAR(10);
 -- ---------------------------------------------------------------------------------------------
--- Issue 15: the VB6 update classes opened by gfncOpenClass (stubs/GPPNLUO, GPADDUO, ...):
+-- The VB6 update classes opened by gfncOpenClass (stubs/GPPNLUO, GPADDUO, ...):
 -- addresses, the employee master items, history, personal (A75) and qualification records
 -- ---------------------------------------------------------------------------------------------
 ALTER TABLE ADMADRES ADD COLUMN IF NOT EXISTS NAME VARCHAR(60), ADD COLUMN IF NOT EXISTS COUNTRY_ID VARCHAR(40),
@@ -463,7 +463,7 @@ CREATE TABLE IF NOT EXISTS PNLEMPA75 (VARIATION_ID VARCHAR(10) NOT NULL, EMP_ID 
 CREATE TABLE IF NOT EXISTS PNLEMPQUA (VARIATION_ID VARCHAR(10) NOT NULL, SEQ_ID INT NOT NULL, EMP_ID VARCHAR(20), TYPE_ID VARCHAR(10), ANALYSIS_ID VARCHAR(10), START_DATE DATETIME, TO_DATE DATETIME, Q_SUBJECT VARCHAR(60), Q_LOCATION VARCHAR(60), Q_GRADE VARCHAR(20), PRIMARY KEY (VARIATION_ID, SEQ_ID));
 
 -- ---------------------------------------------------------------------------------------------
--- Issue 22: the HESA person and contract fields that flooding, the CSV import, the data checks
+-- The HESA person and contract fields that flooding, the CSV import, the data checks
 -- and the return file work on
 -- ---------------------------------------------------------------------------------------------
 ALTER TABLE PNLEMPHESAP ADD COLUMN IF NOT EXISTS SEX VARCHAR(10), ADD COLUMN IF NOT EXISTS ETHNIC VARCHAR(10),
@@ -478,19 +478,19 @@ CREATE TABLE IF NOT EXISTS PNLEMPTIME (VARIATION_ID VARCHAR(10) NOT NULL, SEQ_ID
 CREATE TABLE IF NOT EXISTS PNLEMPHOLBAL (VARIATION_ID VARCHAR(10) NOT NULL, EMP_ID VARCHAR(20) NOT NULL, HOL_START_DATE VARCHAR(20) NOT NULL, DEFAULT_HOURS_PER_DAY VARCHAR(20), HOURS_WRK_YEAR VARCHAR(20), DAYS_WRK_WEEK VARCHAR(20), DAYS_WRK_YEAR VARCHAR(20), HOURS_WRK_MON VARCHAR(20), HOURS_WRK_TUE VARCHAR(20), HOURS_WRK_WED VARCHAR(20), HOURS_WRK_THU VARCHAR(20), HOURS_WRK_FRI VARCHAR(20), HOURS_WRK_SAT VARCHAR(20), HOURS_WRK_SUN VARCHAR(20), HOURS_GRD_YEAR VARCHAR(20), DAYS_GRD_YEAR VARCHAR(20), HOURS_ALL_YEAR VARCHAR(20), DAYS_ALL_YEAR VARCHAR(20), HOURS_ADG_YEAR VARCHAR(20), DAYS_ADG_YEAR VARCHAR(20), HOURS_ADD_YEAR VARCHAR(20), DAYS_ADD_YEAR VARCHAR(20), HOURS_NWD_YEAR VARCHAR(20), DAYS_NWD_YEAR VARCHAR(20), HOURS_EXC_YEAR VARCHAR(20), DAYS_EXC_YEAR VARCHAR(20), HOURS_TOT_YEAR VARCHAR(20), DAYS_TOT_YEAR VARCHAR(20), HOURS_TKN_YEAR VARCHAR(20), DAYS_TKN_YEAR VARCHAR(20), DAYS_BAL_YEAR VARCHAR(20), HOURS_BAL_YEAR VARCHAR(20), DAYS_PCT_YEAR VARCHAR(20), HOURS_PCT_YEAR VARCHAR(20), DAYS_CARRY_OVER VARCHAR(20), HOURS_CARRY_OVER VARCHAR(20), PRIMARY KEY (VARIATION_ID, EMP_ID, HOL_START_DATE));
 
 -- ---------------------------------------------------------------------------------------------
--- Issue 23: Accident Recording's body part rows as the accident class writes them; frmTest's
+-- Accident Recording's body part rows as the accident class writes them; frmTest's
 -- grievance record (TestUO, PNLEMPGRV)
 -- ---------------------------------------------------------------------------------------------
 ALTER TABLE PNLEMPABP ADD COLUMN IF NOT EXISTS EMP_ID VARCHAR(20), ADD COLUMN IF NOT EXISTS U_VERSION VARCHAR(1);
 ALTER TABLE PNLEMPACD ADD COLUMN IF NOT EXISTS ACC_ACC_ID VARCHAR(20);
 CREATE TABLE IF NOT EXISTS PNLEMPGRV (VARIATION_ID VARCHAR(10) NOT NULL, EMP_ID VARCHAR(20), SEQ_ID INT NOT NULL, U_VERSION VARCHAR(1), STATUS_ID VARCHAR(10), START_DATE DATETIME, END_DATE DATETIME, DECISION_DATE DATETIME, DESCRIPTION VARCHAR(100), REFERENCE_ID VARCHAR(20), LEVEL_ID VARCHAR(10), TYPE_ID VARCHAR(10), OUTCOME_ID VARCHAR(10), MAN_ID VARCHAR(20), REVIEW_DATE DATETIME, NOTE_ID VARCHAR(20), PRIMARY KEY (VARIATION_ID, SEQ_ID));
--- OLE DB stand-in jobs (issue 14): user maintenance writes U_VERSION of a user's company rows
+-- OLE DB stand-in jobs: user maintenance writes U_VERSION of a user's company rows
 ALTER TABLE ADMUCOMP ADD COLUMN IF NOT EXISTS U_VERSION VARCHAR(1);
 
--- Issue 18: the week rows of a working pattern that UPDATE_WP saves (GPADMBO stand-in).
+-- The week rows of a working pattern that UPDATE_WP saves (GPADMBO stand-in).
 CREATE TABLE WEBPATTERNWEEK (CODE_ID VARCHAR(10) NOT NULL, WEEK_ID VARCHAR(10), DAY_ID VARCHAR(3), START_TIME VARCHAR(8), END_TIME VARCHAR(8), HOURS VARCHAR(10));
 
--- OLE DB stand-in jobs (issue 14): the U_VERSION that user maintenance writes to the company rows,
+-- OLE DB stand-in jobs: the U_VERSION that user maintenance writes to the company rows,
 ALTER TABLE ADMUCOMP ADD COLUMN IF NOT EXISTS U_VERSION VARCHAR(1);
 -- the linked employees, the diary review's reminders
 ALTER TABLE PNLEMPMSTX ADD COLUMN IF NOT EXISTS LINKED_EMP_ID VARCHAR(20);
@@ -498,7 +498,7 @@ ALTER TABLE PNLEMPDAY ADD COLUMN IF NOT EXISTS NW_DATE DATETIME, ADD COLUMN IF N
   ADD COLUMN IF NOT EXISTS DIARY_TYPE_ID VARCHAR(1), ADD COLUMN IF NOT EXISTS STATUS_ID VARCHAR(1);
 
 -- ---------------------------------------------------------------------------------------------
--- Desktop shell and GarraRia screens (issue 17)
+-- Desktop shell and GarraRia screens
 -- ---------------------------------------------------------------------------------------------
 -- eTeach setup (frmEteachSetup) lists the locations in use (USE_STATUS_ID A) with their address.
 ALTER TABLE PNLLOCS ADD COLUMN IF NOT EXISTS URL VARCHAR(255), ADD COLUMN IF NOT EXISTS USE_STATUS_ID VARCHAR(1);
@@ -509,6 +509,6 @@ ALTER TABLE PNLLOCS ADD COLUMN IF NOT EXISTS URL VARCHAR(255), ADD COLUMN IF NOT
 ALTER TABLE PNLEMPHESAC ADD COLUMN IF NOT EXISTS GRADID VARCHAR(20);
 
 -- ---------------------------------------------------------------------------------------------
--- Issue 39: the employee list's search also matches the employee's sort name.
+-- The employee list's search also matches the employee's sort name.
 -- ---------------------------------------------------------------------------------------------
 ALTER TABLE PNLEMPMST ADD COLUMN IF NOT EXISTS SORT_ID VARCHAR(60);

@@ -4,7 +4,7 @@
 -- parameters that start-up reads. Parts append their own rows under a header naming the part.
 
 -- ---------------------------------------------------------------------------------------------
--- Core (issue 4)
+-- Core
 -- ---------------------------------------------------------------------------------------------
 
 INSERT INTO ADMCOMP (VARIATION_ID, DESCRIPTION, MAP_TO_COMPANY_ID, WEB_SERVICE_ID)
@@ -33,7 +33,7 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
   ('P', 'SELV', 'UK', 'ADM', 'UDF_ID',     'User-defined field', 0, '', '0',               'I');
 
 -- ---------------------------------------------------------------------------------------------
--- 017_RecAndPortWs (issue 10)
+-- 017_RecAndPortWs
 -- ---------------------------------------------------------------------------------------------
 -- A portal user (password Portal#2024), its diary, notes, holidays and pay periods; two external
 -- vacancies and one internal; a candidate with one application; the forms and queries they use.
@@ -68,7 +68,7 @@ INSERT INTO WEBPATTERN VALUES ('FT5', 'Full time, five days', 'N', '2024-09-01',
 INSERT INTO WEBREPORT VALUES ('ABS01', 'SS', 'Absence', 'Absence summary'), ('PAY01', 'SS', 'Pay', 'Pay history'), ('REC01', 'REC', 'Recruitment', 'Applicants by vacancy');
 
 -- ---------------------------------------------------------------------------------------------
--- 011_GarraRia screens (issue 6)
+-- 011_GarraRia screens
 -- ---------------------------------------------------------------------------------------------
 -- Employee E100 (no FE workforce record yet), two codes in each FE workforce list, a GL filter of
 -- ADMIN, one feature toggle and one working pattern.
@@ -99,7 +99,7 @@ INSERT INTO ADMFEATSTATUS (TOGGLE_ID, TEMPLATE_ID, STATUS, CREATEDE_DATE) VALUES
 INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, START_DATE, FWP, MON_WORK_DAY, TUE_WORK_DAY, WED_WORK_DAY, THU_WORK_DAY, FRI_WORK_DAY, SAT_WORK_DAY, SUN_WORK_DAY) VALUES ('SELV', '1', '!', 'Full time', '37', 'Y', '2024-09-01', 'N', 'Y', 'Y', 'Y', 'Y', 'Y', 'N', 'N');
 
 -- ---------------------------------------------------------------------------------------------
--- 009_LanveRix (issue 7): employees with an HR record, user-defined fields, a saved query with
+-- 009_LanveRix: employees with an HR record, user-defined fields, a saved query with
 -- its group and export, bureau organisations and workflow actions
 -- ---------------------------------------------------------------------------------------------
 INSERT IGNORE INTO PNLSTATUS (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'A', 'Active'), ('SELV', 'L', 'Leaver');
@@ -128,7 +128,7 @@ INSERT INTO PAYORGS (VARIATION_ID, CODE_ID, DESCRIPTION, COMPANY_ID, RESP_USER_I
   ('SELV', 'ORG1', 'Selby Academy', 'SELV', 'ADMIN', 25, 20, ''), ('SELV', 'ORG2', 'York Primary', 'SELV', 'ADMIN', 28, 22, '');
 
 -- ---------------------------------------------------------------------------------------------
--- 015_SelvoZa (issue 8)
+-- 015_SelvoZa
 -- ---------------------------------------------------------------------------------------------
 -- The application password (Selvoza#App1), which the connection manager sets for the database
 -- login of the configuration (User selvoza): a blank user ID with it opens frmAdministrator.
@@ -163,7 +163,7 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLREP', 'SSRS report folder',     0, '', '/Reports', 'S');
 
 -- ---------------------------------------------------------------------------------------------
--- Issue 22 (003_IXVITRA, HESA): the data items that Global Flood offers, the institution's UKPRN
+-- 003_IXVITRA, HESA: the data items that Global Flood offers, the institution's UKPRN
 -- (System Definitions) and one employee's HESA person record
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO ADMHCL (TYPE_ID, CODE_ID, DESCRIPTION) VALUES ('PERSON', 'SEX', 'Legal sex'), ('PERSON', 'ETHNIC', 'Ethnicity'),
@@ -171,11 +171,11 @@ INSERT INTO ADMHCL (TYPE_ID, CODE_ID, DESCRIPTION) VALUES ('PERSON', 'SEX', 'Leg
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'PNL', 'UKPRN', 'UK provider reference number', 0, '', '10001234', 'S');
 INSERT INTO PNLEMPHESAP (VARIATION_ID, EMP_ID, BIRTHDTE, DATEFHEI, SEX) VALUES ('SELV', 'E100', '1980-05-01', '2020-09-01', '1');
--- issue 19: the dashboard's reports folder on that server, listed through ReportService2010
+-- The dashboard's reports folder on that server, listed through ReportService2010
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
   ('P', 'SELV', 'UK', 'ADM', 'SSRSFOLEXT', 'SSRS external reports folder', 0, '', '/Dashboard', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'SSRSSP',     'SSRS 2010 service (Y/N)',      0, '', 'Y', 'S');
--- issue 19: 001_VelveTix report packs: MONTHLY writes two reports of the stand-in's /Reports folder to
+-- 001_VelveTix report packs: MONTHLY writes two reports of the stand-in's /Reports folder to
 -- files of their formats; BROKEN names a report the server does not hold
 INSERT INTO ADMRPPACKS (VARIATION_ID, CODE_ID, DESCRIPTION, TEMPLATE_ID, OUTPUT_ID, OUTPUT) VALUES
   ('SELV', 'MONTHLY', 'Monthly staff reports', '', 'FILE', '/tmp/ReportPacks'),
@@ -185,10 +185,10 @@ INSERT INTO ADMRPITEMS (VARIATION_ID, SEQ_ID, PACK_ID, REPORT_ID, FORMAT_ID, OUT
   ('SELV', '2', 'MONTHLY', 'Absence Summary', 'CSV', '<PATH>\Absence Summary.csv'),
   ('SELV', '3', 'BROKEN', 'Missing', 'PDF', '<PATH>\Missing.pdf');
 INSERT INTO ADMRPPARAMS (VARIATION_ID, ITEM_ID, PARAM_ID, PARAM_VALUE) VALUES ('SELV', '1', 'YEAR', '2026'), ('SELV', '2', 'DEPARTMENT', 'Science');
--- Issue 15: a holiday year of E100 for the HOLIDAYS class (its leave day is the diary's 'A' entry).
+-- A holiday year of E100 for the HOLIDAYS class (its leave day is the diary's 'A' entry).
 INSERT INTO PNLEMPHOL (VARIATION_ID, SEQ_ID, EMP_ID, CAT_ID, START_DATE, DEFAULT_HOURS_PER_DAY, DAYS_WRK_WEEK, DAYS_GRD_YEAR, DAYS_ADD_YEAR, DAYS_CARRY_OVER) VALUES
   ('SELV', 1, 'E100', 'STD', '2026-09-01', 7.5, 5, 25, 2, 1);
--- Issue 23: accident codes, and a session contract of E100 with two open dates and one booked.
+-- Accident codes, and a session contract of E100 with two open dates and one booked.
 INSERT INTO PNLACCTYP (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'SLIP', 'Slip or trip'), ('SELV', 'CUT', 'Cut');
 INSERT INTO PNLACCABP (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'ARM', 'Arm'), ('SELV', 'LEG', 'Leg');
 INSERT INTO PNLACCSEV (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'MIN', 'Minor');
@@ -198,13 +198,13 @@ INSERT INTO PAYCONDET (VARIATION_ID, SEQ_ID, CONTRACT_ID, CONT_DATE, STATUS_ID) 
   ('SELV', 1, '1', '2026-01-06', 'B'), ('SELV', 2, '1', '2026-01-13', 'O'), ('SELV', 3, '1', '2026-01-20', 'O');
 
 -- ---------------------------------------------------------------------------------------------
--- Issue 20 (Recruitment): a job whose defaults a vacancy takes when the job is chosen; a fourth stage
+-- Recruitment: a job whose defaults a vacancy takes when the job is chosen; a fourth stage
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO PNLJOB (VARIATION_ID, CODE_ID, DESCRIPTION, LOC_ID, HOURS_PER_WEEK, MAN_ID, ALT_MAN_ID, SOC_ID, JOB_GROUP_ID) VALUES ('SELV', 'TEACH', 'Teacher', 'YORK', 32.5, 'E100', 'E101', '2314', 'ACAD');
 INSERT INTO PNLSTAGES (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID) VALUES ('SELV', '04', 'Appointed', 'A');
 
 -- ---------------------------------------------------------------------------------------------
--- Desktop shell and GarraRia screens (issue 17): the seeded location in use with its eTeach
+-- Desktop shell and GarraRia screens: the seeded location in use with its eTeach
 -- address; E101 in the FE workforce return (born 1985, permanent since 2021, one job role).
 -- ---------------------------------------------------------------------------------------------
 UPDATE PNLLOCS SET USE_STATUS_ID = 'A', URL = 'https://jobs.example.org/york' WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'YORK';
@@ -213,13 +213,13 @@ INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, CAMPUS_ID, MAIN_ROLE, FTE, CON_TYPE
 INSERT INTO PNLFEWEMPROLMAP (VARIATION_ID, MAP_ID, EMP_ID, ROLE_ID, SUBROLE_ID) VALUES ('SELV', 1, 'E101', '1', '2');
 
 -- ---------------------------------------------------------------------------------------------
--- 010_JSFEWorkforce and 016_JSWorkforceCensus checks (issue 21): E210 for the staff data screen
+-- 010_JSFEWorkforce and 016_JSWorkforceCensus checks: E210 for the staff data screen
 -- (no FE record), E211 whose FE record breaks FE006 and FE009, E212 whose record is clean (each
 -- with a birth date, which the FE return needs); their history records that the census pay checks
 -- look up by salary and start date.
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO PNLEMPMST (VARIATION_ID, EMP_ID, FORENAME, SURNAME, KNOWNAS, DATE_BIRTH) VALUES ('SELV', 'E210', 'Robin', 'Hale', 'Robin Hale', '1979-02-11'), ('SELV', 'E211', 'Kim', 'Lowe', 'Kim Lowe', '1990-06-23'), ('SELV', 'E212', 'Pat', 'Reed', 'Pat Reed', '1984-10-02');
--- Issue 29: the seeded employees' job, which the accident's RIDDOR form names.
+-- The seeded employees' job, which the accident's RIDDOR form names.
 UPDATE PNLEMPMST SET JOB_ID = 'TEACH' WHERE VARIATION_ID = 'SELV';
 INSERT INTO PNLEMPFEW (VARIATION_ID, EMP_ID, U_VERSION, CAMPUS_ID, FTE, SALARY, WEEK_CON_HOURS, WEEKS_YEAR_CON_WORK, EMP_START_DATE) VALUES
   ('SELV', 'E211', '!', 'MAIN', '1.5', 28000, '37', NULL, '2021-09-01'), ('SELV', 'E212', '!', 'MAIN', '1', 38000, '37', '52', '2021-09-01');
@@ -227,7 +227,7 @@ INSERT INTO PNLEMPHST (VARIATION_ID, SEQ_ID, EMP_ID, DESCRIPTION, START_DATE, SA
   ('SELV', 211, 'E211', 'Teacher', '2021-09-01', '28000'), ('SELV', 212, 'E212', 'Teacher', '2021-09-01', '38000'), ('SELV', 213, 'E211', 'Tutor', '2022-09-01', NULL);
 
 -- ---------------------------------------------------------------------------------------------
--- Issue 39: the Personnel, Payroll and Session Contracts modules in use by the company, as
+-- The Personnel, Payroll and Session Contracts modules in use by the company, as
 -- gsubSetModule writes them through gSetParameter (the HR record then offers their items).
 -- ---------------------------------------------------------------------------------------------
 INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) VALUES
