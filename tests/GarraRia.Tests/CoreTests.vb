@@ -6,7 +6,7 @@ Imports Xunit
 Imports GarraRia
 
 ''' <summary>
-''' The shared core's rules (issue 5): argument strings, values on a recordset, parameters in
+''' The shared core's rules: argument strings, values on a recordset, parameters in
 ''' the seeded database (started by database/start.sh), the licence refusal, password hashing.
 ''' </summary>
 Public Class ArgumentTests

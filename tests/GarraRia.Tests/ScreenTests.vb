@@ -10,7 +10,7 @@ Imports GarraRia
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' GarraRia's screens (issue 6), each opened as its caller opens it (by name from the GarraRia
+''' GarraRia's screens, each opened as its caller opens it (by name from the GarraRia
 ''' assembly, as FormLauncher does, or with New) and checked on the seeded database.
 ''' </summary>
 Public Class ScreenTests

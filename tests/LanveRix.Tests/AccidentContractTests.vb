@@ -4,7 +4,7 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' Accident Recording's and Session Contracts' jobs (issue 23), their screens opened by the
+''' Accident Recording's and Session Contracts' jobs, their screens opened by the
 ''' desktop's form launcher, run in the test driver; results read from the database or the
 ''' written file.
 ''' </summary>

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports Xunit
 
-''' <summary>The desktop's report-server jobs (issue 19), against the report-server stand-in (stubs/ReportServer).</summary>
+''' <summary>The desktop's report-server jobs, against the report-server stand-in (stubs/ReportServer).</summary>
 Partial Public Class DesktopTests
 
     <Fact>

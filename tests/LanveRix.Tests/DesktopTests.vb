@@ -6,7 +6,7 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' The jobs of the desktop shell (issue 7) on the seeded database (database/start.sh). Each runs
+''' The jobs of the desktop shell on the seeded database (database/start.sh). Each runs
 ''' in the test driver (Driver/), which opens the desktop behind the licence check from a folder
 ''' laid out like run/, and reports what the job left as name=value lines.
 ''' </summary>

@@ -4,8 +4,8 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' The fields in the control groups of the accident, vacancy and session contract screens (issue
-''' 49), clicked where the desktop shows them and typed into, run in the test driver.
+''' The fields in the control groups of the accident, vacancy and session contract screens,
+''' clicked where the desktop shows them and typed into, run in the test driver.
 ''' </summary>
 Partial Public Class DesktopTests
 

@@ -8,11 +8,11 @@ Imports System.Net.Sockets
 Imports Xunit
 
 ''' <summary>
-''' The HESA module's jobs (issue 22) on the seeded database (database/start.sh). Each runs in the
+''' The HESA module's jobs on the seeded database (database/start.sh). Each runs in the
 ''' test driver (Driver/Driver.Hesa.vb), which opens the desktop behind the licence check from a
 ''' folder laid out like run/ and opens the module's screens through the desktop's FormLauncher,
 ''' against the query engine stand-in (stubs/QueryEngine) that the tests start on a free port. The company's seeded
-''' employees are E100, E101 and issue 21's E210, E211 and E212.
+''' employees are E100, E101 and the workforce checks' E210, E211 and E212.
 ''' </summary>
 Public Class HesaTests
     Implements IClassFixture(Of QueryEngineFixture)

@@ -4,7 +4,7 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' Jobs of the desktop that make System.Data.OleDb objects (issue 14: the stand-in in
+''' Jobs of the desktop that make System.Data.OleDb objects (the stand-in in
 ''' stubs/System.Data.OleDb), run in the test driver.
 ''' </summary>
 Partial Public Class DesktopTests

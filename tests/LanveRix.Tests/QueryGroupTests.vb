@@ -4,7 +4,7 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' The Queries bar's groups (issues 46 and 55) on the seeded database, each job run in the test driver
+''' The Queries bar's groups on the seeded database, each job run in the test driver
 ''' (Driver/Driver.QueryGroups.vb) behind the licence check.
 ''' </summary>
 Public Class QueryGroupTests

@@ -4,7 +4,7 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' The Recruitment module's jobs (issue 20) on the seeded database, each run in the test driver
+''' The Recruitment module's jobs on the seeded database, each run in the test driver
 ''' (Driver/Driver.Recruitment.vb) with its screens opened as the desktop opens them.
 ''' </summary>
 Public Class RecruitmentTests

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports Xunit
 
-''' <summary>A module list on the Modules tab, by the mouse: its ribbon (issue 45) and its Attachments (issues 44, 54).</summary>
+''' <summary>A module list on the Modules tab, by the mouse: its ribbon and its Attachments.</summary>
 Public Class RibbonTests
 
     <Fact>

@@ -7,7 +7,7 @@ Imports Xunit
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The desktop's GarraRia screens and grid reload (issue 17) on the seeded database, each run in
+''' The desktop's GarraRia screens and grid reload on the seeded database, each run in
 ''' the test driver (Driver/Driver.Shell.vb) behind the licence check.
 ''' </summary>
 Public Class ShellScreenTests

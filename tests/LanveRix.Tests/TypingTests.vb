@@ -4,7 +4,7 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' Text typed by a user (issue 43) into the accident screen, saved from the desktop
+''' Text typed by a user into the accident screen, saved from the desktop
 ''' (Driver/Driver.Typing.vb); the vacancy's, the candidate's and the contract's boxes are typed into
 ''' in RecruitmentFromDesktop and ContractNewFromDesktop.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Jobs of the desktop and the shared core that reach the product's VB6 update classes through
-''' gfncOpenClass (issue 15: stand-ins in stubs/GPNOTUO, GPHOLUO, GPADMBO), run in the test driver.
+''' gfncOpenClass (stand-ins in stubs/GPNOTUO, GPHOLUO, GPADMBO), run in the test driver.
 ''' </summary>
 Partial Public Class DesktopTests
 

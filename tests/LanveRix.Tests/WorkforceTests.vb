@@ -4,7 +4,7 @@ Option Explicit On
 Imports Xunit
 
 ''' <summary>
-''' The FE Workforce and Workforce Census screens (issue 21), opened by clicks on the HR Record and
+''' The FE Workforce and Workforce Census screens, opened by clicks on the HR Record and
 ''' Personnel trees in the test driver (Driver/Driver.Workforce.vb) on the seeded employees E210, E211 and E212.
 ''' </summary>
 Partial Public Class DesktopTests

@@ -6,7 +6,7 @@ Imports GarraRia
 Imports GarraRia.Modules
 
 ''' <summary>
-''' Accident Recording's and Session Contracts' jobs (issue 23), their screens opened by the
+''' Accident Recording's and Session Contracts' jobs, their screens opened by the
 ''' desktop's form launcher as a module grid opens them (mode and key).
 ''' </summary>
 Partial Module Driver
@@ -371,7 +371,7 @@ Partial Module Driver
 
 #End Region
 
-#Region "Session Contracts and Accident Records from the desktop (issue 29)"
+#Region "Session Contracts and Accident Records from the desktop"
 
     ''' <summary>A user's click (ClickItem) on a tool of a tab of the desktop's ribbon, on its button shown on the tab's page; the item that the mouse reached.</summary>
     Private Function ClickTool(ByVal tab As String, ByVal key As String) As ToolStripItem

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 Imports Infragistics.Win.UltraWinExplorerBar
 
-''' <summary>The fields in the control groups of the maintenance screens (issue 49), clicked and typed into as a user does.</summary>
+''' <summary>The fields in the control groups of the maintenance screens, clicked and typed into as a user does.</summary>
 Partial Module Driver
 
     ''' <summary>The screen's group of that caption opened, if it is closed, by a click on its header.</summary>

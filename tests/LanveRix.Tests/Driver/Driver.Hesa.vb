@@ -6,7 +6,7 @@ Imports GarraRia
 Imports GarraRia.Modules
 
 ''' <summary>
-''' The HESA module's jobs (issue 22), each run on its screens as opened by the desktop, with the
+''' The HESA module's jobs, each run on its screens as opened by the desktop, with the
 ''' query engine web service at the address given after the job name (as the login sets it from
 ''' WebRef).
 ''' </summary>

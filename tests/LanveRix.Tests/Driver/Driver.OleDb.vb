@@ -8,7 +8,7 @@ Imports Infragistics.Win.UltraWinExplorerBar
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinTree
 
-''' <summary>The desktop jobs that make System.Data.OleDb objects (issue 14: stubs/System.Data.OleDb).</summary>
+''' <summary>The desktop jobs that make System.Data.OleDb objects (stubs/System.Data.OleDb).</summary>
 Partial Module Driver
 
     ''' <summary>The selected employee's summary in the desktop's title (EMPLOYEE_SUMMARY).</summary>

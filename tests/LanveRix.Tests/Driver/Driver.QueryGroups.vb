@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 Imports Infragistics.Win.UltraWinExplorerBar
 
-''' <summary>The Queries bar's groups (issues 46 and 55), used as the user uses them on the Queries tab.</summary>
+''' <summary>The Queries bar's groups, used as the user uses them on the Queries tab.</summary>
 Partial Module Driver
 
     ''' <summary>

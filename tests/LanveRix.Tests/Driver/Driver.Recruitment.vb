@@ -7,7 +7,7 @@ Imports GarraRia.Modules
 Imports Infragistics.Win.UltraWinExplorerBar
 Imports Newtonsoft.Json.Linq
 
-''' <summary>The Recruitment module's jobs (issue 20), its screens opened as the desktop opens them.</summary>
+''' <summary>The Recruitment module's jobs, its screens opened as the desktop opens them.</summary>
 Partial Module Driver
 
     ''' <summary>The desktop's modules, Recruitment among them, as the shell loads them; its form launcher.</summary>

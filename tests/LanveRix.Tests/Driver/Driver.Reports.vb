@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 Imports Infragistics.Win.UltraWinExplorerBar
 
-''' <summary>The desktop's report-server jobs (issue 19), against the report-server stand-in started on a test port.</summary>
+''' <summary>The desktop's report-server jobs, against the report-server stand-in started on a test port.</summary>
 Partial Module Driver
 
     ''' <summary>Starts the stand-in with its shipped catalog and points the report server settings at it. The desktop

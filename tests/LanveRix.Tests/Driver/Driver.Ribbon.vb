@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Windows.Forms
 Imports GarraRia
 
-''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon (issue 45) and its Attachments (issues 44, 54).</summary>
+''' <summary>A module list on the Modules tab, opened and used by the mouse: its ribbon and its Attachments.</summary>
 Partial Module Driver
 
     ''' <summary>The module chosen by the user's clicks on the File menu, then its tree's item of that key clicked.</summary>

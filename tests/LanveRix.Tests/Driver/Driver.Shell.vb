@@ -6,7 +6,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports GarraRia
 
-''' <summary>The desktop's GarraRia screens and grid reload (issue 17), opened the way the shell opens them.</summary>
+''' <summary>The desktop's GarraRia screens and grid reload, opened the way the shell opens them.</summary>
 Partial Module Driver
 
     ''' <summary>A GarraRia screen opened from a tree option (LoadOption, then FormLauncher's dialog).</summary>

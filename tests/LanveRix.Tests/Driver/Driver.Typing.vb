@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 
 ''' <summary>
-''' Text typed by a user into the maintenance screens' text boxes (issue 43): a click on the box,
+''' Text typed by a user into the maintenance screens' text boxes: a click on the box,
 ''' then the key messages of each character (TypeInto); the screen saved with the Form tab's Save. The
 ''' vacancy's, the candidate's and the contract's boxes are typed into in RecruitmentFromDesktop and
 ''' ContractNewFromDesktop.

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports GarraRia
 Imports Infragistics.Win.UltraWinExplorerBar
 
-''' <summary>The jobs that reach the VB6 update classes opened by gfncOpenClass (issue 15).</summary>
+''' <summary>The jobs that reach the VB6 update classes opened by gfncOpenClass.</summary>
 Partial Module Driver
 
     ''' <summary>A new note is numbered and saved empty, then given its text and read back (NOTES).</summary>

@@ -8,7 +8,7 @@ Imports Infragistics.Win.UltraWinExplorerBar
 Imports Infragistics.Win.UltraWinTree
 
 ''' <summary>
-''' The jobs of FE Workforce and Workforce Census (issue 21): each screen opened by a click on its
+''' The jobs of FE Workforce and Workforce Census: each screen opened by a click on its
 ''' node in a tree the desktop shows (HR Record; Personnel, Enquiries). Seeded employees: E210 (HR record only), E211 (FE
 ''' record with errors), E212 (clean FE record).
 ''' </summary>

@@ -504,7 +504,7 @@ Module Driver
 
 #End Region
 
-#Region "HR Record and the ribbon (issue 39)"
+#Region "HR Record and the ribbon"
 
     ''' <summary>The HR Record tab selected, shown as the desktop shows it for its module, allowed by the job's own call.</summary>
     Private Sub ShowHRRecord()
