@@ -457,8 +457,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Public Property Text As String
             Get
-                Dim t As String = If(ValueList.GetText(Value), Convert.ToString(Value))
-                Return t
+                Return If(ValueList.GetText(Value), Convert.ToString(Value))
             End Get
             Set(ByVal value As String)
                 Me.Value = value
