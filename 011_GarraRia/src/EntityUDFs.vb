@@ -1,7 +1,7 @@
 Imports Infragistics.Win.UltraWinExplorerBar
 
 ''' <summary>
-''' The user-defined fields of one entity (issue 7): one explorer bar group per ADMUDCAT category,
+''' The user-defined fields of one entity: one explorer bar group per ADMUDCAT category,
 ''' a caption and a box per ADMUDDEF field, values read from and written to ADMUDDAT through
 ''' HRUDFFunctions. ADMUDDEF.MANDATORY is M for a field that must be set and W for one that warns
 ''' when empty.

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The forms shown in the desktop's Form ribbon tab, last opened on top. The desktop sets its
-''' ribbon from the top entry whenever one is pushed or popped (issue 7).
+''' ribbon from the top entry whenever one is pushed or popped.
 ''' </summary>
 Public NotInheritable Class RibbonForms
 
