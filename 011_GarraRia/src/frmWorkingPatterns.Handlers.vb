@@ -333,127 +333,85 @@ Partial Public Class frmWorkingPatterns
     ''' thirteen handlers do the same for their own day and session.
     ''' </summary>
     Private Sub MondayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMON_MORN_ST.LostFocus, txtMON_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtMON_MORN_ST, txtMON_MORN_ET, txtMON_MORN_DUR)
 
     End Sub
 
     Private Sub MondayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMON_EVE_ST.LostFocus, txtMON_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtMON_EVE_ST, txtMON_EVE_ET, txtMON_EVE_DUR)
 
     End Sub
 
     Private Sub TuesdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTUE_MORN_ST.LostFocus, txtTUE_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTUE_MORN_ST, txtTUE_MORN_ET, txtTUE_MORN_DUR)
 
     End Sub
 
     Private Sub TuesdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTUE_EVE_ST.LostFocus, txtTUE_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTUE_EVE_ST, txtTUE_EVE_ET, txtTUE_EVE_DUR)
 
     End Sub
 
     Private Sub WednesdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWED_MORN_ST.LostFocus, txtWED_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtWED_MORN_ST, txtWED_MORN_ET, txtWED_MORN_DUR)
 
     End Sub
 
     Private Sub WednesdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWED_EVE_ST.LostFocus, txtWED_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtWED_EVE_ST, txtWED_EVE_ET, txtWED_EVE_DUR)
 
     End Sub
 
     Private Sub ThursdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTHU_MORN_ST.LostFocus, txtTHU_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTHU_MORN_ST, txtTHU_MORN_ET, txtTHU_MORN_DUR)
 
     End Sub
 
     Private Sub ThursdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTHU_EVE_ST.LostFocus, txtTHU_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTHU_EVE_ST, txtTHU_EVE_ET, txtTHU_EVE_DUR)
 
     End Sub
 
     Private Sub FridayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFRI_MORN_ST.LostFocus, txtFRI_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtFRI_MORN_ST, txtFRI_MORN_ET, txtFRI_MORN_DUR)
 
     End Sub
 
     Private Sub FridayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFRI_EVE_ST.LostFocus, txtFRI_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtFRI_EVE_ST, txtFRI_EVE_ET, txtFRI_EVE_DUR)
 
     End Sub
 
     Private Sub SaturdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSAT_MORN_ST.LostFocus, txtSAT_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSAT_MORN_ST, txtSAT_MORN_ET, txtSAT_MORN_DUR)
 
     End Sub
 
     Private Sub SaturdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSAT_EVE_ST.LostFocus, txtSAT_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSAT_EVE_ST, txtSAT_EVE_ET, txtSAT_EVE_DUR)
 
     End Sub
 
     Private Sub SundayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSUN_MORN_ST.LostFocus, txtSUN_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSUN_MORN_ST, txtSUN_MORN_ET, txtSUN_MORN_DUR)
 
     End Sub
 
     Private Sub SundayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSUN_EVE_ST.LostFocus, txtSUN_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSUN_EVE_ST, txtSUN_EVE_ET, txtSUN_EVE_DUR)
 
     End Sub
