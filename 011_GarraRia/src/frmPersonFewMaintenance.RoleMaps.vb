@@ -282,7 +282,7 @@ Partial Public Class frmPersonFewMaintenance
             nextMapId = GetNextMapId("PNLFEWEMPDFEMAP")
             strSQL = "INSERT INTO [dbo].[PNLFEWEMPDFEMAP]([VARIATION_ID],[MAP_ID],[EMP_ID],[DFE_PROG_ID],[U_VERSION],[NOTE_ID],[USE_STATUS_ID])" _
                     & "VALUES('" & SqlEscape(mstrVariationId) & "','" & SqlEscape(nextMapId) & "','" & SqlEscape(HRGlobalFunctions.EMP_ID()) & "', " _
-                    & "'" & SqlEscape(item.CodeId.ToString) & "','!',NULL,'A')"
+                    & "'" & SqlEscape(item.CodeId) & "','!',NULL,'A')"
             HRDataFunctions.gDataUpdate(strSQL)
             Return nextMapId
         Catch ex As Exception
@@ -352,8 +352,7 @@ Partial Public Class frmPersonFewMaintenance
                 Next
 
                 If Not dfeExists Then
-                    Dim mapId = InsertFEWEmpDfeMapping(dfeValue)
-                    dfeValue.MapId = mapId
+                    dfeValue.MapId = InsertFEWEmpDfeMapping(dfeValue)
                     SelectedDfe.Add(dfeValue)
                     lstEmpDfe.DataSource = SelectedDfe
                     lstEmpDfe.DisplayMember = "Description"
@@ -372,8 +371,7 @@ Partial Public Class frmPersonFewMaintenance
     Private Sub btnDeleteDfe_Click(sender As Object, e As EventArgs) Handles btnDeleteDfe.Click
         Try
             If lstEmpDfe.SelectedItem IsNot Nothing Then
-                Dim dfeMapValue As New DfeProgrameValue()
-                dfeMapValue = lstEmpDfe.SelectedItem
+                Dim dfeMapValue As DfeProgrameValue = lstEmpDfe.SelectedItem
                 DeleteEmpDfeMap(dfeMapValue.MapId)
                 SelectedDfe.Remove(lstEmpDfe.SelectedItem)
                 lstEmpDfe.DataSource = SelectedDfe

@@ -49,7 +49,7 @@ Partial Public Class frmPersonFewMaintenance
                     chkExcludeSubmission.Checked = gfncGetValue(oRs.Fields(EXCLUDE_SUBMISSION)).ToString() = "1"
 
                     If gfncGetDateTimeValue(oRs.Fields(UPDATED_ON)) <> "" Then
-                        lblUpdatedOn.Text = "Last Updated : " & DateTime.Parse(CStr(gfncGetDateTimeValue(oRs.Fields(UPDATED_ON)))).ToString.Trim
+                        lblUpdatedOn.Text = "Last Updated : " & DateTime.Parse(gfncGetDateTimeValue(oRs.Fields(UPDATED_ON))).ToString.Trim
                     End If
 
                     fewRecordExist = True
