@@ -224,9 +224,9 @@ Partial Public Class frmPersonFewMaintenance
                 roleCombo.SelectedIndex = roleItem.Key ' Access the key  
             End If
         Next
-        For Each SuRoleitem As KeyValuePair(Of Integer, String) In SubRoleByIndex
-            If SuRoleitem.Value = HRDataFunctions.gfncGetValue(rsFEWRoleDetails.Fields.Item(SUBROLE_MAP_ID)).ToString Then
-                subRoleCombo.SelectedIndex = SuRoleitem.Key ' Access the key  
+        For Each subRoleItem As KeyValuePair(Of Integer, String) In SubRoleByIndex
+            If subRoleItem.Value = HRDataFunctions.gfncGetValue(rsFEWRoleDetails.Fields.Item(SUBROLE_MAP_ID)).ToString Then
+                subRoleCombo.SelectedIndex = subRoleItem.Key ' Access the key  
             End If
             ' This runs inside the sub-role loop, so the label is set only when SubRoleByIndex has
             ' at least one entry.

@@ -202,10 +202,10 @@ Partial Public Class frmPersonFewMaintenance
 
 
     Private Function GetFEWEmployeeDetails() As Dictionary(Of String, String)
-        Dim aryList As Dictionary(Of String, String)
+        Dim details As Dictionary(Of String, String)
         Try
-            aryList = New Dictionary(Of String, String)
-            With aryList
+            details = New Dictionary(Of String, String)
+            With details
                 .Add(CAMPUS_ID, txtCampusId.Text)
                 .Add(FTE, txtFte.Text)
                 .Add(DISABILITY, GetValueByIndex(DisabilityByIndex, cmbDisability))
@@ -248,7 +248,7 @@ Partial Public Class frmPersonFewMaintenance
             Throw ex
         End Try
 
-        Return aryList
+        Return details
     End Function
 
     Private Function GetValueByIndex(dict As Dictionary(Of Integer, String), cmb As ComboBox) As String
@@ -257,7 +257,7 @@ Partial Public Class frmPersonFewMaintenance
 
 
     Private Sub InsertFEWEmployeeDetails(ByVal FEWEmployeeDetails As Dictionary(Of String, String))
-        Dim dblSalary As Decimal
+        Dim decSalary As Decimal
 
         Try
 
@@ -278,7 +278,7 @@ Partial Public Class frmPersonFewMaintenance
                     NullWhereEmpty(FEWEmployeeDetails(INDUSTRY_EXP_DURATION), True) & "," & _
                     NullWhereEmpty(FEWEmployeeDetails(CURR_INDUSTRY_EXP), True) & "," & _
                     NullWhereEmpty(FEWEmployeeDetails(NUMBER_CONTRACTS), True) & "," & _
-                    NullWhereEmpty(If(Decimal.TryParse(FEWEmployeeDetails(SALARY), dblSalary), Format(CDec(FEWEmployeeDetails(SALARY)), "0.00"), ""), True) & "," & _
+                    NullWhereEmpty(If(Decimal.TryParse(FEWEmployeeDetails(SALARY), decSalary), Format(CDec(FEWEmployeeDetails(SALARY)), "0.00"), ""), True) & "," & _
                     NullWhereEmpty(FEWEmployeeDetails(RATE), True) & "," & _
                     NullWhereEmpty(FEWEmployeeDetails(WEEK_CON_HOURS), True) & "," & _
                     NullWhereEmpty(FEWEmployeeDetails(CON_TYPE), True) & "," & _
