@@ -13,7 +13,6 @@ Partial Public Class frmWorkingPatterns
 	Private Function NullCheckDate(ByVal item As Object) As String
 		Try
             Dim asDate As DateTime
-            asDate = New DateTime
             asDate = item
             ' The default DateTime (1 January 0001) means no date was chosen and is stored as
             ' empty. Any value that cannot convert also gives empty.
