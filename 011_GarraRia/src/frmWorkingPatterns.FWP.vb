@@ -94,13 +94,13 @@ Partial Public Class frmWorkingPatterns
         ''' Gives the same result for Nothing and for an empty string, so Commit treats both as
         ''' unset.
         ''' </summary>
-        Private Function isNothing(ByVal item As Object) As Integer
+        Private Function fncLength(ByVal item As Object) As Integer
             ' returns a zero if the item is empty, greater than zero if not empty
 
             If item Is Nothing Then
-                isNothing = 0
+                fncLength = 0
             Else
-                isNothing = item.ToString.Length
+                fncLength = item.ToString.Length
             End If
 
         End Function
@@ -134,7 +134,7 @@ Partial Public Class frmWorkingPatterns
 
                     ' A block counts as worked only when start, end and hours are all filled. If
                     ' any one is missing, the whole block is saved as "N".
-                    If isNothing(Me.AMStart(i)) > 0 And isNothing(Me.AMEnd(i)) > 0 And isNothing(Me.AMHours(i)) > 0 Then
+                    If fncLength(Me.AMStart(i)) > 0 And fncLength(Me.AMEnd(i)) > 0 And fncLength(Me.AMHours(i)) > 0 Then
 
                         gsubSetValue(rsRecordSet.Fields("WORKED"), "Y")
                         gsubSetValue(rsRecordSet.Fields("START_TIME"), Me.AMStart(i))
@@ -158,7 +158,7 @@ Partial Public Class frmWorkingPatterns
                     gsubSetValue(rsRecordSet.Fields("END_TIME"), "")
                     gsubSetValue(rsRecordSet.Fields("HOURS"), "")
 
-                    If isNothing(Me.PMStart(i)) > 0 And isNothing(Me.PMEnd(i)) > 0 And isNothing(Me.PMHours(i)) > 0 Then
+                    If fncLength(Me.PMStart(i)) > 0 And fncLength(Me.PMEnd(i)) > 0 And fncLength(Me.PMHours(i)) > 0 Then
 
                         gsubSetValue(rsRecordSet.Fields("WORKED"), "Y")
                         gsubSetValue(rsRecordSet.Fields("START_TIME"), Me.PMStart(i))

@@ -281,8 +281,8 @@ Partial Public Class frmWorkingPatterns
 	Private Sub subScreenFormat(Optional ByVal strEMP_ID As String = "")
 		
 		Dim fEnabled As Boolean
-		Dim intLoop As Integer
-		intLoop = 0
+		Dim intLength As Integer
+		intLength = 0
 		Try
 			' Presets an employee pattern: the employee id is filled, the generic choice is
 			' locked, and the description is taken from the employee.
@@ -318,7 +318,7 @@ Partial Public Class frmWorkingPatterns
 			End If
 			' The length text is converted implicitly. Non-numeric text throws here, and the Catch
 			' then skips the rest of the formatting.
-			intLoop = txtLENGTH.Text
+			intLength = txtLENGTH.Text
 			
             fEnabled = Not chkFWP.Checked
 			
@@ -343,7 +343,7 @@ Partial Public Class frmWorkingPatterns
 				
 				UltraExplorerBarContainerControl2.Enabled = True 'Profile
                 If chkFWP.Checked Then
-					If intLoop > 0 Then UltraExplorerBarContainerControl3.Enabled = True 'Profile
+					If intLength > 0 Then UltraExplorerBarContainerControl3.Enabled = True 'Profile
 				End If
 			End If
 			
