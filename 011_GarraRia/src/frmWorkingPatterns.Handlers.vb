@@ -37,13 +37,13 @@ Partial Public Class frmWorkingPatterns
             ' The employee check comes first so no code is generated for an employee pattern that
             ' has no employee.
             If blnGeneric = False Then
-                If txtWP_EMP_ID.Text.ToString.Length = 0 Then
+                If txtWP_EMP_ID.Text.Length = 0 Then
                     MsgBox("No employee has been selected.")
                     ValidRecord = False
                     Exit Function
                 End If
             End If
-            If txtCODE_ID.Text.ToString.Length = 0 Then
+            If txtCODE_ID.Text.Length = 0 Then
                 If blnGeneric = False Then
                     ' The generated code is written into txtCODE_ID before the remaining checks,
                     ' so it stays on screen even if the description or duplicate check then fails.
@@ -64,7 +64,7 @@ Partial Public Class frmWorkingPatterns
                     Exit Function
                 End If
             End If
-            If txtDESCRIPTION.Text.ToString.Length = 0 Then
+            If txtDESCRIPTION.Text.Length = 0 Then
                 'Description
                 gsubError("012", True)
                 ValidRecord = False
@@ -293,8 +293,7 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
-        Dim NwDate As String = String.Empty
-        NwDate = gfncColumnValue(gexNWD, "NW_DATE")
+        Dim NwDate As String = gfncColumnValue(gexNWD, "NW_DATE")
         ' Deletes only when the selected row gives a valid date; the list is reloaded either way.
         If IsDate(NwDate) Then
             gDataUpdate("DELETE FROM PNLCATNW " & VARIATION_WHERE() & "AND CAT_ID = '" & Replace(txtCODE_ID.Text, "'", "''") & "' AND NW_DATE = '" & gfncDateToDB(NwDate) & "'")
@@ -424,7 +423,7 @@ Partial Public Class frmWorkingPatterns
 
         Try
             ' With either time blank the hours are cleared rather than kept.
-            If StartTime.Text.ToString.Length = 0 Or EndTime.Text.ToString.Length = 0 Then
+            If StartTime.Text.Length = 0 Or EndTime.Text.Length = 0 Then
                 Hours.Text = ""
                 Exit Sub
             End If
