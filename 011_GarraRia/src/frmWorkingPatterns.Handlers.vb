@@ -27,7 +27,7 @@ Partial Public Class frmWorkingPatterns
     Private Function ValidRecord() As Boolean
         Try
             ' Check required fields
-            Dim mstrCodeDescription As String = String.Empty
+            Dim strCodeDescription As String = String.Empty
             ValidRecord = True
 
             txtDESCRIPTION.Text = Trim(txtDESCRIPTION.Text)
@@ -83,7 +83,7 @@ Partial Public Class frmWorkingPatterns
 
 
             'Check for duplicate key BUG 171
-            If mstrMode = "I" And gfncCodeExists(mstrEntity, txtCODE_ID.Text, mstrCodeDescription) = True Then
+            If mstrMode = "I" And gfncCodeExists(mstrEntity, txtCODE_ID.Text, strCodeDescription) = True Then
                 'DUPLICATE KEY VIOLATION
                 gsubError("002", True)
                 ' Reached only in insert mode, so editing an existing pattern never raises the
@@ -303,13 +303,13 @@ Partial Public Class frmWorkingPatterns
 
     Private Sub cmdAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdd.Click
         'Fault 2222
-        Dim dteSelectedDate As String = calNWD.SelectionRange.Start.ToString
-        If IsDate(dteSelectedDate) = False Then
+        Dim strSelectedDate As String = calNWD.SelectionRange.Start.ToString
+        If IsDate(strSelectedDate) = False Then
             Exit Sub
         End If
 
         Dim rsNWDate As Recordset = rsDataMnt("select * from PNLCATNW " & VARIATION_WHERE() _
-            & "and CAT_ID = '" & Replace(txtCODE_ID.Text, "'", "''") & "' and NW_DATE = '" & gfncDateToDB(dteSelectedDate) & "'")
+            & "and CAT_ID = '" & Replace(txtCODE_ID.Text, "'", "''") & "' and NW_DATE = '" & gfncDateToDB(strSelectedDate) & "'")
 
 
         ' A date is inserted only when no row exists for this pattern and date, so adding the same
@@ -319,7 +319,7 @@ Partial Public Class frmWorkingPatterns
             gsubSetValue(rsNWDate.Fields("VARIATION_ID"), VARIATION_ID)
             gsubSetValue(rsNWDate.Fields("CAT_ID"), NullCheck(txtCODE_ID.Text))
             gsubSetValue(rsNWDate.Fields("U_VERSION"), "!")
-            gsubSetValue(rsNWDate.Fields("NW_DATE"), dteSelectedDate)
+            gsubSetValue(rsNWDate.Fields("NW_DATE"), strSelectedDate)
             rsNWDate.Update()
         End If
         ' The recordset is closed on both paths before the list is reloaded.
