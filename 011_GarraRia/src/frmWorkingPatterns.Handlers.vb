@@ -662,7 +662,7 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub dtpEND_DATE_Leave(sender As Object, e As EventArgs) Handles dtpEND_DATE.Leave
-        dtpEND_DATE_ValueChanged_1()
+        CheckDateOrder()
         ' If focus has landed on a disabled control, it is sent back to the date box.
         If Me.ActiveControl.Enabled = False Then
             ActiveControl = dtpEND_DATE
@@ -675,7 +675,7 @@ Partial Public Class frmWorkingPatterns
     ''' start no end date is earlier than MinValue, so the second branch reports the missing start
     ''' and clears the end.
     ''' </summary>
-    Private Sub dtpEND_DATE_ValueChanged_1()
+    Private Sub CheckDateOrder()
         Dim stErrorMsg As String
         Dim dtSDate As DateTime = New DateTime
         Dim dtEDate As DateTime = New DateTime
@@ -709,7 +709,7 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub dtpSTART_DATE_Leave(sender As Object, e As EventArgs) Handles dtpSTART_DATE.Leave
-        dtpEND_DATE_ValueChanged_1()
+        CheckDateOrder()
         If Me.ActiveControl.Enabled = False Then
             ActiveControl = dtpSTART_DATE
         End If

@@ -62,8 +62,8 @@ Partial Public Class frmWorkingPatterns
 		UltraExplorerBar1.Groups(0).Expanded = True
 		' These handlers are attached only after GetRecord, so the dates it loads don't fire them.
 		' Both pickers share one handler.
-		AddHandler dtpEND_DATE.ValueChanged, AddressOf dtpEND_DATE_ValueChanged_1
-		AddHandler dtpSTART_DATE.ValueChanged, AddressOf dtpEND_DATE_ValueChanged_1
+		AddHandler dtpEND_DATE.ValueChanged, AddressOf CheckDateOrder
+		AddHandler dtpSTART_DATE.ValueChanged, AddressOf CheckDateOrder
 
     End Sub
 	
