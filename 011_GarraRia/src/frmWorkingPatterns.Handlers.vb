@@ -27,7 +27,7 @@ Partial Public Class frmWorkingPatterns
     Private Function ValidRecord() As Boolean
         Try
             ' Check required fields
-            Dim mstrCodeDescription As String = String.Empty
+            Dim strCodeDescription As String = String.Empty
             ValidRecord = True
 
             txtDESCRIPTION.Text = Trim(txtDESCRIPTION.Text)
@@ -37,13 +37,13 @@ Partial Public Class frmWorkingPatterns
             ' The employee check comes first so no code is generated for an employee pattern that
             ' has no employee.
             If blnGeneric = False Then
-                If txtWP_EMP_ID.Text.ToString.Length = 0 Then
+                If txtWP_EMP_ID.Text.Length = 0 Then
                     MsgBox("No employee has been selected.")
                     ValidRecord = False
                     Exit Function
                 End If
             End If
-            If txtCODE_ID.Text.ToString.Length = 0 Then
+            If txtCODE_ID.Text.Length = 0 Then
                 If blnGeneric = False Then
                     ' The generated code is written into txtCODE_ID before the remaining checks,
                     ' so it stays on screen even if the description or duplicate check then fails.
@@ -64,7 +64,7 @@ Partial Public Class frmWorkingPatterns
                     Exit Function
                 End If
             End If
-            If txtDESCRIPTION.Text.ToString.Length = 0 Then
+            If txtDESCRIPTION.Text.Length = 0 Then
                 'Description
                 gsubError("012", True)
                 ValidRecord = False
@@ -83,7 +83,7 @@ Partial Public Class frmWorkingPatterns
 
 
             'Check for duplicate key BUG 171
-            If mstrMode = "I" And gfncCodeExists(mstrEntity, txtCODE_ID.Text, mstrCodeDescription) = True Then
+            If mstrMode = "I" And gfncCodeExists(mstrEntity, txtCODE_ID.Text, strCodeDescription) = True Then
                 'DUPLICATE KEY VIOLATION
                 gsubError("002", True)
                 ' Reached only in insert mode, so editing an existing pattern never raises the
@@ -293,8 +293,7 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
-        Dim NwDate As String = String.Empty
-        NwDate = gfncColumnValue(gexNWD, "NW_DATE")
+        Dim NwDate As String = gfncColumnValue(gexNWD, "NW_DATE")
         ' Deletes only when the selected row gives a valid date; the list is reloaded either way.
         If IsDate(NwDate) Then
             gDataUpdate("DELETE FROM PNLCATNW " & VARIATION_WHERE() & "AND CAT_ID = '" & Replace(txtCODE_ID.Text, "'", "''") & "' AND NW_DATE = '" & gfncDateToDB(NwDate) & "'")
@@ -304,13 +303,13 @@ Partial Public Class frmWorkingPatterns
 
     Private Sub cmdAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdd.Click
         'Fault 2222
-        Dim dteSelectedDate As String = calNWD.SelectionRange.Start.ToString
-        If IsDate(dteSelectedDate) = False Then
+        Dim strSelectedDate As String = calNWD.SelectionRange.Start.ToString
+        If IsDate(strSelectedDate) = False Then
             Exit Sub
         End If
 
         Dim rsNWDate As Recordset = rsDataMnt("select * from PNLCATNW " & VARIATION_WHERE() _
-            & "and CAT_ID = '" & Replace(txtCODE_ID.Text, "'", "''") & "' and NW_DATE = '" & gfncDateToDB(dteSelectedDate) & "'")
+            & "and CAT_ID = '" & Replace(txtCODE_ID.Text, "'", "''") & "' and NW_DATE = '" & gfncDateToDB(strSelectedDate) & "'")
 
 
         ' A date is inserted only when no row exists for this pattern and date, so adding the same
@@ -320,7 +319,7 @@ Partial Public Class frmWorkingPatterns
             gsubSetValue(rsNWDate.Fields("VARIATION_ID"), VARIATION_ID)
             gsubSetValue(rsNWDate.Fields("CAT_ID"), NullCheck(txtCODE_ID.Text))
             gsubSetValue(rsNWDate.Fields("U_VERSION"), "!")
-            gsubSetValue(rsNWDate.Fields("NW_DATE"), dteSelectedDate)
+            gsubSetValue(rsNWDate.Fields("NW_DATE"), strSelectedDate)
             rsNWDate.Update()
         End If
         ' The recordset is closed on both paths before the list is reloaded.
@@ -333,127 +332,85 @@ Partial Public Class frmWorkingPatterns
     ''' thirteen handlers do the same for their own day and session.
     ''' </summary>
     Private Sub MondayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMON_MORN_ST.LostFocus, txtMON_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtMON_MORN_ST, txtMON_MORN_ET, txtMON_MORN_DUR)
 
     End Sub
 
     Private Sub MondayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMON_EVE_ST.LostFocus, txtMON_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtMON_EVE_ST, txtMON_EVE_ET, txtMON_EVE_DUR)
 
     End Sub
 
     Private Sub TuesdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTUE_MORN_ST.LostFocus, txtTUE_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTUE_MORN_ST, txtTUE_MORN_ET, txtTUE_MORN_DUR)
 
     End Sub
 
     Private Sub TuesdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTUE_EVE_ST.LostFocus, txtTUE_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTUE_EVE_ST, txtTUE_EVE_ET, txtTUE_EVE_DUR)
 
     End Sub
 
     Private Sub WednesdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWED_MORN_ST.LostFocus, txtWED_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtWED_MORN_ST, txtWED_MORN_ET, txtWED_MORN_DUR)
 
     End Sub
 
     Private Sub WednesdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWED_EVE_ST.LostFocus, txtWED_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtWED_EVE_ST, txtWED_EVE_ET, txtWED_EVE_DUR)
 
     End Sub
 
     Private Sub ThursdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTHU_MORN_ST.LostFocus, txtTHU_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTHU_MORN_ST, txtTHU_MORN_ET, txtTHU_MORN_DUR)
 
     End Sub
 
     Private Sub ThursdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTHU_EVE_ST.LostFocus, txtTHU_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtTHU_EVE_ST, txtTHU_EVE_ET, txtTHU_EVE_DUR)
 
     End Sub
 
     Private Sub FridayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFRI_MORN_ST.LostFocus, txtFRI_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtFRI_MORN_ST, txtFRI_MORN_ET, txtFRI_MORN_DUR)
 
     End Sub
 
     Private Sub FridayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFRI_EVE_ST.LostFocus, txtFRI_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtFRI_EVE_ST, txtFRI_EVE_ET, txtFRI_EVE_DUR)
 
     End Sub
 
     Private Sub SaturdayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSAT_MORN_ST.LostFocus, txtSAT_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSAT_MORN_ST, txtSAT_MORN_ET, txtSAT_MORN_DUR)
 
     End Sub
 
     Private Sub SaturdayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSAT_EVE_ST.LostFocus, txtSAT_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSAT_EVE_ST, txtSAT_EVE_ET, txtSAT_EVE_DUR)
 
     End Sub
 
     Private Sub SundayMorning_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSUN_MORN_ST.LostFocus, txtSUN_MORN_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSUN_MORN_ST, txtSUN_MORN_ET, txtSUN_MORN_DUR)
 
     End Sub
 
     Private Sub SundayEvening_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSUN_EVE_ST.LostFocus, txtSUN_EVE_ET.LostFocus
-        Dim ctlSender As Object = eventSender
-        Dim ctlTextBox As DrarovikTextBox = CType(ctlSender, DrarovikTextBox)
-
-        gsubFormatTime(CType(ctlSender, Object))
+        gsubFormatTime(eventSender)
         subHOURS(txtSUN_EVE_ST, txtSUN_EVE_ET, txtSUN_EVE_DUR)
 
     End Sub
@@ -466,7 +423,7 @@ Partial Public Class frmWorkingPatterns
 
         Try
             ' With either time blank the hours are cleared rather than kept.
-            If StartTime.Text.ToString.Length = 0 Or EndTime.Text.ToString.Length = 0 Then
+            If StartTime.Text.Length = 0 Or EndTime.Text.Length = 0 Then
                 Hours.Text = ""
                 Exit Sub
             End If
@@ -705,7 +662,7 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub dtpEND_DATE_Leave(sender As Object, e As EventArgs) Handles dtpEND_DATE.Leave
-        dtpEND_DATE_ValueChanged_1()
+        CheckDateOrder()
         ' If focus has landed on a disabled control, it is sent back to the date box.
         If Me.ActiveControl.Enabled = False Then
             ActiveControl = dtpEND_DATE
@@ -718,7 +675,7 @@ Partial Public Class frmWorkingPatterns
     ''' start no end date is earlier than MinValue, so the second branch reports the missing start
     ''' and clears the end.
     ''' </summary>
-    Private Sub dtpEND_DATE_ValueChanged_1()
+    Private Sub CheckDateOrder()
         Dim stErrorMsg As String
         Dim dtSDate As DateTime = New DateTime
         Dim dtEDate As DateTime = New DateTime
@@ -752,7 +709,7 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub dtpSTART_DATE_Leave(sender As Object, e As EventArgs) Handles dtpSTART_DATE.Leave
-        dtpEND_DATE_ValueChanged_1()
+        CheckDateOrder()
         If Me.ActiveControl.Enabled = False Then
             ActiveControl = dtpSTART_DATE
         End If
