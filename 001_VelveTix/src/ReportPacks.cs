@@ -312,13 +312,14 @@ namespace VelveTix
 					Request.Timeout = -1;
 					Request.Credentials = System.Net.CredentialCache.DefaultCredentials;
 					
-					System.IO.Stream outStream = Request.GetRequestStream();
-					CopyStream(theStream, outStream);
-					outStream.Close();
+					using (System.IO.Stream outStream = Request.GetRequestStream())
+					{
+						CopyStream(theStream, outStream);
+					}
 					
 					// GetResponse sends the request and surfaces any HTTP error as an exception;
 					// the response object is not inspected.
-					Request.GetResponse();
+					Request.GetResponse().Close();
 				}
 				else
 				{
