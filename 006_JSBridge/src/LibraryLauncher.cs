@@ -85,6 +85,7 @@ namespace JSBridge
             // Only a non-public static event named MessageEvent is forwarded; any other event on
             // the loaded type is ignored.
             EventInfo eventInfo = type.GetEvent("MessageEvent", BindingFlags.NonPublic | BindingFlags.Static);
+            Delegate d = null;
 
             if (eventInfo != null)
             {
@@ -92,7 +93,7 @@ namespace JSBridge
                 MethodInfo mi = typeof(LibraryLauncher).GetMethod("OnMessageEvent", BindingFlags.NonPublic | BindingFlags.Instance);
                 // OnMessageEvent takes one string, so the library's event delegate must have a
                 // matching signature or CreateDelegate throws.
-                Delegate d = Delegate.CreateDelegate(typeEvent, this, mi);
+                d = Delegate.CreateDelegate(typeEvent, this, mi);
 
                 MethodInfo addHandler = eventInfo.GetAddMethod(true);
                 object[] addHandlerArgs = { d };
@@ -103,7 +104,19 @@ namespace JSBridge
 
             // Parameters are passed through unchanged and must match the target method's
             // signature.
-            return (object[])methodInfo.Invoke(RuntimeHelpers.GetObjectValue(item), parameters);
+            try
+            {
+                return (object[])methodInfo.Invoke(RuntimeHelpers.GetObjectValue(item), parameters);
+            }
+            finally
+            {
+                if (eventInfo != null)
+                {
+                    MethodInfo removeHandler = eventInfo.GetRemoveMethod(true);
+                    object[] removeHandlerArgs = { d };
+                    removeHandler.Invoke(RuntimeHelpers.GetObjectValue(item), removeHandlerArgs);
+                }
+            }
         }
 
         object[] ILibraryLauncher.GenericInvoke(string dllFile, string className, string methodName, object[] parameters)
@@ -180,6 +193,21 @@ namespace JSBridge
 
             var parametersArray = listParameters.ToArray();
 
+            EventInfo eventInfo = type.GetEvent("MessageEvent", BindingFlags.NonPublic | BindingFlags.Static);
+            Delegate d = null;
+
+            if (eventInfo != null)
+            {
+                Type typeEvent = eventInfo.EventHandlerType;
+                MethodInfo mi = typeof(LibraryLauncher).GetMethod("OnMessageEvent", BindingFlags.NonPublic | BindingFlags.Instance);
+                d = Delegate.CreateDelegate(typeEvent, this, mi);
+
+                MethodInfo addHandler = eventInfo.GetAddMethod(true);
+                object[] addHandlerArgs = { d };
+                // The add accessor is static, so the target argument is ignored.
+                addHandler.Invoke(type, addHandlerArgs);
+            }
+
             try
             {
                 // Failures are swallowed; the method then returns null.
@@ -218,21 +246,13 @@ namespace JSBridge
                 }
             }
 
-            // Here the handler is attached only after the method has returned, so messages raised
-            // during the call are not forwarded. Each call adds another handler to the static
-            // event.
-            EventInfo eventInfo = type.GetEvent("MessageEvent", BindingFlags.NonPublic | BindingFlags.Static);
-
+            // The handler was attached before the method ran and is removed now that it has
+            // returned.
             if (eventInfo != null)
             {
-                Type typeEvent = eventInfo.EventHandlerType;
-                MethodInfo mi = typeof(LibraryLauncher).GetMethod("OnMessageEvent", BindingFlags.NonPublic | BindingFlags.Instance);
-                Delegate d = Delegate.CreateDelegate(typeEvent, this, mi);
-
-                MethodInfo addHandler = eventInfo.GetAddMethod(true);
-                object[] addHandlerArgs = { d };
-                // The add accessor is static, so the target argument is ignored.
-                addHandler.Invoke(type, addHandlerArgs);
+                MethodInfo removeHandler = eventInfo.GetRemoveMethod(true);
+                object[] removeHandlerArgs = { d };
+                removeHandler.Invoke(type, removeHandlerArgs);
             }
 
             return item;
@@ -272,19 +292,32 @@ namespace JSBridge
 
             var parametersArray = listParameters.ToArray();
 
-            type.InvokeMember(methodName, BindingFlags.Public | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, parametersArray);
-
             EventInfo eventInfo = type.GetEvent("MessageEvent", BindingFlags.NonPublic | BindingFlags.Static);
+            Delegate d = null;
 
             if (eventInfo != null)
             {
                 Type typeEvent = eventInfo.EventHandlerType;
                 MethodInfo mi = typeof(LibraryLauncher).GetMethod("OnMessageEvent", BindingFlags.NonPublic | BindingFlags.Instance);
-                Delegate d = Delegate.CreateDelegate(typeEvent, this, mi);
+                d = Delegate.CreateDelegate(typeEvent, this, mi);
 
                 MethodInfo addHandler = eventInfo.GetAddMethod(true);
                 object[] addHandlerArgs = { d };
                 addHandler.Invoke(type, addHandlerArgs);
+            }
+
+            try
+            {
+                type.InvokeMember(methodName, BindingFlags.Public | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, parametersArray);
+            }
+            finally
+            {
+                if (eventInfo != null)
+                {
+                    MethodInfo removeHandler = eventInfo.GetRemoveMethod(true);
+                    object[] removeHandlerArgs = { d };
+                    removeHandler.Invoke(type, removeHandlerArgs);
+                }
             }
         }
 
@@ -304,19 +337,32 @@ namespace JSBridge
             // The object is passed as the method's single argument without splitting.
             var parametersArray = new object[] { parameters };
 
-            type.InvokeMember(methodName, BindingFlags.Public | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, parametersArray);
-
             EventInfo eventInfo = type.GetEvent("MessageEvent", BindingFlags.NonPublic | BindingFlags.Static);
+            Delegate d = null;
 
             if (eventInfo != null)
             {
                 Type typeEvent = eventInfo.EventHandlerType;
                 MethodInfo mi = typeof(LibraryLauncher).GetMethod("OnMessageEvent", BindingFlags.NonPublic | BindingFlags.Instance);
-                Delegate d = Delegate.CreateDelegate(typeEvent, this, mi);
+                d = Delegate.CreateDelegate(typeEvent, this, mi);
 
                 MethodInfo addHandler = eventInfo.GetAddMethod(true);
                 object[] addHandlerArgs = { d };
                 addHandler.Invoke(type, addHandlerArgs);
+            }
+
+            try
+            {
+                type.InvokeMember(methodName, BindingFlags.Public | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, parametersArray);
+            }
+            finally
+            {
+                if (eventInfo != null)
+                {
+                    MethodInfo removeHandler = eventInfo.GetRemoveMethod(true);
+                    object[] removeHandlerArgs = { d };
+                    removeHandler.Invoke(type, removeHandlerArgs);
+                }
             }
         }
 
