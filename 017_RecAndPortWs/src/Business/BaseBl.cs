@@ -102,7 +102,7 @@ namespace RecAndPortWs.Business
             {
                 foreach(var (fieldName, fieldValue) in fieldsList)
                 {
-                    fieldsToReturnJson += $"\"{fieldName}\":\"{fieldValue}\",";
+                    fieldsToReturnJson += $"{JsonConvert.ToString(fieldName)}:{JsonConvert.ToString(fieldValue)},";
                 }
                 fieldsToReturnJson = fieldsToReturnJson.Remove(fieldsToReturnJson.Length-1);
             }
