@@ -88,7 +88,7 @@ namespace RecAndPortWs.Business
 				XmlWriter.AddOrReplaceTag("YEAR_ID", year, ref xmlRequest);
 				XmlWriter.AddOrReplaceTag("MONTH_ID", month, ref xmlRequest);
 			}
-			dataVal = XmlReader.GetElementValue(xmlRequest,"DISPLAY_PAYSLIP");
+			dataVal = XmlReader.GetElementValue(xmlDocument,"DISPLAY_PAYSLIP");
 			if(dataVal == "YES") {
 				XmlWriter.AddOrReplaceTag("DISPLAY_PAYSLIP", dataVal, ref xmlRequest);
 			}
@@ -106,7 +106,7 @@ namespace RecAndPortWs.Business
 		{
 			XmlBuilder.ExtractAndAddElement(xmlDocument, "YEAR_ID", ref xmlRequest);
 			
-			string dataVal = XmlReader.GetElementValue(xmlRequest,"DISPLAY_P60");
+			string dataVal = XmlReader.GetElementValue(xmlDocument,"DISPLAY_P60");
 			if(dataVal == "YES") {
 				XmlWriter.AddOrReplaceTag("DISPLAY_P60", dataVal, ref xmlRequest);
 			}
