@@ -427,7 +427,7 @@ namespace RecAndPortWs.Business
                         {
                             if (formEntity.ToUpper() == "PNLCAND")
                             {
-                                if (!firstFieldFound)
+                                if (!firstFieldFound && fieldNo < 99)
                                 {
                                     fieldNo = fieldNo + 1;
                                     continue;
@@ -666,7 +666,7 @@ namespace RecAndPortWs.Business
                             response = GetLinkedData("ALL_SCALE_CODES", strEmail, configFile, role, source, fieldsToExtract);
                         }
 
-                        if (linkedField == "STATUS_ID")
+                        if (linkedField == "LINK_SEQ_ID")
                         {
                             response = GetLinkedData("ALL_TOIL_CAT_CODES", strEmail, configFile, role, source, fieldsToExtract);
                         }
