@@ -113,20 +113,19 @@ namespace RecAndPortWs.Business
                     if (constantName == string.Empty)
                         break;
                     var constantValue = XmlReader.GetElementValue(formDefinition, "CONSTANT_" + (k.ToString().PadLeft(2, '0')) + "_VALUE");
-                    constants.Add(constantName, constantValue);
+                    constants[constantName] = constantValue;
                 }
 
                 //Loop through actual data fields and add to the json...
                 try
                 {
-                    for (var l = 1; l <= 99; l++)
+                    for (var l = i; l <= i; l++)
                     {
                         var rsltTable = new Table();
                         var actualSectionName = "GROUP_" + (l.ToString().PadLeft(2, '0'));
                         var sectionHeading = XmlReader.GetElementValue(formDefinition, actualSectionName);
                         // This checks elementName, the heading of the group taken by the outer
-                        // loop, not sectionHeading. The loop therefore keeps going to GROUP_99 and
-                        // stops early only when a group has no fields.
+                        // loop, not sectionHeading. The loop covers only that group.
                         if (elementName == string.Empty && l > 1)
                             break;
 
