@@ -6,6 +6,7 @@ using RecAndPortWs.Interfaces.Business;
 using RecAndPortWs.Interfaces.Helpers;
 using System;
 using System.IO;
+using System.Security;
 using System.Text;
 using System.Xml;
 
@@ -65,11 +66,12 @@ namespace RecAndPortWs.Business
                                 else
                                 {
                                     value = reader.Value.ToString().Trim();
-                                    sb.Append(value); //no padding or anything for consistent XML
+                                    sb.Append(SecurityElement.Escape(value)); //no padding or anything for consistent XML
 
                                     if (nestVariableValue)
                                     {
                                         sb.Append(XmlWriter.CreateClosingTag("VARIABLE_VALUE"));
+                                        nestVariableValue = false;
                                     }
                                     else
                                     {
@@ -169,7 +171,7 @@ namespace RecAndPortWs.Business
                                     queryReference = true;
                                 }
                             }
-                            if (reader.Value.ToString().ToUpper() == "PAYROLL_BUREAU")
+                            if (reader.Value?.ToString().ToUpper() == "PAYROLL_BUREAU")
                             {
                                 reader.Read();
                                 sb.AppendLine(XmlWriter.CreateTag("PAYROLL_BUREAU", reader.Value.ToString())) ;
@@ -195,6 +197,7 @@ namespace RecAndPortWs.Business
                 {
                     Logger.Error("MobileUpdatesBl: CreateXmlRequest:" + ex.Message);
                     Logger.Error("XML request built so far = |" + sb.ToString() + "|");
+                    throw;
                 }
 
             }
