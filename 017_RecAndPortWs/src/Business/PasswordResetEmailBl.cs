@@ -129,7 +129,7 @@ namespace RecAndPortWs.Business
 
             string xmlResponse = ComWrapper.StandardRequest(xmlRequest);
 
-            
+            ErrorHandler.ThrowExceptionIfError(xmlResponse);
 
             jsonResponse  = CreateJsonResponse(xmlResponse);
 
