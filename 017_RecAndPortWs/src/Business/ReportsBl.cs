@@ -84,6 +84,7 @@ namespace RecAndPortWs.Business
             {
                 Logger.Error("ReportBl - CreateJson Response: " + ex.Message);
                 Logger.Debug("Partial response: " + sb.ToString());
+                throw;
             }
 
             return sb.ToString();
