@@ -77,6 +77,7 @@ namespace RecAndPortWs.Business
                                 catch (System.Exception ex)
                                 {
                                     Logger.Error("Error at ConvertRepeatingSectionToDrarovikXML: " + ex.Message);
+                                    throw;
                                 }
 
                                 sbXmlOut.AppendLine(XmlWriter.CreateClosingTag("items"));
@@ -88,14 +89,14 @@ namespace RecAndPortWs.Business
                             }
                             else
                             {
-                                action = reader.Value.ToString();
+                                action = System.Xml.XmlConvert.EncodeName(reader.Value.ToString());
                                 sbXmlOut.Append(XmlWriter.CreateOpeningTag(action)); //Main attachments tag
                             }
                         }
                         //property value
                         else //Closing main tag as there is no JSONToken.EndObject raised
                         {
-                            sbXmlOut.Append(reader.Value.ToString());
+                            sbXmlOut.Append(System.Security.SecurityElement.Escape(reader.Value.ToString()));
                             sbXmlOut.AppendLine(XmlWriter.CreateClosingTag(action));
                         }
                     }
