@@ -68,8 +68,8 @@ namespace RecAndPortWs.Helpers
 
                     while (reader.TokenType != JsonToken.EndObject)
                     {
-                        if (!repeatedTokenTypeRead)
-                            reader.Read();
+                        if (!repeatedTokenTypeRead && !reader.Read())
+                            break;
                         repeatedTokenTypeRead = false; // Reset flag
                         if (reader.Value != null)
                             oName = reader.Value.ToString();
@@ -102,9 +102,12 @@ namespace RecAndPortWs.Helpers
                                                 }
                                                 else
                                                 {
-                                                    xml.Append(reader.Value);
                                                     cName = sName.ToUpper();
                                                     cName = FormatXMLTag(cName);
+                                                    if (sanitizeData)
+                                                        xml.Append(sanitizer.SanitizeHtml(reader.Value.ToString(), cName));
+                                                    else
+                                                        xml.Append(reader.Value);
                                                     xml.AppendLine("</" + cName + ">");
                                                     rsName = string.Empty;
                                                 }
