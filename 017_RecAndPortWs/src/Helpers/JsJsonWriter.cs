@@ -489,6 +489,7 @@ namespace RecAndPortWs.Helpers
 
                     writer.WriteEndObject();
                 }
+                writer.WriteEndArray();
             }
             catch (Exception ex)
             {
