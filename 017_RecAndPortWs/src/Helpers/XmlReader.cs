@@ -91,7 +91,7 @@ namespace RecAndPortWs.Helpers
                     {
                         if (entity.ToUpper() == "PNLCAND")
                         {
-                            if (!recFound)
+                            if (!recFound && j < 99)
                             {
                                 j++;
                                 continue;
@@ -99,6 +99,7 @@ namespace RecAndPortWs.Helpers
                             else
                             {
                                 recFound = true;
+                                found = true;
                             }
                         }
                         else
@@ -109,7 +110,7 @@ namespace RecAndPortWs.Helpers
 
                     recFound = true;
                     String fieldType = GetElementValue(formDefinition, fieldN + "_TYPE");
-                    if (fieldType != "HEADER")
+                    if (fieldType != "HEADER" && fieldName != String.Empty)
                         entityFieldList += fieldName + ",";
                     j++;
                 }
