@@ -39,7 +39,7 @@ namespace RecAndPortWs.Helpers
         {
             // If the tag already exists in the XML string, remove it before creating a new tag because a tag can be present zero or once only (except those within form or query xml)
             if (xmlString.Length > 0)
-                xmlString = Regex.Replace(xmlString, @"<" + tagName + @"[^>]*>(.*?)</" + tagName + @"\s*>", string.Empty);
+                xmlString = Regex.Replace(xmlString, @"<" + tagName + @"(?:\s[^>]*)?>(.*?)</" + tagName + @"\s*>", string.Empty);
 
             xmlString = xmlString +
                         CreateTag(tagName, tagValue);
