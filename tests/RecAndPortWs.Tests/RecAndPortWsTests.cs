@@ -134,6 +134,9 @@ namespace RecAndPortWs.Tests
             var response = Ws.Post("mobileupdates", Json(("queryreference", "MY_DIARY"),
                 ("DATA", new JArray(Json(("SEQ_ID", seqId), ("DESCRIPTION", "Induction"))))));
             Assert.Equal("1", (string)JObject.Parse(response.Body)["RESPONSE"]["UPDATED"]);
+            // The query reference may follow the data.
+            response = Ws.Post("mobileupdates", Json(("DATA", new JArray(Json(("SEQ_ID", seqId), ("DESCRIPTION", "Induction")))), ("queryreference", "MY_DIARY")));
+            Assert.Equal("1", (string)JObject.Parse(response.Body)["RESPONSE"]["UPDATED"]);
         }
 
         [Fact]
@@ -181,6 +184,8 @@ namespace RecAndPortWs.Tests
         {
             var response = Ws.Post("getreportnames", Json(("MODULE", "SS")));
             Assert.Equal("ABS01=Absence summary;PAY01=Pay history", (string)JObject.Parse(response.Body)["report_names"]);
+            // A body that is a JSON array is read to its end and answered.
+            Assert.Equal(HttpStatusCode.Unauthorized, Ws.Client.PostAsync("getreportnames", new StringContent("[]", System.Text.Encoding.UTF8, "application/json")).Result.StatusCode);
         }
 
         [Fact]
