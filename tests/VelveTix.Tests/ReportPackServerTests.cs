@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Net;
 using System.Text;
 using Xunit;
 
@@ -56,6 +57,49 @@ public class ReportPackServerTests : IDisposable
         string csv = File.ReadAllText(Path.Combine(folder, "Absence Summary.csv"));
         Assert.StartsWith("\"Report: Absence Summary\"", csv);
         Assert.Contains("\"DEPARTMENT = Science\"", csv);
+    }
+
+    // A web folder that takes the documents PUT to it and keeps their paths.
+    private class WebFolder : ReportServer.LocalServer
+    {
+        public readonly List<string> Received = new List<string>();
+
+        public WebFolder() : base(18769) { }
+
+        protected override void Handle(HttpListenerContext ctx)
+        {
+            ctx.Request.InputStream.CopyTo(Stream.Null);
+            Received.Add(ctx.Request.HttpMethod + " " + Uri.UnescapeDataString(ctx.Request.RawUrl));
+            Reply(ctx, 201, "text/plain", "Created");
+        }
+
+        protected override void Failed(HttpListenerContext ctx, Exception ex) { }
+    }
+
+    [Fact]
+    public void APackUploadsEachOfItsReportsToAWebFolder()
+    {
+        var webFolder = new WebFolder();
+        webFolder.Start();
+        GarraRia.HRDataFunctions.gDataUpdate("DELETE FROM ADMRPITEMS WHERE PACK_ID = 'WEB'");
+        GarraRia.HRDataFunctions.gDataUpdate("DELETE FROM ADMRPPACKS WHERE CODE_ID = 'WEB'");
+        GarraRia.HRDataFunctions.gDataUpdate("INSERT INTO ADMRPPACKS (VARIATION_ID, CODE_ID, OUTPUT_ID) VALUES ('SELV', 'WEB', 'PDF')");
+        GarraRia.HRDataFunctions.gDataUpdate("INSERT INTO ADMRPITEMS (VARIATION_ID, SEQ_ID, PACK_ID, REPORT_ID, FORMAT_ID, OUTPUT) VALUES " +
+            "('SELV', '911', 'WEB', 'Staff List', 'PDF', 'http://127.0.0.1:18769/a.pdf'), ('SELV', '912', 'WEB', 'Staff List', 'CSV', 'http://127.0.0.1:18769/b.csv'), " +
+            "('SELV', '913', 'WEB', 'Absence Summary', 'PDF', 'http://127.0.0.1:18769/c.pdf')");
+        try
+        {
+            // The uploads wait without a limit, so an upload that never ends shows as a run not done in time.
+            string errorLog = null;
+            var run = System.Threading.Tasks.Task.Run(() => RunPack("WEB", ref errorLog));
+            Assert.True(run.Wait(TimeSpan.FromSeconds(30)));
+            Assert.Equal(true, run.Result);
+            Assert.Equal(new[] { "PUT /a.pdf", "PUT /b.csv", "PUT /c.pdf" }, webFolder.Received);
+        }
+        finally
+        {
+            webFolder.Stop();
+        }
     }
 
     [Fact]
