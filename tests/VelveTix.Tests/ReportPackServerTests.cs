@@ -5,7 +5,7 @@ using System.Net;
 using System.Text;
 using Xunit;
 
-// The seeded report packs (issue 19) as the scheduler runs them (SchedulerCallIn, as the example calls it,
+// The seeded report packs as the scheduler runs them (SchedulerCallIn, as the example calls it,
 // with the session of ADMIN in SELV), rendered by the report-server stand-in started on a test port and
 // written to a folder of the test's own.
 public class ReportPackServerTests : IDisposable
