@@ -1,4 +1,3 @@
-Imports IJ = EldaTro.DimensionSetEntriesService
 Imports System.Text
 
 
@@ -14,7 +13,7 @@ Public Class Projects
     Public Const InterfaceId As String = "0BF8EF7E-502D-48eb-BC5E-0A3329F57429"
     Public Const EventsId As String = "B73AAA99-8029-42cd-BAA0-039F527EBC6B"
 
-    Private service As IJ.DimensionSetEntries_Service
+    Private service As DimensionSetEntriesService.DimensionSetEntries_Service
 
     Public Sub New()
         MyBase.New()
@@ -27,7 +26,7 @@ Public Class Projects
     ''' </summary>
     Public Function Initialise(ByVal url As String, ByVal user As String, ByVal password As String, ByVal domain As String) As Boolean
 
-        service = New IJ.DimensionSetEntries_Service
+        service = New DimensionSetEntriesService.DimensionSetEntries_Service
         service.Url = url
         service.Credentials = New System.Net.NetworkCredential(user, password, domain)
         Return True
@@ -40,12 +39,12 @@ Public Class Projects
     ''' </summary>
     Public Function GetDescription(ByVal dimensionCode As String) As String
 
-        Dim filters(0) As IJ.DimensionSetEntries_Filter
-        filters(0) = New IJ.DimensionSetEntries_Filter
-        filters(0).Field = IJ.DimensionSetEntries_Fields.DimensionValueCode
+        Dim filters(0) As DimensionSetEntriesService.DimensionSetEntries_Filter
+        filters(0) = New DimensionSetEntriesService.DimensionSetEntries_Filter
+        filters(0).Field = DimensionSetEntriesService.DimensionSetEntries_Fields.DimensionValueCode
         filters(0).Criteria = dimensionCode
 
-        Dim accounts() As IJ.DimensionSetEntries = service.ReadMultiple(filters, String.Empty, 0)
+        Dim accounts() As DimensionSetEntriesService.DimensionSetEntries = service.ReadMultiple(filters, String.Empty, 0)
         If accounts Is Nothing OrElse accounts.Length = 0 Then Return String.Empty
         Return accounts(0).Dimension_Value_Name
 
@@ -66,7 +65,7 @@ Public Class Projects
         '</xml>
 
         Dim sb As StringBuilder = New StringBuilder
-        Dim filters(0) As IJ.DimensionSetEntries_Filter
+        Dim filters(0) As DimensionSetEntriesService.DimensionSetEntries_Filter
 
         Try
             With sb
@@ -84,16 +83,16 @@ Public Class Projects
                 .AppendLine("</s:Schema>")
                 .AppendLine("<rs:data>")
 
-                filters(0) = New IJ.DimensionSetEntries_Filter
-                filters(0).Field = IJ.DimensionSetEntries_Fields.Dimension_Code
+                filters(0) = New DimensionSetEntriesService.DimensionSetEntries_Filter
+                filters(0).Field = DimensionSetEntriesService.DimensionSetEntries_Fields.Dimension_Code
                 filters(0).Criteria = projectCode
 
-                Dim lines() As IJ.DimensionSetEntries = service.ReadMultiple(filters, String.Empty, 0)
+                Dim lines() As DimensionSetEntriesService.DimensionSetEntries = service.ReadMultiple(filters, String.Empty, 0)
                 ' The same dimension value appears in many dimension sets, so only its first entry
                 ' becomes a row. Keys are compared with the default case-sensitive comparer.
                 Dim seenProjects As Dictionary(Of String, Boolean) = New Dictionary(Of String, Boolean)
 
-                For Each lin As IJ.DimensionSetEntries In lines
+                For Each lin As DimensionSetEntriesService.DimensionSetEntries In lines
                     If Not seenProjects.ContainsKey(lin.DimensionValueCode) Then
                         sb.AppendLine(convertTOADOXML(lin))
                         seenProjects.Add(lin.DimensionValueCode, True)
@@ -114,7 +113,7 @@ Public Class Projects
 
     End Function
 
-    Private Function convertTOADOXML(ByVal d As IJ.DimensionSetEntries) As String
+    Private Function convertTOADOXML(ByVal d As DimensionSetEntriesService.DimensionSetEntries) As String
 
         Dim sb As StringBuilder = New StringBuilder
         sb.Append("<z:row ")

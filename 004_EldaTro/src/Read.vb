@@ -1,6 +1,5 @@
 Option Compare Text
 
-Imports IJ = EldaTro.COAService
 Imports System.IO
 Imports System.Text
 Imports System.Web
@@ -19,7 +18,7 @@ Public Class Read
     ''' </summary>
     Public Shared Function getCodes(Optional ByVal hshFilters As Hashtable = Nothing, Optional ByVal fileName As String = "") As String
 
-        Dim service As IJ.Chart_of_Accounts_Service = New IJ.Chart_of_Accounts_Service
+        Dim service As COAService.Chart_of_Accounts_Service = New COAService.Chart_of_Accounts_Service
         service.Credentials = New NetworkCredential("Administrator", "<password>", "EXAMPLEDOMAIN")
 
         Dim writer As IO.StreamWriter
@@ -47,7 +46,7 @@ Public Class Read
 
                     'Do filtering here
                     Dim value As String
-                    Dim tmpFilter As IJ.Chart_of_Accounts_Filter = New IJ.Chart_of_Accounts_Filter
+                    Dim tmpFilter As COAService.Chart_of_Accounts_Filter = New COAService.Chart_of_Accounts_Filter
                     value = hshFilters.Item(filter)
                     filter = filter.Trim()
 
@@ -57,8 +56,8 @@ Public Class Read
 
                     ' IsDefined is case-sensitive regardless of Option Compare Text, so the key
                     ' must match the enum member's case exactly.
-                    If [Enum].IsDefined(GetType(IJ.Chart_of_Accounts_Fields), filter) Then
-                        tmpFilter.Field = StringToEnum(Of IJ.Chart_of_Accounts_Fields)(filter)
+                    If [Enum].IsDefined(GetType(COAService.Chart_of_Accounts_Fields), filter) Then
+                        tmpFilter.Field = StringToEnum(Of COAService.Chart_of_Accounts_Fields)(filter)
                         tmpFilter.Criteria = value
                         filterList.Add(tmpFilter)
                     Else
@@ -71,9 +70,9 @@ Public Class Read
                     End If
                 Next
 
-                Dim codes() As IJ.Chart_of_Accounts = service.ReadMultiple(filterList.Cast(Of IJ.Chart_of_Accounts_Filter)().ToArray, Nothing, 0)
+                Dim codes() As COAService.Chart_of_Accounts = service.ReadMultiple(filterList.Cast(Of COAService.Chart_of_Accounts_Filter)().ToArray, Nothing, 0)
 
-                For Each code As IJ.Chart_of_Accounts In codes
+                For Each code As COAService.Chart_of_Accounts In codes
                     Dim resTemp As String = convertToXML(code)
                     result &= resTemp & vbCrLf
                 Next
@@ -82,7 +81,7 @@ Public Class Read
                 ' so the first four characters of result are dropped.
                 result = Replace(result, "<?xml version=""1.0"" encoding=""utf-16""?>", "", 5, -1, CompareMethod.Text)
             Else
-                Dim codes() As IJ.Chart_of_Accounts = service.ReadMultiple(Nothing, Nothing, 0)
+                Dim codes() As COAService.Chart_of_Accounts = service.ReadMultiple(Nothing, Nothing, 0)
 
                 ' Create the XML document containing the texts. 
 
@@ -101,7 +100,7 @@ Public Class Read
                 sb.AppendLine("<rs:data>")
 
 
-                For Each code As IJ.Chart_of_Accounts In codes
+                For Each code As COAService.Chart_of_Accounts In codes
                     Dim codeString As String = convertTOADOXML(code)
                     sb.AppendLine(codeString)
                 Next
@@ -140,7 +139,7 @@ Public Class Read
         Return CType([Enum].Parse(GetType(T), name), T)
     End Function
 
-    Public Shared Function convertTOADOXML(ByRef c As IJ.Chart_of_Accounts) As String
+    Public Shared Function convertTOADOXML(ByRef c As COAService.Chart_of_Accounts) As String
 
         Dim description As String = HttpUtility.HtmlEncode(c.Name)
         Return "<z:row CODE_ID=""" & c.No & """ DESC=""" & description & """ />"
@@ -152,7 +151,7 @@ Public Class Read
     ''' Serializes one account as UTF-16 XML, including its declaration. Returns an empty string if
     ''' serialization throws.
     ''' </summary>
-    Public Shared Function convertToXML(ByRef c As IJ.Chart_of_Accounts) As String
+    Public Shared Function convertToXML(ByRef c As COAService.Chart_of_Accounts) As String
 
         Dim code As String
         Dim memStream As MemoryStream = Nothing
@@ -163,7 +162,7 @@ Public Class Read
             txtWriter = New StreamWriter(memStream, Encoding.Unicode)
             ' Do the serialization
             Dim xmlSrlzr As System.Xml.Serialization.XmlSerializer
-            xmlSrlzr = New System.Xml.Serialization.XmlSerializer(GetType(IJ.Chart_of_Accounts))
+            xmlSrlzr = New System.Xml.Serialization.XmlSerializer(GetType(COAService.Chart_of_Accounts))
             xmlSrlzr.Serialize(txtWriter, c)
             ' Buffer the memstream
             Dim bufferLen As Integer = CInt(memStream.Length)

@@ -1,4 +1,3 @@
-Imports IJ = EldaTro.GeneralLedgerSetup
 Imports System.Reflection
 
 ''' <summary>
@@ -11,7 +10,7 @@ Public Class Setup
     Public Const InterfaceId As String = "8CC120A2-61DF-465d-8A57-65D5FF564D49"
     Public Const EventsId As String = "C88057AF-E67B-4c64-9ABC-1ED79ACB9306"
 
-    Private service As IJ.GeneralLedgerSetup_Service
+    Private service As GeneralLedgerSetup.GeneralLedgerSetup_Service
 
     Public Sub New()
         MyBase.New()
@@ -23,7 +22,7 @@ Public Class Setup
     ''' </summary>
     Public Function Initialise(ByVal url As String, ByVal user As String, ByVal password As String, ByVal domain As String) As Boolean
 
-        service = New IJ.GeneralLedgerSetup_Service
+        service = New GeneralLedgerSetup.GeneralLedgerSetup_Service
         service.Url = url
         service.Credentials = New System.Net.NetworkCredential(user, password, domain)
         Return True
@@ -38,7 +37,7 @@ Public Class Setup
     ''' </summary>
     Public Function GetShortcutCodeByDimension(ByVal dimension As Integer) As String
 
-        Dim gls() As IJ.GeneralLedgerSetup = service.ReadMultiple(Nothing, String.Empty, 0)
+        Dim gls() As GeneralLedgerSetup.GeneralLedgerSetup = service.ReadMultiple(Nothing, String.Empty, 0)
         If gls Is Nothing OrElse gls.Length = 0 Then Return String.Empty
         Return GetProperty(gls(0), "Shortcut_Dimension_" & dimension & "_Code")
 
