@@ -44,9 +44,9 @@ Public Class Projects
         filters(0).Field = DimensionSetEntriesService.DimensionSetEntries_Fields.DimensionValueCode
         filters(0).Criteria = dimensionCode
 
-        Dim accounts() As DimensionSetEntriesService.DimensionSetEntries = service.ReadMultiple(filters, String.Empty, 0)
-        If accounts Is Nothing OrElse accounts.Length = 0 Then Return String.Empty
-        Return accounts(0).Dimension_Value_Name
+        Dim entries() As DimensionSetEntriesService.DimensionSetEntries = service.ReadMultiple(filters, String.Empty, 0)
+        If entries Is Nothing OrElse entries.Length = 0 Then Return String.Empty
+        Return entries(0).Dimension_Value_Name
 
     End Function
 

@@ -77,7 +77,7 @@ Public Class SkillCodes
     Public Function GetAllAsADOXML() As String
 
         Dim sb As StringBuilder = New StringBuilder
-        Dim taskGroups() As SkillCodesService.SkillCodes
+        Dim codes() As SkillCodesService.SkillCodes
 
         Try
             With sb
@@ -96,10 +96,10 @@ Public Class SkillCodes
                 .AppendLine("<rs:data>")
 
                 ' No filter and an empty bookmark, so reading starts at the first skill code.
-                taskGroups = service.ReadMultiple(Nothing, String.Empty, -1)
+                codes = service.ReadMultiple(Nothing, String.Empty, -1)
 
-                For Each taskGroup As SkillCodesService.SkillCodes In taskGroups
-                    sb.AppendLine(convertTOADOXML(taskGroup))
+                For Each code As SkillCodesService.SkillCodes In codes
+                    sb.AppendLine(convertTOADOXML(code))
                 Next
 
                 .AppendLine("</rs:data>")

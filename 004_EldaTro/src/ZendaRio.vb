@@ -170,13 +170,13 @@ Public Class ZendaRio
 
             Dim envUser As String = Environment.UserName
             ' The user and identity values are collected only for the debug trace.
-            Dim winIdentiry As String = WindowsIdentity.GetCurrent().Name.ToString()
+            Dim winIdentity As String = WindowsIdentity.GetCurrent().Name.ToString()
 
             Dim envValues As New Text.StringBuilder
             With envValues
 
                 .AppendLine("Environment User Name: " & envUser)
-                .AppendLine("Windows Identity: & " & winIdentiry)
+                .AppendLine("Windows Identity: & " & winIdentity)
                 .AppendLine("URL: " & service.Url)
             End With
             If (My.Computer.FileSystem.FileExists("c:\temp\debug.yes")) Then
