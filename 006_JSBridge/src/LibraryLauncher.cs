@@ -380,11 +380,11 @@ namespace JSBridge
             string strLibrary = HRGlobalFunctions.gfncGetArgument(parameters, "LIBRARY");
             string strFormName = HRGlobalFunctions.gfncGetArgument(parameters, "FORMNAME");
             string strMode = HRGlobalFunctions.gfncGetArgument(parameters, "MODE");
-            string intSequence = HRGlobalFunctions.gfncGetArgument(parameters, "SEQ");
-            string intEntity = HRGlobalFunctions.gfncGetArgument(parameters, "ENTITY");
+            string strSequence = HRGlobalFunctions.gfncGetArgument(parameters, "SEQ");
+            string strEntity = HRGlobalFunctions.gfncGetArgument(parameters, "ENTITY");
 
             DrarovikEnvironment drarovik = new DrarovikEnvironment();
-            drarovik.Forms.LaunchDotNetForm(strLibrary, strFormName, null, null, strMode, intSequence, intEntity);
+            drarovik.Forms.LaunchDotNetForm(strLibrary, strFormName, null, null, strMode, strSequence, strEntity);
         }
 
         /// <summary>
