@@ -204,13 +204,13 @@ Public Class Diary
                 strYearStart = GetAnniversaryYearStart(strEMP_ID, "")
 
                 If IsDate(strYearStart) And IsDate(strAbsenceStartDate) Then
-                    Dim strAnniversaryYearEnd As Date
-                    strAnniversaryYearEnd = strYearStart
-                    strAnniversaryYearEnd = DateAdd("d", -1, strAnniversaryYearEnd)
-                    strAnniversaryYearEnd = DateAdd("yyyy", 1, strAnniversaryYearEnd)
-                    Do While strAnniversaryYearEnd < strAbsenceStartDate
+                    Dim dteAnniversaryYearEnd As Date
+                    dteAnniversaryYearEnd = strYearStart
+                    dteAnniversaryYearEnd = DateAdd("d", -1, dteAnniversaryYearEnd)
+                    dteAnniversaryYearEnd = DateAdd("yyyy", 1, dteAnniversaryYearEnd)
+                    Do While dteAnniversaryYearEnd < strAbsenceStartDate
                         strYearStart = DateAdd("yyyy", 1, CDate(strYearStart))
-                        strAnniversaryYearEnd = DateAdd("yyyy", 1, strAnniversaryYearEnd)
+                        dteAnniversaryYearEnd = DateAdd("yyyy", 1, dteAnniversaryYearEnd)
                     Loop
                 End If
             Else
