@@ -80,6 +80,13 @@ namespace RecAndPortWs.Tests
         }
 
         [Fact]
+        public void Form_ReturnsTheCallersFieldsToReturn()
+        {
+            var response = Ws.Post("form", Json(("FORMREFERENCE", "DIARY_ENTRY"), ("FIELDSTORETURN", Json(("PAGE_TITLE", "Jane's \"new\" diary entry")))));
+            Assert.Equal("Jane's \"new\" diary entry", (string)JObject.Parse(response.Body)["PAGE_TITLE"]);
+        }
+
+        [Fact]
         public void Update_SavesTheFormToTheRecord()
         {
             var seqId = HostFixture.Scalar("SELECT SEQ_ID FROM WEBDIARY WHERE DESCRIPTION LIKE 'Appraisal%'").ToString();
