@@ -87,6 +87,22 @@ namespace RecAndPortWs.Tests
         }
 
         [Fact]
+        public void Form_OfACandidateFormWithoutFieldsYet()
+        {
+            HostFixture.Scalar("INSERT INTO WEBFORM (FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD, FORM_DESCRIPTION) VALUES ('CAN_NEW', 'PNLCAND', 'WEBCANDIDATE', 'U', 'CANDIDATE_ID', 'New candidate form')");
+            try
+            {
+                var form = JObject.Parse(Ws.Post("form", Json(("FORMREFERENCE", "CAN_NEW"))).Body)["Form Definition"];
+                Assert.Equal("PNLCAND", (string)form["entity"]);
+                Assert.Empty(form["fields"]);
+            }
+            finally
+            {
+                HostFixture.Scalar("DELETE FROM WEBFORM WHERE FORM_ID = 'CAN_NEW'");
+            }
+        }
+
+        [Fact]
         public void Update_SavesTheFormToTheRecord()
         {
             var seqId = HostFixture.Scalar("SELECT SEQ_ID FROM WEBDIARY WHERE DESCRIPTION LIKE 'Appraisal%'").ToString();
