@@ -1,6 +1,7 @@
 using System;
 using System.Net;
 using System.Net.Http;
+using Newtonsoft.Json;
 using Newtonsoft.Json.Linq;
 using Xunit;
 
@@ -176,6 +177,22 @@ namespace RecAndPortWs.Tests
             Assert.Equal("Sm9iIHBhY2s=", (string)vacancy["documents"][0]["data"]);
 
             Assert.Equal(HttpStatusCode.BadRequest, Ws.Get("vacancies/V900").Status);
+        }
+
+        [Fact]
+        public void Vacancy_WithTwoGroupsShowsEachFieldOnce()
+        {
+            HostFixture.Scalar("INSERT INTO WEBFORMFIELD (FORM_ID, GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, MANDATORY) VALUES ('VAC_DETAILS', 2, 'Location', 1, 'LOCATION', 'Campus', 'S', 'N')");
+            try
+            {
+                var vacancy = JObject.Parse(Ws.Get("vacancies/V100").Body, new JsonLoadSettings { DuplicatePropertyNameHandling = DuplicatePropertyNameHandling.Error });
+                Assert.Equal("MPS 1-6", (string)vacancy["details"]["Salary"]);
+                Assert.Equal("North Campus", (string)vacancy["details"]["Campus"]);
+            }
+            finally
+            {
+                HostFixture.Scalar("DELETE FROM WEBFORMFIELD WHERE FORM_ID = 'VAC_DETAILS' AND GROUP_NO = 2");
+            }
         }
 
         [Fact]
