@@ -1,6 +1,7 @@
 using System;
 using System.Net;
 using System.Net.Http;
+using Newtonsoft.Json;
 using Newtonsoft.Json.Linq;
 using Xunit;
 
@@ -80,6 +81,29 @@ namespace RecAndPortWs.Tests
         }
 
         [Fact]
+        public void Form_ReturnsTheCallersFieldsToReturn()
+        {
+            var response = Ws.Post("form", Json(("FORMREFERENCE", "DIARY_ENTRY"), ("FIELDSTORETURN", Json(("PAGE_TITLE", "Jane's \"new\" diary entry")))));
+            Assert.Equal("Jane's \"new\" diary entry", (string)JObject.Parse(response.Body)["PAGE_TITLE"]);
+        }
+
+        [Fact]
+        public void Form_OfACandidateFormWithoutFieldsYet()
+        {
+            HostFixture.Scalar("INSERT INTO WEBFORM (FORM_ID, ENTITY, TABLE_NAME, FORM_TYPE, KEY_FIELD, FORM_DESCRIPTION) VALUES ('CAN_NEW', 'PNLCAND', 'WEBCANDIDATE', 'U', 'CANDIDATE_ID', 'New candidate form')");
+            try
+            {
+                var form = JObject.Parse(Ws.Post("form", Json(("FORMREFERENCE", "CAN_NEW"))).Body)["Form Definition"];
+                Assert.Equal("PNLCAND", (string)form["entity"]);
+                Assert.Empty(form["fields"]);
+            }
+            finally
+            {
+                HostFixture.Scalar("DELETE FROM WEBFORM WHERE FORM_ID = 'CAN_NEW'");
+            }
+        }
+
+        [Fact]
         public void Update_SavesTheFormToTheRecord()
         {
             var seqId = HostFixture.Scalar("SELECT SEQ_ID FROM WEBDIARY WHERE DESCRIPTION LIKE 'Appraisal%'").ToString();
@@ -134,6 +158,9 @@ namespace RecAndPortWs.Tests
             var response = Ws.Post("mobileupdates", Json(("queryreference", "MY_DIARY"),
                 ("DATA", new JArray(Json(("SEQ_ID", seqId), ("DESCRIPTION", "Induction"))))));
             Assert.Equal("1", (string)JObject.Parse(response.Body)["RESPONSE"]["UPDATED"]);
+            // The query reference may follow the data.
+            response = Ws.Post("mobileupdates", Json(("DATA", new JArray(Json(("SEQ_ID", seqId), ("DESCRIPTION", "Induction")))), ("queryreference", "MY_DIARY")));
+            Assert.Equal("1", (string)JObject.Parse(response.Body)["RESPONSE"]["UPDATED"]);
         }
 
         [Fact]
@@ -150,6 +177,22 @@ namespace RecAndPortWs.Tests
             Assert.Equal("Sm9iIHBhY2s=", (string)vacancy["documents"][0]["data"]);
 
             Assert.Equal(HttpStatusCode.BadRequest, Ws.Get("vacancies/V900").Status);
+        }
+
+        [Fact]
+        public void Vacancy_WithTwoGroupsShowsEachFieldOnce()
+        {
+            HostFixture.Scalar("INSERT INTO WEBFORMFIELD (FORM_ID, GROUP_NO, GROUP_TITLE, FIELD_NO, FIELD_NAME, FIELD_LABEL, FIELD_TYPE, MANDATORY) VALUES ('VAC_DETAILS', 2, 'Location', 1, 'LOCATION', 'Campus', 'S', 'N')");
+            try
+            {
+                var vacancy = JObject.Parse(Ws.Get("vacancies/V100").Body, new JsonLoadSettings { DuplicatePropertyNameHandling = DuplicatePropertyNameHandling.Error });
+                Assert.Equal("MPS 1-6", (string)vacancy["details"]["Salary"]);
+                Assert.Equal("North Campus", (string)vacancy["details"]["Campus"]);
+            }
+            finally
+            {
+                HostFixture.Scalar("DELETE FROM WEBFORMFIELD WHERE FORM_ID = 'VAC_DETAILS' AND GROUP_NO = 2");
+            }
         }
 
         [Fact]
@@ -181,6 +224,8 @@ namespace RecAndPortWs.Tests
         {
             var response = Ws.Post("getreportnames", Json(("MODULE", "SS")));
             Assert.Equal("ABS01=Absence summary;PAY01=Pay history", (string)JObject.Parse(response.Body)["report_names"]);
+            // A body that is a JSON array is read to its end and answered.
+            Assert.Equal(HttpStatusCode.Unauthorized, Ws.Client.PostAsync("getreportnames", new StringContent("[]", System.Text.Encoding.UTF8, "application/json")).Result.StatusCode);
         }
 
         [Fact]
