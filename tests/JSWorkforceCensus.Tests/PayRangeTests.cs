@@ -6,7 +6,7 @@ using Xunit;
 namespace JSWorkforceCensus.Tests
 {
     /// <summary>
-    /// The pay range rules of SWFCErrorReport (issue 21) on small census files, on the seeded history
+    /// The pay range rules of SWFCErrorReport on small census files, on the seeded history
     /// records of E211 (SEQ_ID 211, from 2021-09-01 on 28000) and E212.
     /// </summary>
     public class PayRangeTests

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports GarraRia
 
-''' <summary>The administrator screen shown and used with the mouse and keys (issue 48).</summary>
+''' <summary>The administrator screen shown and used with the mouse and keys.</summary>
 Public Class AdministratorScreenTests
     Implements IClassFixture(Of DatabaseFixture)
 

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports GarraRia
 
-''' <summary>The administrator screen's user and company maintenance (issue 8) on the seeded database.</summary>
+''' <summary>The administrator screen's user and company maintenance on the seeded database.</summary>
 Public Class AdministratorTests
     Implements IClassFixture(Of DatabaseFixture)
 

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports GarraRia
 
-''' <summary>frmLogin's checks (issue 8), on the seeded ADMIN (Selvoza#2026) and application password.</summary>
+''' <summary>frmLogin's checks, on the seeded ADMIN (Selvoza#2026) and application password.</summary>
 Public Class LoginTests
     Implements IClassFixture(Of DatabaseFixture)
 

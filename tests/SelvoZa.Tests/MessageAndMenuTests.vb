@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports JSMessage
 
-''' <summary>JSMessage's dialogs as JSMsg and the unhandled-error handler open them, and JSDesktopV1's menu (issue 8).</summary>
+''' <summary>JSMessage's dialogs as JSMsg and the unhandled-error handler open them, and JSDesktopV1's menu.</summary>
 Public Class MessageAndMenuTests
     Implements IClassFixture(Of DatabaseFixture)
 
