@@ -106,7 +106,7 @@ Partial Public Class frmCandidate
 
     End Sub
 
-    Private Sub Credworkder_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles CredWorker.RunWorkerCompleted
+    Private Sub CredWorker_Completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles CredWorker.RunWorkerCompleted
         ' The worker is started from the form's thread, so this handler runs there and may update
         ' the grid directly.
         If Not e.Result Is Nothing Then
@@ -204,10 +204,10 @@ Partial Public Class frmCandidate
 
 #End Region
 
-#Region "Refrees Grid"
+#Region "Referees Grid"
 
     Private Sub RefWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
-        Handles RefWorkeer.DoWork
+        Handles RefWorker.DoWork
 
         Dim data As WorkerParcel = CType(e.Argument, WorkerParcel)
         If gfncEnquiryDataSet(data.SqlString, data.DataSet) Then
@@ -215,8 +215,8 @@ Partial Public Class frmCandidate
         End If
     End Sub
 
-    Private Sub Refworkder_completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
-        Handles RefWorkeer.RunWorkerCompleted
+    Private Sub RefWorker_Completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
+        Handles RefWorker.RunWorkerCompleted
         If Not e.Result Is Nothing Then
             FinishRefGrid(CType(e.Result, DataSet))
         End If
@@ -248,8 +248,8 @@ Partial Public Class frmCandidate
                 "AND VACANCY_ID = '" & Replace(VacancyCode, "'", "''") & "' " & _
                 "and CAND_ID = '" & Replace(KeyValue, "'", "''") & "'"
             data = New WorkerParcel() With {.SqlString = strSQLString, .DataSet = adsGrid}
-            If Not RefWorkeer.IsBusy Then
-                Me.RefWorkeer.RunWorkerAsync(data)
+            If Not RefWorker.IsBusy Then
+                Me.RefWorker.RunWorkerAsync(data)
             End If
         End If
 
@@ -300,15 +300,15 @@ Partial Public Class frmCandidate
 #Region "PrevEmp Grid"
 
     Private Sub PrevEmpWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
-        Handles PrevEmp.DoWork
+        Handles PrevEmpWorker.DoWork
         Dim data As WorkerParcel = CType(e.Argument, WorkerParcel)
         If gfncEnquiryDataSet(data.SqlString, data.DataSet) Then
             e.Result = data.DataSet
         End If
     End Sub
 
-    Private Sub PrevEmporkder_completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
-        Handles PrevEmp.RunWorkerCompleted
+    Private Sub PrevEmpWorker_Completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
+        Handles PrevEmpWorker.RunWorkerCompleted
         If Not e.Result Is Nothing Then
             FinishPrevEmpGrid(CType(e.Result, DataSet))
         End If
@@ -332,8 +332,8 @@ Partial Public Class frmCandidate
                 "and CAND_ID = '" & Replace(KeyValue, "'", "''") & "'"
 
             data = New WorkerParcel() With {.SqlString = strSQLString, .DataSet = adsGrid}
-            If Not PrevEmp.IsBusy Then
-                Me.PrevEmp.RunWorkerAsync(data)
+            If Not PrevEmpWorker.IsBusy Then
+                Me.PrevEmpWorker.RunWorkerAsync(data)
             End If
         End If
     End Sub
@@ -395,7 +395,7 @@ Partial Public Class frmCandidate
 
     End Sub
 
-    Private Sub Attworkder_completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
+    Private Sub AttWorker_Completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
         Handles AttWorker.RunWorkerCompleted
         Try
             If Not e.Result Is Nothing Then
@@ -496,15 +496,15 @@ Partial Public Class frmCandidate
 #Region "History Grid"
 
     Private Sub HistWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
-        Handles Hist.DoWork
+        Handles HistWorker.DoWork
         Dim data As WorkerParcel = CType(e.Argument, WorkerParcel)
         If gfncEnquiryDataSet(data.SqlString, data.DataSet) Then
             e.Result = data.DataSet
         End If
     End Sub
 
-    Private Sub Histworkder_completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
-        Handles Hist.RunWorkerCompleted
+    Private Sub HistWorker_Completed(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
+        Handles HistWorker.RunWorkerCompleted
         If Not e.Result Is Nothing Then
             FinishHistoryGrid(CType(e.Result, DataSet))
         End If
@@ -541,8 +541,8 @@ Partial Public Class frmCandidate
 
             data = New WorkerParcel() With {.SqlString = strSQLString, .DataSet = adsGrid}
 
-            If Not Hist.IsBusy Then
-                Me.Hist.RunWorkerAsync(data)
+            If Not HistWorker.IsBusy Then
+                Me.HistWorker.RunWorkerAsync(data)
             End If
 
         End If

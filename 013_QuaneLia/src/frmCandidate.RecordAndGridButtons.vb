@@ -206,7 +206,7 @@ Partial Public Class frmCandidate
         End If
     End Sub
 
-    Private Sub InterviewsGridButtonsGridButtons_ButtonClick(ByVal WhatWasClicked As DrarovikGridButtons.ButtonClicked) Handles InterviewsGridButtons.ButtonClick
+    Private Sub InterviewsGridButtons_ButtonClick(ByVal WhatWasClicked As DrarovikGridButtons.ButtonClicked) Handles InterviewsGridButtons.ButtonClick
         If Mode = "I" Then
             gsubMessage("Please save the candidate record before setting up the interview details", "Drarovik HR", MsgBoxStyle.OkOnly)
         Else

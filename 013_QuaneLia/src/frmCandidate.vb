@@ -97,16 +97,12 @@ Partial Public Class frmCandidate
     ''' Handles clauses refer to these variable names, so renaming a worker means updating every
     ''' Handles clause that uses it.
     ''' </summary>
-    Private WithEvents DDLWorkder As New BackgroundWorker
+    Private WithEvents DDLWorker As New BackgroundWorker
     Private WithEvents CredWorker As New BackgroundWorker
-    Private WithEvents RefWorkeer As New BackgroundWorker
-    ''' <summary>
-    ''' PrevEmp and Hist are BackgroundWorker instances, not grids. The grids are gexPrevEmp and
-    ''' gexHistory.
-    ''' </summary>
-    Private WithEvents PrevEmp As New BackgroundWorker
+    Private WithEvents RefWorker As New BackgroundWorker
+    Private WithEvents PrevEmpWorker As New BackgroundWorker
     Private WithEvents AttWorker As New BackgroundWorker
-    Private WithEvents Hist As New BackgroundWorker
+    Private WithEvents HistWorker As New BackgroundWorker
 
     ''' <summary>
     ''' At class level, Dim declares a Private field. These strings start as Nothing, not as an

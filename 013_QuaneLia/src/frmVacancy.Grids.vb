@@ -201,7 +201,7 @@ Partial Public Class frmVacancy
     ''' <summary>
     ''' The completion is raised on the UI thread, where the grid can be touched.
     ''' </summary>
-    Private Sub Gridworkder_completed(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles GridWorker.RunWorkerCompleted
+    Private Sub GridWorker_Completed(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles GridWorker.RunWorkerCompleted
         FinishDisplayGrid(DirectCast(e.Result, WorkerParcel))
     End Sub
 
@@ -490,7 +490,7 @@ Partial Public Class frmVacancy
         End If
     End Sub
 
-    Private Sub Stagesworkder_completed(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles StagesWorker.RunWorkerCompleted
+    Private Sub StagesWorker_Completed(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles StagesWorker.RunWorkerCompleted
         If e.Result IsNot Nothing Then
             FinishStages(DirectCast(e.Result, WorkerParcel))
         End If
