@@ -24,7 +24,7 @@ namespace JSWorkforceCensus
         public int ContractErrorID;
 
         /// <summary>The text of an element, or "" where it is missing.</summary>
-        private object nullCheck(XmlElement item)
+        private string nullCheck(XmlNode item)
         {
             return item == null ? "" : item.InnerText;
         }
@@ -44,14 +44,14 @@ namespace JSWorkforceCensus
                 XmlElement staff = (XmlElement)member.SelectSingleNode("StaffDetails");
                 Dictionary<string, string> status = new Dictionary<string, string>
                 {
-                    { "QTS", (string)nullCheck((XmlElement)staff.SelectSingleNode("QTStatus")) },
-                    { "EYTS", (string)nullCheck((XmlElement)staff.SelectSingleNode("EYTStatus")) },
-                    { "QTLS", (string)nullCheck((XmlElement)staff.SelectSingleNode("QTLStatus")) }
+                    { "QTS", nullCheck(staff.SelectSingleNode("QTStatus")) },
+                    { "EYTS", nullCheck(staff.SelectSingleNode("EYTStatus")) },
+                    { "QTLS", nullCheck(staff.SelectSingleNode("QTLStatus")) }
                 };
-                string empid = (string)nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberID"));
+                string empid = nullCheck(staff.SelectSingleNode("StaffMemberID"));
                 foreach (XmlElement contract in member.SelectNodes("Contracts/ContractOrServiceAgreement"))
                 {
-                    CheckPayRange(contract.SelectNodes("Payment"), status, empid, (string)nullCheck((XmlElement)contract.SelectSingleNode("Post")), staff);
+                    CheckPayRange(contract.SelectNodes("Payment"), status, empid, nullCheck(contract.SelectSingleNode("Post")), staff);
                 }
             }
         }

@@ -21,11 +21,11 @@ namespace JSWorkforceCensus
                 {
                     while (enumerator.MoveNext())
                     {
-                        var payment = enumerator.Current;
-                        string basepayvalue = (Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("BasePay"))) ?? "").Replace("'", "''");
-                        if (DateTime.TryParse(Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("ContractStart"))), out DateTime datevalue))
+                        XmlNode payment = (XmlNode)enumerator.Current;
+                        string basepayvalue = nullCheck(payment.SelectSingleNode("BasePay")).Replace("'", "''");
+                        if (DateTime.TryParse(nullCheck(payment.SelectSingleNode("ContractStart")), out DateTime datevalue))
                         {
-                            currentdate = "isnull(pnlemphst.salary, '') = '" + basepayvalue + "' and isnull(pnlemphst.start_date, '') = '" + Conversions.ToDate(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("ContractStart"))).ToString("yyyy-MM-dd") + "'";
+                            currentdate = "isnull(pnlemphst.salary, '') = '" + basepayvalue + "' and isnull(pnlemphst.start_date, '') = '" + Conversions.ToDate(nullCheck(payment.SelectSingleNode("ContractStart"))).ToString("yyyy-MM-dd") + "'";
                         }
                         else
                         {
@@ -50,36 +50,36 @@ namespace JSWorkforceCensus
                             offleave = false;
                         }
 
-                        if (" LD TE TU LP ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " ") && !offleave)
+                        if (" LD TE TU LP ".Contains(" " + nullCheck(payment.SelectSingleNode("PayRange")) + " ") && !offleave)
                         {
-                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
                         }
 
-                        if (Operators.ConditionalCompareObjectEqual(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")), "", false))
+                        if (Operators.ConditionalCompareObjectEqual(nullCheck(payment.SelectSingleNode("PayRange")), "", false))
                         {
-                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4460", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4460", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
                         }
 
-                        if ("SUP LNT OSP TAS SBP".Contains(post) && " LD TE TU LP UT ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " "))
+                        if ("SUP LNT OSP TAS SBP".Contains(post) && " LD TE TU LP UT ".Contains(" " + nullCheck(payment.SelectSingleNode("PayRange")) + " "))
                         {
-                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
                         }
 
-                        string basepay = Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("BasePay")));
-                        SWFCitem = Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange")));
+                        string basepay = nullCheck(payment.SelectSingleNode("BasePay"));
+                        SWFCitem = nullCheck(payment.SelectSingleNode("PayRange"));
                         if (Operators.CompareString(basepay, "", false) != 0)
                         {
                             if (Operators.CompareString(SWFCitem, "", false) == 0 || !" LD TE TU LP UT SO NJ OT ".Contains(" " + SWFCitem.ToUpper() + " "))
                             {
-                                ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName"))), Surname = Conversions.ToString(nullCheck((XmlElement)staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName"))), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                                ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                                 ContractErrorID++;
                             }
                         }
 
-                        if (" LD OT ".Contains(" " + Conversions.ToString(nullCheck((XmlElement)((XmlNode)payment).SelectSingleNode("PayRange"))) + " "))
+                        if (" LD OT ".Contains(" " + nullCheck(payment.SelectSingleNode("PayRange")) + " "))
                         {
                             PayDetails = true;
                         }
