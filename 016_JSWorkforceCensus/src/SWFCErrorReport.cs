@@ -10,7 +10,6 @@ namespace JSWorkforceCensus
     {
         private bool CheckPayRange(XmlNodeList payments, Dictionary<string, string> Status, string currentempid, string post, XmlElement staff)
         {
-            bool CheckPayRange;
             try
             {
                 string currentdate = "";
@@ -90,15 +89,13 @@ namespace JSWorkforceCensus
                     (enumerator as IDisposable)?.Dispose();
                 }
 
-                CheckPayRange = PayDetails;
+                return PayDetails;
             }
             catch (Exception ex)
             {
                 Interaction.MsgBox("Error occurred processing payrange data.  Employee: " + currentempid + ".  Error message: \r\n" + ex.Message);
-                CheckPayRange = false;
+                return false;
             }
-
-            return CheckPayRange;
         }
     }
 }
