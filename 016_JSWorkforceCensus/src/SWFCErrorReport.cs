@@ -12,7 +12,7 @@ namespace JSWorkforceCensus
         {
             try
             {
-                string currentdate = "";
+                string condition = "";
                 string SWFCitem = "";
                 bool PayDetails = false;
                 var enumerator = payments.GetEnumerator();
@@ -24,46 +24,46 @@ namespace JSWorkforceCensus
                         string basepayvalue = nullCheck(payment.SelectSingleNode("BasePay")).Replace("'", "''");
                         if (DateTime.TryParse(nullCheck(payment.SelectSingleNode("ContractStart")), out DateTime datevalue))
                         {
-                            currentdate = "isnull(pnlemphst.salary, '') = '" + basepayvalue + "' and isnull(pnlemphst.start_date, '') = '" + Conversions.ToDate(nullCheck(payment.SelectSingleNode("ContractStart"))).ToString("yyyy-MM-dd") + "'";
+                            condition = "isnull(pnlemphst.salary, '') = '" + basepayvalue + "' and isnull(pnlemphst.start_date, '') = '" + Conversions.ToDate(nullCheck(payment.SelectSingleNode("ContractStart"))).ToString("yyyy-MM-dd") + "'";
                         }
                         else
                         {
-                            currentdate = "IsNull(pnlemphst.salary, '') = '" + basepayvalue + "'";
+                            condition = "IsNull(pnlemphst.salary, '') = '" + basepayvalue + "'";
                         }
 
-                        bool offleave = false;
+                        bool qualified = false;
                         if (Status["QTS"] != "" && "True true TRUE 1.".Contains(Status["QTS"]))
                         {
-                            offleave = true;
+                            qualified = true;
                         }
                         else if (Status["EYTS"] != "" && "True true TRUE 1.".Contains(Status["EYTS"]))
                         {
-                            offleave = true;
+                            qualified = true;
                         }
                         else if (Status["QTLS"] != "" && "True true TRUE 1.".Contains(Status["QTLS"]))
                         {
-                            offleave = true;
+                            qualified = true;
                         }
                         else
                         {
-                            offleave = false;
+                            qualified = false;
                         }
 
-                        if (" LD TE TU LP ".Contains(" " + nullCheck(payment.SelectSingleNode("PayRange")) + " ") && !offleave)
+                        if (" LD TE TU LP ".Contains(" " + nullCheck(payment.SelectSingleNode("PayRange")) + " ") && !qualified)
                         {
-                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues {EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, condition), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName") .SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4470Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
                         }
 
                         if (Operators.ConditionalCompareObjectEqual(nullCheck(payment.SelectSingleNode("PayRange")), "", false))
                         {
-                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4460", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, condition), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4460", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
                         }
 
                         if ("SUP LNT OSP TAS SBP".Contains(post) && " LD TE TU LP UT ".Contains(" " + nullCheck(payment.SelectSingleNode("PayRange")) + " "))
                         {
-                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                            ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, condition), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4480Q", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                             ContractErrorID++;
                         }
 
@@ -73,7 +73,7 @@ namespace JSWorkforceCensus
                         {
                             if (Operators.CompareString(SWFCitem, "", false) == 0 || !" LD TE TU LP UT SO NJ OT ".Contains(" " + SWFCitem.ToUpper() + " "))
                             {
-                                ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, currentdate), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
+                                ContractDetails.Add("CON" + ContractErrorID, new SWFCIssues { EmpID = currentempid, SeqID = GetID("seq_id", "pnlemphst", currentempid, condition), Forename = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("GivenNames").SelectSingleNode("GivenName").SelectSingleNode("PersonGivenName")), Surname = nullCheck(staff.SelectSingleNode("StaffMemberName").SelectSingleNode("PersonFamilyName")), Rule = "4562", SWFCitem = "PayRange", UpdateForm = ".frmMPNL010.A" });
                                 ContractErrorID++;
                             }
                         }
