@@ -27,7 +27,7 @@ Public Class frmPAYMIX
 
     End Sub
 
-    Private Sub frmTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPAYMIX_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim sSQL As String = ""
 
