@@ -356,14 +356,14 @@ Public Class frmLogin
     Private Function VerifyDBAppConfig() As Boolean
 
         'Check if the connection is properly configured and catch any exceptions
-        Dim Quincy As String
+        Dim fullString As String
         Try
-            Quincy = appConfig("FullString")
+            fullString = appConfig("FullString")
         Catch ex As Exception
-            Quincy = ""
+            fullString = ""
         End Try
 
-        If Quincy.Length > 0 Then
+        If fullString.Length > 0 Then
             Return True
         End If
         'Else do old-style test
@@ -393,13 +393,13 @@ Public Class frmLogin
 
         ' Build the connection string
         Dim strConnection As String
-        Dim quincy As String = ""
+        Dim fullString As String = ""
         Dim dbProvider As String = ""
 
         Try
-            quincy = appConfig("FullString")
+            fullString = appConfig("FullString")
         Catch ex As Exception
-            quincy = ""
+            fullString = ""
         End Try
 
         Try
@@ -408,9 +408,9 @@ Public Class frmLogin
             dbProvider = "sqloledb"
         End Try
 
-        If quincy.Length > 0 Then
+        If fullString.Length > 0 Then
 
-            strConnection = quincy
+            strConnection = fullString
 
         Else
 
@@ -442,18 +442,18 @@ Public Class frmLogin
         If appConfig.ContainsKey("DynDatabase1") Then
 
 
-            Dim dynQuincy As String = ""
+            Dim dynFullString As String = ""
             Try
-                dynQuincy = appConfig("DynFullString")
+                dynFullString = appConfig("DynFullString")
             Catch ex As Exception
-                dynQuincy = ""
+                dynFullString = ""
             End Try
 
-            If dynQuincy <> String.Empty Then
+            If dynFullString <> String.Empty Then
 
                 ' Always overwrite the Dynamic Connection String with FULL
-                If IsValidConnection(dynQuincy) Then
-                    mobjEnvironment.ConnectionDYNAMICS(dynQuincy, True)
+                If IsValidConnection(dynFullString) Then
+                    mobjEnvironment.ConnectionDYNAMICS(dynFullString, True)
                 End If
 
             ElseIf appConfig("DynServer1") <> String.Empty Then
@@ -504,17 +504,17 @@ Public Class frmLogin
         ' Check if a QLS Database connection string has been specified or if we need to create it
         If appConfig.ContainsKey("QLSDatabase") Then
 
-            Dim qlsQuincy As String = ""
+            Dim qlsFullString As String = ""
             Try
-                qlsQuincy = appConfig("QLSFullString")
+                qlsFullString = appConfig("QLSFullString")
             Catch ex As Exception
-                qlsQuincy = ""
+                qlsFullString = ""
             End Try
 
-            If qlsQuincy <> String.Empty Then
+            If qlsFullString <> String.Empty Then
 
-                If IsValidConnection(qlsQuincy) Then
-                    mobjEnvironment.ConnectionQLS(qlsQuincy, True)
+                If IsValidConnection(qlsFullString) Then
+                    mobjEnvironment.ConnectionQLS(qlsFullString, True)
                 End If
 
             ElseIf appConfig("QLSServer") <> String.Empty Then
