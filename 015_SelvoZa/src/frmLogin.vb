@@ -143,13 +143,13 @@ Public Class frmLogin
 
     Private Sub frmLogin_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        Dim struApplicationVersion As String = System.Windows.Forms.Application.ProductVersion.ToString
+        Dim strApplicationVersion As String = System.Windows.Forms.Application.ProductVersion.ToString
 
         _searchDebouncer = New Debouncer(TimeSpan.FromSeconds(0.75), AddressOf Search)
 
         ' Append the application version if there is one
-        If struApplicationVersion <> String.Empty Then _
-            Me.Text &= " (" & struApplicationVersion & ")"
+        If strApplicationVersion <> String.Empty Then _
+            Me.Text &= " (" & strApplicationVersion & ")"
 
         subIdentifyConfigs(arrConfigs)
 
@@ -777,7 +777,7 @@ Public Class frmLogin
 
     End Sub
 
-    Private Sub txtPassword_KeyDown(send As Object, e As KeyPressEventArgs) Handles txtPassword.KeyPress
+    Private Sub txtPassword_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPassword.KeyPress
 
         If e.KeyChar = ChrW(Keys.LineFeed) Or e.KeyChar = ChrW(Keys.Return) Then
             btnOK_Click(btnOK, Nothing)
@@ -973,7 +973,7 @@ Public Class frmLogin
         mForceExit = Not oGetPassword.GetArguments
     End Sub
 
-    Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
 
         Close()
 
