@@ -599,8 +599,6 @@ Public Class frmLogin
 
     Private Function TestABWWebServiceLogin() As Boolean
 
-        Dim templateList As New TemplateList
-
         Try
             GlobalEnvironment.mobjWebService.GetTemplateList(String.Empty, String.Empty, GlobalEnvironment.mobjWSCredentials)
             TestABWWebServiceLogin = True
