@@ -16,12 +16,12 @@ Public Class frmCompanyMaint
     Private mrsPrimary As ADODB.Recordset
     Private mstrKEY_ID As String
 
-    Private Sub frmGenericMaintenance_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmCompanyMaint_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'close the recordsets
         gsubCloseRecordSet(mrsPrimary)
     End Sub
 
-    Private Sub frmGenericMaintenance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCompanyMaint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     ''' <summary>

@@ -26,7 +26,7 @@ Public Class frmUserMaintenance
         subPopulateGrid()
 
         ' On insert the user ID is usually empty, so no company is ticked.
-        subSetUserAcess(mstrUSER_ID)
+        subSetUserAccess(mstrUSER_ID)
 
         If mstrModeID = "D" Then
             cmdSAVE.Text = "&Delete"
@@ -181,7 +181,7 @@ Public Class frmUserMaintenance
     ''' Ticks each company the user has in ADMUCOMP. Scanning moves the grid's current row, and each
     ''' company stops at its first match.
     ''' </summary>
-    Private Sub subSetUserAcess(ByVal strUserId As String)
+    Private Sub subSetUserAccess(ByVal strUserId As String)
 
         Dim ocmdTemp As New OleDb.OleDbCommand("SELECT VARIATION_ID FROM ADMUCOMP WHERE USER_ID = ?")
         Dim rsUser As DataSet = Nothing
