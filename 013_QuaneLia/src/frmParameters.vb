@@ -5,7 +5,7 @@ Public Class frmParameters
 
 	End Sub
 
-	Private Sub frmPreferences_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmParameters_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 		' The designer sets no icon, so it is applied here on Load.
 		GarraRia.HRScreenFunctions.gsubSetFormIcon(Me)
