@@ -10,7 +10,7 @@ Public Class frmGetGotApplicantsV1
     ''' The fetch is started but not awaited, so Load returns while the loading panel is still
     ''' shown.
     ''' </summary>
-    Private Sub frmGetGotApplicants_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmGetGotApplicantsV1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         pnlLoading.Visible = True
 
@@ -48,14 +48,14 @@ Public Class frmGetGotApplicantsV1
 
         Me.Dock = DockStyle.Fill
 
-        Dim intParentControlSize = New Size(parentControl.Width, parentControl.Height)
+        Dim parentControlSize = New Size(parentControl.Width, parentControl.Height)
 
         With uGrid
             .SuspendLayout()
             .BeginUpdate()
             .DataSource = dtApplicantData
             .ActiveRow = Nothing
-            .Size = intParentControlSize
+            .Size = parentControlSize
             .DisplayLayout.Bands(0).Columns(0).PerformAutoResize()
             .DisplayLayout.Bands(0).Columns(1).PerformAutoResize()
             .DisplayLayout.Bands(0).Columns(2).PerformAutoResize()
