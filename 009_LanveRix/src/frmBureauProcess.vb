@@ -2,7 +2,7 @@ Imports GarraRia
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
-''' Bureau Workbench (issue 7): records the chosen workflow action (ADMWFACTIONS) as the last
+''' Bureau Workbench: records the chosen workflow action (ADMWFACTIONS) as the last
 ''' action of each payroll organisation selected in the PAYORGS grid; organisations that could not
 ''' be updated are listed in frmBureauProcessErrors.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Threading
 ''' <summary>
 ''' Shows Cursor while the user interface thread has been busy for longer than Delay: a message
 ''' filter marks when the thread starts work, the Idle event when it ends, and a background thread
-''' watches the time between (issue 7).
+''' watches the time between.
 ''' </summary>
 Public NotInheritable Class AutoWaitCursor
     Implements IMessageFilter
