@@ -357,8 +357,8 @@ Public Class jsMessage
     ''' Ctrl+F9 opens the same details window as clicking the icon.
     ''' </summary>
     Private Sub jsMessage_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        ' 120 is the value of Keys.F9. F9 without Ctrl does nothing.
-        If e.KeyCode = 120 AndAlso e.Control = True Then '120 is F9
+        ' F9 without Ctrl does nothing.
+        If e.KeyCode = Keys.F9 AndAlso e.Control = True Then
             ' The window opens modally over this dialog. This dialog stays open and keeps its
             ' DialogResult.
             Dim frm As New furtherInfo(errorCode)
