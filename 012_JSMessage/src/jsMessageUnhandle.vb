@@ -6,13 +6,13 @@ Imports System.Diagnostics
 ''' close button.
 ''' </summary>
 Public Class jsMessageUnhandle
-    Private ErrorCode As Exception
+    Private unhandledException As Exception
     Private stack As StackTrace
 
     Public Sub New(ByVal sender As Object, ByVal e As Exception)
         InitializeComponent()
         stack = New StackTrace(e)
-        Me.ErrorCode = e
+        Me.unhandledException = e
         Me.imgError.Image = System.Drawing.SystemIcons.Error.ToBitmap
     End Sub
 
@@ -27,7 +27,7 @@ Public Class jsMessageUnhandle
     Private Sub lnklblClickHere_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnklblClickHere.LinkClicked
 
         Dim furtherInfoFrm As furtherInfo
-        furtherInfoFrm = New furtherInfo(ErrorCode)
+        furtherInfoFrm = New furtherInfo(unhandledException)
         furtherInfoFrm.ShowDialog()
 
     End Sub
