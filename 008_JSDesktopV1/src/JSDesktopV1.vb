@@ -29,7 +29,7 @@ Module JSDesktopV1
 
         Dim objGroup As New ButtonBar.ButtonBarGroup   ' group object
         Dim objItem As New ButtonBar.ButtonBarItem     ' button object
-        Dim argval As String
+        Dim strAttribute As String
         Dim strXMLGroups As String
         Dim strXMLItems As String
         Dim objItemBase As Object
@@ -39,8 +39,8 @@ Module JSDesktopV1
         Dim strGroupText As String = ""
         Dim strQueryCode As String = ""
         Dim strQueryName As String = ""
-        Dim arrgrpbin As String
-        Dim nobin As Boolean = True
+        Dim strResourcePath As String
+        Dim bolIncluded As Boolean = True
         If arrExcluded Is Nothing Then
             Array.Resize(arrExcluded, 0)
         End If
@@ -53,8 +53,8 @@ Module JSDesktopV1
         Else
             strXMLItems = gfncGetArgument(strXML, "XML_DATA")
         End If
-        arrgrpbin = Trim(gfncGetArgument(strXML, "RESOURCE_PATH"))
-        If Not arrgrpbin.EndsWith("/") Then arrgrpbin = arrgrpbin & "/"
+        strResourcePath = Trim(gfncGetArgument(strXML, "RESOURCE_PATH"))
+        If Not strResourcePath.EndsWith("/") Then strResourcePath = strResourcePath & "/"
 
         Dim objStream As StringReader
 
@@ -85,9 +85,9 @@ Module JSDesktopV1
                         '
                         If objReader.Name = "z:row" Then
                             Do While objReader.MoveToNextAttribute
-                                argval = objReader.Name
-                                If argval = "GROUP_CODE" Then strGroupCode = objReader.Value
-                                If argval = "GROUP_NAME" Then strGroupText = objReader.Value
+                                strAttribute = objReader.Name
+                                If strAttribute = "GROUP_CODE" Then strGroupCode = objReader.Value
+                                If strAttribute = "GROUP_NAME" Then strGroupText = objReader.Value
                             Loop
                             '
                             ' add a new group for this item
@@ -116,10 +116,10 @@ Module JSDesktopV1
                     '
                     If objReader.Name = "z:row" Then
                         Do While objReader.MoveToNextAttribute
-                            argval = objReader.Name
-                            If argval = "GROUP_CODE" Then strGroupCode = objReader.Value
-                            If argval = "QUERY_CODE" Or argval = "CODE_ID" Then strQueryCode = objReader.Value
-                            If argval = "QUERY_NAME" Or argval = "DESCRIPTION" Then strQueryName = objReader.Value
+                            strAttribute = objReader.Name
+                            If strAttribute = "GROUP_CODE" Then strGroupCode = objReader.Value
+                            If strAttribute = "QUERY_CODE" Or strAttribute = "CODE_ID" Then strQueryCode = objReader.Value
+                            If strAttribute = "QUERY_NAME" Or strAttribute = "DESCRIPTION" Then strQueryName = objReader.Value
                         Loop
                         '
                         ' add a new item for this item
@@ -130,10 +130,10 @@ Module JSDesktopV1
                         objItem.Key = "GarraRia.frmGrid." + strQueryCode + "...X"
                         objItem.FormatStyle.ForeColor = System.Drawing.SystemPens.ControlText.Color
                         objGroup = objMenu.Groups(strGroupCode)
-                        nobin = True
+                        bolIncluded = True
                         For Each tmpString In arrExcluded
                             If Trim(tmpString) = Trim(strQueryCode) Then
-                                nobin = False
+                                bolIncluded = False
                                 Exit For
                             End If
                         Next
@@ -141,7 +141,7 @@ Module JSDesktopV1
                         ' The sorter is made this way so that it would be able to insert
                         '   at the midst without messing the position between items.
                         '
-                        If nobin Then
+                        If bolIncluded Then
                             If bolSort = False Then
                                 objGroup.Items.Add(objItem)
                             Else
