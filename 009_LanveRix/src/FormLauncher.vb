@@ -169,7 +169,7 @@ Public Class FormLauncher
     ''' </summary>
     Public Sub LaunchVB6Form(ByVal formName As String, Optional ByVal args As String() = Nothing)
 
-        Dim intLy As Integer = 0
+        Dim intArgCount As Integer = 0
         Dim xml As New System.Text.StringBuilder()
         Dim vb6 As Object
         Dim xmlArguments As String
@@ -185,9 +185,9 @@ Public Class FormLauncher
                 For intI = 0 To args.Length - 1
                     xml.AppendLine("<ARG_" & intI + 1 & ">" & args(intI) & "</ARG_" & intI + 1 & ">")
                 Next
-                intLy = args.Length
+                intArgCount = args.Length
             End If
-            .AppendLine("<NO_ARGS>" & intLy & "</NO_ARGS>")
+            .AppendLine("<NO_ARGS>" & intArgCount & "</NO_ARGS>")
             .AppendLine("</Arguments>")
         End With
 

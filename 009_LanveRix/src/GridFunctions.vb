@@ -77,7 +77,7 @@ Module GridFunctions
 
         Dim strCaption As String = String.Empty
         Dim sJunk As String = String.Empty
-        Dim xorRD As XmlTextReader
+        Dim objReader As XmlTextReader
 
         'Structure of the columns
         Dim columns As New List(Of ColumnPosition)
@@ -93,8 +93,8 @@ Module GridFunctions
 
         ' Read the XML
         Dim sReader As New StringReader(strXML)
-        xorRD = New XmlTextReader(sReader)
-        xorRD.XmlResolver = Nothing
+        objReader = New XmlTextReader(sReader)
+        objReader.XmlResolver = Nothing
 
         'Generated datatable
         Dim dt1 As DataTable = New DataTable()
@@ -108,24 +108,24 @@ Module GridFunctions
         End If
 
         'Parse the ADO-XML Response in memory
-        While xorRD.Read()
-            Select Case xorRD.NodeType
+        While objReader.Read()
+            Select Case objReader.NodeType
                 ' Process data
                 Case XmlNodeType.Element
 
                     ' An s:datatype element follows the s:AttributeType it belongs to. columnName
                     ' and the last added column therefore still refer to that attribute.
-                    If xorRD.Name = "s:datatype" Then
+                    If objReader.Name = "s:datatype" Then
                         'get attribute
-                        If xorRD.HasAttributes Then
+                        If objReader.HasAttributes Then
                             currentType = String.Empty
 
-                            While xorRD.MoveToNextAttribute()
-                                If xorRD.Name = "dt:type" Then
+                            While objReader.MoveToNextAttribute()
+                                If objReader.Name = "dt:type" Then
                                     ' A second s:datatype for the same column name makes
                                     ' Dictionary.Add throw.
-                                    dict.Add(columnName, xorRD.Value)
-                                    currentType = xorRD.Value
+                                    dict.Add(columnName, objReader.Value)
+                                    currentType = objReader.Value
                                 End If
                             End While
 
@@ -147,9 +147,9 @@ Module GridFunctions
                     End If
 
                     'getting column calculation
-                    If xorRD.Name = "s:AttributeType" Then
+                    If objReader.Name = "s:AttributeType" Then
                         ' Check if there are attributes
-                        If xorRD.HasAttributes Then
+                        If objReader.HasAttributes Then
                             'Reset values
                             columnName = String.Empty
                             strCaption = String.Empty
@@ -158,35 +158,35 @@ Module GridFunctions
                             hidden = False
 
                             'read the attributes
-                            While xorRD.MoveToNextAttribute()
+                            While objReader.MoveToNextAttribute()
 
                                 ' Record's attributes: Caption, ColumnPosition, ...
-                                If xorRD.Name = "name" Then
+                                If objReader.Name = "name" Then
                                     ' name="NOTE_DATE"...
-                                    columnName = xorRD.Value
+                                    columnName = objReader.Value
 
                                     ' Hide VARIATION_ID columns
                                     If (columnName = "VARIATION_ID") OrElse (columnName.EndsWith(".VARIATION_ID")) Then
                                         hidden = True
                                     End If
 
-                                ElseIf xorRD.Name = "rs:basetable" Then
-                                    sJunk = xorRD.Value
+                                ElseIf objReader.Name = "rs:basetable" Then
+                                    sJunk = objReader.Value
 
-                                ElseIf xorRD.Name = "rs:caption" Then
+                                ElseIf objReader.Name = "rs:caption" Then
                                     ' Column's caption...
-                                    strCaption = xorRD.Value
+                                    strCaption = objReader.Value
 
-                                ElseIf xorRD.Name = "rs:columnposition" Then
+                                ElseIf objReader.Name = "rs:columnposition" Then
                                     ' Column's position...
-                                    sColPosition = xorRD.Value
+                                    sColPosition = objReader.Value
 
-                                ElseIf xorRD.Name = "rs:sorting" Then
+                                ElseIf objReader.Name = "rs:sorting" Then
 
                                     'Get the sorting attr
-                                    sortType = xorRD.Value
+                                    sortType = objReader.Value
 
-                                ElseIf xorRD.Name = "rs:hidden" AndAlso xorRD.Value = "true" Then
+                                ElseIf objReader.Name = "rs:hidden" AndAlso objReader.Value = "true" Then
                                     'Get the hidden attr
                                     hidden = True
                                 End If
@@ -234,7 +234,7 @@ Module GridFunctions
                     End If
 
                     'getting the data
-                    If xorRD.Name = "z:row" Then
+                    If objReader.Name = "z:row" Then
                         'General attributes
                         Dim sValue As String
                         ' The array is sized when the row is read, so every column must already be
@@ -245,11 +245,11 @@ Module GridFunctions
                         ' Boolean representing whether add the row or not
                         Dim _addRow As Boolean = True
 
-                        While xorRD.MoveToNextAttribute()
+                        While objReader.MoveToNextAttribute()
 
                             'Get the value
-                            sValue = xorRD.Value
-                            columnName = xorRD.Name
+                            sValue = objReader.Value
+                            columnName = objReader.Name
 
                             ' This reset runs for every attribute, so _addRow is always True when
                             ' the responsible-user check below starts.
@@ -327,7 +327,7 @@ Module GridFunctions
 
         ' Dispose the readers
         sReader.Dispose()
-        xorRD.Close()
+        objReader.Close()
 
         Return dt1
 

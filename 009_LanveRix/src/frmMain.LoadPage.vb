@@ -374,29 +374,29 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function LoadDashboardQuery(ByVal explorerBar As UltraExplorerBar, ByVal container As Control, ByVal kpi As String, ByVal queryId As String) As UltraExplorerBarGroup
         Dim queryXML As String = DrarovikEnv.Xml.QueryById(queryId)
-        Dim mWizgrid As New UltraGrid
-        container.Controls.Add(mWizgrid)
+        Dim grid As New UltraGrid
+        container.Controls.Add(grid)
         Dim group As UltraExplorerBarGroup = explorerBar.Groups.Add(kpi, gfncGetArgument(queryXML, "QUERYNAME"))
         group.Container = container
-        With mWizgrid
+        With grid
             ' Layout and painting are suspended so that styling, filling and sizing redraw once.
             ' The paired End and Resume calls below must stay matched.
             .SuspendLayout()
             .BeginUpdate()
-            StyleDashboardGrid(mWizgrid)
-            PopulateGrid(mWizgrid, gfncGetArgument(queryXML, "QUERYENTITY"), gfncGetArgument(queryXML, "XML_DATA"))
+            StyleDashboardGrid(grid)
+            PopulateGrid(grid, gfncGetArgument(queryXML, "QUERYENTITY"), gfncGetArgument(queryXML, "XML_DATA"))
             ' Cleared after filling so no row starts active.
             .ActiveRow = Nothing
-            SizeDashboardGrid(mWizgrid)
+            SizeDashboardGrid(grid)
             .EndUpdate()
             .ResumeLayout()
         End With
         ' Handlers are attached after the grid is filled and its active row cleared, so populating
         ' does not raise AfterRowActivate.
-        AddHandler mWizgrid.AfterRowActivate, AddressOf DashboardItemGrid_AfterRowActivate
-        AddHandler mWizgrid.MouseDown, AddressOf Grid_MouseDown
-        AddHandler mWizgrid.MouseMove, AddressOf Grid_MouseMove
-        AddHandler mWizgrid.MouseUp, AddressOf Grid_MouseUp
+        AddHandler grid.AfterRowActivate, AddressOf DashboardItemGrid_AfterRowActivate
+        AddHandler grid.MouseDown, AddressOf Grid_MouseDown
+        AddHandler grid.MouseMove, AddressOf Grid_MouseMove
+        AddHandler grid.MouseUp, AddressOf Grid_MouseUp
         Return group
     End Function
 
