@@ -745,6 +745,7 @@ Partial Class frmMain
         InitializeComponentPart3()
     End Sub
 
+    Friend WithEvents UltraExplorerBarContainerControl1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarContainerControl
     Friend WithEvents hrRecordUDFToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents tabKPI As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
     Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
