@@ -452,7 +452,7 @@ Partial Public Class frmMain
         If e.Button = MouseButtons.Left Then
             ' Drag mode starts only when the press lands on a data row or a group-by row, not on
             ' headers or other elements.
-            Dim ui As UIElement = CType(CType(sender, UltraGrid).DisplayLayout.UIElement, UIElement).ElementFromPoint(e.Location)
+            Dim ui As UIElement = CType(sender, UltraGrid).DisplayLayout.UIElement.ElementFromPoint(e.Location)
             If ui IsNot Nothing Then
                 If TypeOf ui.SelectableItem Is UltraGridGroupByRow OrElse TypeOf ui.SelectableItem Is UltraGridRow Then
                     gridInDragMode = True
