@@ -625,7 +625,7 @@ Partial Public Class frmMain
 
         ' Rules are applied in order after the enable-all calls, so a later call overrides the
         ' earlier state.
-        If (modulesGrid.Tag.Item("entity") = "PAYORGS") And (USER_TYPE() <> 0) Then
+        If (modulesGrid.Tag.Item("entity") = "PAYORGS") And (USER_TYPE() <> UserType.Admin) Then
             ' disabled new
             mModulesRibbon.SetRibbonGroupToolsState("modulesMaintGroup", True, {"modulesNew", "modulesEdit", "modulesDelete"})
         End If
