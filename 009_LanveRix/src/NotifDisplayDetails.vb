@@ -17,9 +17,7 @@ Public Class NotifDisplayDetails
         Dim parent_exception As Exception = CType(listitem.Tag, Exception)
         ' ParentAssembly must be set before the summary and trace are built, because both read it
         ' for codebase, name, version and build date.
-        Dim asmparent As Reflection.Assembly = Reflection.Assembly.Load(parent_exception.Source)
-        'Set the ParentAssembly property
-        ParentAssembly = asmparent
+        ParentAssembly = Reflection.Assembly.Load(parent_exception.Source)
         Me.rtxtSummary.Text = GetSummaryInfo(parent_exception)
         Me.rtxtStackTrace.Text = FullStackTrace(parent_exception)
     End Sub
