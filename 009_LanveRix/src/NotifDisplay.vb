@@ -42,8 +42,7 @@ Public Class NotifDisplay
 
             'Highlight new errors!
             If pair.Value = "NEW" Then
-                Dim newBackColor As Color = Drawing.Color.Honeydew
-                LstErrorList.Items(LstErrorList.Items.Count - 1).BackColor = newBackColor
+                LstErrorList.Items(LstErrorList.Items.Count - 1).BackColor = Drawing.Color.Honeydew
             End If
         Next
     End Sub

@@ -246,8 +246,7 @@ Partial Public Class frmMain
                     Case "hrRecordDiary"
                         ' Personnel Diary
                         If ((grid.ActiveRow.GetCellValue(cargs("primaryKey")).ToString()) = vbNullString) Then
-                            Dim lerrmsg As String = "An appropriate record has not been selected"
-                            GarraRia.HRGlobalFunctions.gsubError(lerrmsg, True)
+                            GarraRia.HRGlobalFunctions.gsubError("An appropriate record has not been selected", True)
                         Else
                             ' "entity,id"
                             drarovikEnv.Forms.LaunchVB6Form("frmMADM011", {cargs("entity"), grid.ActiveRow.GetCellValue(cargs("primaryKey")).ToString()})
