@@ -85,7 +85,7 @@ Public Class StaffData
     Next
   End Sub
 
-  Public Function GetEmloyeeDfeProgrammes(empId As String) As List(Of FEWEmployeeDfeProgramme)
+  Public Function GetEmployeeDfeProgrammes(empId As String) As List(Of FEWEmployeeDfeProgramme)
     Dim programmes As New List(Of FEWEmployeeDfeProgramme)
     Dim rs = Run("select m.*, p.DESCRIPTION from PNLFEWEMPDFEMAP m left join PNLFEWDFEPROG p on p.VARIATION_ID = m.VARIATION_ID and p.CODE_ID = m.DFE_PROG_ID where m.VARIATION_ID = ? and m.EMP_ID = ? order by m.MAP_ID", HRGlobalVariables.VARIATION_ID(), empId)
     Do While Not rs.EOF

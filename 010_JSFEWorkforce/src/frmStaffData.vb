@@ -640,7 +640,7 @@ Public Class frmStaffData
   Private Sub DisplayEmployeeDfeProgrammes()
     Dim employeeDfeProgrammes As List(Of FEWEmployeeDfeProgramme)
 
-    employeeDfeProgrammes = _StaffData.GetEmloyeeDfeProgrammes(_EmpId)
+    employeeDfeProgrammes = _StaffData.GetEmployeeDfeProgrammes(_EmpId)
 
     ' Cleared first so a reload after a removal does not duplicate entries. The items are the
     ' programme objects themselves, which the remove handler relies on.
