@@ -111,7 +111,7 @@ Partial Public Class frmConnManager
 
         ' State 0 is ADODB's closed state, so only an open connection is closed before the
         ' environment is released.
-        If mDynConn IsNot Nothing AndAlso mDynConn.State <> 0 Then
+        If mDynConn IsNot Nothing AndAlso mDynConn.State <> ADODB.ObjectStateEnum.adStateClosed Then
             mDynConn.Close()
         End If
 

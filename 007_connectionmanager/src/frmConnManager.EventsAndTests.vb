@@ -521,7 +521,7 @@ Partial Public Class frmConnManager
                 ' (adStateOpen) is closed first so the connection can be reopened. mDynConn must
                 ' already be instantiated; otherwise the exception is caught and the test reports
                 ' failure.
-                If mDynConn.State = 1 Then
+                If mDynConn.State = ADODB.ObjectStateEnum.adStateOpen Then
                     mDynConn.Close()
                 End If
 
