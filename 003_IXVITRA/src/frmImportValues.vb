@@ -134,7 +134,7 @@ Public Class frmImportValues
         If gfncFileExists(txtFile.Text) Then
             ' Only the header row is read. It is the text before the first CR LF, split on commas,
             ' so a header "A,B,C" gives three column choices.
-            Dim xlistFiles As Object = Split(Split(gfncGetFileContents(txtFile.Text), Chr(13) & Chr(10))(0), ",")
+            Dim xlistFiles As Object = Split(Split(gfncGetFileContents(txtFile.Text), vbCrLf)(0), ",")
             Dim intCtr As Integer
 
             cboEMP_REF.Items.Clear()

@@ -212,28 +212,28 @@ Partial Public Class frmAccidentRecord
         fncInjuredAddress = ""
 
         If txtadd1.Text <> "" Then
-            strAddress = strAddress & txtadd1.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd1.Text & vbCrLf
         End If
 
         If txtadd2.Text <> "" Then
-            strAddress = strAddress & txtadd2.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd2.Text & vbCrLf
         End If
 
         If txtadd3.Text <> "" Then
-            strAddress = strAddress & txtadd3.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd3.Text & vbCrLf
         End If
 
 
         If txtadd4.Text <> "" Then
-            strAddress = strAddress & txtadd4.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd4.Text & vbCrLf
         End If
 
         If txtadd5.Text <> "" Then
-            strAddress = strAddress & txtadd5.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtadd5.Text & vbCrLf
         End If
 
         If txtpcode.Text <> "" Then
-            strAddress = strAddress & txtpcode.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtpcode.Text & vbCrLf
         End If
 
         If strAddress <> "" Then
@@ -256,28 +256,28 @@ Partial Public Class frmAccidentRecord
         fncWorkAddress = ""
 
         If txtWORK_ADD_1.Text <> "" Then
-            strAddress = strAddress & txtWORK_ADD_1.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtWORK_ADD_1.Text & vbCrLf
         End If
 
         If txtWORK_ADD_2.Text <> "" Then
-            strAddress = strAddress & txtWORK_ADD_2.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtWORK_ADD_2.Text & vbCrLf
         End If
 
         If txtWORK_ADD_3.Text <> "" Then
-            strAddress = strAddress & txtWORK_ADD_3.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtWORK_ADD_3.Text & vbCrLf
         End If
 
 
         If txtWORK_ADD_4.Text <> "" Then
-            strAddress = strAddress & txtWORK_ADD_4.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtWORK_ADD_4.Text & vbCrLf
         End If
 
         If txtWORK_ADD_5.Text <> "" Then
-            strAddress = strAddress & txtWORK_ADD_5.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtWORK_ADD_5.Text & vbCrLf
         End If
 
         If txtWORK_PCODE.Text <> "" Then
-            strAddress = strAddress & txtWORK_PCODE.Text & Chr(13) & Chr(10)
+            strAddress = strAddress & txtWORK_PCODE.Text & vbCrLf
         End If
 
         If strAddress <> "" Then
