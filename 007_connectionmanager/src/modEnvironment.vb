@@ -4,7 +4,7 @@ Module modEnvironment
 
     Public Function gfncEnvironment() As Boolean
         Dim mobjConnection As ADODB.Connection
-        Dim mstrOrigWinTitle As String
+        Dim strIconBasePath As String
 
         If mstrFullString.Length > 0 Then
             mstrConnectionString = mstrFullString
@@ -21,12 +21,12 @@ Module modEnvironment
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         GarraRia.GlobalEnvironment.mobjEnvironment = CreateObject("JSEnvironment.objEnvironment")
-        mstrOrigWinTitle = String.Concat(GarraRia.DotNetFunctions.gfncGetAppSystemResourcesPath(), "module-icon")
+        strIconBasePath = String.Concat(GarraRia.DotNetFunctions.gfncGetAppSystemResourcesPath(), "module-icon")
         Dim strExtensions As String() = {".bmp", ".gif", ".jpg", ".jpeg", ".png"}
         Dim strIcon As String = String.Empty
         Dim strIconPath As String
         For Each strExtension As String In strExtensions
-            strIconPath = String.Concat(mstrOrigWinTitle, strExtension)
+            strIconPath = String.Concat(strIconBasePath, strExtension)
             If System.IO.File.Exists(strIconPath) Then
                 Exit For
             End If
