@@ -345,7 +345,6 @@ Public Class frmFloodTemplates
     ''' dropped, so the list needs at least one item.
     ''' </summary>
     Private Function fncFormatList(ByVal strList As String, ByVal strEntity As String) As String
-        Dim s As String
         Dim strFieldName As String
         Dim strLabel As String
         Dim strTemp As String = ""
@@ -359,8 +358,7 @@ Public Class frmFloodTemplates
             End If
             strTemp = strTemp & strFieldName & "=" & strLabel & ";"
         Next
-        s = strTemp.Substring(0, strTemp.Length - 1)
-        Return s
+        Return strTemp.Substring(0, strTemp.Length - 1)
 
     End Function
     ''' <summary>
@@ -1041,7 +1039,6 @@ Public Class frmFloodTemplates
 
                 ' first check for bad format
                 For Each strLine In contents
-                    strLine = strLine.ToString
                     If Not fncValidFormat(strLine) Then
                         gsubError("Invalid file format.", True)
                         Exit Sub
@@ -1053,7 +1050,6 @@ Public Class frmFloodTemplates
                 mrsRules = rsDataMnt("SELECT * FROM PNLSIRTR WHERE TEMPLATE_ID = '" & fncSQLText(txtCODE_ID.Text) & "'")
 
                 For Each strLine In contents
-                    strLine = strLine.ToString
                     strLine = Trim(strLine)
                     If strLine <> "" Then
                         ' Only the whole line is trimmed: "M , Male" gives "M " and " Male".

@@ -270,7 +270,6 @@ Public Class frmGlobalFloodRun
 
                         ' Note-based rules are mapped only after every query-based rule has run.
                         For Each strResultItemTemp In varSearchCriteriaItems
-                            strResultItemTemp = strResultItemTemp.ToString
 
                             ' Empty entries are skipped, so templates without a note add no work
                             ' here.

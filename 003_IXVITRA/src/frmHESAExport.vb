@@ -453,7 +453,7 @@ Public Class frmHESAExport
 				' leaves it 0, which matches no line, so "Contract" is returned. The contract id
 				' is read from characters 24–43.
 				If lonCount = lonRecordId Then
-					strRtn = Mid(CStr(strLine), 24, 20)
+					strRtn = Mid(strLine, 24, 20)
 					strRtn = Trim(strRtn)
 					Dim strSeqId As String = fncContSeqId(strEmpId, strRtn)
 					' When no single sequence is found, the contract id read from the line is

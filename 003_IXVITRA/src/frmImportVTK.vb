@@ -31,11 +31,11 @@ Public Class frmImportVTK
 
         ' Toolkit paths are stored encrypted; argument values are stored as plain text.
         SetKeyValue("Software\Agresso HESA\ToolKit", "Person", GarraRia.HRCryptoFunctions.EncryptSettings(txtPersonToolkit.Text), Microsoft.Win32.RegistryValueKind.String)
-        SetKeyValue("Software\Agresso HESA\ToolKit", "PersonArgs", txtPersonArgs.Text.ToString, Microsoft.Win32.RegistryValueKind.String)
+        SetKeyValue("Software\Agresso HESA\ToolKit", "PersonArgs", txtPersonArgs.Text, Microsoft.Win32.RegistryValueKind.String)
         SetKeyValue("Software\Agresso HESA\ToolKit", "Contract", GarraRia.HRCryptoFunctions.EncryptSettings(txtContractToolkit.Text), Microsoft.Win32.RegistryValueKind.String)
-        SetKeyValue("Software\Agresso HESA\ToolKit", "ContractArgs", txtContractArgs.Text.ToString, Microsoft.Win32.RegistryValueKind.String)
+        SetKeyValue("Software\Agresso HESA\ToolKit", "ContractArgs", txtContractArgs.Text, Microsoft.Win32.RegistryValueKind.String)
         SetKeyValue("Software\Agresso HESA\ToolKit", "Grade", GarraRia.HRCryptoFunctions.EncryptSettings(txtGradeToolkit.Text), Microsoft.Win32.RegistryValueKind.String)
-        SetKeyValue("Software\Agresso HESA\ToolKit", "GradeArgs", txtGradeArgs.Text.ToString, Microsoft.Win32.RegistryValueKind.String)
+        SetKeyValue("Software\Agresso HESA\ToolKit", "GradeArgs", txtGradeArgs.Text, Microsoft.Win32.RegistryValueKind.String)
 
     End Sub
     Private Sub subActivate()

@@ -16,8 +16,7 @@ Partial Public Class frmConnManager
         If GlobalEnvironment.mobjEnvironment IsNot Nothing Then
             Dim iconfile As String = gfncGetResource("form-icon.ico", "")
             If gfncFileExists(iconfile) Then
-                Dim ic As Icon = New Icon(iconfile)
-                Me.Icon = ic
+                Me.Icon = New Icon(iconfile)
             End If
         End If
 

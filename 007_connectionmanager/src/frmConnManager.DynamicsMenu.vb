@@ -135,7 +135,7 @@ Partial Public Class frmConnManager
                                             nav1.MoveToFirstChild()
                                             Do
                                                 If nav1.Name = "JanusLayout" Then
-                                                    subAddFormsToGPMenu(objModuleStruct.Name.ToString, objFile)
+                                                    subAddFormsToGPMenu(objModuleStruct.Name, objFile)
                                                 End If
                                             Loop Until nav1.MoveToNext = False
                                         End If

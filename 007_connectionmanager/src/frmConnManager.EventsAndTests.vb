@@ -132,7 +132,7 @@ Partial Public Class frmConnManager
 
         ' The file check is skipped when the program runs from a path containing "Drarovik". The
         ' parameters above are saved before the warning, whatever the check finds.
-        If (Not System.Windows.Forms.Application.StartupPath.ToString.Contains("Drarovik")) Then
+        If (Not System.Windows.Forms.Application.StartupPath.Contains("Drarovik")) Then
             If gfncFileExists(mstrSOFTWARECALL) = False Then
                 MsgBox("Warning: DTT Software Call program cannot be found." + vbCrLf + "The value will still be saved but may cause unexpected issues.", MsgBoxStyle.OkOnly, "Warning")
             End If

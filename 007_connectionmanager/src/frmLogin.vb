@@ -81,7 +81,7 @@ Public Class frmLogin
     End Sub
 
     Private Sub frmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If Application.StartupPath.ToString.Contains("Drarovik") Then
+        If Application.StartupPath.Contains("Drarovik") Then
             SetPictureBoxFromResource(Me.picLogo, "DrarovikLogo.bmp")
         Else
             SetPictureBoxFromResource(Me.picLogo, "GALNENIALogo.bmp")

@@ -83,7 +83,7 @@ Module modApp
         Try
             Reflection.Assembly.Load("GarraRia")
         Catch ex As Exception
-            If Not Application.StartupPath.ToString.Contains("Drarovik") Then
+            If Not Application.StartupPath.Contains("Drarovik") Then
                 MsgBox(My.Application.Info.Title & " needs to be run in the Drarovik systems directory.", MsgBoxStyle.OkOnly, "Drarovik HR Applications")
             Else
                 MsgBox(My.Application.Info.Title & " needs to be run in the PSPeople systems directory.", MsgBoxStyle.OkOnly, "PSPeople Application")
