@@ -10,12 +10,12 @@ Public Class frmBrowserView
         Me.Show()
     End Sub
     Private Sub cmdTemplateLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTemplateLookup.Click
-        Dim mstrValue As String
+        Dim strPreviousTemplateId As String
 
         Try
 
             ' Saved before the lookup so a changed selection can be detected afterwards.
-            mstrValue = CStr(txtQUERY_ID.Tag)
+            strPreviousTemplateId = CStr(txtQUERY_ID.Tag)
 
             With New frmTemplateLookup
                 .GetArguments(txtQUERY_ID, Nothing, Nothing)
@@ -24,7 +24,7 @@ Public Class frmBrowserView
 
             ' Reload only when the lookup changed the Tag to a non-empty value, so cancelling or
             ' re-picking the same template keeps the current grid.
-            If (mstrValue <> CStr(txtQUERY_ID.Tag) And CStr(txtQUERY_ID.Tag) <> "") Then
+            If (strPreviousTemplateId <> CStr(txtQUERY_ID.Tag) And CStr(txtQUERY_ID.Tag) <> "") Then
                 If CStr(txtQUERY_ID.Tag) <> "" Then
                     cmdRefresh_Click(Nothing, Nothing)
                 End If
@@ -44,8 +44,8 @@ Public Class frmBrowserView
 
         Dim dtDataSet As New DataSet()
         Dim dsResult As New Object
-        Dim lngTemplatepId As Long
-        Dim miptInput As Object
+        Dim lngTemplateId As Long
+        Dim objInput As Object
         Dim objMetaDataDef As Object
         Dim objScPr As Object
         Dim objSorProp As Object
@@ -56,7 +56,7 @@ Public Class frmBrowserView
         Dim colAssignValue As Object
         Dim listIndex As Integer
         Dim list As Object
-        Dim miptInputResult As Object
+        Dim objInputResult As Object
         Dim objSearchCriteriaRes As Object
         Dim vnt As Object
 
@@ -64,20 +64,20 @@ Public Class frmBrowserView
         If Len(txtQUERY_ID.Tag) = 0 Then Exit Sub
         If IsNumeric(txtQUERY_ID.Tag) = False Then Exit Sub
 
-        lngTemplatepId = CLng(txtQUERY_ID.Tag)
+        lngTemplateId = CLng(txtQUERY_ID.Tag)
 
         Try
             Cursor.Current = Cursors.WaitCursor
 
             '*****  This section is needed to get the default values for restrictionVariable that is defined in the Template
-            vnt = mobjWebService.GetSearchCriteria(lngTemplatepId, True, mobjWSCredentials)
+            vnt = mobjWebService.GetSearchCriteria(lngTemplateId, True, mobjWSCredentials)
 
             ' TemplateId and criteria are overwritten before every call, so no earlier template's
             ' settings carry over.
-            miptInput = mobjInputForTemplateResult
-            miptInput.TemplateId = lngTemplatepId
-            miptInput.SearchCriteriaPropertiesList = vnt.SearchCriteriaPropertiesList
-            objSearchCriteriaRes = mobjWebService.GetTemplateResultAsDataSet(miptInput, mobjWSCredentials).TemplateResult
+            objInput = mobjInputForTemplateResult
+            objInput.TemplateId = lngTemplateId
+            objInput.SearchCriteriaPropertiesList = vnt.SearchCriteriaPropertiesList
+            objSearchCriteriaRes = mobjWebService.GetTemplateResultAsDataSet(objInput, mobjWSCredentials).TemplateResult
 
             '*****
 

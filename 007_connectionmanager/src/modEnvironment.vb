@@ -3,7 +3,7 @@ Option Explicit On
 Module modEnvironment
 
     Public Function gfncEnvironment() As Boolean
-        Dim mobjConnection As ADODB.Connection
+        Dim objConnection As ADODB.Connection
         Dim strIconBasePath As String
 
         If mstrFullString.Length > 0 Then
@@ -12,11 +12,11 @@ Module modEnvironment
             mstrConnectionString = gfncBuildConnection(mstrDBType, mstrDB, mstrServer, mstrUser, mstrPassword)
         End If
 
-        mobjConnection = New ADODB.Connection
+        objConnection = New ADODB.Connection
         On Error GoTo DataError_Handler
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        mobjConnection.Open(mstrConnectionString)
-        mobjConnection.Close()
+        objConnection.Open(mstrConnectionString)
+        objConnection.Close()
         gfncEnvironment = True
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
@@ -50,16 +50,16 @@ Module modEnvironment
 
         ''''' Dynamics SL connection tests
         If mstrDYN_DB_1 <> String.Empty And mstrDYN_SERVER_1 <> String.Empty And mstrDYN_USER_1 <> String.Empty Then
-            Dim mstrDYNConnectionString As String
+            Dim strDYNConnectionString As String
 
             If mstrDYNFullString.Length > 0 Then
-                mstrDYNConnectionString = mstrDYNFullString
+                strDYNConnectionString = mstrDYNFullString
             Else
-                mstrDYNConnectionString = gfncBuildConnection(connection_manager.modApp.DBType.SQL_7, mstrDYN_DB_1, mstrDYN_SERVER_1, mstrDYN_USER_1, mstrDYN_PASSWORD_1)
+                strDYNConnectionString = gfncBuildConnection(connection_manager.modApp.DBType.SQL_7, mstrDYN_DB_1, mstrDYN_SERVER_1, mstrDYN_USER_1, mstrDYN_PASSWORD_1)
             End If
 
-            If Not fncTestDynamicsConnection(mstrDYNConnectionString) Then
-                GarraRia.GlobalEnvironment.mobjEnvironment.ConnectionDYNAMICS(mstrDYNConnectionString, True)
+            If Not fncTestDynamicsConnection(strDYNConnectionString) Then
+                GarraRia.GlobalEnvironment.mobjEnvironment.ConnectionDYNAMICS(strDYNConnectionString, True)
             End If
         End If
 
