@@ -114,7 +114,7 @@ Module modApp
         '************* Warning - this is set-up to work for the Civil Service templates - the program will need to be able to cope with other templates *******
 
         Dim objDataSet As New DataSet
-        Dim objFiscalCalendar As DataTable = Nothing
+        Dim objSynchronisationTable As DataTable = Nothing
         Dim lngTemplateId As Long
         Dim lngEmpReferenceCol As Integer = -1
         Dim lngHesaIdCol As Integer = -1
@@ -156,10 +156,10 @@ Module modApp
 
             If bolADM Then
 
-                ' If the enquiry fails, objFiscalCalendar stays Nothing. The column scan then
+                ' If the enquiry fails, objSynchronisationTable stays Nothing. The column scan then
                 ' throws, and the Catch reports the message with a False result.
                 If gfncEnquiryDataSet(gfncNoteText(strTemplate), objDataSet) Then
-                    objFiscalCalendar = objDataSet.Tables(0)
+                    objSynchronisationTable = objDataSet.Tables(0)
                 End If
 
             Else
@@ -174,10 +174,9 @@ Module modApp
                     .SearchCriteriaPropertiesList = searchCriteria.SearchCriteriaPropertiesList
                 End With
 
-                Dim x = New Object()
                 ' Only the first table of the template result is read.
                 objDataSet = mobjWebService.GetTemplateResultAsDataSet(mobjInputForTemplateResult, mobjWSCredentials).TemplateResult
-                objFiscalCalendar = objDataSet.Tables(0)
+                objSynchronisationTable = objDataSet.Tables(0)
 
             End If
 
@@ -190,13 +189,13 @@ Module modApp
 
             End If
 
-            Dim objSpy As Object = New Object()
+            Dim objHESAPerson As Object = New Object()
             Dim bolOpen As Boolean = False
             ' PNLEMPHESAP rows are created through this object only when it opened. Otherwise only
             ' the direct updates below reach that table.
-            bolOpen = gfncOpenClass("PNLEMPHESAP", objSpy)
+            bolOpen = gfncOpenClass("PNLEMPHESAP", objHESAPerson)
 
-            With objFiscalCalendar
+            With objSynchronisationTable
 
                 Dim index As Integer
                 For index = 0 To .Columns.Count - 1
@@ -218,7 +217,7 @@ Module modApp
                 End If
 
                 'going through hesa load table row by row
-                For Each objRow As DataRow In objFiscalCalendar.Rows
+                For Each objRow As DataRow In objSynchronisationTable.Rows
 
                     Dim bolAddCol As Boolean = True
                     Dim strEmpRef As String = Trim$(String.Empty & objRow.ItemArray(lngEmpReferenceCol).ToString)
@@ -281,7 +280,7 @@ Module modApp
 
                             ' This creates the PERSON record for this one employee, using the
                             ' argument list built above.
-                            objSpy.CreateEmpty(strVariables)
+                            objHESAPerson.CreateEmpty(strVariables)
 
 
                         End If
@@ -376,7 +375,7 @@ Module modApp
 
 
                 'Have to set object to nothing otherwise vb will not release object from memory.
-                objSpy = Nothing
+                objHESAPerson = Nothing
 
             End With
 
