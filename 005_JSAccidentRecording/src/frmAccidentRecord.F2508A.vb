@@ -10,44 +10,44 @@ Partial Public Class frmAccidentRecord
 #End Region
 
     Private Sub subF2508ADoc()
-        Dim objSeciton2 As Object
-        Dim strPDFDoc As Object
+        Dim objInstance As Object
+        Dim objPDF As Object
         Dim strValue As String
 
-        If gfncOpenClass("HRADOBE", objSeciton2) Then
+        If gfncOpenClass("HRADOBE", objInstance) Then
 
             ' The template path is fixed. If the document cannot be opened, every field step below
             ' is skipped.
-            If objSeciton2.gfncGetPDFDoc(strPDFDoc, "C:\F2508a.pdf", "QLx Accident Reporting") = True Then
-                With objSeciton2
+            If objInstance.gfncGetPDFDoc(objPDF, "C:\F2508a.pdf", "QLx Accident Reporting") = True Then
+                With objInstance
 
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(txtreported_by, True), txtreported_by.Text)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(txtreported_by, True), txtreported_by.Text)
 
                     'Employee Position 
                     strValue = gfncGetDataItem("PNLEMPMST", txtREPORTED_EMP_ID.Text, "JOB_ID", "")
                     ' Two-step lookup: the reporter's JOB_ID from the employee master, then that
                     ' job's description.
                     strValue = gfncGetDataItem("PNLJOB", strValue, "DESCRIPTION", "")
-                    .gfncOutputSinglePDFField(strPDFDoc, "part a q2", strValue)
+                    .gfncOutputSinglePDFField(objPDF, "part a q2", strValue)
 
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(txtTEL_NO, True), txtTEL_NO.Text)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(txtTEL_NO, True), txtTEL_NO.Text)
 
                     ' Company name and Address    
-                    .gfncOutputSinglePDFField(strPDFDoc, "part a q4", COMPANY_NAME("", ""))
-                    .gfncOutputSinglePDFField(strPDFDoc, "part a q5", fncOrgAddress)
+                    .gfncOutputSinglePDFField(objPDF, "part a q4", COMPANY_NAME("", ""))
+                    .gfncOutputSinglePDFField(objPDF, "part a q5", fncOrgAddress)
 
                     'Work Address
                     If mstrWORK_ADD_ID <> "" Then
                         ' Without a work address id, part a q6 is never written.
-                        .gfncOutputSinglePDFField(strPDFDoc, "part a q6", fncWorkAddress)
+                        .gfncOutputSinglePDFField(objPDF, "part a q6", fncWorkAddress)
                     End If
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(txtALT_BUS_TYPE, True), txtALT_BUS_TYPE.Text)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(txtALT_BUS_TYPE, True), txtALT_BUS_TYPE.Text)
 
                     'Name of the injured
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(txtNAME, True), txtNAME.Text)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(txtNAME, True), txtNAME.Text)
 
                     'Date of birth
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(dtpDATE_BIRTH, True), Format(dtpDATE_BIRTH.Text, "DD/MM/YYYY"))
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(dtpDATE_BIRTH, True), Format(dtpDATE_BIRTH.Text, "DD/MM/YYYY"))
 
                     'Employee Position
                     If cboWHO_ID.SelectedValue = "E" Then
@@ -55,36 +55,36 @@ Partial Public Class frmAccidentRecord
                         ' position blank.
                         strValue = gfncGetDataItem("PNLEMPMST", txtEMP_ID.Text, "JOB_ID", "")
                         strValue = gfncGetDataItem("PNLJOB", strValue, "DESCRIPTION", "")
-                        .gfncOutputSinglePDFField(strPDFDoc, "part b q3", strValue)
+                        .gfncOutputSinglePDFField(objPDF, "part b q3", strValue)
                     End If
 
                     ' The sex is written in lower case.
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(ddlSEX_ID, True), LCase(ddlSEX_ID.Text))
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(ddlSEX_ID, True), LCase(ddlSEX_ID.Text))
                     ' Part b q5 gets the wording from fncEmpTypeCheckCode, not the raw combo code.
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(ddlEMP_TYPE, True), fncEmpTypeCheckCode)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(ddlEMP_TYPE, True), fncEmpTypeCheckCode)
 
                     'Type of Illness 
                     strValue = gfncGetDataItem("PNLRIDDOR", txtDIS_ID.Text, "DESCRIPTION", "")
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(txtDIS_ID, True), strValue)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(txtDIS_ID, True), strValue)
 
-                    .gfncOutputSinglePDFField(strPDFDoc, fncRIDDORMap(dtpDIS_DATE_DIAG, True), dtpDIS_DATE_DIAG.Text)
+                    .gfncOutputSinglePDFField(objPDF, fncRIDDORMap(dtpDIS_DATE_DIAG, True), dtpDIS_DATE_DIAG.Text)
 
                     'Address of Doctor
-                    .gfncOutputSinglePDFField(strPDFDoc, "part c q3", fncDocAddress)
+                    .gfncOutputSinglePDFField(objPDF, "part c q3", fncDocAddress)
 
                     ' Part d is filled from the note linked by mstrDIS_NOTE_ID.
-                    .gfncOutputSinglePDFField(strPDFDoc, "part d", gfncNoteText(mstrDIS_NOTE_ID))
+                    .gfncOutputSinglePDFField(objPDF, "part d", gfncNoteText(mstrDIS_NOTE_ID))
 
                     'Date & Signature
-                    .gfncOutputSinglePDFField(strPDFDoc, "part e date", Now.ToShortDateString)
+                    .gfncOutputSinglePDFField(objPDF, "part e date", Now.ToShortDateString)
                     ' Signs with the name of the current user, not the reporter.
-                    .gfncOutputSinglePDFField(strPDFDoc, "part e signature", USER_NAME(USER_ID))
+                    .gfncOutputSinglePDFField(objPDF, "part e signature", USER_NAME(USER_ID))
 
                 End With
 
             End If
 
-            strPDFDoc = Nothing
+            objPDF = Nothing
 
         End If
 
