@@ -146,11 +146,9 @@ Partial Public Class frmAccidentRecord
 
 
     Private Sub subPopulateDDLs()
-        Dim Temp As Object
         ' The "E" and "V" codes built here are the values AmendRecord and gexWitness_Click compare
         ' against.
-        Temp = gfncCreateArray("E=Employee;V=Visitor", ";")
-        gsubPopulateDDLFromArray(cboWHO_ID, Temp, True, False, "")
+        gsubPopulateDDLFromArray(cboWHO_ID, gfncCreateArray("E=Employee;V=Visitor", ";"), True, False, "")
         ' Every list is filled with Mode passed through, so the same list can be filled
         ' differently depending on the form's mode.
         gsubPopulateDDL(cboPROCESS_ID, "PNLACCPRO", "", True, True, "", Mode)
@@ -286,7 +284,6 @@ Partial Public Class frmAccidentRecord
     Private Sub subAddItem()
         Dim intCount As Integer
         Dim blnFound As Boolean
-        Dim T As String
         Dim strLabel As String
 
         If lstBODY_PART_ID.Items.Count > 0 Then
@@ -310,8 +307,7 @@ Partial Public Class frmAccidentRecord
         ' An empty label means nothing is chosen in the combo, which is reported as an error and
         ' nothing is added.
         If strLabel = String.Empty Then
-            T = "No body part has been selected"
-            gsubError(T, True)
+            gsubError("No body part has been selected", True)
             Exit Sub
         End If
         ' The DataSource is cleared and then set again after the Add, so the list is rebound and
