@@ -569,20 +569,20 @@ Module modApp
     Private Sub subCreatePNLEMPMSTXRecord(ByVal strEMP_ID As String)
         'Create PNLEMPMSTX record, so we can write SIR extra fields, correct data entry mistakes
         Dim strSQL As String = "SELECT * FROM PNLEMPMSTX WHERE VARIATION_ID = '" & VARIATION_ID() & "' AND EMP_ID = '" & strEMP_ID & "'"
-        Dim rsPNLEMMSTX As ADODB.Recordset
-        rsPNLEMMSTX = New ADODB.Recordset
-        rsPNLEMMSTX.CursorLocation = ADODB.CursorLocationEnum.adUseClient
-        rsPNLEMMSTX = rsDataMnt(strSQL, "")
+        Dim rsPNLEMPMSTX As ADODB.Recordset
+        rsPNLEMPMSTX = New ADODB.Recordset
+        rsPNLEMPMSTX.CursorLocation = ADODB.CursorLocationEnum.adUseClient
+        rsPNLEMPMSTX = rsDataMnt(strSQL, "")
         ' An existing row is reused. Whether found or added, SUBMIT_SIR_RETURN is set to "Y".
-        If rsPNLEMMSTX.EOF Then
-            rsPNLEMMSTX.AddNew()
+        If rsPNLEMPMSTX.EOF Then
+            rsPNLEMPMSTX.AddNew()
         End If
-        rsPNLEMMSTX.Fields("EMP_ID").Value = strEMP_ID
-        rsPNLEMMSTX.Fields("VARIATION_ID").Value = VARIATION_ID()
-        rsPNLEMMSTX.Fields("SUBMIT_SIR_RETURN").Value = "Y"
-        rsPNLEMMSTX.Update()
+        rsPNLEMPMSTX.Fields("EMP_ID").Value = strEMP_ID
+        rsPNLEMPMSTX.Fields("VARIATION_ID").Value = VARIATION_ID()
+        rsPNLEMPMSTX.Fields("SUBMIT_SIR_RETURN").Value = "Y"
+        rsPNLEMPMSTX.Update()
 
-        gsubCloseRecordSet(rsPNLEMMSTX)
+        gsubCloseRecordSet(rsPNLEMPMSTX)
 
     End Sub
 
