@@ -279,7 +279,7 @@ Partial Public Class frmConnManager
             ' ids keep rising within a run.
             rsScbTemp.Fields("ScbNodeId").Value = fncNextNodeId()
             rsScbTemp.Fields("ScbParentNodeID").Value = strParentNode
-            rsScbTemp.Fields("ScbShortcutType").Value = ScbSortcutType.LocalFile
+            rsScbTemp.Fields("ScbShortcutType").Value = ScbShortcutType.LocalFile
             rsScbTemp.Fields("ScbSubType").Value = "0"
             rsScbTemp.Fields("ScbDisplayName").Value = strFormName
             rsScbTemp.Fields("ScbShortcutKey").Value = "0"
@@ -451,7 +451,7 @@ Partial Public Class frmConnManager
             rsScbTemp.Fields("ScbOwnerID").Value = mstrUserId
             rsScbTemp.Fields("ScbNodeId").Value = fncNextNodeId()
             rsScbTemp.Fields("ScbParentNodeID").Value = mstrScbParentNodeId
-            rsScbTemp.Fields("ScbShortcutType").Value = ScbSortcutType.MenuFolder
+            rsScbTemp.Fields("ScbShortcutType").Value = ScbShortcutType.MenuFolder
             rsScbTemp.Fields("ScbSubType").Value = "0"
             rsScbTemp.Fields("ScbDisplayName").Value = strMenuTag
             rsScbTemp.Fields("ScbShortcutKey").Value = "0"
@@ -487,7 +487,7 @@ Partial Public Class frmConnManager
             rsScbTemp.Fields("ScbOwnerID").Value = mstrUserId
             rsScbTemp.Fields("ScbNodeId").Value = fncNextNodeId()
             rsScbTemp.Fields("ScbParentNodeID").Value = mstrModuleParentNodeId
-            rsScbTemp.Fields("ScbShortcutType").Value = ScbSortcutType.MenuFolder
+            rsScbTemp.Fields("ScbShortcutType").Value = ScbShortcutType.MenuFolder
             rsScbTemp.Fields("ScbSubType").Value = "0"
             rsScbTemp.Fields("ScbDisplayName").Value = strMenuTag
             rsScbTemp.Fields("ScbShortcutKey").Value = "0"

@@ -30,7 +30,7 @@ Partial Public Class frmConnManager
     ''' The values are explicit and not contiguous, and none is 0, so an unassigned variable of this
     ''' type matches no member.
     ''' </summary>
-    Private Enum ScbSortcutType
+    Private Enum ScbShortcutType
         LocalFile = 1
         MenuFolder = 4
         WebAddress = 5
