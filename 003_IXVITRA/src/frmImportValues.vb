@@ -134,15 +134,15 @@ Public Class frmImportValues
         If gfncFileExists(txtFile.Text) Then
             ' Only the header row is read. It is the text before the first CR LF, split on commas,
             ' so a header "A,B,C" gives three column choices.
-            Dim xlistFiles As Object = Split(Split(gfncGetFileContents(txtFile.Text), vbCrLf)(0), ",")
+            Dim aryColumns As Object = Split(Split(gfncGetFileContents(txtFile.Text), vbCrLf)(0), ",")
             Dim intCtr As Integer
 
             cboEMP_REF.Items.Clear()
             cboCON_REF.Items.Clear()
 
-            For intCtr = 0 To UBound(xlistFiles)
-                cboEMP_REF.Items.Add(xlistFiles(intCtr))
-                cboCON_REF.Items.Add(xlistFiles(intCtr))
+            For intCtr = 0 To UBound(aryColumns)
+                cboEMP_REF.Items.Add(aryColumns(intCtr))
+                cboCON_REF.Items.Add(aryColumns(intCtr))
             Next
 
         End If
