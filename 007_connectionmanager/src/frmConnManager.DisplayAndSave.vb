@@ -16,8 +16,7 @@ Partial Public Class frmConnManager
         If GlobalEnvironment.mobjEnvironment IsNot Nothing Then
             Dim iconfile As String = gfncGetResource("form-icon.ico", "")
             If gfncFileExists(iconfile) Then
-                Dim ic As Icon = New Icon(iconfile)
-                Me.Icon = ic
+                Me.Icon = New Icon(iconfile)
             End If
         End If
 
@@ -111,7 +110,7 @@ Partial Public Class frmConnManager
 
         ' State 0 is ADODB's closed state, so only an open connection is closed before the
         ' environment is released.
-        If mDynConn IsNot Nothing AndAlso mDynConn.State <> 0 Then
+        If mDynConn IsNot Nothing AndAlso mDynConn.State <> ADODB.ObjectStateEnum.adStateClosed Then
             mDynConn.Close()
         End If
 
