@@ -2,7 +2,6 @@ using System;
 using System.Collections;
 using System.IO;
 using System.Text;
-using System.Web.UI.WebControls;
 using Newtonsoft.Json;
 using log4net;
 using RecAndPortWs.Helpers;
@@ -119,15 +118,10 @@ namespace RecAndPortWs.Business
                 //Loop through actual data fields and add to the json...
                 try
                 {
+                    // The loop covers only the group taken by the outer loop.
                     for (var l = i; l <= i; l++)
                     {
-                        var rsltTable = new Table();
                         var actualSectionName = "GROUP_" + (l.ToString().PadLeft(2, '0'));
-                        var sectionHeading = XmlReader.GetElementValue(formDefinition, actualSectionName);
-                        // This checks elementName, the heading of the group taken by the outer
-                        // loop, not sectionHeading. The loop covers only that group.
-                        if (elementName == string.Empty && l > 1)
-                            break;
 
                         //Loops to get all features in GROUP fields
                         for (var x = 1; x <= 99; x++)
