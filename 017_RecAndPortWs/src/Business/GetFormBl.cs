@@ -11,7 +11,6 @@ using System.IO;
 using System.Linq;
 using System.Text;
 using System.Text.RegularExpressions;
-using System.Web.UI.WebControls;
 
 namespace RecAndPortWs.Business
 {
@@ -400,7 +399,6 @@ namespace RecAndPortWs.Business
 
                 for (groupNo = 1; groupNo <= 99; groupNo++)
                 {
-                    Table table = new Table();
                     string groupTitle = "GROUP_" + groupNo.ToString().PadLeft(2, '0');
                     string groupSubTitle = XmlReader.GetElementValue(capFormat, groupTitle);
 
@@ -648,7 +646,6 @@ namespace RecAndPortWs.Business
                 {
                     StringBuilder sb2 = new StringBuilder();
                     StringWriter sw2 = new StringWriter(sb2);
-                    var sw3 = new JsonTextWriter(sw2);
                     var innerWriter = new JsonTextWriter(sw2);
 
                     foreach (var lf in resultLinkedFields)
