@@ -320,7 +320,7 @@ namespace RecAndPortWs
                 }
                 else if (headers["oauth_token"] != null)
                 {
-                    token = (string)headers["oauth_token"];
+                    token = headers["oauth_token"];
                     tokenType = "Oauth ";
                 }
                 result = "{\"" + tokenType + "Token\":\"" + token + "\"}";

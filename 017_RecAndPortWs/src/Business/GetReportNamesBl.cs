@@ -113,7 +113,7 @@ namespace RecAndPortWs.Business
 					jsonResponse = "Unauthorised";
 				}
 			} catch (System.Exception ex) {
-				Logger.Error("GetReportNames BL Error = " + ex.Message + " " + ex.StackTrace.ToString());
+				Logger.Error("GetReportNames BL Error = " + ex.Message + " " + ex.StackTrace);
 			}
 			Logger.Debug("JSON returned: " + jsonResponse);
 			

@@ -89,7 +89,7 @@ namespace RecAndPortWs.Business
             }
             catch (Exception ex)
             {
-                Logger.Error("Error: " + ex.Message.ToString());
+                Logger.Error("Error: " + ex.Message);
             }
 
         }

@@ -87,8 +87,8 @@ namespace RecAndPortWs.Business {
             if (!string.IsNullOrEmpty(config))
             {
 #pragma warning disable S2589 // Boolean expressions should not be gratuitous
-                ExtendedQueryEnabled = config.ToString().ToLower().Substring(0, 1) == "y" ||
-                                       config.ToString().ToLower().Substring(0, 1) == "t";
+                ExtendedQueryEnabled = config.ToLower().Substring(0, 1) == "y" ||
+                                       config.ToLower().Substring(0, 1) == "t";
 #pragma warning restore S2589 // Boolean expressions should not be gratuitous
             }
 

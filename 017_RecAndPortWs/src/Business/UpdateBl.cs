@@ -226,8 +226,8 @@ namespace RecAndPortWs.Business
             if (!string.IsNullOrEmpty(config))
             {
 #pragma warning disable S2589 // Boolean expressions should not be gratuitous
-                ExtendedUpdateEnabled = config.ToString().ToLower().Substring(0, 1) == "y" ||
-                                        config.ToString().ToLower().Substring(0, 1) == "t";
+                ExtendedUpdateEnabled = config.ToLower().Substring(0, 1) == "y" ||
+                                        config.ToLower().Substring(0, 1) == "t";
 #pragma warning restore S2589 // Boolean expressions should not be gratuitous
             }
             Logger.Debug("ExtendedUpdate enabled: " + (ExtendedUpdateEnabled ? "Yes" : "no"));

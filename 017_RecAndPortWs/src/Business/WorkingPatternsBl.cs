@@ -87,9 +87,9 @@ namespace RecAndPortWs.Business
             var strPortalLock = XmlReader.GetElement(jsonXML, "PORTAL_LOCK");
             var strAS_KnownAs = XmlReader.GetElement(jsonXML, "AS_KNOWNAS");
             var xmlJSON = XmlReader.GetElement(jsonXML, "XML_DATA");
-            Logger.Debug("XML data = " + xmlJSON.ToString());
+            Logger.Debug("XML data = " + xmlJSON);
             jsonResult = JsonWriter.ConvertADOXMLToJSON("PNLCAT", "", "", xmlJSON, "");
-            Logger.Debug("jsonResult = " + jsonResult.ToString());
+            Logger.Debug("jsonResult = " + jsonResult);
 
             var stringWriter = new StringBuilder();
 
@@ -129,7 +129,7 @@ namespace RecAndPortWs.Business
                 var strJsonResult = "\"PORTAL_LOCK\":\"" + strPortalLock + "\"";
                 result = result + "," + strJsonResult + "}";
 
-                Logger.Debug("json with portal lock: " + result.ToString());
+                Logger.Debug("json with portal lock: " + result);
             }
 
             // AS_KNOWNAS is added only for the "AS" role and only when it is not empty.
@@ -141,7 +141,7 @@ namespace RecAndPortWs.Business
                 var strJsonResult = "\"AS_KNOWNAS\":\"" + strAS_KnownAs + "\"";
                 result = result + "," + strJsonResult + "}";
 
-                Logger.Debug("json with AS_KNOWNAS: " + result.ToString());
+                Logger.Debug("json with AS_KNOWNAS: " + result);
 
             }
 

@@ -129,7 +129,7 @@ namespace RecAndPortWs.Helpers
                             }
                             catch (Exception e)
                             {
-                                Logger.Error("Exception has occured at Convert Repeating Section To DrarovikXML: " + e.Message.ToString());
+                                Logger.Error("Exception has occured at Convert Repeating Section To DrarovikXML: " + e.Message);
                             }
                         }
 
@@ -183,7 +183,7 @@ namespace RecAndPortWs.Helpers
                             }
                             catch (Exception e)
                             {
-                                Logger.Debug("ERROR = " + e.Message.ToString());
+                                Logger.Debug("ERROR = " + e.Message);
                             }
                         }
 

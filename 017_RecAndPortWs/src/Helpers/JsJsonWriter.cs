@@ -368,7 +368,7 @@ namespace RecAndPortWs.Helpers
                                         writer.WritePropertyName(strColName);
                                         if (dictColumnDataTypes.ContainsKey(strColName))
                                         {
-                                            switch (dictColumnDataTypes[strColName].ToString())
+                                            switch (dictColumnDataTypes[strColName])
                                             {
                                                 case "date":
                                                 case "time":

@@ -162,7 +162,7 @@ namespace RecAndPortWs.Helpers
                 var xdoc = XDocument.Load(sr);
                 foreach (var element in xdoc.Root.Elements())
                 {
-                    fieldsToReturn.Add((element.Name.ToString(), element.Value.ToString()));
+                    fieldsToReturn.Add((element.Name.ToString(), element.Value));
                 }
             }
 
