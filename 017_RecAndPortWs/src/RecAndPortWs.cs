@@ -309,8 +309,7 @@ namespace RecAndPortWs
             var result = "{\"Error\":\"No headers detected\"}";
             var token = "No token detected";
             var tokenType = "";
-            var headers = new NameValueCollection();
-            headers = WebOperationContext.Current.IncomingRequest.Headers;
+            NameValueCollection headers = WebOperationContext.Current.IncomingRequest.Headers;
             if (headers != null && headers.Count > 0)
             {
                 if (headers["Authorization"] != null)

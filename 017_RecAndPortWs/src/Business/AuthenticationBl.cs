@@ -138,8 +138,7 @@ namespace RecAndPortWs.Business
             bool result = false;
             emailAddress = string.Empty;
 
-            NameValueCollection _headers = new NameValueCollection();
-            _headers = WebOperationContext.Current.IncomingRequest.Headers;
+            NameValueCollection _headers = WebOperationContext.Current.IncomingRequest.Headers;
             if (_headers != null && _headers.Count > 0)
             {
                 var email = _headers["oauth_email"];
@@ -202,9 +201,6 @@ namespace RecAndPortWs.Business
         {
             bool result = false;
             Logger.Debug("ENTERING ValidateAccessToken");
-
-            NameValueCollection _headers = new NameValueCollection();
-            _headers = WebOperationContext.Current.IncomingRequest.Headers;
 
             var stsDiscoveryEndpoint = System.Configuration.ConfigurationManager.AppSettings["StsDiscoveryEndpoint"] ?? "https://login.microsoftonline.com/common/v2.0/.well-known/openid-configuration";
 

@@ -23,7 +23,6 @@ namespace RecAndPortWs.Business
         public string CreateXmlRequest()
         {
             string xmlRequest = string.Empty;
-            string emailAddress = string.Empty;
             XmlWriter.AddRequestTag("DLL_VERSION", ref xmlRequest);
 
             return xmlRequest;

@@ -104,7 +104,6 @@ namespace RecAndPortWs.Business
 			bool keepLooking = true;
 			string strTabCaption = string.Empty;
 			int ii = 1;
-			string strStringLeft = string.Empty;
 			bool first = true;
 			string strStackFormAttributesRight = string.Empty;
 			while(keepLooking)
@@ -121,8 +120,7 @@ namespace RecAndPortWs.Business
 						if(strStackFormAttributesRight != string.Empty) {
 							int p = strStackFormAttributesRight.IndexOf("<" + strPos + "_NAME>TAB_");
 							
-							string strStackFormAttributesLeft = strStackFormAttributesRight;
-							strStackFormAttributesLeft = Strings.Left(strStackFormAttributesRight, p);
+							string strStackFormAttributesLeft = Strings.Left(strStackFormAttributesRight, p);
 							strStackFormAttributesLeft = strFormAttributes + strStackFormAttributesLeft + strFormUniqueId;
 							
 							FormBl.CreateForm(strTabCaption, strStackFormAttributesLeft, strApplicationDetails, isRepeating, writer, strMasterFeaturesList, "", first);
