@@ -59,14 +59,14 @@ namespace RecAndPortWs.Business
             Logger.Debug("ENTERED: ChangePasword BL");
 
             string jsonResponse = string.Empty;
-            bool isDocumentQuery = true;
+            bool sensitiveData = true;
             string transactionName = string.Empty;
 
             if (AuthenticationBusServ.IsValidAPIKey(xmlData, out string emailAddress))
             {
                 // Send request
                 string xmlRequest = CreateXmlRequest(xmlData, emailAddress);
-                string xmlResponse = ComWrapper.StandardRequest(xmlRequest, transactionName, isDocumentQuery);
+                string xmlResponse = ComWrapper.StandardRequest(xmlRequest, transactionName, sensitiveData);
                 ErrorHandler.ThrowExceptionIfError(xmlResponse);
                 string jsonData = CreateJsonResponse(xmlResponse);
                 jsonResponse = jsonData;

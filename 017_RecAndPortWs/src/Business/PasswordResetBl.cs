@@ -67,7 +67,7 @@ namespace RecAndPortWs.Business
             string responseData = string.Empty;
 
             string action = string.Empty;
-            bool login = true;
+            bool sensitiveData = true;
             string emailAddress = XmlReader.GetElementValue(xmlData,"EMAIL");
 
 
@@ -76,7 +76,7 @@ namespace RecAndPortWs.Business
 
 
 
-            string xmlResponse = ComWrapper.StandardRequest(xmlRequest, action, login);
+            string xmlResponse = ComWrapper.StandardRequest(xmlRequest, action, sensitiveData);
 
             ErrorHandler.ThrowExceptionIfError(xmlResponse);
 

@@ -162,12 +162,12 @@ namespace RecAndPortWs.Business
             var formRequest = string.Empty;
             var rawResponse = string.Empty;
             var jsonResponse = string.Empty;
-            const bool convertRestriction = true;
-            var postCode = string.Empty;
+            const bool sensitiveData = true;
+            var method = string.Empty;
             if (xmlData.Length > 0)
             {
                 formRequest = CreateVerifyUserXmlRequest(xmlData);
-                rawResponse = ComWrapper.StandardRequest(formRequest, postCode, convertRestriction);
+                rawResponse = ComWrapper.StandardRequest(formRequest, method, sensitiveData);
                 var user = CreateUserFromResponseXml(rawResponse);
                 jsonResponse = JsonConvert.SerializeObject(user);
             }

@@ -185,7 +185,7 @@ namespace RecAndPortWs.Business
             var result = string.Empty;
 
             var execName = string.Empty;
-            var isStandard = true;
+            var sensitiveData = true;
 
             string emailAddress;
 
@@ -193,9 +193,9 @@ namespace RecAndPortWs.Business
             {
                 var xmlRequest = CreateXmlRequest(xmlData, emailAddress);
 
-                // Unlike the other services, this request goes out as a standard request with no
-                // exec name.
-                var xmlResponse = ComWrapper.StandardRequest(xmlRequest, execName, isStandard);
+                // The request goes out with no exec name, and its passwords and keys are masked in
+                // the log.
+                var xmlResponse = ComWrapper.StandardRequest(xmlRequest, execName, sensitiveData);
                 ErrorHandler.ThrowExceptionIfError(xmlResponse);
 
                 var jsonResponse = CreateJsonResponse(xmlData, xmlResponse);
