@@ -53,8 +53,8 @@ namespace RecAndPortWs.Business
             sbXml.Append(this.XmlWriter.CreateTag("VACANCY_ID",vacancy_id));
 
             // 'Enforce array wrappers' in the Json. Applicable to Education, Employment History, Referees and Documents fields
-            string[] arrArrayjects = new String[] {"\"Education\"", "\"Employment History\"", "\"Referees\"", "\"documents\""};
-            jsonData = this.JsonToXmlConverter.EnforceArrayWrappers(jsonData, arrArrayjects);
+            string[] repeatingTags = new String[] {"\"Education\"", "\"Employment History\"", "\"Referees\"", "\"documents\""};
+            jsonData = this.JsonToXmlConverter.EnforceArrayWrappers(jsonData, repeatingTags);
 
 
             using (JsonTextReader reader = new JsonTextReader(new StringReader(jsonData)))

@@ -67,10 +67,10 @@ namespace RecAndPortWs.Business
 			string jsonResponse = string.Empty;
 			string xmlData = XmlReader.GetElementValue(xmlResponse, "XML_DATA");
 			
-			string fieldsToReturn = string.Empty;
+			string xmlDocument = string.Empty;
 			if (xmlData != string.Empty)
 			{
-				jsonResponse = CreateJsonDataResponse("PNLVACANT", fieldsToReturn, xmlResponse, false);
+				jsonResponse = CreateJsonDataResponse("PNLVACANT", xmlDocument, xmlResponse, false);
 			}
 			return jsonResponse;
 

@@ -192,8 +192,8 @@ namespace RecAndPortWs.Business
 				if (formDefinition != string.Empty )
 				{
 					string dataStructure = XmlReader.GetElementValue(xmlResponse, dataTag);
-					string multiTabFormCheck = string.Empty;
-					bool firstFlag = true;
+					string role = string.Empty;
+					bool subform = true;
 					if( formDefinition.Contains("TAB_") == true )
 					{
 						Logger.Debug("CreateFormSection about to call ConfigureMultiTabForms");
@@ -203,7 +203,7 @@ namespace RecAndPortWs.Business
 					else
 					{
 						Logger.Debug("CreateFormSection about to call FormBl.CreateForm");
-						FormBl.CreateForm(sectionName, formDefinition, dataStructure, repeatingFlag, writer, features, multiTabFormCheck, firstFlag);
+						FormBl.CreateForm(sectionName, formDefinition, dataStructure, repeatingFlag, writer, features, role, subform);
 					}
 				}
 			} catch (Exception ex) {

@@ -109,9 +109,9 @@ namespace RecAndPortWs.Business
             sb.AppendLine(vb6Debug);
             sb.AppendLine(vb6DebugLevel);
 
-            string xmlOut1 = string.Empty;
-            XmlBuilder.AddExtractedFields(xmlData,ref xmlOut1);
-            sb.AppendLine(xmlOut1);
+            string extractedFields = string.Empty;
+            XmlBuilder.AddExtractedFields(xmlData,ref extractedFields);
+            sb.AppendLine(extractedFields);
 
 
 

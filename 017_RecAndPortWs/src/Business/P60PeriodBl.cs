@@ -130,20 +130,20 @@ namespace RecAndPortWs.Business
             Logger.Debug("ENTERED: GetP60Periods BL");
 
             var xmlResponse = string.Empty;
-            var jsonOuput = string.Empty;
+            var jsonOutput = string.Empty;
             string emailAddress;
 
             if (AuthenticationBusServ.IsValidAPIKey(xmlData, out emailAddress))
             {
                 var xmlInput = CreateXmlRequest(xmlData, emailAddress);
                 xmlResponse = ComWrapper.StandardRequest(xmlInput, "", false);
-                jsonOuput = CreateJsonResponse(xmlResponse);
+                jsonOutput = CreateJsonResponse(xmlResponse);
             }
 
-            Logger.Debug("JSON returned: " + jsonOuput);
+            Logger.Debug("JSON returned: " + jsonOutput);
             Logger.Debug("EXIT: GetP60Periods BL");
 
-            return jsonOuput;
+            return jsonOutput;
         }
 
         #endregion

@@ -48,14 +48,14 @@ namespace RecAndPortWs.Business
             return formRequest;
         }
 
-        public string[] CreatePeriodList(string xmlResponse,string seperator )
+        public string[] CreatePeriodList(string xmlResponse,string filterList)
         {
             var periodList = XmlReader.GetElementValue(xmlResponse, "PERIOD_LIST");
-            if (seperator == string.Empty)
+            if (filterList == string.Empty)
             {
                 return periodList.Split(';');
             }
-            string[] codesList = seperator.Split(new[] { "-!-" }, StringSplitOptions.RemoveEmptyEntries);
+            string[] codesList = filterList.Split(new[] { "-!-" }, StringSplitOptions.RemoveEmptyEntries);
             var hash = new Hashtable();
             foreach (var item in codesList)
                 hash.Add(item, Value.Y);

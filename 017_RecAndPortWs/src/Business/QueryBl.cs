@@ -62,13 +62,13 @@ namespace RecAndPortWs.Business {
         /// <param name="xmlResponse"></param>
         /// <returns></returns>
         public string CreateJsonResponse(string xmlRequest, string xmlResponse, bool blIsDirectRequest) {
-            var overDataLength = XmlReader.GetElementValue(xmlResponse, "XML_DATA");
+            var xmlRows = XmlReader.GetElementValue(xmlResponse, "XML_DATA");
             var jsonResponse = string.Empty;
-            var fieldsToExtractJson = string.Empty;
-            if (overDataLength == string.Empty) {
+            var entity = string.Empty;
+            if (xmlRows == string.Empty) {
                 ErrorHandler.ThrowNoDataException();
             } else {
-                jsonResponse = CreateJsonDataResponse(fieldsToExtractJson, xmlRequest, xmlResponse, blIsDirectRequest);
+                jsonResponse = CreateJsonDataResponse(entity, xmlRequest, xmlResponse, blIsDirectRequest);
             }
             return jsonResponse;
         }

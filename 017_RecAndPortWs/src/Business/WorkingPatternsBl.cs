@@ -91,26 +91,26 @@ namespace RecAndPortWs.Business
             jsonResult = JsonWriter.ConvertADOXMLToJSON("PNLCAT", "", "", xmlJSON, "");
             Logger.Debug("jsonResult = " + jsonResult);
 
-            var stringWriter = new StringBuilder();
+            var stringBuilder = new StringBuilder();
 
-            stringWriter.Append(XmlWriter.CreateTag("REQUEST", XmlReader.GetElement(jsonXML, "REQUEST")));
-            stringWriter.Append(XmlWriter.CreateTag("CODE_ID", XmlReader.GetElement(jsonXML, "CODE_ID")));
-            stringWriter.Append(XmlWriter.CreateTag("DESCRIPTION", XmlReader.GetElement(jsonXML, "DESCRIPTION")));
-            stringWriter.Append(XmlWriter.CreateTag("FWP", XmlReader.GetElement(jsonXML, "FWP")));
-            stringWriter.Append(XmlWriter.CreateTag("START_DATE", XmlReader.GetElement(jsonXML, "START_DATE")));
-            stringWriter.Append(XmlWriter.CreateTag("END_DATE", XmlReader.GetElement(jsonXML, "END_DATE")));
-            stringWriter.Append(XmlWriter.CreateTag("NO_WEEKS", XmlReader.GetElement(jsonXML, "NO_WEEKS")));
-            stringWriter.Append(XmlWriter.CreateTag("WEEK_ID", XmlReader.GetElement(jsonXML, "WEEK_ID")));
+            stringBuilder.Append(XmlWriter.CreateTag("REQUEST", XmlReader.GetElement(jsonXML, "REQUEST")));
+            stringBuilder.Append(XmlWriter.CreateTag("CODE_ID", XmlReader.GetElement(jsonXML, "CODE_ID")));
+            stringBuilder.Append(XmlWriter.CreateTag("DESCRIPTION", XmlReader.GetElement(jsonXML, "DESCRIPTION")));
+            stringBuilder.Append(XmlWriter.CreateTag("FWP", XmlReader.GetElement(jsonXML, "FWP")));
+            stringBuilder.Append(XmlWriter.CreateTag("START_DATE", XmlReader.GetElement(jsonXML, "START_DATE")));
+            stringBuilder.Append(XmlWriter.CreateTag("END_DATE", XmlReader.GetElement(jsonXML, "END_DATE")));
+            stringBuilder.Append(XmlWriter.CreateTag("NO_WEEKS", XmlReader.GetElement(jsonXML, "NO_WEEKS")));
+            stringBuilder.Append(XmlWriter.CreateTag("WEEK_ID", XmlReader.GetElement(jsonXML, "WEEK_ID")));
 
             try
             {
                 // The last character of the tag text is dropped and the JSON is appended after its
                 // opening "{". Any exception is only logged, which leaves result empty.
-                result = stringWriter.ToString().Substring(0, stringWriter.ToString().Length - 1) + "," + jsonResult.Substring(1, jsonResult.Length - 1);
+                result = stringBuilder.ToString().Substring(0, stringBuilder.ToString().Length - 1) + "," + jsonResult.Substring(1, jsonResult.Length - 1);
                 // Joins any back-to-back JSON objects into one by replacing "}{" with a comma.
                 // This also changes any value that contains "}{".
                 result = result.Replace("}{", ",");
-                Logger.Debug("new stringwriter: " + stringWriter.ToString());
+                Logger.Debug("new stringwriter: " + stringBuilder.ToString());
                 Logger.Debug("json from conversion: " + jsonResult);
                 Logger.Debug("Result of concat: " + result);
             }
@@ -158,20 +158,20 @@ namespace RecAndPortWs.Business
             var result = string.Empty;
             var error = XmlReader.GetElement(xmlData, "ERROR");
 
-            var stringWriter = new StringBuilder();
+            var stringBuilder = new StringBuilder();
 
-            stringWriter.Append(XmlWriter.CreateTag("REQUEST", "UPDATE_WP"));
+            stringBuilder.Append(XmlWriter.CreateTag("REQUEST", "UPDATE_WP"));
             if (error != string.Empty)
             {
-                stringWriter.Append(XmlWriter.CreateTag("RESULT", "ERROR"));
-                stringWriter.Append(XmlWriter.CreateTag("ERROR", error));
+                stringBuilder.Append(XmlWriter.CreateTag("RESULT", "ERROR"));
+                stringBuilder.Append(XmlWriter.CreateTag("ERROR", error));
             }
             else
             {
-                stringWriter.Append(XmlWriter.CreateTag("RESULT", "SUCCESS"));
+                stringBuilder.Append(XmlWriter.CreateTag("RESULT", "SUCCESS"));
             }
 
-            result = stringWriter.ToString();
+            result = stringBuilder.ToString();
             Logger.Debug("Update_wp response: " + result);
 
             Logger.Debug("EXIT: UpdateWorkingPatterns BL");
