@@ -104,7 +104,6 @@ namespace RecAndPortWs.Business
 			bool keepLooking = true;
 			string strTabCaption = string.Empty;
 			int ii = 1;
-			string strStringLeft = string.Empty;
 			bool first = true;
 			string strStackFormAttributesRight = string.Empty;
 			while(keepLooking)
@@ -121,8 +120,7 @@ namespace RecAndPortWs.Business
 						if(strStackFormAttributesRight != string.Empty) {
 							int p = strStackFormAttributesRight.IndexOf("<" + strPos + "_NAME>TAB_");
 							
-							string strStackFormAttributesLeft = strStackFormAttributesRight;
-							strStackFormAttributesLeft = Strings.Left(strStackFormAttributesRight, p);
+							string strStackFormAttributesLeft = Strings.Left(strStackFormAttributesRight, p);
 							strStackFormAttributesLeft = strFormAttributes + strStackFormAttributesLeft + strFormUniqueId;
 							
 							FormBl.CreateForm(strTabCaption, strStackFormAttributesLeft, strApplicationDetails, isRepeating, writer, strMasterFeaturesList, "", first);
@@ -194,8 +192,8 @@ namespace RecAndPortWs.Business
 				if (formDefinition != string.Empty )
 				{
 					string dataStructure = XmlReader.GetElementValue(xmlResponse, dataTag);
-					string multiTabFormCheck = string.Empty;
-					bool firstFlag = true;
+					string role = string.Empty;
+					bool subform = true;
 					if( formDefinition.Contains("TAB_") == true )
 					{
 						Logger.Debug("CreateFormSection about to call ConfigureMultiTabForms");
@@ -205,7 +203,7 @@ namespace RecAndPortWs.Business
 					else
 					{
 						Logger.Debug("CreateFormSection about to call FormBl.CreateForm");
-						FormBl.CreateForm(sectionName, formDefinition, dataStructure, repeatingFlag, writer, features, multiTabFormCheck, firstFlag);
+						FormBl.CreateForm(sectionName, formDefinition, dataStructure, repeatingFlag, writer, features, role, subform);
 					}
 				}
 			} catch (Exception ex) {

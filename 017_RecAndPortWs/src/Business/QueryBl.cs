@@ -62,13 +62,13 @@ namespace RecAndPortWs.Business {
         /// <param name="xmlResponse"></param>
         /// <returns></returns>
         public string CreateJsonResponse(string xmlRequest, string xmlResponse, bool blIsDirectRequest) {
-            var overDataLength = XmlReader.GetElementValue(xmlResponse, "XML_DATA");
+            var xmlRows = XmlReader.GetElementValue(xmlResponse, "XML_DATA");
             var jsonResponse = string.Empty;
-            var fieldsToExtractJson = string.Empty;
-            if (overDataLength == string.Empty) {
+            var entity = string.Empty;
+            if (xmlRows == string.Empty) {
                 ErrorHandler.ThrowNoDataException();
             } else {
-                jsonResponse = CreateJsonDataResponse(fieldsToExtractJson, xmlRequest, xmlResponse, blIsDirectRequest);
+                jsonResponse = CreateJsonDataResponse(entity, xmlRequest, xmlResponse, blIsDirectRequest);
             }
             return jsonResponse;
         }
@@ -87,8 +87,8 @@ namespace RecAndPortWs.Business {
             if (!string.IsNullOrEmpty(config))
             {
 #pragma warning disable S2589 // Boolean expressions should not be gratuitous
-                ExtendedQueryEnabled = config.ToString().ToLower().Substring(0, 1) == "y" ||
-                                       config.ToString().ToLower().Substring(0, 1) == "t";
+                ExtendedQueryEnabled = config.ToLower().Substring(0, 1) == "y" ||
+                                       config.ToLower().Substring(0, 1) == "t";
 #pragma warning restore S2589 // Boolean expressions should not be gratuitous
             }
 

@@ -87,30 +87,30 @@ namespace RecAndPortWs.Business
             var strPortalLock = XmlReader.GetElement(jsonXML, "PORTAL_LOCK");
             var strAS_KnownAs = XmlReader.GetElement(jsonXML, "AS_KNOWNAS");
             var xmlJSON = XmlReader.GetElement(jsonXML, "XML_DATA");
-            Logger.Debug("XML data = " + xmlJSON.ToString());
+            Logger.Debug("XML data = " + xmlJSON);
             jsonResult = JsonWriter.ConvertADOXMLToJSON("PNLCAT", "", "", xmlJSON, "");
-            Logger.Debug("jsonResult = " + jsonResult.ToString());
+            Logger.Debug("jsonResult = " + jsonResult);
 
-            var stringWriter = new StringBuilder();
+            var stringBuilder = new StringBuilder();
 
-            stringWriter.Append(XmlWriter.CreateTag("REQUEST", XmlReader.GetElement(jsonXML, "REQUEST")));
-            stringWriter.Append(XmlWriter.CreateTag("CODE_ID", XmlReader.GetElement(jsonXML, "CODE_ID")));
-            stringWriter.Append(XmlWriter.CreateTag("DESCRIPTION", XmlReader.GetElement(jsonXML, "DESCRIPTION")));
-            stringWriter.Append(XmlWriter.CreateTag("FWP", XmlReader.GetElement(jsonXML, "FWP")));
-            stringWriter.Append(XmlWriter.CreateTag("START_DATE", XmlReader.GetElement(jsonXML, "START_DATE")));
-            stringWriter.Append(XmlWriter.CreateTag("END_DATE", XmlReader.GetElement(jsonXML, "END_DATE")));
-            stringWriter.Append(XmlWriter.CreateTag("NO_WEEKS", XmlReader.GetElement(jsonXML, "NO_WEEKS")));
-            stringWriter.Append(XmlWriter.CreateTag("WEEK_ID", XmlReader.GetElement(jsonXML, "WEEK_ID")));
+            stringBuilder.Append(XmlWriter.CreateTag("REQUEST", XmlReader.GetElement(jsonXML, "REQUEST")));
+            stringBuilder.Append(XmlWriter.CreateTag("CODE_ID", XmlReader.GetElement(jsonXML, "CODE_ID")));
+            stringBuilder.Append(XmlWriter.CreateTag("DESCRIPTION", XmlReader.GetElement(jsonXML, "DESCRIPTION")));
+            stringBuilder.Append(XmlWriter.CreateTag("FWP", XmlReader.GetElement(jsonXML, "FWP")));
+            stringBuilder.Append(XmlWriter.CreateTag("START_DATE", XmlReader.GetElement(jsonXML, "START_DATE")));
+            stringBuilder.Append(XmlWriter.CreateTag("END_DATE", XmlReader.GetElement(jsonXML, "END_DATE")));
+            stringBuilder.Append(XmlWriter.CreateTag("NO_WEEKS", XmlReader.GetElement(jsonXML, "NO_WEEKS")));
+            stringBuilder.Append(XmlWriter.CreateTag("WEEK_ID", XmlReader.GetElement(jsonXML, "WEEK_ID")));
 
             try
             {
                 // The last character of the tag text is dropped and the JSON is appended after its
                 // opening "{". Any exception is only logged, which leaves result empty.
-                result = stringWriter.ToString().Substring(0, stringWriter.ToString().Length - 1) + "," + jsonResult.Substring(1, jsonResult.Length - 1);
+                result = stringBuilder.ToString().Substring(0, stringBuilder.ToString().Length - 1) + "," + jsonResult.Substring(1, jsonResult.Length - 1);
                 // Joins any back-to-back JSON objects into one by replacing "}{" with a comma.
                 // This also changes any value that contains "}{".
                 result = result.Replace("}{", ",");
-                Logger.Debug("new stringwriter: " + stringWriter.ToString());
+                Logger.Debug("new stringwriter: " + stringBuilder.ToString());
                 Logger.Debug("json from conversion: " + jsonResult);
                 Logger.Debug("Result of concat: " + result);
             }
@@ -129,7 +129,7 @@ namespace RecAndPortWs.Business
                 var strJsonResult = "\"PORTAL_LOCK\":\"" + strPortalLock + "\"";
                 result = result + "," + strJsonResult + "}";
 
-                Logger.Debug("json with portal lock: " + result.ToString());
+                Logger.Debug("json with portal lock: " + result);
             }
 
             // AS_KNOWNAS is added only for the "AS" role and only when it is not empty.
@@ -141,7 +141,7 @@ namespace RecAndPortWs.Business
                 var strJsonResult = "\"AS_KNOWNAS\":\"" + strAS_KnownAs + "\"";
                 result = result + "," + strJsonResult + "}";
 
-                Logger.Debug("json with AS_KNOWNAS: " + result.ToString());
+                Logger.Debug("json with AS_KNOWNAS: " + result);
 
             }
 
@@ -158,20 +158,20 @@ namespace RecAndPortWs.Business
             var result = string.Empty;
             var error = XmlReader.GetElement(xmlData, "ERROR");
 
-            var stringWriter = new StringBuilder();
+            var stringBuilder = new StringBuilder();
 
-            stringWriter.Append(XmlWriter.CreateTag("REQUEST", "UPDATE_WP"));
+            stringBuilder.Append(XmlWriter.CreateTag("REQUEST", "UPDATE_WP"));
             if (error != string.Empty)
             {
-                stringWriter.Append(XmlWriter.CreateTag("RESULT", "ERROR"));
-                stringWriter.Append(XmlWriter.CreateTag("ERROR", error));
+                stringBuilder.Append(XmlWriter.CreateTag("RESULT", "ERROR"));
+                stringBuilder.Append(XmlWriter.CreateTag("ERROR", error));
             }
             else
             {
-                stringWriter.Append(XmlWriter.CreateTag("RESULT", "SUCCESS"));
+                stringBuilder.Append(XmlWriter.CreateTag("RESULT", "SUCCESS"));
             }
 
-            result = stringWriter.ToString();
+            result = stringBuilder.ToString();
             Logger.Debug("Update_wp response: " + result);
 
             Logger.Debug("EXIT: UpdateWorkingPatterns BL");
@@ -185,7 +185,7 @@ namespace RecAndPortWs.Business
             var result = string.Empty;
 
             var execName = string.Empty;
-            var isStandard = true;
+            var sensitiveData = true;
 
             string emailAddress;
 
@@ -193,9 +193,9 @@ namespace RecAndPortWs.Business
             {
                 var xmlRequest = CreateXmlRequest(xmlData, emailAddress);
 
-                // Unlike the other services, this request goes out as a standard request with no
-                // exec name.
-                var xmlResponse = ComWrapper.StandardRequest(xmlRequest, execName, isStandard);
+                // The request goes out with no exec name, and its passwords and keys are masked in
+                // the log.
+                var xmlResponse = ComWrapper.StandardRequest(xmlRequest, execName, sensitiveData);
                 ErrorHandler.ThrowExceptionIfError(xmlResponse);
 
                 var jsonResponse = CreateJsonResponse(xmlData, xmlResponse);
