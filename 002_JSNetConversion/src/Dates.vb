@@ -4,7 +4,7 @@ Public Module Dates
     ''' </summary>
     Public Function FormatDateStandard(ByVal sdate As String) As String
         Dim Formats = {"yyyy-MM-dd", "yyyy/MM/dd HH:mm:ss", "yyyy/MM/dd", "dd/MM/yyyy HH:mm:ss", "dd/MM/yyyy",
-                       "yyyy-dd-MM HH:mm:ss"}
+                       "yyyy-MM-dd HH:mm:ss"}
         Dim result As DateTime
 
         ' Nothing as provider means the current culture, whose date separator stands in for "/" in
