@@ -57,7 +57,6 @@ Partial Public Class frmCrystalReportViewer
 
         If mstrDataMethod = "DB" Then
             fncGetData = True
-            fncGetData = False
             Exit Function
         End If
 
