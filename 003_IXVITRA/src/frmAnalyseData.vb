@@ -313,7 +313,7 @@ Public Class frmAnalyseData
     End Sub
 	Private Sub subLoadLayout()
         Dim strFilename As String = "c:\temp\da_layout.xml"
-        Dim objInputFile As IO.FileStream
+        Dim objInputFile As IO.FileStream = Nothing
         If mbolLayoutAvailable Then
             Try
                 objInputFile = New IO.FileStream(strFilename, IO.FileMode.Open)
@@ -321,6 +321,7 @@ Public Class frmAnalyseData
                 objInputFile.Close()
             Catch ex As Exception
                 ' If the layout file cannot be read, the current layout is written in its place.
+                If objInputFile IsNot Nothing Then objInputFile.Close()
                 subSaveLayout()
             End Try
         End If
@@ -362,6 +363,7 @@ Public Class frmAnalyseData
                     gfncRecordSetToFile(objRecordSet, FileType.CSV, objSaveFileDialog.FileName)
                     gsubMessage("Output complete", "Drarovik HR", MsgBoxStyle.OkOnly)
                 End If
+                objStatusLabel.Text = "Process complete"
             End If
         End If
     End Sub
