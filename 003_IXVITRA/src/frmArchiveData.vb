@@ -228,8 +228,8 @@ Public Class frmArchiveData
             ' parameters are archived.
             If fncCreateArchiveCompany(txtReference.Text, txtDESCRIPTION.Text) Then
                 If chkSystem.Checked = True Then
-                    ' With both boxes ticked, each call runs subArchiveParameters again before its
-                    ' own tables.
+                    ' With both boxes ticked, only the first call runs subArchiveParameters before
+                    ' its own tables.
                     Call subArchiveData("SYSTEM", txtReference.Text, optMove.Checked)
                 End If
                 If chkCodingManuals.Checked = True Then
@@ -251,6 +251,7 @@ Public Class frmArchiveData
         rsADMCOMP = rsDataMnt(strSQL, "")
         If rsADMCOMP.RecordCount > 0 Then
             Call gsubError("A company already exists with the specified reference. Please select a new one.", True)
+            Call gsubCloseRecordSet(rsADMCOMP)
             Return False
         Else
             'add record
@@ -334,7 +335,9 @@ Public Class frmArchiveData
         Dim strSql As String
 
         'Archive the parameters
-        Call subArchiveParameters(strReference, bolMove)
+        If strDataToArchive = "SYSTEM" Or chkSystem.Checked = False Then
+            Call subArchiveParameters(strReference, bolMove)
+        End If
 
         If strDataToArchive = "SYSTEM" Then
 
@@ -507,7 +510,7 @@ Public Class frmArchiveData
 
         Try
             'do this for derived category metadata
-            objList = Split("SIRSUBREF,SIRSTARTDT,SIRENDDT,SIRENTRAP,SQL,EMP_QUERY,RES_FIELD,HESA_ID_FIELD,NAME_FIELD,DOB_FIELD,FROM_FIELD,TO_FIELD,DEF_CONSEQ,BR_ITEM,BR_VALUE", ",")
+            objList = Split("SIRENTRAP,SQL,EMP_QUERY,RES_FIELD,HESA_ID_FIELD,NAME_FIELD,DOB_FIELD,FROM_FIELD,TO_FIELD,DEF_CONSEQ,BR_ITEM,BR_VALUE", ",")
             For Each objParam In objList
                 strSQL = Replace(strBaseSQL, "PARAMETER_ID", objParam.ToString)
                 gDataUpdate(strSQL, "")
@@ -523,7 +526,7 @@ Public Class frmArchiveData
                 strBaseSQL = "UPDATE ADMCNTRL SET VARIATION_ID = '" & strReference & "' " & VARIATION_WHERE() & "AND MODULE_ID = 'SIR'"
                 gDataUpdate(strBaseSQL, "")
             Else
-                strBaseSQL = "SELECT * FROM admcntrl WHERE variation_id = '" & VARIATION_ID() & "' AND module_id = 'SIR'"
+                strBaseSQL = "SELECT * FROM admcntrl WHERE variation_id = '" & strReference & "' AND module_id = 'SIR'"
                 If strDataExists(strBaseSQL, "") = "Y" Then
                     'nothing to do as the archive already has SIR parameters copied over
                 Else
