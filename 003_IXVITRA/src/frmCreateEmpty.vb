@@ -157,7 +157,7 @@ Public Class frmCreateEmpty
         Dim count As Integer
         Dim SearchCriteria As Object
 
-        If mlngTemplateId <> -1 AndAlso mlngTemplateId <> mlngLastTemplateId Then
+        If optBrowser.Checked AndAlso mlngTemplateId <> -1 AndAlso mlngTemplateId <> mlngLastTemplateId Then
 
             ' Selections are cleared with the items so the default column lookup in
             ' subDisplayTabBits applies to the new list.
@@ -484,7 +484,10 @@ Public Class frmCreateEmpty
             fncListFromDataSet = ""
             Exit Function
         Else
-            gfncEnquiryDataSet(strNoteText, objData)
+            If Not gfncEnquiryDataSet(strNoteText, objData) Then
+                fncListFromDataSet = ""
+                Exit Function
+            End If
 
             For Each row As System.Data.DataRow In objData.Tables(0).Rows
                 strEmpId = Trim$((row(strEmpIdFieldName)).ToString() & "")
