@@ -48,11 +48,13 @@ Public Class frmCreateHESARef
                 ' objHESAProcess is typed Object under Option Strict Off, so this call binds at
                 ' run time and a wrong member name fails only when Run is pressed.
                 objHESAProcess.SetHESAReference(strReference)
+                strMessage = "Process completed."
+            Else
+                strMessage = "Process could not be started."
             End If
             objResult = Nothing
 
-            ' This status is set whether or not gfncOpenClass succeeded.
-            strMessage = "Process completed."
+            ' This status reflects whether or not gfncOpenClass succeeded.
             objStatusLabel.Text = strMessage
 
             Cursor.Current = System.Windows.Forms.Cursors.Default
