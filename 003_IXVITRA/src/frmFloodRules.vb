@@ -54,7 +54,7 @@ Partial Public Class frmFloodRules
 		If mstrMode = "E" Then cmdOK.Visible = False
 		mstrTYPE_ID = "H"
 		Call GetRecord()
-		Me.Visible = True
+		If Not Me.IsDisposed Then Me.Visible = True
 		
 	End Sub
 	
@@ -97,9 +97,9 @@ Partial Public Class frmFloodRules
 				ClearRecord()
 				txtFROM.Focus()
 			End If
+		Else
+			Close()
 		End If
-		
-		Close()
 	End Sub
 	
 	Private Sub NewRecord()
