@@ -104,6 +104,8 @@ Public Class frmFloodTemplates
         ' the form if the row is missing.
         Call GetRecord()
 
+        If mstrMode <> "I" AndAlso (Me.IsDisposed OrElse mrsPrimary.EOF) Then Exit Sub
+
         tabMain.Focus()
 
         If mstrMode = "I" Then
@@ -168,6 +170,7 @@ Public Class frmFloodTemplates
         mstrSQL = "SELECT * FROM " & mstrEntity _
                 & " WHERE VARIATION_ID = '" & VARIATION_ID() & "' AND CODE_ID = '" & fncSQLText(mstrCODE_ID) & "'"
 
+        If mrsPrimary IsNot Nothing AndAlso mrsPrimary.State <> ADODB.ObjectStateEnum.adStateClosed Then mrsPrimary.Close()
         mrsPrimary = New ADODB.Recordset
         mrsPrimary.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
@@ -525,6 +528,7 @@ Public Class frmFloodTemplates
                 Call Me.Close()
             Else
                 mstrMode = "A"
+                txtCODE_ID.Enabled = False
                 cmdNew.Enabled = True
                 cmdAmend.Enabled = True
                 cmdDelete.Enabled = True
@@ -762,10 +766,12 @@ Public Class frmFloodTemplates
         ' to be called from either template browse or sql
 
         Dim strEMP_ID_TEXT As String = cboEMP_ID_DATA_ITEM.Text
+        Dim strCONTRACT_TEXT As String = cboCONTRACT_DATA_ITEM.Text
         Dim strSOURCE_TEXT As String = cboSOURCE_DATA_ITEM.Text
         Dim strDEST_TEXT As String = cboDEST_DATA_ITEM.Text
 
         cboEMP_ID_DATA_ITEM.Items.Clear()
+        cboCONTRACT_DATA_ITEM.Items.Clear()
         cboSOURCE_DATA_ITEM.Items.Clear()
         cboDEST_DATA_ITEM.Items.Clear()
 
@@ -779,6 +785,7 @@ Public Class frmFloodTemplates
 
         If bolDataPersist Then
             cboEMP_ID_DATA_ITEM.Text = strEMP_ID_TEXT
+            cboCONTRACT_DATA_ITEM.Text = strCONTRACT_TEXT
             cboSOURCE_DATA_ITEM.Text = strSOURCE_TEXT
             cboDEST_DATA_ITEM.Text = strDEST_TEXT
         End If
@@ -998,7 +1005,7 @@ Public Class frmFloodTemplates
 
     Private Sub cboRECORD_ID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRECORD_ID.SelectedIndexChanged
         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-        If cboRECORD_ID.SelectedIndex > 0 Then
+        If cboRECORD_ID.SelectedIndex >= 0 AndAlso cboRECORD_ID.ValueMember <> "" Then
             mstrRECORD_ID = cboRECORD_ID.SelectedValue
         End If
 
