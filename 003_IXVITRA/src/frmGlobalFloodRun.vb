@@ -261,7 +261,7 @@ Public Class frmGlobalFloodRun
                                         rsTemplates.MoveNext()
                                         ' Rewind the shared result set so that the next template
                                         ' mapped from this query starts from the first row.
-                                        rs.MoveFirst()
+                                        If Not (rs.BOF And rs.EOF) Then rs.MoveFirst()
                                     End While
                                 End If
                             End If
@@ -277,7 +277,8 @@ Public Class frmGlobalFloodRun
 
                                 strSQL = HRGlobalFunctions.gfncNoteText(strResultItemTemp)
                                 'Read the results of the note
-                                HRDataFunctions.gfncEnquiryRecordSet(strSQL, rs, "")
+                                If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+                                If Not HRDataFunctions.gfncEnquiryRecordSet(strSQL, rs, "") Then Continue For
 
                                 ' Doubling single quotes keeps the note ID a valid SQL literal.
                                 strSQL = "SELECT CODE_ID FROM PNLSIRTT WHERE VARIATION_ID = '" & _
@@ -289,9 +290,14 @@ Public Class frmGlobalFloodRun
                                     ' Converted to a recordset so this loop walks templates in the
                                     ' same way as the query loop above.
                                     rsTemplates = HRDataFunctions.gfncDataSetToRecordset(dsDS)
-                                    dsDS.WriteXml("C:\Temp\WriteSchema.xml", XmlWriteMode.WriteSchema)
+                                    ' The XML copies are optional; a missing or read-only folder does not stop the run.
+                                    Try
+                                        dsDS.WriteXml("C:\Temp\WriteSchema.xml", XmlWriteMode.WriteSchema)
 
-                                    dsDS.WriteXml("C:\Temp\IgnoreSchema.xml", XmlWriteMode.IgnoreSchema)
+                                        dsDS.WriteXml("C:\Temp\IgnoreSchema.xml", XmlWriteMode.IgnoreSchema)
+                                    Catch ex As System.IO.IOException
+                                    Catch ex As UnauthorizedAccessException
+                                    End Try
 
                                     'Iterate the ResultItems, running the Filter method > Mapping method for each one.
                                     While Not rsTemplates.EOF
@@ -304,7 +310,7 @@ Public Class frmGlobalFloodRun
                                         rsTemplates.MoveNext()
                                         ' Rewind so that each template using this note is mapped
                                         ' from the first row.
-                                        rs.MoveFirst()
+                                        If Not (rs.BOF And rs.EOF) Then rs.MoveFirst()
                                     End While
 
                                 End If
