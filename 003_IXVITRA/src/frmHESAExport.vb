@@ -51,11 +51,9 @@ Public Class frmHESAExport
 	End Sub
 
 	Private Sub cmdCREATE_FILE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCREATE_FILE.Click
-		' Clearing the name stops the designer default from prefilling. If the dialog is
-		' cancelled, the file name and the text box end up empty.
+		' Clearing the name stops the designer default from prefilling.
 		dlgFiles.FileName = ""
-		dlgFiles.ShowDialog()
-		txtCREATE_FILE.Text = dlgFiles.FileName
+		If dlgFiles.ShowDialog() = DialogResult.OK Then txtCREATE_FILE.Text = dlgFiles.FileName
 	End Sub
 
 	Private Sub subMoveTabs(ByVal strAction As String, Optional ByVal intTabToActivate As Integer = -1)
@@ -240,6 +238,7 @@ Public Class frmHESAExport
 			' This blocks the UI thread until the toolkit exits, so the error file is complete
 			' before it is read.
 			pProcess.WaitForExit()
+			pProcess.Dispose()
 
 			If optPERSON.Checked = True Then
 				' The error file sits beside the executable, named version plus a record code: 025
@@ -312,7 +311,7 @@ Public Class frmHESAExport
 		bolRowsExist = True
 		For Each strLine In arrContents
 			strLine = RTrim(strLine)
-			If Not bolRowsExist Then
+			If Not bolRowsExist AndAlso strLine <> "" Then
 
 				' The record type ends one character before "Fld ", and the field id ends one
 				' character before "Error". The value runs from "Data" to the end of the line,
@@ -494,30 +493,34 @@ Public Class frmHESAExport
 		' The text driver treats the directory as the database and the file as a table. HDR=No
 		' makes the first line a data row and names the columns F1, F2…, so F5 is the fifth
 		' column. The Jet 4.0 provider exists only as 32-bit.
-		objConnection.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & ";Extended Properties=""Text;HDR=No;""")
-		rstSubmission.Open("SELECT * FROM " & strFile, objConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
+		Try
+			objConnection.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & ";Extended Properties=""Text;HDR=No;""")
+			rstSubmission.Open("SELECT * FROM [" & strFile & "]", objConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
 
-		' AbsolutePosition is 1-based, so record id N stops on the Nth line of the file.
-		Do Until rstSubmission.AbsolutePosition = lonRecordId
-			rstSubmission.MoveNext()
-		Loop
+			' AbsolutePosition is 1-based, so record id N stops on the Nth line of the file.
+			Do Until rstSubmission.EOF OrElse rstSubmission.AbsolutePosition = lonRecordId
+				rstSubmission.MoveNext()
+			Loop
 
-		strRtn = "Contract"
-		If Not rstSubmission.EOF Then
-			strRtn = "" & rstSubmission.Fields("F5").Value
+			strRtn = "Contract"
+			If Not rstSubmission.EOF Then
+				strRtn = "" & rstSubmission.Fields("F5").Value
 
-			Dim strSeqId As String = fncContSeqId(strEmpId, strRtn)
-			If strSeqId = "" Then
-				strRtn = "Contract"
-			Else
-				strRtn = "Contract-" & strSeqId
+				Dim strSeqId As String = fncContSeqId(strEmpId, strRtn)
+				If strSeqId = "" Then
+					strRtn = "Contract"
+				Else
+					strRtn = "Contract-" & strSeqId
 
+				End If
 			End If
-		End If
-
-		gsubCloseRecordSet(rstSubmission)
-		objConnection.Close()
-		Marshal.ReleaseComObject(objConnection)
+		Finally
+			gsubCloseRecordSet(rstSubmission)
+			If objConnection.State <> ObjectStateEnum.adStateClosed Then
+				objConnection.Close()
+			End If
+			Marshal.ReleaseComObject(objConnection)
+		End Try
 		' An empty F5 value falls back to "Contract".
 		If strRtn = "" Then
 			strRtn = "Contract"
