@@ -110,18 +110,15 @@ Public Class frmImportVTK
         ' Cleared first so the text box gets only what is chosen in this dialog, not an earlier
         ' pick.
         dlgFiles.FileName = ""
-        dlgFiles.ShowDialog()
-        txtPersonToolkit.Text = dlgFiles.FileName
+        If dlgFiles.ShowDialog() = System.Windows.Forms.DialogResult.OK Then txtPersonToolkit.Text = dlgFiles.FileName
     End Sub
     Private Sub cmdContract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdContract.Click
         dlgFiles.FileName = ""
-        dlgFiles.ShowDialog()
-        txtContractToolkit.Text = dlgFiles.FileName
+        If dlgFiles.ShowDialog() = System.Windows.Forms.DialogResult.OK Then txtContractToolkit.Text = dlgFiles.FileName
     End Sub
     Private Sub cmdGrade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGrade.Click
         dlgFiles.FileName = ""
-        dlgFiles.ShowDialog()
-        txtGradeToolkit.Text = dlgFiles.FileName
+        If dlgFiles.ShowDialog() = System.Windows.Forms.DialogResult.OK Then txtGradeToolkit.Text = dlgFiles.FileName
     End Sub
     Private Sub lblHESA_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblHESA.LinkClicked
         ' Opens the label's own text as the address, so changing the label text changes the
