@@ -34,7 +34,7 @@ Public Module DrarovikXML
             ' match. The match is case-sensitive even under Option Compare Text, and (.+?) with
             ' Singleline takes the first element's shortest content across newlines. An element
             ' with empty content does not match and returns an empty string.
-            Dim strRegEx As String = "<" & strFieldName & "*>(.+?)</" & strFieldName & "\s*>"
+            Dim strRegEx As String = "<" & strFieldName & "(?:\s[^>]*)?>(.+?)</" & strFieldName & "\s*>"
             If Regex.IsMatch(strArgList, strRegEx, RegexOptions.Singleline) Then
                 gfncGetArgument = Regex.Match(strArgList, strRegEx, RegexOptions.Singleline).Groups(1).ToString
             Else
@@ -232,10 +232,11 @@ Public Class Employees
                 .AppendLine("</xml>")
 
             Catch ex As System.Exception
-                ' After a failure the partly built string is returned, without the closing rs:data
-                ' and xml tags.
+                ' After a failure the error is written to the console and thrown again to the
+                ' caller.
                 Console.WriteLine(ex.StackTrace)
                 Console.WriteLine(ex.Message)
+                Throw
             End Try
 
         End With
@@ -250,7 +251,7 @@ Public Class Employees
             .Append(XMLAttribute("FORENAME", e.First_Name)).Append(" ")
             .Append(XMLAttribute("SURNAME", e.Last_Name)).Append(" ")
             .Append(XMLAttribute("KNOWNAS", e.Search_Name)).Append(" ")
-            .Append(XMLAttribute("EMAIL_ADD", e.E_Mail)).Append(" ")
+            .Append(XMLAttribute("EMAIL_ADD", e.Company_E_Mail)).Append(" ")
             .Append(XMLAttribute("INITIALS", e.Initials)).Append(" ")
 
             .Append(" />")
@@ -502,7 +503,7 @@ Public Class ChartofAccounts
     End Function
 
     Private Function XMLAttribute(ByVal c As EldaTro.COAService.Chart_of_Accounts) As String
-        Return "<z:row CODE_ID=""" & c.No & """ DESC=""" & HtmlEncode(c.Name) & """ />"
+        Return "<z:row CODE_ID=""" & HtmlEncode(c.No) & """ DESC=""" & HtmlEncode(c.Name) & """ />"
     End Function
 
 End Class
