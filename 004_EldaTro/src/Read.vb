@@ -10,8 +10,6 @@ Imports System.Net
 ''' </summary>
 Public Class Read
 
-    Private Shared filterList As New List(Of Object)
-
     ''' <summary>
     ''' Each filter key names a Chart_of_Accounts field, and its value is the criteria. With no
     ''' filters, every account is written as ADO recordset XML to the export file and also returned.
@@ -21,7 +19,7 @@ Public Class Read
         Dim service As COAService.Chart_of_Accounts_Service = New COAService.Chart_of_Accounts_Service
         service.Credentials = New NetworkCredential("Administrator", "<password>", "EXAMPLEDOMAIN")
 
-        Dim writer As IO.StreamWriter
+        Dim writer As IO.StreamWriter = Nothing
         Dim filePath As String
         If Not fileName = "" Then
             filePath = "X:\Exports\" & fileName
@@ -31,6 +29,7 @@ Public Class Read
 
         Dim sb As StringBuilder = New StringBuilder
         Dim result As String = ""
+        Dim filterList As New List(Of Object)
         Msg("Writing to file: " & filePath)
 
 
@@ -77,9 +76,10 @@ Public Class Read
                     result &= resTemp & vbCrLf
                 Next
                 ' Each serialized record starts with this declaration, because convertToXML writes
-                ' UTF-16. With Start = 5, Replace returns text beginning at the fifth character,
-                ' so the first four characters of result are dropped.
-                result = Replace(result, "<?xml version=""1.0"" encoding=""utf-16""?>", "", 5, -1, CompareMethod.Text)
+                ' UTF-16. With Start = 1, Replace removes every occurrence and keeps the whole text.
+                result = Replace(result, "<?xml version=""1.0"" encoding=""utf-16""?>", "", 1, -1, CompareMethod.Text)
+                sb.Append(result)
+                writer.Write(result)
             Else
                 Dim codes() As COAService.Chart_of_Accounts = service.ReadMultiple(Nothing, Nothing, 0)
 
@@ -120,6 +120,9 @@ Public Class Read
             Msg(ex.StackTrace)
             Msg(ex.Message)
         Finally
+            If Not (writer Is Nothing) Then
+                writer.Close()
+            End If
             ' This runs on every path, including after an error, so the call does not return until
             ' a line is read from standard input.
             Msg("Press [ENTER] to exit program!")
@@ -166,7 +169,7 @@ Public Class Read
             xmlSrlzr.Serialize(txtWriter, c)
             ' Buffer the memstream
             Dim bufferLen As Integer = CInt(memStream.Length)
-            Dim buffer() As Byte = New Byte(bufferLen) {}
+            Dim buffer() As Byte = New Byte(bufferLen - 1) {}
             memStream.Seek(0, SeekOrigin.Begin)
             memStream.Read(buffer, 0, bufferLen)
             ' Map the bytes into a string
