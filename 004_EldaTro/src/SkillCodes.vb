@@ -53,11 +53,12 @@ Public Class SkillCodes
 
     ''' <summary>
     ''' The Key comes from a fresh read, so the record is deleted in its current state. Returns the
-    ''' service's result.
+    ''' service's result, or False if no record has this code.
     ''' </summary>
     Public Function Delete(ByVal code As String) As Boolean
 
         Dim skillCode As SkillCodesService.SkillCodes = service.Read(code)
+        If skillCode Is Nothing Then Return False
         Return service.Delete(skillCode.Key)
 
     End Function
