@@ -151,7 +151,7 @@ Module UnitTests
         Dim filter(0) As DefaultDimensions.DefaultDimensions_Filter
         filter(0) = New DefaultDimensions.DefaultDimensions_Filter()
         filter(0).Field = DefaultDimensions.DefaultDimensions_Fields.Dimension_Code
-        filter(0).Criteria = "AREA"
+        filter(0).Criteria = shortcutCode
 
         Dim bySearchCode As New Dictionary(Of String, List(Of DefaultDimensions.DefaultDimensions))
 
@@ -316,6 +316,7 @@ Module UnitTests
                 .AppendLine("</Arguments>")
             End With
             wsEmp.Create(empXML.ToString(), True)
+            CreateEmployee = True
         End If
 
     End Function
@@ -348,6 +349,7 @@ Module UnitTests
 
         If (wsSkillCodes.Initialise(TEST_SKILL_CODES_URL, TEST_USER, TEST_2013_PASSWORD, TEST_2013_DOMAIN)) Then
             wsSkillCodes.Create(code, description)
+            CreateSkillCode = True
         End If
     End Function
 
@@ -356,6 +358,7 @@ Module UnitTests
 
         If (wsSkillCodes.Initialise(TEST_SKILL_CODES_URL, TEST_USER, TEST_2013_PASSWORD, TEST_2013_DOMAIN)) Then
             wsSkillCodes.Update(code, description)
+            UpdateSkillCode = True
         End If
     End Function
 
