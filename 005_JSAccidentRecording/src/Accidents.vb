@@ -535,6 +535,7 @@ Public Class Accidents
                             gsubGetValue(rsStudentAddress.Fields("add_4"), strPdAdd4, "")
                             gsubGetValue(rsStudentAddress.Fields("post_code"), strPdPostCode, "")
                             gsubGetValue(rsStudentAddress.Fields("tele_no"), strPdPhoneHome, "")
+                            gsubCloseRecordSet(rsStudentAddress)
                         End If
                     Else
                         If gfncOpenClass("ADDRESS", oAddress) Then
@@ -933,6 +934,7 @@ Transaction_exit_end:
                         gsubGetValue(rsStudentAddress.Fields("post_code"), strPostCode, "")
                         gsubGetValue(rsStudentAddress.Fields("tele_no"), strPhoneHome, "")
                         gsubGetValue(rsStudentAddress.Fields("alt_tele_no"), strPhoneOffice, "")
+                        gsubCloseRecordSet(rsStudentAddress)
                     End If
                 Else
                     If gfncOpenClass("ADDRESS", oAddress) Then
@@ -955,6 +957,10 @@ Transaction_exit_end:
         Else
             objaccidents_RecordSet.Update()
         End If
+
+        ' Witness is set to True only once the mode's work above has run. The jump to
+        ' Witness_exit after a failed gfncPrepEmployeeEntity skips this, so the caller sees False.
+        Witness = True
 
 Witness_exit:
 
@@ -985,11 +991,6 @@ Witness_exit:
             Call gsubAddArgument(strData, "NAME", strName)
 
         End If
-
-        ' Witness is set to True on every path past the connection check, including the jump to
-        ' Witness_exit after a failed gfncPrepEmployeeEntity. So the caller sees False only when
-        ' gfncConnection fails.
-        Witness = True
 
     End Function
 
