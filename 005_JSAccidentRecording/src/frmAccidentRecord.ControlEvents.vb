@@ -212,6 +212,8 @@ Partial Public Class frmAccidentRecord
                         If mbolQLSIntegrated Then
                             If txtSTUDENT_ID.Visible Then
                                 txtSTUDENT_ID.Focus()
+                            Else
+                                txtNAME.Focus()
                             End If
                         Else
                             txtNAME.Focus()
