@@ -68,7 +68,7 @@ Partial Public Class frmAccidentRecord
 
         If gfncOpenClass("HRADOBE", objInstance) Then
 
-            If objInstance.gfncGetPDFDoc(objPDF, "C:\F2508.pdf", "QLx Accident Reporting") = True Then
+            If objInstance.gfncGetPDFDoc(objPDF, gfncINI("F2058", True), "QLx Accident Reporting") = True Then
 
                 With objInstance
 
