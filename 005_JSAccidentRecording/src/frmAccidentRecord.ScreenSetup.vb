@@ -120,6 +120,7 @@ Partial Public Class frmAccidentRecord
                 rcsBODY_PARTS.MoveNext()
             Loop
 
+            lstBODY_PART_ID.DataSource = Nothing
             lstBODY_PART_ID.Items.Clear()
             ' The listbox shows the description ("Value") and returns the body part code ("Key")
             ' as SelectedValue.
