@@ -225,8 +225,10 @@ Partial Public Class frmAccidentRecord
         txtNAME.Text = String.Empty
         txtVISITOR_TEXT.Text = String.Empty
 
-        ' Only the listed body parts are cleared here; marrBODY_PART_ID is not cleared in this
-        ' sub.
+        ' The list is unbound and marrBODY_PART_ID is cleared with it, so no old body parts
+        ' return on the next add.
+        lstBODY_PART_ID.DataSource = Nothing
+        marrBODY_PART_ID.Clear()
         lstBODY_PART_ID.Items.Clear()
         ddlEMP_TYPE.SelectedValue = String.Empty
 
