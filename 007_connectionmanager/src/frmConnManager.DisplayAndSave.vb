@@ -472,6 +472,7 @@ Partial Public Class frmConnManager
             objConfig = ConfigurationManager.OpenMappedExeConfiguration(efmConfig, ConfigurationUserLevel.None)
         Catch ex As ConfigurationErrorsException
             MsgBox(ex.ToString)
+            Exit Sub
         End Try
         Dim objSection = objConfig.AppSettings
 
