@@ -35,9 +35,14 @@ Partial Public Class frmConnManager
 
         Dim oXmlDocument As New XmlDocument
 
-        oXmlDocument.Load(New MemoryStream(arrData))
+        Try
+            oXmlDocument.Load(New MemoryStream(arrData))
+        Catch exc As XmlException
+            MsgBox(exc.Message, , "Dynamics NAV")
+            Return -1
+        End Try
 
-        Dim oXmlElement As XmlNode = oXmlDocument.ChildNodes(0)
+        Dim oXmlElement As XmlNode = oXmlDocument.DocumentElement
 
         Dim arrlstAllItems As New ArrayList
 
