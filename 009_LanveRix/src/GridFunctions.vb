@@ -142,6 +142,8 @@ Module GridFunctions
                                 End If
                             ElseIf currentType = "bit" OrElse currentType = "boolean" Then
                                 dt1.Columns(dt1.Columns.Count - 1).DataType = GetType(Boolean)
+                            ElseIf (currentType = "int") OrElse (currentType = "integer") Then
+                                dt1.Columns(dt1.Columns.Count - 1).DataType = GetType(Integer)
                             End If
                         End If
                     End If
@@ -273,7 +275,7 @@ Module GridFunctions
                                         Case "float", "number", "numeric"
                                             arr(colPos) = CType(sValue, Double)
                                             Continue While
-                                        Case "integer"
+                                        Case "integer", "int"
                                             arr(colPos) = CType(sValue, Integer)
                                             Continue While
                                         Case Else
