@@ -60,6 +60,7 @@ Public Class NotifDisplay
             frmerror.GetArguments(SelectedExeption)
             HRScreenFunctions.gsubSetFormIcon(frmerror)
             frmerror.ShowDialog()
+            frmerror.Dispose()
         End If
     End Sub
 
