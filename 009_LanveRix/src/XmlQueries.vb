@@ -22,7 +22,7 @@ Public Class XmlQueries
     End Sub
 
     Private Sub AddRequestArg(ByRef name As String, ByRef value As String)
-        mXmlString.Append("<" & name & ">" & value & "</" & name & ">")
+        mXmlString.Append("<" & name & ">" & System.Security.SecurityElement.Escape(value) & "</" & name & ">")
     End Sub
 
     Private Sub EndRequest()
@@ -215,7 +215,7 @@ Public Class XmlQueries
         AddRequestArg("QUERY_ID", queryId)
         If queryGroup <> String.Empty Then AddRequestArg("QUERY_GROUP", queryGroup)
         If queryName <> String.Empty Then AddRequestArg("DESCRIPTION", queryName)
-        If xmlUpdate <> String.Empty Then AddRequestArg("XML_DATA", xmlUpdate)
+        If xmlUpdate <> String.Empty Then mXmlString.Append("<XML_DATA>" & xmlUpdate & "</XML_DATA>")
         Request()
         Return (GetLastError() = String.Empty)
     End Function
