@@ -103,7 +103,7 @@ Public Class frmBureauProcessErrors
     Private Sub Export()
         Dim sb As New System.Text.StringBuilder()
 
-        Dim sfd As New SaveFileDialog()
+        Using sfd As New SaveFileDialog()
         If dgvErrors.Columns.Count > 0 Then
             For Each col As DataGridViewColumn In dgvErrors.Columns
                 sb.Append(col.HeaderText & ",")
@@ -124,7 +124,7 @@ Public Class frmBureauProcessErrors
                         If Not row.IsNewRow Then
                             Dim rowData As New System.Text.StringBuilder()
                             For Each cell As DataGridViewCell In row.Cells
-                                rowData.AppendFormat(Format("""{0}"",", ""), cell.Value.ToString())
+                                rowData.AppendFormat(Format("""{0}"",", ""), cell.Value.ToString().Replace("""", """"""))
                             Next
                             rowData.Remove(rowData.Length - 1, 1)
                             writer.WriteLine(rowData.ToString())
@@ -136,5 +136,6 @@ Public Class frmBureauProcessErrors
                 MessageBox.Show("An error occurred: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
+        End Using
     End Sub
 End Class
