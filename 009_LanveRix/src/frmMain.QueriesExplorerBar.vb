@@ -36,6 +36,8 @@ Partial Public Class frmMain
         Catch exceptionWarning As UDFWarnFieldNotSetException
             If MsgBox("Some fields have not been set. Are you sure you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Custom") = MsgBoxResult.Yes Then
                 thisUDFGroup.SaveUDFData(hrRecordUDFSave.Tag, thisUDFGroup.Entity)
+            Else
+                Exit Sub
             End If
         Catch exceptionMandatory As UDFMandatoryFieldNotSetException
             MsgBox(exceptionMandatory.Message, MsgBoxStyle.Exclamation, "Custom")
