@@ -203,7 +203,7 @@ Partial Public Class frmMain
                     Case "queriesViewRecord"
                         Dim entityCode As String = gridProperties("entity")
                         Dim formName As String = DrarovikEnv.Xml.GetFormName(entityCode)
-                        If formName = String.Empty Then
+                        If formName = String.Empty OrElse Not gridProperties.ContainsKey("primaryKey") Then
                             MsgBox("No record could be determined.", MsgBoxStyle.Exclamation, "Record Details")
                             Exit Sub
                         End If
@@ -212,7 +212,7 @@ Partial Public Class frmMain
                     Case "queriesEditRecord"
                         Dim entityCode As String = gridProperties("entity")
                         Dim formName As String = DrarovikEnv.Xml.GetFormName(entityCode)
-                        If formName = String.Empty Then
+                        If formName = String.Empty OrElse Not gridProperties.ContainsKey("primaryKey") Then
                             MsgBox("No record could be determined.", MsgBoxStyle.Exclamation, "Record Details")
                             Exit Sub
                         End If
