@@ -231,7 +231,7 @@ Partial Public Class frmMain
 
                     ' In delete mode the grid is not reloaded. The row is removed only when the
                     ' record no longer exists; otherwise it stays.
-                    If Not DrarovikEnv.Xml.RecordExists(keys.Item("entity"), keys.Item("primaryKey"), primaryKeyValue) Then
+                    If grid.ActiveRow IsNot Nothing AndAlso Not DrarovikEnv.Xml.RecordExists(keys.Item("entity"), keys.Item("primaryKey"), primaryKeyValue) Then
                         grid.ActiveRow.Delete(False)
                         rowDeleted = True
                     End If
