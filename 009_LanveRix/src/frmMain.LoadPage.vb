@@ -296,11 +296,13 @@ Partial Public Class frmMain
             notifForm.ShowDialog()
             ' Runs only after the modal dialog has closed.
             ResetNotif()
+            notifForm.Dispose()
             Return True
         ElseIf (keyData = (Keys.Control Or Keys.F10)) Then
             Dim emailSettingsForm As System.Windows.Forms.Form = New GarraRia.frmEmailSettings
             gsubSetFormIcon(emailSettingsForm)
             emailSettingsForm.ShowDialog()
+            emailSettingsForm.Dispose()
             Return True
         Else
             Return MyBase.ProcessCmdKey(msg, keyData)
