@@ -386,6 +386,8 @@ Partial Public Class frmMain
             .ResumeLayout()
 
             ' Event fires when the dashboard item is collapsed or expanded
+            RemoveHandler .GroupCollapsed, AddressOf DashBoardItem_ExpandorCollapse
+            RemoveHandler .GroupExpanded, AddressOf DashBoardItem_ExpandorCollapse
             AddHandler .GroupCollapsed, AddressOf DashBoardItem_ExpandorCollapse
             AddHandler .GroupExpanded, AddressOf DashBoardItem_ExpandorCollapse
         End With
