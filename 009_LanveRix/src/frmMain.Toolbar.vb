@@ -253,6 +253,7 @@ Partial Public Class frmMain
                             Case "Feature Toggles"
                                 Dim oFeatureToggleValidateForm As New frmFeatureToggleValidate
                                 oFeatureToggleValidateForm.ShowDialog()
+                                oFeatureToggleValidateForm.Dispose()
                         End Select
                     End If
             End Select
@@ -502,8 +503,11 @@ Partial Public Class frmMain
             'Handle cells with non-standard dates
             AddHandler excelExport.CellExporting, AddressOf Me.ExcelExporter_CellExporting
 
-            excelExport.Export(grid, oExcelDoc)
-            grid.EventManager.AllEventsEnabled = True
+            Try
+                excelExport.Export(grid, oExcelDoc)
+            Finally
+                grid.EventManager.AllEventsEnabled = True
+            End Try
 
             Process.Start(oExcelDoc)
         End If
