@@ -228,7 +228,7 @@ Partial Public Class frmMain
             ' Open child forms are closed only when the container holds more than one control.
             ' Only types whose direct base is Form or frmDrarovikMaint are matched.
             If ribbonScreen.FormContainer.Controls.Count > 1 Then
-                For Each ctl As Object In ribbonScreen.FormContainer.Controls
+                For Each ctl As Object In ribbonScreen.FormContainer.Controls.Cast(Of Object).ToList
                     If ctl.GetType.BaseType Is GetType(Form) Then
                         CType(ctl, Form).Close()
                     ElseIf ctl.GetType.BaseType Is GetType(frmDrarovikMaint) Then
@@ -413,7 +413,7 @@ Partial Public Class frmMain
                                 ' A child group's subtotal is read back from the " (label: value)"
                                 ' text that this handler appends to group descriptions. The
                                 ' pattern accepts an optional minus sign and decimals.
-                                dSumTotals(iX) += CDec(Regex.Match(childRow.Description, "\(" & strDBCols(iX) & ": (-?\d+(\.\d*)?)\)", RegexOptions.Multiline).Groups(1).Value)
+                                dSumTotals(iX) += CDec(Regex.Match(childRow.Description, "\(" & Regex.Escape(strDBCols(iX)) & ": (-?\d+(\.\d*)?)\)", RegexOptions.Multiline).Groups(1).Value)
 
 
                             Next
