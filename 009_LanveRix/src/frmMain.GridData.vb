@@ -27,6 +27,7 @@ Partial Public Class frmMain
         ' Select Case True takes the first case that holds, so the Nothing check must stay first.
         ' A group-by row has no primary key cell to read, and without a "primaryKey" entry only
         ' the row index can be kept.
+        activeGridSettings.activeRowIndex = -1
         Select Case True
             Case grid.ActiveRow Is Nothing : ' Do nothing more
             Case TypeOf grid.ActiveRow Is UltraGridGroupByRow : ' Do nothing more
@@ -107,9 +108,14 @@ Partial Public Class frmMain
         If activeGridSettings.activeRow IsNot Nothing Then
             activeGridSettings.activeRow.Selected = True
             grid.ActiveRow = activeGridSettings.activeRow
-        ElseIf activeGridSettings.activeRowIndex > 0 Then
-            grid.Rows(activeGridSettings.activeRowIndex).Selected = True
-            grid.ActiveRow = grid.Rows(activeGridSettings.activeRowIndex)
+        ElseIf activeGridSettings.activeRowIndex >= 0 Then
+            For Each row As UltraGridRow In grid.Rows.GetRowEnumerator(GridRowType.DataRow, Nothing, Nothing)
+                If row.Index = activeGridSettings.activeRowIndex Then
+                    row.Selected = True
+                    grid.ActiveRow = row
+                    Exit For
+                End If
+            Next
         End If
 
         If activeGridSettings.expanded = True Then
@@ -586,6 +592,8 @@ Partial Public Class frmMain
             Loop
 
         End If
+
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 
     End Sub
 
