@@ -250,6 +250,7 @@ Partial Public Class frmMain
 
             Do While reader.Read
                 If reader.IsStartElement AndAlso reader.Name = "Function" Then
+                    currentItemValue = String.Empty
                     Do While reader.Read
                         Select Case reader.Name
                             Case keyField           'Key node
