@@ -221,7 +221,11 @@ Partial Public Class frmMain
                             request.Method = "GET"
 
                             Try
-                                photoImage = New Bitmap(CType(request.GetResponse(), System.Net.HttpWebResponse).GetResponseStream())
+                                Using response As HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
+                                    Using b = New Bitmap(response.GetResponseStream())
+                                        photoImage = New Bitmap(b)
+                                    End Using
+                                End Using
                             Catch ex As WebException
                                 photoImage = Nothing
                             End Try
@@ -422,7 +426,7 @@ Partial Public Class frmMain
         ' employees the selected one links to, skipping rows with no link.
         Dim query = "select MSTX.EMP_ID,KNOWNAS " & _
             "from (select VARIATION_ID,EMP_ID from PNLEMPMSTX where PNLEMPMSTX.VARIATION_ID = ? and LINKED_EMP_ID = ? " & _
-            "union all select VARIATION_ID,LINKED_EMP_ID as EMP_ID from PNLEMPMSTX where PNLEMPMSTX.VARIATION_ID = ? and PNLEMPMSTX.EMP_ID = ? and " & HRGlobalFunctions.gfncSQLNull("LINKED_EMP_ID", "<>") & _
+            "union select VARIATION_ID,LINKED_EMP_ID as EMP_ID from PNLEMPMSTX where PNLEMPMSTX.VARIATION_ID = ? and PNLEMPMSTX.EMP_ID = ? and " & HRGlobalFunctions.gfncSQLNull("LINKED_EMP_ID", "<>") & _
             ") MSTX " & _
             "left join PNLEMPMST on PNLEMPMST.VARIATION_ID = MSTX.VARIATION_ID and PNLEMPMST.EMP_ID = MSTX.EMP_ID " & _
             "order by KNOWNAS"
@@ -448,8 +452,8 @@ Partial Public Class frmMain
             Dim linkedEmpId As String = row("EMP_ID")
             ' only ProfileManager and HRAdmin groups can view all employees
             If HRAccessFunctions.gfncAccessToEmployee(linkedEmpId, DrarovikEnv.UserId) = True Then
-                ' The button key is built from the formatted employee id, so the same linked
-                ' employee added twice would repeat the key.
+                ' The button key is built from the formatted employee id; the union lists each
+                ' linked employee once, so no key repeats.
                 Dim linkedEmp = New ButtonTool("linkedEmployee" & HRGlobalFunctions.gfncFormatEMP_ID(linkedEmpId))
                 linkedEmp.SharedProps.Caption = row("KNOWNAS") & " (" & linkedEmpId & ")"
                 linkedEmp.SharedProps.AppearancesSmall.Appearance.Image = My.Resources.link
