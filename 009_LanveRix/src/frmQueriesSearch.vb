@@ -92,7 +92,7 @@ Public Class frmQueriesSearch
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        If Not queriesGrid.ActiveRow Is Nothing Then
+        If Not queriesGrid.ActiveRow Is Nothing AndAlso Not queriesGrid.ActiveRow.IsGroupByRow Then
             ' Column 1 is CODE, so this depends on the column order set in Load.
             mQueryId = CType(queriesGrid.ActiveRow.Cells(1).Value, String)
             Me.Close()
