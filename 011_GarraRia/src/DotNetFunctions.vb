@@ -356,9 +356,13 @@ Public Module DotNetFunctions
             Case "X"
                 ' There are 1440 twips per inch; at 96 DPI, 100 pixels gives 100 * 1440 / 96 =
                 ' 1500 twips.
-                gfncPixelsToTwips = CInt(intValue * 1440 / objContainer.CreateGraphics().DpiX)
+                Using objGraphics As System.Drawing.Graphics = objContainer.CreateGraphics()
+                    gfncPixelsToTwips = CInt(intValue * 1440 / objGraphics.DpiX)
+                End Using
             Case "Y"
-                gfncPixelsToTwips = CInt(intValue * 1440 / objContainer.CreateGraphics().DpiY)
+                Using objGraphics As System.Drawing.Graphics = objContainer.CreateGraphics()
+                    gfncPixelsToTwips = CInt(intValue * 1440 / objGraphics.DpiY)
+                End Using
             Case Else
                 Throw New NotSupportedException()
         End Select
