@@ -63,7 +63,7 @@ Partial Class DrarovikAddRemButtons
         '
         'cmdRemoveAll
         '
-        Me.cmdRemoveAll.Image = My.Resources.Resources.list_remove
+        Me.cmdRemoveAll.Image = My.Resources.Resources.list_remove_all
         Me.cmdRemoveAll.Name = "cmdRemoveAll"
         Me.cmdRemoveAll.Size = New System.Drawing.Size(75, 51)
         Me.cmdRemoveAll.Text = "Remove All"
@@ -72,7 +72,7 @@ Partial Class DrarovikAddRemButtons
         '
         'cmdRemove
         '
-        Me.cmdRemove.Image = My.Resources.Resources.list_remove_all
+        Me.cmdRemove.Image = My.Resources.Resources.list_remove
         Me.cmdRemove.Name = "cmdRemove"
         Me.cmdRemove.Size = New System.Drawing.Size(75, 51)
         Me.cmdRemove.Text = "Remove"
