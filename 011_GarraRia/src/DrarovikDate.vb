@@ -186,7 +186,7 @@ Public Class DrarovikDate
         calendar = New DrarovikCalendar(Me)
 
         If IsDate(txtMask.Text) Then
-            Value = DateTime.ParseExact(txtMask.Text, "dd/MM/yyyy", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+            calendar.SelectedDate = CDate(txtMask.Text)
         ElseIf txtMask.Text Is Nothing Then
             Value = DateTime.ParseExact(Now.Date, "dd/MM/yyyy", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         End If
