@@ -52,6 +52,7 @@ Public Class DrarovikLayout
 			Dim itemsIterator As XPathNodeIterator = groupsIterator.Current.SelectSingleNode("Items").SelectChildren(XPathNodeType.Element)
 			While (itemsIterator.MoveNext())
 				itemKeys(0) = itemsIterator.Current.SelectSingleNode("Key").Value
+				itemKeys(1) = Nothing
 
 				If (itemsIterator.Current.SelectSingleNode("Key2") IsNot Nothing) Then       ' Key2 is used for preloading variations.
 					itemKeys(1) = itemsIterator.Current.SelectSingleNode("Key2").Value
@@ -96,6 +97,8 @@ Public Class DrarovikLayout
 					End If
 
 					itemName = itemsIterator.Current.SelectSingleNode("Text").Value
+					itemHasLocking = False
+					itemMaintenanceButtons = DotNetFunctions.MaintenanceFormButtons.None
 
 					If (itemsIterator.Current.SelectSingleNode("Locking") IsNot Nothing) Then
 						' Case-sensitive, so only "Yes" turns locking on.
