@@ -99,6 +99,7 @@ Public Class ExecuteDatabaseUpdatesHandler
 
         Catch ex As Exception
             gsubDebug("Exception occurred in ExecuteDatabaseUpdatesHandler => " & ex.Message, "", False)
+            _result = False
         End Try
 
     End Sub
