@@ -78,7 +78,7 @@ Public Module HRDiaryFunctions
     Public Function MONTH_START() As String
 
         Dim strTEMP As String
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         ' The first two characters of the formatted date, the day, are replaced with "01".
         MONTH_START = "01" & Mid(strTEMP, 3)
 
@@ -113,7 +113,7 @@ Public Module HRDiaryFunctions
 
         ' A missing or unparsable strDate means the current month.
         If Not IsDate(strDate) Then strDate = System.DateTime.Now
-        strTEMP = Format(strDate, "DD/MM/YY")
+        strTEMP = Format(CDate(strDate), "dd/MM/yyyy")
 
         strMONTH = Mid(strTEMP, 4, 2)
         strYEAR = Mid(strTEMP, 7)
@@ -219,10 +219,10 @@ Public Module HRDiaryFunctions
             ACA_YEAR_END = String.Empty
         Else
             ' The end is one year on, less one day: a start of 01/09/2023 gives 31/08/2024.
-            DEnt = CDate(Format(strTEMP, "DD/MM/YYYY"))
+            DEnt = CDate(strTEMP)
             DEnt = DateAdd("yyyy", 1, DEnt)
             DEnt = DateAdd("d", -1, DEnt)
-            strTEMP = Format(DEnt, "DD/MM/YY")
+            strTEMP = Format(DEnt, "dd/MM/yyyy")
             ACA_YEAR_END = strTEMP
         End If
 
@@ -263,7 +263,7 @@ Public Module HRDiaryFunctions
 
         Dim strTEMP As String
 
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         strTEMP = Mid(strTEMP, 7)
         CAL_YEAR_START = "01/01/" & strTEMP
 
@@ -273,7 +273,7 @@ Public Module HRDiaryFunctions
 
         Dim strTEMP As String
 
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         strTEMP = Mid(strTEMP, 7)
         ' The year text is turned into a number so it can step by one; for example, year 2024
         ' gives 01/01/2023.
@@ -294,7 +294,7 @@ Public Module HRDiaryFunctions
 
         Dim strTEMP As String
 
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         strTEMP = Mid(strTEMP, 7)
         strTEMP = CStr(CDbl(strTEMP) + 1)
         NEXT_CAL_YEAR_START = "01/01/" & strTEMP
@@ -305,7 +305,7 @@ Public Module HRDiaryFunctions
 
         Dim strTEMP As String
 
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         strTEMP = Mid(strTEMP, 7)
         CAL_YEAR_END = "31/12/" & strTEMP
 
@@ -323,7 +323,7 @@ Public Module HRDiaryFunctions
 
         Dim strTEMP As String
 
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         strTEMP = Mid(strTEMP, 7)
         strTEMP = CStr(CDbl(strTEMP) - 1)
 
@@ -335,7 +335,7 @@ Public Module HRDiaryFunctions
 
         Dim strTEMP As String
 
-        strTEMP = Format(System.DateTime.Now, "DD/MM/YY")
+        strTEMP = Format(System.DateTime.Now, "dd/MM/yyyy")
         strTEMP = Mid(strTEMP, 7)
         strTEMP = CStr(CDbl(strTEMP) + 1)
 
@@ -440,6 +440,7 @@ Public Module HRDiaryFunctions
             If strDIARY_TYPE_ID <> "" Then
                 strENTITY_WHERE = strENTITY_WHERE & " and DIARY_TYPE_ID = '" & strDIARY_TYPE_ID & "'"
             End If
+            strSQL = strSQL & strENTITY_WHERE
 
             'CHECK IF THERE ARE ANY RECORDS TO DELETE.
             If strDataExists("select SEQ_ID " & strSQL, "") = "Y" Then
@@ -800,7 +801,7 @@ Public Module HRDiaryFunctions
 
                 ' A rule that is not found returns empty even when the start date was valid.
                 If bolRecordFound Then
-                    gfncDiaryRuleDate = Format(CStr(DEnt), "dd/MM/yyyy")
+                    gfncDiaryRuleDate = Format(DEnt, "dd/MM/yyyy")
                 Else
                     gfncDiaryRuleDate = String.Empty
                 End If
