@@ -12,6 +12,7 @@ Public Module HRGPFunctions
             gsubLaunch("frmEADM031", 1, strEntity, "", "", "", "", "", "", "", "")
             Exit Sub
         End If
+        strEntity = String.Empty
 
         Dim objManager = CreateObject("lorradex.FormLauncher")
         Dim mobjForm = objManager.fncGetForm("frmFieldCaption", GlobalEnvironment.mobjEnvironment)
