@@ -51,8 +51,8 @@ Partial Public Module HRGlobalDefinitions
 
             gsubEntityProperties(strEntity, strList, strLabels, strIcons, strIDs, "")
 
-            ' With no leading comma, this also matches the first label.
-            strLabels = Replace(strLabels, "Variation,", "Company Code,", 1, -1, CompareMethod.Text)
+            ' A leading comma is added for the match so the first label is also matched as a whole label.
+            strLabels = Mid(Replace("," & strLabels, ",Variation,", ",Company Code,", 1, -1, CompareMethod.Text), 2)
             ' Bounding commas keep labels that only contain these words from being renamed.
             strLabels = Replace(strLabels, ",Employee,", ",Employee Reference,", 1, -1, CompareMethod.Text)
             strLabels = Replace(strLabels, ",Sequence,", ",Record Reference,", 1, -1, CompareMethod.Text)
