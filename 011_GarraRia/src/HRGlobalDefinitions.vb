@@ -30,7 +30,7 @@ Partial Public Module HRGlobalDefinitions
 
         Select Case strReference
             Case ""
-                gfncGetBusClassName = False
+                gfncGetBusClassName = strBusClassName
                 Exit Function
 
             Case "74"
@@ -145,7 +145,11 @@ Partial Public Module HRGlobalDefinitions
             ' strFieldData is ByRef, so the caller sees the trimmed, uppercased value.
             strFieldData = UCase(Trim(strFieldData))
 
-            varValue = Split(strPropList, ",")
+            If strPropList = "" Then
+                varValue = New String() {}
+            Else
+                varValue = Split(strPropList, ",")
+            End If
 
             For Each i In varValue
 
