@@ -124,7 +124,7 @@ Public Module HRPAYFunctions
                 strVersion = strBaseFileName.Substring(strBaseFileName.Length - 4)
                 If IsNumeric(strVersion) Then
                     ' Increment version number
-                    strVersion = (CLng(strVersion) + 1).ToString()
+                    strVersion = (CLng(strVersion) + 1).ToString("0000")
 
                     ' Replace old with incremented version number
                     strBaseFileName = strBaseFileName.Substring(0, strBaseFileName.Length - 4) & strVersion & "." & Split(strDefinedFile, ".")(1)
@@ -279,6 +279,7 @@ Public Module HRPAYFunctions
             strYEAR_ID = gfncGetValue(rsEnquiry.Fields("YEAR_ID"), "")
             strPERIOD_ID = gfncGetValue(rsEnquiry.Fields("PERIOD_ID"), "")
             strPERIOD_DATE = gfncGetValue(rsEnquiry.Fields("period_date"), "")
+            rsEnquiry.Close()
 
             ' The year is cut to 4 characters and the period to 2, then left-padded with zeros.
             ' Example: YEAR_ID 2023 and PERIOD_ID 5 give "202305".
@@ -411,7 +412,7 @@ Public Module HRPAYFunctions
                 intPeriod = intPeriod - 1
             End If
 
-            TEMPLATE_PREVIOUS_PERIOD = Format(CStr(intYear), "0000") & Format(CStr(intPeriod), "00")
+            TEMPLATE_PREVIOUS_PERIOD = Format(intYear, "0000") & Format(intPeriod, "00")
         End If
     End Function
 
@@ -426,6 +427,7 @@ Public Module HRPAYFunctions
 
         strTEMPLATE_ID = UCase(RTrim(strTEMPLATE_ID))
         If strTEMPLATE_ID = String.Empty Then strTEMPLATE_ID = EMP_TEMPLATE_ID("")
+        If strTEMPLATE_ID = String.Empty Then Exit Function
 
         If intYear < 2000 Or intYear > 9999 Then intYear = CInt(TEMPLATE_YEAR(strTEMPLATE_ID))
         If intPeriod < 1 Or intPeriod > 9999 Then intPeriod = CInt(TEMPLATE_PERIOD(strTEMPLATE_ID))
@@ -608,6 +610,8 @@ Public Module HRPAYFunctions
         strTEMPLATE_ID = UCase(RTrim(strTEMPLATE_ID))
         If strTEMPLATE_ID = String.Empty Then strTEMPLATE_ID = EMP_TEMPLATE_ID("")
 
+        If strTEMPLATE_ID = String.Empty Then Exit Function
+
         ' Out-of-range arguments, including the default 0, fall back to the template's current
         ' year and period.
         If intYear < 2000 Or intYear > 9999 Then intYear = CInt(TEMPLATE_YEAR(strTEMPLATE_ID))
@@ -735,7 +739,7 @@ Public Module HRPAYFunctions
         ' Only numeric office numbers are reformatted to the three-digit pattern. Other text is
         ' kept as found.
         If IsNumeric((strTaxNumber)) Then
-            strTaxNumber = Trim(Format(strTaxNumber, "000"))
+            strTaxNumber = Trim(Format(CDbl(strTaxNumber), "000"))
         End If
 
         TEMPLATE_TAX_OFFICE_NUMBER = UCase(Trim(strTaxNumber))
