@@ -42,6 +42,7 @@ Public Module HRSQLControl
 				strFieldId = gfncGetValue(CType(adoRs.Fields("ITEM_ID"), ADODB.Field))
 			End If
 		End If
+		gsubCloseRecordSet(adoRs)
 		
 		If strFieldId <> String.Empty Then
 			
@@ -790,7 +791,7 @@ Public Module HRSQLControl
 					
 					If strItemID = "PNLEMPABS.DURATION" Then
 						
-						intConvertType = CInt(gGetParameter("", "PNL", "ABSDECPT"))
+						intConvertType = CInt(Val(gGetParameter("", "PNL", "ABSDECPT")))
 						If intConvertType = 2 Then
 							intConvertType = 100
 						ElseIf intConvertType = 1 Then
@@ -800,7 +801,7 @@ Public Module HRSQLControl
 						End If
 						
 						If intConvertType > 1 Then
-							strValueField2 = CStr(CInt(strValueField2) * intConvertType)
+							strValueField2 = (CDec(strValueField2) * intConvertType).ToString(System.Globalization.CultureInfo.InvariantCulture)
 						End If
 					End If
 					
@@ -997,7 +998,9 @@ Public Module HRSQLControl
 							gfncBuildWhere = strValueField1
 						End If
 					Else
-						gfncBuildWhere = gfncBuildWhere & " and " & strValueField1
+						If bolQualAdded = True Then
+							gfncBuildWhere = gfncBuildWhere & " and " & strValueField1
+						End If
 					End If
 					
 				End If
@@ -1007,6 +1010,7 @@ Public Module HRSQLControl
 			End While
 			
 			'UPGRADE_NOTE: Object adoRESTRICTIONS may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+			gsubCloseRecordSet(adoRESTRICTIONS)
 			adoRESTRICTIONS = Nothing
 			
 		End If
@@ -1156,6 +1160,7 @@ Public Module HRSQLControl
 		
 		gsubSetValue(CType(adoGRIDH.Fields("QUERY_TYPE"), ADODB.Field), strQUERY_TYPE)
 		adoGRIDH.Update()
+		gsubCloseRecordSet(adoGRIDH)
 		
 		'UPGRADE_NOTE: Object adoGRIDH may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 		adoGRIDH = Nothing
