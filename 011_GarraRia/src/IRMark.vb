@@ -48,8 +48,9 @@ Module IRMark
             Dim frmy As New IRMarkFactory()
 
             ' Any existing file at the output path is overwritten.
+            Dim strMarked As String = frmy.IRMarkGGDoc(strXml)
             Dim szSW As New StreamWriter(strFile_to_Output)
-            szSW.Write(frmy.IRMarkGGDoc(strXml))
+            szSW.Write(strMarked)
             szSW.Close()
 
             Return 0
