@@ -59,6 +59,7 @@ Public Class LoadingProgress
         progress.lblLoading.Text = message
         progress.Show()
         Me.mMessage = message
+        bgw = New System.ComponentModel.BackgroundWorker
         AddHandler bgw.DoWork, AddressOf gfncLoadingProcess
         ' Completion closes the window and disposes the worker.
         AddHandler bgw.RunWorkerCompleted, AddressOf cleanup
