@@ -22,6 +22,7 @@ Public Class MenuFile
         Dim formRefs As New List(Of String)
 
         formRefs = (From x In apps.SelectTokens($"..{FORM_REF}")
+                    Where TryCast(x, JValue)?.Value IsNot Nothing
                     Select s = TryCast(x, JValue).Value.ToString).ToList
 
         formRefs = RemoveDuplicateListValues(formRefs)
@@ -40,6 +41,7 @@ Public Class MenuFile
         Dim queryRefs As New List(Of String)
 
         queryRefs = (From x In apps.SelectTokens($"..{QUERYREFERENCE}")
+                    Where TryCast(x, JValue)?.Value IsNot Nothing
                     Select s = TryCast(x, JValue).Value.ToString).ToList
 
         queryRefs = RemoveDuplicateListValues(queryRefs)
