@@ -23,9 +23,8 @@ Public Class ReportService2010
         For Each rep In bl
             ' Reports are matched on the TypeName string, and hidden ones are skipped.
             If (rep.TypeName = "Report" And rep.Hidden = False) Then
-                ' Drops the last four characters of the name: a 9-character name keeps its first
-                ' 5. A name under 4 characters throws ArgumentOutOfRangeException.
-                oList.Add(New ReportService.CatalogItem(rep.Name.Substring(0, rep.Name.Length - 4), rep.Path))
+                ' Drops a trailing ".rdl" extension from the name; other names are kept whole.
+                oList.Add(New ReportService.CatalogItem(If(rep.Name.EndsWith(".rdl", StringComparison.OrdinalIgnoreCase), rep.Name.Substring(0, rep.Name.Length - 4), rep.Name), rep.Path))
             End If
         Next
 
@@ -34,8 +33,8 @@ Public Class ReportService2010
     End Function
 
     Public Sub ListReportsAsync(itemPath As String, recursive As Boolean) Implements IReportService.ListReportsAsync
-        ' Each call adds another handler, so after two calls one completion raises
-        ' ListReportsCompleted twice.
+        ' The handler is removed before it is added, so it is attached only once.
+        RemoveHandler ssRS.ListChildrenCompleted, AddressOf Me.ListChildrenCompleted
         AddHandler ssRS.ListChildrenCompleted, AddressOf Me.ListChildrenCompleted
         ssRS.ListChildrenAsync(itemPath, recursive)
     End Sub
@@ -64,7 +63,7 @@ Public Class ReportService2010
         For Each rep In bl
             If (rep.TypeName = "Report" And rep.Hidden = False) Then
                 ' Same name trimming as ListReports, so both paths return identical names.
-                oList.Add(New ReportService.CatalogItem(rep.Name.Substring(0, rep.Name.Length - 4), rep.Path))
+                oList.Add(New ReportService.CatalogItem(If(rep.Name.EndsWith(".rdl", StringComparison.OrdinalIgnoreCase), rep.Name.Substring(0, rep.Name.Length - 4), rep.Name), rep.Path))
             End If
         Next
 
