@@ -368,12 +368,12 @@ Public Class TTConnection
                     ' next day. A shift crossing midnight therefore stays in one group, and min
                     ' and max give its first and last event. Only events from peripherals whose
                     ' name contains "Clocks" count.
-                    strSQL = strSQL & String.Format(" WHERE EventsEx.PeripheralName LIKE '%Clocks%' AND EventsEx.EventTime BETWEEN '{0} 03:00:00.00' AND '{1} 02:59:59.999' group by EventsEx.UserID, UsersEx.Field14_50", CDate(startPeriod).ToString("yyyy-MM-dd"), DateAdd("d", 1, CDate(startPeriod).ToString("yyyy-MM-dd")).ToString("yyyy-MM-dd"))
+                    strSQL = strSQL & String.Format(" WHERE EventsEx.PeripheralName LIKE '%Clocks%' AND EventsEx.EventTime BETWEEN '{0} 03:00:00.00' AND '{1} 02:59:59.999' group by EventsEx.UserID, UsersEx.{2}", CDate(startPeriod).ToString("yyyy-MM-dd"), DateAdd("d", 1, CDate(startPeriod).ToString("yyyy-MM-dd")).ToString("yyyy-MM-dd"), PersonnelField)
                     strSRS = strSRS & String.Format(" WHERE START_DATE = '{0}' and END_DATE = '{0}'", CDate(startPeriod).ToString("yyyy-MM-dd"))
                 Else
                     ' With no start period there is neither a date nor a peripheral filter, so
                     ' each user gets one row spanning every event held.
-                    strSQL = strSQL & " group by EventsEx.UserID"
+                    strSQL = strSQL & String.Format(" group by EventsEx.UserID, UsersEx.{0}", PersonnelField)
                 End If
 
                 RawData = Net2Client.QueryDb(strSQL)
@@ -450,7 +450,7 @@ Public Class TTConnection
             Dim fileName As String
 
             fileName = New Uri(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase)).LocalPath & "\Resources\" & xfile
-            fileName = "C:\temp\"
+            fileName = "C:\temp\" & xfile
             Return fileName
 
         End Function
@@ -617,14 +617,14 @@ Public Class TTConnection
                         ' overtime record; 15 minutes or less is dropped when Hours is capped
                         ' below. For example, rosterHours 8 and Hours 8.5 gives difference 30, so
                         ' the overtime copy runs from the clock-out time to 30 minutes later with
-                        ' Hours set to 30.
+                        ' Hours set to 0.5.
                         Dim difference As Double = (ts("Hours") - rosterHours) * 60
                         If difference > 15 Then
 
                             ' The copy keeps the overtime edits off ts, which the caller still
                             ' uses for the main record after this returns.
                             Dim tempDictionary As Dictionary(Of String, String) = New Dictionary(Of String, String)(ts)
-                            tempDictionary("Hours") = difference
+                            tempDictionary("Hours") = difference / 60
                             tempDictionary("StartTime") = ts("EndTime")
                             tempDictionary("EndTime") = CDate(ts("EndTime")).AddMinutes(difference)
                             ' The overtime record is reported before the main record, and
@@ -891,7 +891,7 @@ Public Class TTConnection
             Dim startDateField As String = gfncGetArgument(args, "DATE_START")
             Dim endDateField As String = gfncGetArgument(args, "DATE_LEFT")
             If departmentField Is Nothing Or departmentField = "" Then
-                departmentField = gfncGetDataItemFromSQL("Select pay_cat_id from pnlempmst where emp_id = '{0}'", gfncGetArgument(args, "EMP_ID"), "")
+                departmentField = gfncGetDataItemFromSQL(String.Format("Select pay_cat_id from pnlempmst where emp_id = '{0}'", Replace(gfncGetArgument(args, "EMP_ID"), "'", "''")), "", "")
             End If
             Dim initialOEMDataFields As String() = Nothing
             Dim result As Integer = Net2Client.AddNewUser(-1, departmentField, False, False, nameField, Nothing, surNameField, Nothing _
