@@ -97,6 +97,7 @@ Public Class TTResult
             Next
 
         Catch ex As Exception
+            gsubMessage("Could not read import results: " & ex.Message, "Drarovik HR", MsgBoxStyle.OkOnly)
             Return False
         End Try
 
@@ -127,7 +128,7 @@ Public Class TTResult
         Else
 
             If xfile = "TTImportResult.xml" Then
-                File = "C:\Temp\" & xfile
+                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(File))
                 CreateNewXML(XMLFile, File)
             End If
             
