@@ -115,6 +115,7 @@ Public Class TTScreen
                 lblInfo.Text = "Processing timesheets...."
             Catch ex As Exception
                 lblInfo.Text = "Error creating timesheets"
+                Exit Sub
             End Try
 
             lblInfo.Text = "Process Complete"
