@@ -53,7 +53,7 @@ Public Class frmAttachmentsEdit
 
 
         'File Category
-        If cboCompanyDocCat.SelectedItem Then
+        If cboCompanyDocCat.SelectedItem IsNot Nothing Then
             ' The category is written only when the selected item has a key, so an empty list
             ' leaves COMPANY_DOC_CAT unchanged.
             If cboCompanyDocCat.SelectedItem.key <> Nothing Then
