@@ -14,7 +14,7 @@ Public Class frmChangeSchool
     Private cboConfigFilter As String = ""
     Private blLoadingConfigCombo As Boolean
     Public Sub GetArguments(config As String)
-        SelectedConfig = mstrConfigFile
+        SelectedConfig = config
     End Sub
 
     Private Sub frmChangeSchool_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -59,8 +59,9 @@ Public Class frmChangeSchool
         ' SelectedConfig then names that target. Exit Sub after Close skips filling the combo.
         If Not VerifyAppConfig(appConfig) Then
             If Not appConfig Is Nothing AndAlso appConfig.ContainsKey("DrarovikPointer") Then
-                ReadAppConfig(appConfig("DrarovikPointer"), appConfig)
-                SelectedConfig = appConfig("DrarovikPointer")
+                Dim strPointer As String = appConfig("DrarovikPointer")
+                ReadAppConfig(strPointer, appConfig)
+                SelectedConfig = strPointer
                 If Not VerifyAppConfig(appConfig) Then
                     MsgBox("No valid configuration file found.", MsgBoxStyle.Critical, "Configuration File")
                     Me.Close()
