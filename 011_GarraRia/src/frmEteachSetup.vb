@@ -152,7 +152,7 @@ Public Class frmEteachSetup
         ' Only the length is checked. Quotes are doubled so the values stay inside the SQL string
         ' literals.
         If strKey.Length = 36 Then
-            gDataUpdate("UPDATE PNLLOCS SET ETEACH_KEY = '" + strKey.Replace("'", "''") + "',  [URL] = '" + strUrl.Replace("'", "''") + "'  WHERE [CODE_ID]='" + selectedSchool.Replace("'", "''") + "'", "")
+            gDataUpdate("UPDATE PNLLOCS SET ETEACH_KEY = '" + strKey.Replace("'", "''") + "',  [URL] = '" + strUrl.Replace("'", "''") + "'  WHERE [CODE_ID]='" + selectedSchool.Replace("'", "''") + "' AND VARIATION_ID='" + VARIATION_ID().ToString() + "'", "")
         Else
             lblError.Text = "Keys are 36 characters, please check the key value."
         End If
