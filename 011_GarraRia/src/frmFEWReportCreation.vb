@@ -158,9 +158,10 @@ Public Class frmFEWReportCreation
                     ' file is written.
                     Dim fileLocation As String = ReportFolderBrowserDialog.SelectedPath + "\" + txtFileName.Text
                     ' The constructor overwrites any file of the same name in the chosen folder.
-                    Dim writer As StreamWriter = New StreamWriter(fileLocation)
-                    serializer.Serialize(writer, fewReport, ns)
-                    writer.Close()
+                    Using writer As StreamWriter = New StreamWriter(fileLocation)
+                        serializer.Serialize(writer, fewReport, ns)
+                        writer.Close()
+                    End Using
 
                     lblReportStatus.Text = "Report successfully generated at " + ReportFolderBrowserDialog.SelectedPath
                     MsgBox("Report successfully generated at " + ReportFolderBrowserDialog.SelectedPath, MsgBoxStyle.Information, "FEW Report Creation")
@@ -184,6 +185,7 @@ Public Class frmFEWReportCreation
             End If
             cmdOK.Enabled = True
         Catch ex As Exception
+            cmdOK.Enabled = True
             lblError.Text = "Unable to complete the action because an exception occurred"
             MsgBox("Unable to complete the action because an exception occurred: " & ex.Message, MsgBoxStyle.Information, "FEW Report Creation")
         End Try
