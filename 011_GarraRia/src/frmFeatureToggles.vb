@@ -44,10 +44,12 @@ Public Class frmFeatureToggles
             If gfncEnquiryRecordSet(strSQL, rs, "") Then
                 lstToggles = GetToggleList(rs)
             End If
-            ' If the query fails, the previous list is returned. An exception is swallowed and
-            ' Nothing is returned.
+            ' If the query fails, the previous list is returned. An exception is shown in the
+            ' status label and the previous list is returned.
             Return lstToggles
         Catch ex As System.Exception
+            lblStatus.Text = ex.Message
+            Return lstToggles
         End Try
     End Function
 
@@ -72,6 +74,8 @@ Public Class frmFeatureToggles
 
             Return lstToggles
         Catch ex As System.Exception
+            lblStatus.Text = ex.Message
+            Return lstToggles
         End Try
     End Function
     Private Function GetToggleList(rs As Recordset) As List(Of FeatureToggle)
