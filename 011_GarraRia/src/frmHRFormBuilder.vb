@@ -70,6 +70,7 @@ Public Class frmHRFormBuilder
             Exit Sub
 
         ElseIf gfncGetArgument(xmlResponse, "ERROR") <> String.Empty Then
+            MessageBox.Show(gfncGetArgument(xmlResponse, "ERROR"))
             Me.Close()
             Exit Sub
         End If
@@ -100,7 +101,7 @@ Public Class frmHRFormBuilder
             MessageBox.Show(FT)
             Dim FormAuthLevel As String = gfncGetArgument(XMLThisCapture, "FORM_AUTH_LEVEL")
             ' Type and level are joined to match the Form Type keys: "M" and "1" give "M_1".
-            Dim FormComboValue As String = FT & "_" & FormAuthLevel
+            Dim FormComboValue As String = If(FormAuthLevel = String.Empty, FT, FT & "_" & FormAuthLevel)
             MsgBox("Level = " & FormAuthLevel)
 
             cboFormType.SelectedValue = FormComboValue
