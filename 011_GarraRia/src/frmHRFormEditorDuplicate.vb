@@ -105,13 +105,20 @@ Public Class frmHRFormEditorDuplicate
 
         ' Only the save request is guarded. On both success and failure the dialog disposes
         ' itself.
+        Dim saveResult As String = String.Empty
         Try
-            rqForm.Request()
+            saveResult = rqForm.Request()
         Catch ex As Exception
             MessageBox.Show("There has been an error when trying to duplicate the selected form..", "Form Duplication Error")
             MyBase.Dispose()
             Exit Sub
         End Try
+
+        If gfncGetArgument(saveResult, "ERROR") <> String.Empty Then
+            MessageBox.Show("There has been an error when trying to duplicate the selected form..", "Form Duplication Error")
+            MyBase.Dispose()
+            Exit Sub
+        End If
 
 
         MessageBox.Show("The form has been successfully duplicated.", "Form Duplicated")
