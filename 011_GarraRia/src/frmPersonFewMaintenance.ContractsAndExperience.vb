@@ -363,15 +363,15 @@ Partial Public Class frmPersonFewMaintenance
                     ' CInt throws on an empty string or non-numeric text. FEW_ETHN_ID and MAP_ID
                     ' must therefore hold whole numbers for the row to load.
                     EthnFewMapObj.FewEthnicCode = CInt(gfncGetValue(mrecFewEthnMap.Fields(FEW_ETHN_ID), ""))
-                    ' A repeated MAP_ID makes Add throw. The empty Catch below then ends the load
-                    ' without logging, keeping only the rows read so far.
+                    ' A repeated MAP_ID makes Add throw. The Catch below then logs the error and ends
+                    ' the load, keeping only the rows read so far.
                     EthnFewMapByIndex.Add(CInt(gfncGetValue(mrecFewEthnMap.Fields(MAP_ID), "")), EthnFewMapObj)
                     mrecFewEthnMap.MoveNext()
                 Loop
             End If
 
         Catch ex As Exception
-
+            gsubDebug("Exception at GetAllFewEthnicityMap " & ex.Message, "", False)
         End Try
 
     End Sub
