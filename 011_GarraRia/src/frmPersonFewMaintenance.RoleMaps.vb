@@ -148,7 +148,7 @@ Partial Public Class frmPersonFewMaintenance
     End Sub
 
     ''' <summary>
-    ''' Runs an UPDATE only when strDataExists returns "Y" for this employee, role, sub-role and
+    ''' Runs an UPDATE only when strDataExists returns "Y" for this map id, employee and
     ''' variation. Any other result inserts a new row under the next map id and leaves the row at
     ''' mapId unchanged.
     ''' </summary>
@@ -156,7 +156,7 @@ Partial Public Class frmPersonFewMaintenance
         Dim StrSQL As String
         Dim nextMapId As String
         Try
-            Dim result As String = HRDataFunctions.strDataExists(String.Format("SELECT map_id FROM pnlfewrolmap WHERE emp_id = '{0}' AND role_id = '{1}' AND subRoleId = '{2}' AND variation_id = '{3}'", SqlEscape(empID), SqlEscape(roleId), SqlEscape(subRoleId), SqlEscape(mstrVariationId)))
+            Dim result As String = HRDataFunctions.strDataExists(String.Format("SELECT MAP_ID FROM PNLFEWEMPROLMAP WHERE MAP_ID = '{0}' AND EMP_ID = '{1}' AND VARIATION_ID = '{2}'", SqlEscape(mapId), SqlEscape(empID), SqlEscape(mstrVariationId)))
 
             If result = "Y" Then
                 StrSQL = "UPDATE PNLFEWEMPROLMAP SET ROLE_ID = '" & SqlEscape(roleId) & "' , SUBROLE_ID = '" & SqlEscape(subRoleId) & "' WHERE MAP_ID = '" & SqlEscape(mapId) & "' AND EMP_ID = '" & SqlEscape(empID) & "' AND variation_id = '" & SqlEscape(mstrVariationId) & "'"
@@ -211,6 +211,10 @@ Partial Public Class frmPersonFewMaintenance
                 End If
             End If
         Catch ex As Exception
+        Finally
+            If rsFEWRoleDetails IsNot Nothing AndAlso rsFEWRoleDetails.State = ADODB.ObjectStateEnum.adStateOpen Then
+                rsFEWRoleDetails.Close()
+            End If
         End Try
     End Sub
 
@@ -268,6 +272,10 @@ Partial Public Class frmPersonFewMaintenance
             lstEmpDfe.DisplayMember = "Description"
             lstEmpDfe.ValueMember = "CodeId"
         Catch ex As Exception
+        Finally
+            If rsEmpDfeDetails IsNot Nothing AndAlso rsEmpDfeDetails.State = ADODB.ObjectStateEnum.adStateOpen Then
+                rsEmpDfeDetails.Close()
+            End If
         End Try
     End Sub
 
