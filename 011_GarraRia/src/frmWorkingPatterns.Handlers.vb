@@ -95,6 +95,7 @@ Partial Public Class frmWorkingPatterns
             'End of validation checks
         Catch err As Exception
             MsgBox(err.ToString)
+            ValidRecord = False
         End Try
     End Function
 
@@ -111,7 +112,7 @@ Partial Public Class frmWorkingPatterns
         If DATABASE_TYPE() = "SQLOLEDB" Then
             strsql = "select MAX(CAST(CODE_ID as numeric)) from PNLCAT where isnumeric(CODE_ID) = 1"
         Else
-            strsql = "select MAX(CAST(CODE_ID as integer)) from PNLCAT where length(translate(CODE_ID,'0123456789',' ')) is null"
+            strsql = "select MAX(CAST(CODE_ID as integer)) from PNLCAT where length(translate(CODE_ID,' 0123456789',' ')) is null"
         End If
 
         strCode = gfncGetDataItemFromSQL(strsql)
@@ -570,9 +571,9 @@ Partial Public Class frmWorkingPatterns
         'Fault 2222 before workingpattern is saved, weeks cant be changed through the week of from code field cbx.Text. therefore two nested try catch
         'to capture the invalid cbx.text condition
         Try
-            ' A current week at or beyond the new length goes back to week 1; with a length of 4,
-            ' week 4 or 6 shows week 1. A Tag that will not convert also gives week 1.
-            If CInt(lblWeekOf.Tag) > (CInt(txtLENGTH.Text)) - 1 Then
+            ' A current week beyond the new length goes back to week 1; with a length of 4,
+            ' week 6 shows week 1. A Tag that will not convert also gives week 1.
+            If CInt(lblWeekOf.Tag) > CInt(txtLENGTH.Text) Then
                 lblWeekOf.Tag = "1"
             End If
         Catch err As Exception
