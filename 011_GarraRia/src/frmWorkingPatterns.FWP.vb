@@ -107,9 +107,10 @@ Partial Public Class frmWorkingPatterns
 
         Public Sub Commit(ByVal strWP As String)
 
+            Dim rsRecordSet As ADODB.Recordset = Nothing
+
             Try
 
-                Dim rsRecordSet As ADODB.Recordset
                 ' The condition is never true, so this returns an empty recordset with the table's
                 ' columns, used only to add rows. Commit never updates or deletes rows already
                 ' stored for this category and week.
@@ -176,6 +177,7 @@ Partial Public Class frmWorkingPatterns
             Catch ex As Exception
                 ' Rows already updated before an error stay written.
                 MsgBox(ex.ToString)
+                If rsRecordSet IsNot Nothing Then gsubCloseRecordSet(rsRecordSet)
             End Try
 
 
