@@ -15,9 +15,12 @@ Public Module CallHandler
         Dim myModule As System.Reflection.Module
         'Try replicating an unhandled error to see reaction
 
-        myModule = System.Reflection.Assembly.Load(e.Exception.Source).ManifestModule
-        Runtime.InteropServices.Marshal.GetHINSTANCE(myModule)
-        ' Repeats the load above, but any failure here is caught and ignored so the hand-off to
+        Try
+            myModule = System.Reflection.Assembly.Load(e.Exception.Source).ManifestModule
+            Runtime.InteropServices.Marshal.GetHINSTANCE(myModule)
+        Catch ex As Exception
+        End Try
+        ' Repeats the load above; any failure is caught and ignored so the hand-off to
         ' the main window still runs.
         Try
             myModule = System.Reflection.Assembly.Load(e.Exception.Source).ManifestModule
