@@ -403,8 +403,9 @@ Public Class jsMessage
     ''' Nothing.
     ''' </summary>
     Private Sub imgIcon_Click(sender As Object, e As EventArgs) Handles imgIcon.Click
-        Dim frm As New furtherInfo(errorCode)
-        frm.ShowDialog()
+        Using frm As New furtherInfo(errorCode)
+            frm.ShowDialog()
+        End Using
     End Sub
 
 End Class
