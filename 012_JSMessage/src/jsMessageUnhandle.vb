@@ -29,6 +29,7 @@ Public Class jsMessageUnhandle
         Dim furtherInfoFrm As furtherInfo
         furtherInfoFrm = New furtherInfo(unhandledException)
         furtherInfoFrm.ShowDialog()
+        furtherInfoFrm.Dispose()
 
     End Sub
 
