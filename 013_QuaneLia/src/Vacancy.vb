@@ -421,6 +421,7 @@ Public Class Vacancy
                 GarraRia.HRDataFunctions.gsubGetValue(objUpdate.Fields("CLOSING_DATE"), strCLOSING_DATE, "dd/MM/yyyy")
                 GarraRia.HRDataFunctions.gsubGetValue(objUpdate.Fields("APPOINT_DATE"), strAPPOINT_DATE, "dd/MM/yyyy")
                 GarraRia.HRDataFunctions.gsubGetValue(objUpdate.Fields("GRADE_ID"), strGRADE_ID, "")
+                GarraRia.HRDataFunctions.gsubGetValue(objUpdate.Fields("CURRENT_ID"), strCURRENT_ID, "")
                 GarraRia.HRDataFunctions.gsubGetValue(objUpdate.Fields("ADVERTISEMENT_METHOD"), strADVERTISEMENT_METHOD, "")
                 ' Returned with a thousands separator and five decimals, e.g. 37.5 becomes
                 ' "37.50000" and 1234.5 becomes "1,234.50000".
@@ -485,6 +486,7 @@ Public Class Vacancy
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "LOC_ID", strLOC_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "DEPT_ID", strDEPT_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "GRADE_ID", strGRADE_ID)
+            Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "CURRENT_ID", strCURRENT_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "NOTE_ID", strNOTE_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "ADMIN_ID", strADMIN_ID)
             Call GarraRia.HRGlobalFunctions.gsubAddArgument(strData, "RECRUIT_ID", strRECRUIT_ID)
