@@ -86,10 +86,20 @@ Partial Public Class frmCandidate
     End Sub
 
     ''' <summary>
-    ''' Always True; no field is checked here.
+    ''' False, with a message, where an interview start or end time is typed that does not read as
+    ''' a time.
     ''' </summary>
     Private Function ValidRecord() As Boolean
 
+        Dim rDate As Date
+        If Trim(txtInt_Start_Time.Text) <> String.Empty AndAlso Not Date.TryParse(txtInt_Start_Time.Text, rDate) Then
+            MsgBox("Not a valid start time")
+            Return False
+        End If
+        If Trim(txtInt_End_Time.Text) <> String.Empty AndAlso Not Date.TryParse(txtInt_End_Time.Text, rDate) Then
+            MsgBox("Not a valid end time")
+            Return False
+        End If
         Return True
 
     End Function

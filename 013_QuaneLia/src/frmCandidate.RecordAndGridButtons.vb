@@ -54,9 +54,9 @@ Partial Public Class frmCandidate
         Dim rDate As Date
         With txtInt_Start_Time
             Try
-                ' TryParse returns False instead of throwing. Text that does not parse leaves
-                ' rDate at Date.MinValue, so "00:00" is stored. For example, "9:30 am" gives
-                ' "09:30" and "abc" gives "00:00".
+                ' TryParse returns False instead of throwing. ValidRecord refuses text that does
+                ' not parse, so only blank text leaves rDate at Date.MinValue and "00:00" is
+                ' stored. For example, "9:30 am" gives "09:30".
                 Date.TryParse(.Text, rDate)
                 gsubAddArgument(mstrData, "INT_START_TIME", rDate.ToString("HH:mm"))
             Catch ex As System.Exception
@@ -64,7 +64,7 @@ Partial Public Class frmCandidate
                 Exit Sub
             End Try
         End With
-        ' The end time is parsed the same way, so unparseable text is also stored as "00:00".
+        ' The end time is parsed the same way.
         With txtInt_End_Time
             Try
                 Date.TryParse(.Text, rDate)
