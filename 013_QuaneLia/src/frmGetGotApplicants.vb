@@ -29,9 +29,9 @@ Public Class frmGetGotApplicants
     Private Sub RenderGrid(dtApplicantData As DataTable)
         Dim gridApplicants As New UltraGrid
         Me.Controls.Add(gridApplicants)
-        Me.Dock = DockStyle.Fill
+        gridApplicants.Dock = DockStyle.Fill
 
-        Dim size As New Size(Me.Width, Me.Height)
+        Dim size As New Size(Me.ClientSize.Width, Me.ClientSize.Height)
         With gridApplicants
             .SuspendLayout()
             .BeginUpdate()
@@ -86,8 +86,8 @@ Public Class frmGetGotApplicants
     End Sub
 
     ''' <summary>
-    ''' Nothing awaits an Async Sub, so failures are caught here; they stop the timer but leave the
-    ''' panel shown.
+    ''' Nothing awaits an Async Sub, so failures are caught here; they stop the timer, hide the
+    ''' panel and are reported to the user.
     ''' </summary>
     Private Async Sub FetchGetGotApplicantLists(dtApplicantData As DataTable)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -112,6 +112,8 @@ Public Class frmGetGotApplicants
             StopLoading()
         Catch ex As Exception
             StopLoading()
+            pnlLoading.Visible = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
