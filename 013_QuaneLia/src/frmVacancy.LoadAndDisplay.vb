@@ -59,7 +59,10 @@ Partial Public Class frmVacancy
                 ' OverrideCancel must be set before SaveRecord runs. SubmitJob then sends mstrData
                 ' as SaveRecord rebuilt it, so the save has to come before the submit.
                 Me.OverrideCancel = True 'tell the save to not complete until we have done the submit
-                SaveRecord()
+                If Not SaveRecord() Then
+                    Me.OverrideCancel = False
+                    Return
+                End If
                 Dim x As New eTeachApi(eTeachServiceKey, eteachVacancyid, eteachVacancyNo)
                 x.SubmitJob(mstrData)
             Case DotNetFunctions.MaintenanceFormButtons.mfbPostGotVacancy
