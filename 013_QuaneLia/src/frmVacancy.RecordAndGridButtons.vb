@@ -128,6 +128,7 @@ Partial Public Class frmVacancy
       gsubSetValue(rs.Fields("U_VERSION"), "!")
       rs.Update()
     ElseIf rs.RecordCount = 0 Then
+      gsubCloseRecordSet(rs)
       Exit Sub
     End If
 
