@@ -525,7 +525,7 @@ Partial Public Class frmVacancy
             If Not StagesWorker.IsBusy Then StagesWorker.RunWorkerAsync(parcel)
 
         Catch ex As Exception
-
+            MsgBox("Unable to load the stages: " & ex.Message)
         End Try
 
     End Sub
