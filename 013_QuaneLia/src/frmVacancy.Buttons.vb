@@ -346,7 +346,7 @@ Partial Public Class frmVacancy
                 strTempName = ""
                 strTempName = gexCandidates.GetRow(SelectedItem.Position).Cells(gexCandidates.RootTable.Columns(lngColumnIndex)).Value.ToString()
                 TestIt = gexCandidates.GetRow(SelectedItem.Position).RowType
-                If TestIt.ToString() = "0" Then
+                If CInt(TestIt) = 0 Then
                     strTempName = Trim(strTempName)
                 End If
 
@@ -436,7 +436,7 @@ Partial Public Class frmVacancy
 
         If KeyValue <> String.Empty Then
             If strTabName.ToUpper = "STAGES" Then
-                strSTAGE_ID = lstSELECTED.SelectedValue.ToString.ToUpper
+                strSTAGE_ID = Convert.ToString(lstSELECTED.SelectedValue).ToUpper
                 If strSTAGE_ID <> String.Empty Then
 
                     strKey = "PNLCAND.VACANCY_ID = '" & fncSqlText(KeyValue) & "' and " &
