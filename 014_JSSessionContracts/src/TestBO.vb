@@ -57,7 +57,7 @@ Public Class TestBO
 		subAddQueryFields(rsData, rsPrimary)
 		If fncCreateBaseRecordset(rsData) Then
 			' The loop starts with MoveFirst, so it runs only when the query returned rows.
-			If rsPrimary.RecordCount > 0 Then blnDataOK = fncBaseLoop(strMethodName, rsData, rsPrimary)
+			If rsPrimary.RecordCount > 0 Then blnDataOK = fncBaseLoop(strMethodName, rsData, rsPrimary) Else gsubCloseRecordSet(rsPrimary)
 			If blnDataOK Then gsubCreateCrystalTTXFromRecordset(rsData, "")
 			' Once the base recordset is built, this returns True even when there are no rows or
 			' the loop returned False. Only the TTX write depends on the loop result.
