@@ -142,8 +142,6 @@ Public Class TestUO
                 If strMode = "A" Or strMode = "I" Then
                     '***4-1 Insert mode set-up ***
                     Call gsubSetValue(mobjObject.Fields("STATUS_ID"), strStatus_id, "")
-                    ' REVIEW_DATE and NOTE_ID are not set in this block. Only the E branch reads
-                    ' them.
                     Call gsubSetValue(mobjObject.Fields("START_DATE"), strStart_date$, "")
                     Call gsubSetValue(mobjObject.Fields("END_DATE"), strEnd_Date$, "")
                     Call gsubSetValue(mobjObject.Fields("DECISION_DATE"), strDecision_Date$, "")
@@ -153,6 +151,8 @@ Public Class TestUO
                     Call gsubSetValue(mobjObject.Fields("TYPE_ID"), strType_ID$, "")
                     Call gsubSetValue(mobjObject.Fields("OUTCOME_ID"), strOutcome_ID$, "")
                     Call gsubSetValue(mobjObject.Fields("MAN_ID"), strMan_ID$, "")
+                    Call gsubSetValue(mobjObject.Fields("REVIEW_DATE"), strReview_date$, "")
+                    Call gsubSetValue(mobjObject.Fields("NOTE_ID"), strNote_ID$, "")
                 End If
 
                 '***4-2 Everything else ***
