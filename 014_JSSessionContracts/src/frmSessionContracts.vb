@@ -33,6 +33,7 @@ Public Class frmSessionContracts
             ' late-bound Transaction call replacing the request with the record it found. If a
             ' copy or an expression were passed instead, every field would come back empty.
             objPayroll.Transaction(strArguments)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objPayroll) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPayroll)
 
             txtEMP_ID.Text = gfncGetArgument(strArguments, "EMP_ID")
             txtDES_ID.Text = gfncGetArgument(strArguments, "DES_ID")
@@ -280,6 +281,7 @@ Public Class frmSessionContracts
 
                 Dim objPayroll As Object
                 objPayroll = CreateObject("GPPAYUO.SessionContracts")
+                objPayroll.OpenObject(GlobalEnvironment.mobjEnvironment)
 
                 ' The row leaves the grid only when the component reports success, without
                 ' reloading the list.
