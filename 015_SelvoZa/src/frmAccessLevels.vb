@@ -47,7 +47,7 @@ Public Class frmAccessLevels
                 .Add("@ALT_USER_ID", OleDbType.VarChar, 10, "ALT_USER_ID")
             End With
 
-            .UpdateCommand = New OleDbCommand("update ADMACCLVL set ACCESS_LEVEL = ?, ALT_USER_ID = ? where USER_ID = ? and ACCESS_LEVEL = ? and ALT_USER_ID = ?")
+            .UpdateCommand = New OleDbCommand("update ADMACCLVL set ACCESS_LEVEL = ?, ALT_USER_ID = ? where USER_ID = ? and ACCESS_LEVEL = ? and ((? = 1 and ALT_USER_ID is null) or ALT_USER_ID = ?)")
             With .UpdateCommand.Parameters
                 .Add("@ACCESS_LEVEL", OleDbType.Numeric, 8, "ACCESS_LEVEL")
                 .Add("@ALT_USER_ID", OleDbType.VarChar, 10, "ALT_USER_ID")
@@ -55,6 +55,10 @@ Public Class frmAccessLevels
                 ' Rows are matched on their original values, so an entry whose ACCESS_LEVEL was
                 ' edited is still found.
                 .Add("@ORIG_ACCESS_LEVEL", OleDbType.Numeric, 8, "ACCESS_LEVEL").SourceVersion = DataRowVersion.Original
+                With .Add("@IS_NULL_ALT_USER_ID", OleDbType.Integer, 0, "ALT_USER_ID")
+                    .SourceVersion = DataRowVersion.Original
+                    .SourceColumnNullMapping = True
+                End With
                 .Add("@ORIG_ALT_USER_ID", OleDbType.VarChar, 10, "ALT_USER_ID").SourceVersion = DataRowVersion.Original
             End With
 
