@@ -241,6 +241,7 @@ Public Class frmAdministrator
                 ' "AD" with either flag shows as Administrator. "AU" means Administrator with the
                 ' true flag and Authoriser with the false flag.
                 .RootTable.Columns(2).ValueList.Add(New Janus.Windows.GridEX.GridEXValueListItem("AD" & strTrueDefault, "Administrator"))
+                .RootTable.Columns(2).ValueList.Add(New Janus.Windows.GridEX.GridEXValueListItem("AD" & strFalseDefault, "Administrator"))
                 .RootTable.Columns(2).ValueList.Add(New Janus.Windows.GridEX.GridEXValueListItem("AU" & strTrueDefault, "Administrator"))
                 .RootTable.Columns(2).ValueList.Add(New Janus.Windows.GridEX.GridEXValueListItem("AU" & strFalseDefault, "Authoriser"))
                 .RootTable.Columns(2).ValueList.Add(New Janus.Windows.GridEX.GridEXValueListItem("PP" & strFalseDefault, "Proposer"))
@@ -289,6 +290,12 @@ Public Class frmAdministrator
             frmMaint.GetArguments("ADMCOMP", "D", mstrSelectedCompanyId, "Company Maintenance")
             frmMaint.Dispose()
             subPopulateCompanyGrid()
+            If gexCompanies.RowCount > 0 Then
+                gexCompanies.Row = 0
+                mstrSelectedCompanyId = gexCompanies.GetValue(0)
+            Else
+                mstrSelectedCompanyId = String.Empty
+            End If
         End If
     End Sub
     Private Sub cmdNewUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewUser.Click
