@@ -96,8 +96,10 @@ Public Class frmCompanyMaint
         ' place if the finance list failed.
         subPopulateCompanies()
         GetRecord()
-        'and show the form
-        Me.ShowDialog()
+        'and show the form, unless GetRecord has already closed it
+        If Not Me.IsDisposed Then
+            Me.ShowDialog()
+        End If
 
     End Sub
     Private Sub subPopulateCompanies()
@@ -300,8 +302,8 @@ Public Class frmCompanyMaint
         mrsPrimary.MoveFirst()
         txtVARIATION_ID.Text = gfncGetValue(mrsPrimary.Fields("VARIATION_ID"), "")
         txtDESCRIPTION.Text = gfncGetValue(mrsPrimary.Fields("Description"), "")
-        txtVARIATION_ID.Text.Trim()
-        txtDESCRIPTION.Text.Trim()
+        txtVARIATION_ID.Text = txtVARIATION_ID.Text.Trim()
+        txtDESCRIPTION.Text = txtDESCRIPTION.Text.Trim()
 
         strTemp = gfncGetValue(mrsPrimary.Fields("map_to_company_id"), "")
         ' An empty stored value leaves the blank entry selected.
@@ -315,7 +317,9 @@ Public Class frmCompanyMaint
         'If we are in an Insert then allow editing of the code
         txtVARIATION_ID.Enabled = (mstrMode = "I")
 
-        txtCompany_ID.Text = gfncGetValue(mrsPrimary.Fields("MAP_TO_COMPANY_ID"), "")
+        If cboMAP_TO_COMPANY_ID.DataSource Is Nothing Then
+            txtCompany_ID.Text = gfncGetValue(mrsPrimary.Fields("MAP_TO_COMPANY_ID"), "")
+        End If
 
     End Sub
 
