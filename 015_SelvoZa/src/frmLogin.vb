@@ -226,10 +226,11 @@ Public Class frmLogin
             ' First, see if there is a pointer file which redirects to the actual config file
             If appConfig IsNot Nothing AndAlso appConfig.ContainsKey("DrarovikPointer") Then
 
-                ReadAppConfig(appConfig("DrarovikPointer"), appConfig)
+                Dim strPointer As String = appConfig("DrarovikPointer")
+                ReadAppConfig(strPointer, appConfig)
 
                 ' Save this as the default config
-                DEFAULTCONFIG = appConfig("DrarovikPointer")
+                DEFAULTCONFIG = strPointer
 
                 ' Make sure the newly loaded config is valid
                 If Not VerifyAppConfig(appConfig) Then
@@ -1023,6 +1024,7 @@ Public Class frmLogin
                     gsubMessage("Please use the connection manager to setup an application password")
 
                     Close()
+                    Return False
 
                 Else
 
@@ -1094,7 +1096,7 @@ Public Class frmLogin
             ' LDAP is authenticated so get the HR User from the windows user name for authorising the user
             If res Then txtUSER_ID.Text = GetUserFromWindowsUserName(txtUSER_ID.Text)
 
-            Return res
+            Return res AndAlso txtUSER_ID.Text <> String.Empty
 
         End If
 
@@ -1336,6 +1338,7 @@ Public Class frmLogin
                 gsubError("You are currently using version " & strThisVersion & " of PSPeople. To continue you need to have version " & strDBversion & " installed.", True)
             End If
             Close()
+            End
         End If
         'message check end
 
