@@ -64,6 +64,7 @@ Public Class frmUserMaintenance
         colGlobalAccess.Add(New EvriMex("AD", "Administrator"))
         colGlobalAccess.Add(New EvriMex("AU", "Authoriser"))
         colGlobalAccess.Add(New EvriMex("PP", "Proposer"))
+        colGlobalAccess.Add(New EvriMex("N", "No Access"))
 
         PopulateComboBox(cboGlobalAccess, colGlobalAccess)
 
@@ -353,7 +354,7 @@ Public Class frmUserMaintenance
             Exit Sub
         End If
 
-        If CStr(cboCompany.SelectedValue) = String.Empty Then
+        If Convert.ToString(cboCompany.SelectedValue) = String.Empty Then
             gsubMessage("Please enter a default company.", "Drarovik HR", MsgBoxStyle.OkOnly)
             cboCompany.Focus()
             Exit Sub
@@ -380,6 +381,7 @@ Public Class frmUserMaintenance
         If mstrModeID = "I" Then
             If gfncContainsRecords(rdoUser) = True Then
                 gsubMessage("The user id (""" & txtUSER_ID.Text & """) is already in use.", "Drarovik HR", MsgBoxStyle.OkOnly)
+                gsubCloseRecordSet(rdoUser)
                 Exit Sub
             Else
                 rdoUser.AddNew()
@@ -445,6 +447,8 @@ Public Class frmUserMaintenance
             Case "D"
                 rdoUser.Delete()
         End Select
+
+        gsubCloseRecordSet(rdoUser)
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Me.Close()
