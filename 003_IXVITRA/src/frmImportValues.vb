@@ -38,10 +38,8 @@ Public Class frmImportValues
     End Sub
 
     Private Sub cmdBrowse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdBrowse.Click
-        ' Cleared first so that cancelling the dialog also clears txtFile.
         dlgFiles.FileName = ""
-        dlgFiles.ShowDialog()
-        txtFile.Text = dlgFiles.FileName
+        If dlgFiles.ShowDialog() = DialogResult.OK Then txtFile.Text = dlgFiles.FileName
 
     End Sub
 
