@@ -76,6 +76,11 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub ACancelledToolkitBrowseKeepsTheRegisteredToolkit()
+        Assert.Equal("True", Drive("ToolkitBrowseCancelled")("path"))
+    End Sub
+
+    <Fact>
     Public Sub ExportWithValidateShowsTheToolkitsErrorsInAnalyseData()
         Dim results = Drive("ExportValidate")
         Assert.Equal("E100 ETHNIC Field is empty|E101 DISABLE Field is empty", results("rows"))

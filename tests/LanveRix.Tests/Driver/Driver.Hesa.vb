@@ -160,6 +160,19 @@ Partial Module Driver
                                   End Sub)
     End Sub
 
+    ''' <summary>Set Up, Validation Toolkits with a toolkit registered: its button clicked, the file dialog cancelled, Next clicked.</summary>
+    Private Sub ToolkitBrowseCancelled()
+        Dim toolkit As String = IO.Path.Combine(IO.Path.GetTempPath(), "25025.exe")
+        IO.File.WriteAllText(toolkit, "")
+        Registered(toolkit, "-v", Sub()
+                                      Open("frmImportVTK", Sub(frm)
+                                                               OnDialog(Sub() ClickOn(Member(frm, "cmdPerson")), Sub(dialog) ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Cancel")))
+                                                               ClickOn(Member(frm, "cmdNext"))
+                                                           End Sub)
+                                      Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
+                                  End Sub)
+    End Sub
+
     ''' <summary>
     ''' Set Up, Validation Toolkits: the person toolkit chosen with its button (the file dialog answered),
     ''' its arguments typed, Next clicked, which saves them in the registry; work runs with them registered,
