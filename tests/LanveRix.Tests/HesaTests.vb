@@ -61,6 +61,14 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub FloodTemplateBackToPersonOffersThePersonItemsAgain()
+        Dim shown = Drive("FloodTemplateRecordType")("destinations").Split(","c)
+        Assert.Equal({"Person", "Contract", "Person"}, shown.Select(Function(s) s.Split(":"c)(0)))
+        Assert.NotEqual(shown(0), shown(1))
+        Assert.Equal(shown(0), shown(2))
+    End Sub
+
+    <Fact>
     Public Sub SqlNoteIsTestedAndSavedWithItsTitle()
         Dim results = Drive("SqlNote")
         Assert.Equal("5", results("tested"))

@@ -114,6 +114,20 @@ Partial Module Driver
         Result("deleted", Sql("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Sql("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
     End Sub
 
+    ''' <summary>A new flood template: its record type chosen with the keyboard, Contract then Person again; the destination items offered each time.</summary>
+    Private Sub FloodTemplateRecordType()
+        Open("frmFloodTemplates", Sub(frm)
+                                      Dim recordType As ComboBox = Member(frm, "cboRECORD_ID")
+                                      Dim destinations As ComboBox = Member(frm, "cboDEST_DATA_ITEM")
+                                      Dim shown As New List(Of String)
+                                      For Each key In {Keys.None, Keys.Down, Keys.Up}
+                                          If key <> Keys.None Then PressKey(recordType, 1, key)
+                                          shown.Add(recordType.Text & ":" & destinations.Items.Count)
+                                      Next
+                                      Result("destinations", String.Join(",", shown))
+                                  End Sub, "I")
+    End Sub
+
     ''' <summary>A rule button of the flood template opens the rules screen (modeless); its values are typed and saved.</summary>
     Private Sub Rule(ByVal template As Object, ByVal button As String, ByVal source As String, ByVal dest As String)
         Handler(template, button)
