@@ -175,6 +175,11 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub ArchiveCopiesTheSirParameters()
+        Assert.Equal("ARCH1=2025,SELV=2025", Drive("ArchiveData")("sir"))
+    End Sub
+
+    <Fact>
     Public Sub HesaTreeListsTheScreensAndOpensEachOnce()
         Dim results = Drive("HesaTree")
         Assert.Equal("15", results("screens"))

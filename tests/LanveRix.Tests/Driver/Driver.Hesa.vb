@@ -412,6 +412,8 @@ Partial Module Driver
                                   Next
                               End Sub
         clear()
+        Sql("delete from ADMCNTRL where PARAM_ID = 'SIRRETURN'")
+        Sql("insert into ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) values ('P', 'SELV', 'UK', 'SIR', 'SIRRETURN', 'HESA return', 0, '', '2025', 'S')")
         Open("frmArchiveData", Sub(frm)
                                    Member(frm, "chkSystem").Checked = True
                                    Member(frm, "txtReference").Text = "ARCH1"
@@ -420,6 +422,8 @@ Partial Module Driver
                                End Sub)
         Result("company", Sql("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
         Result("employees", Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
+        Result("sir", Sql("select group_concat(concat(VARIATION_ID, '=', PARAM_VALUE) order by VARIATION_ID) from ADMCNTRL where PARAM_ID = 'SIRRETURN'"))
+        Sql("delete from ADMCNTRL where PARAM_ID = 'SIRRETURN'")
         clear()
     End Sub
 
