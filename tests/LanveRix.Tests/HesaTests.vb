@@ -110,6 +110,11 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub CreateEmptyFromSqlAfterATemplateOffersTheSqlColumns()
+        Assert.Equal("STAFF_REF", Drive("CreateEmptyFromSqlAfterATemplate")("columns"))
+    End Sub
+
+    <Fact>
     Public Sub GlobalFloodSetsADataItemOverATemplatesEmployees()
         Dim results = Drive("GlobalFlood")
         Assert.Equal("1 employee(s) amended.", results("status"))

@@ -232,6 +232,31 @@ Partial Module Driver
         Result("contracts", Sql("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
     End Sub
 
+    ''' <summary>
+    ''' Create empty records: a template picked and Next to its columns, Back to the start, SQL chosen and a
+    ''' statement saved in the SQL screen, Next: the employee columns offered.
+    ''' </summary>
+    Private Sub CreateEmptyFromSqlAfterATemplate()
+        Open("frmCreateEmpty", Sub(frm)
+                                   ClickOn(Member(frm, "optBrowser"))
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   LookUp(frm, "HESA staff")
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   ClickOn(Member(frm, "cmdBack"))
+                                   ClickOn(Member(frm, "cmdBack"))
+                                   ClickOn(Member(frm, "optSQL"))
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   OnDialog(Sub() ClickOn(Member(frm, "cmdSQL")), Sub(dialog)
+                                                                                   TypeInto(Member(dialog, "txtSQL"), "SELECT EMP_ID AS STAFF_REF FROM PNLEMPMST")
+                                                                                   TypeInto(Member(dialog, "txtTitle"), "HESA staff refs")
+                                                                                   ClickOn(Member(dialog, "cmdSave"))
+                                                                               End Sub)
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   Result("columns", String.Join(",", CType(Member(frm, "ddlEMP_ID"), ComboBox).Items.Cast(Of Object)))
+                               End Sub)
+        Sql("delete from ADMNOTE where TITLE_TEXT = 'HESA staff refs'")
+    End Sub
+
     ''' <summary>Runs the screen's process as its Next button does, its messages answered; its status line is the result.</summary>
     Private Sub CreateEvent(ByVal frm As Object)
         Answer(Sub() Run(frm, "subCreateEvent"))
