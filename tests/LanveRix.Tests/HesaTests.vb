@@ -129,6 +129,13 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub GlobalFloodRunMapsASqlNotesColumnThroughTheRules()
+        Dim results = Drive("GlobalFloodRunFromNote")
+        Assert.Equal("Are you sure you wish to continue?|Process Complete", results("messages"))
+        Assert.Equal("1", results("sex"))
+    End Sub
+
+    <Fact>
     Public Sub ValuesAreImportedFromCsv()
         Dim results = Drive("ImportValues")
         Assert.Equal("Update completed successfully", results("status"))

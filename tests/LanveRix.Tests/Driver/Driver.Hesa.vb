@@ -291,9 +291,21 @@ Partial Module Driver
 
     ''' <summary>Global flood run: a flood template's rules carry a template column into the HESA records.</summary>
     Private Sub GlobalFloodRun()
+        FloodRun("'101', NULL")
+    End Sub
+
+    ''' <summary>Global flood run of a flood template whose rows come from a SQL note.</summary>
+    Private Sub GlobalFloodRunFromNote()
+        Sql("delete from ADMNOTE where SEQ_ID = '9102'")
+        Sql("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9102', 'HESA sexes', 'SELECT ''E100'' AS EMP_ID, ''M'' AS SEX_ID')")
+        FloodRun("NULL, '9102'")
+    End Sub
+
+    ''' <summary>The flood template FTRUN (of the query and note given, SEX_ID mapped to SEX by its rules) ticked and run.</summary>
+    Private Sub FloodRun(ByVal queryAndNote As String)
         Sql("delete from PNLSIRTT where CODE_ID = 'FTRUN'")
         Sql("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
-        Sql("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
+        Sql("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, NOTE_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', " & queryAndNote & ", 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
         Sql("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
         Sql("update PNLEMPHESAP set SEX = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmGlobalFloodRun", Sub(frm)
