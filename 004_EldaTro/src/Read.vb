@@ -145,7 +145,7 @@ Public Class Read
     Public Shared Function convertTOADOXML(ByRef c As COAService.Chart_of_Accounts) As String
 
         Dim description As String = HttpUtility.HtmlEncode(c.Name)
-        Return "<z:row CODE_ID=""" & c.No & """ DESC=""" & description & """ />"
+        Return "<z:row CODE_ID=""" & HttpUtility.HtmlEncode(c.No) & """ DESC=""" & description & """ />"
 
     End Function
 
