@@ -72,8 +72,8 @@ Public Class SkillCodes
 
     ''' <summary>
     ''' Same ADO recordset layout as Projects.GetAllAsADOXML. Rows are not truncated to the declared
-    ''' 20 and 40 character limits. If an exception occurs, the text built so far is returned
-    ''' without its closing tags.
+    ''' 20 and 40 character limits. If an exception occurs, it is written to the console and thrown
+    ''' again to the caller.
     ''' </summary>
     Public Function GetAllAsADOXML() As String
 
@@ -111,6 +111,7 @@ Public Class SkillCodes
         Catch ex As Exception
             Console.WriteLine(ex.StackTrace)
             Console.WriteLine(ex.Message)
+            Throw
         End Try
 
         Return sb.ToString
