@@ -54,7 +54,7 @@ Public Class Projects
     ''' <summary>
     ''' Builds an ADO persisted-recordset XML document with the columns CODE_ID (up to 20 chars) and
     ''' DESC (up to 40). It has one row per distinct dimension value under projectCode. If an
-    ''' exception occurs, the text built so far is returned without its closing tags.
+    ''' exception occurs, it is written to the console and thrown again to the caller.
     ''' </summary>
     Public Function GetAllAsADOXML(ByVal projectCode As String) As String
 
@@ -107,6 +107,7 @@ Public Class Projects
         Catch ex As Exception
             Console.WriteLine(ex.StackTrace)
             Console.WriteLine(ex.Message)
+            Throw
         End Try
 
         Return sb.ToString
