@@ -498,6 +498,7 @@ Public Class ChartofAccounts
     Public Function Delete(ByVal code As String) As Boolean
         ' Delete takes the Key from the record that was read, not the account code.
         Dim coa As EldaTro.COAService.Chart_of_Accounts = service.Read(code)
+        If coa Is Nothing Then Return False
         service.Delete(coa.Key)
         Return True
     End Function
