@@ -46,6 +46,13 @@ Public Class EldaTroTests
     End Sub
 
     <Fact>
+    Public Sub ListedEmployeeKeepsTheEmailAddressItWasCreatedWith()
+        Example.CreateEmployee(EmployeeXml("EMP109"), False)
+
+        Assert.Matches("EMP_ID=""EMP109""[^>]* EMAIL_ADD=""ann\.jones@college\.example""", Example.ListEmployees())
+    End Sub
+
+    <Fact>
     Public Sub JournalLinesArePostedAsGLPayments()
         Example.CreateJournalLines("B20240311", "<Journal><Line><ACCOUNT_NO>4010</ACCOUNT_NO><DESCRIPTION>Supply cover</DESCRIPTION>" &
             "<POSTING_DATE>2024-03-11</POSTING_DATE><AMOUNT>123.45</AMOUNT><DIMENSION_3>NORTH</DIMENSION_3></Line>" &
