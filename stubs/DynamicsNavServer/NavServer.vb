@@ -42,7 +42,7 @@ Public Class NavServer
             Return
         End If
         If name = "Services" AndAlso ctx.Request.HttpMethod = "GET" Then
-            Reply(ctx, 200, "text/xml; charset=utf-8", Services(ctx.Request.Url.ToString()).ToString())
+            Reply(ctx, 200, "text/xml; charset=utf-8", "<?xml version=""1.0"" encoding=""utf-8""?>" & Services(ctx.Request.Url.ToString()).ToString())
             Return
         End If
         Dim envelope As XDocument = XDocument.Load(ctx.Request.InputStream)
