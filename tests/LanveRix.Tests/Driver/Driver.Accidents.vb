@@ -227,14 +227,13 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
-    ''' Output on the accident seqId fills the RIDDOR form F2508 (the template the code names,
-    ''' C:\F2508.pdf, made here with some of its text fields) and writes the filled copy, whose
-    ''' fields are given (name=value, a value's lines joined with ", "); the F2058 setting names
-    ''' the form. The accident is deleted.
+    ''' Output on the accident seqId fills the RIDDOR form F2508 (the template the F2058 setting
+    ''' names, made here with some of its text fields) and writes the filled copy, whose fields are
+    ''' given (name=value, a value's lines joined with ", "). The accident is deleted.
     ''' </summary>
     Private Function RiddorFilled(ByVal seqId As String) As String
-        Dim template As String = "C:\F2508.pdf"
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.GetFullPath(template)))
+        ' The form the F2058 setting names (read upper-cased), beside the program.
+        Dim template As String = "F2508.PDF"
         Using doc As New PdfSharp.Pdf.PdfDocument()
             doc.AddPage()
             Dim fields As New PdfSharp.Pdf.PdfArray(doc)
@@ -252,8 +251,6 @@ Partial Module Driver
             Dim bytes As New IO.MemoryStream()
             doc.Save(bytes)
             IO.File.WriteAllBytes(template, bytes.ToArray())
-            ' The form the F2058 setting names (read upper-cased), beside the program.
-            IO.File.WriteAllBytes("F2508.PDF", bytes.ToArray())
         End Using
         ' The program's settings file where gfncINI reads it.
         Dim config As String = IO.Directory.GetParent(AppDomain.CurrentDomain.BaseDirectory).FullName & "\System\SelvoZa.exe.config"
@@ -272,8 +269,7 @@ Partial Module Driver
             End Using
         Finally
             If original Is Nothing Then IO.File.Delete(config) Else IO.File.WriteAllText(config, original)
-            IO.File.Delete(IO.Path.GetFullPath(template))
-            IO.File.Delete("F2508.PDF")
+            IO.File.Delete(template)
         End Try
     End Function
 
