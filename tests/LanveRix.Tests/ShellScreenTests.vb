@@ -96,6 +96,13 @@ Public Class ShellScreenTests
     End Sub
 
     <Fact>
+    Public Sub AQueryWithoutAKeyColumnReloadsAfterItsActiveEmployeeLeaves()
+        Dim results = DesktopTests.Drive("GridReloadWithoutKey")
+        Assert.Equal("frmAdvancedQueryOptions", results("shown"))
+        Assert.Equal("Alex Taylor", results("reloaded"))
+    End Sub
+
+    <Fact>
     Public Sub ChangeSchoolListsTheConfigurationsAndReloadsTheDesktopOnTheChosenOne()
         Dim results = DesktopTests.Drive("ChangeSchool")
         Assert.Equal("frmChangeSchool", results("shown"))

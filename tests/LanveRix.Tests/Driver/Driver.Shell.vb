@@ -194,6 +194,32 @@ Partial Module Driver
     End Sub
 
     ''' <summary>
+    ''' A saved query without a key column, opened on the Queries tab and its second row clicked; that
+    ''' employee then leaves, and the grid reloaded after Advanced Options shows the one row left.
+    ''' </summary>
+    Private Sub GridReloadWithoutKey()
+        Dim code As String = HRGlobalDefinitions.GRID_ID()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE, ACCESS_BY_ALL, APPLY_ACCESS_FILTER, GROUP_CODE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST', 'Known as', 'Q', 'N', 'N', 'STD')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST.KNOWNAS', 'Y', 1, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.STATUS_ID', 'N', 2, '=', 'A')")
+        Try
+            Dim manager As Object = Member(desktop, "MainToolbarManager")
+            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+            Dim bar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+            bar.SelectedGroup = bar.Groups("STD ADMIN")
+            ClickQuery(bar, "Known as")
+            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
+            ClickRow(grid, "KNOWNAS", "Sam Jones")
+            HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET STATUS_ID = 'L' WHERE EMP_ID = 'E101'")
+            Result("shown", OnDialog(Sub() ClickTool("Queries", "queriesAdvOptions")))
+            Result("reloaded", Listed("KNOWNAS", grid))
+        Finally
+            HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET STATUS_ID = 'A' WHERE EMP_ID = 'E101'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDD WHERE CODE_ID = '" & code & "'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDH WHERE CODE_ID = '" & code & "'")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Change School from the application menu: the configurations of the common app-data folder
     ''' are listed, a second one is chosen, and the desktop reloads on it. The files it adds go again.
     ''' </summary>
