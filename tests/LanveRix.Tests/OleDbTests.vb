@@ -19,6 +19,7 @@ Partial Public Class DesktopTests
         Dim results = Drive("LinkedEmployees")
         Assert.Equal("Sam Jones (E101)", results("linked"))
         Assert.Equal("Alex Taylor (E100)", results("back"))
+        Assert.Equal("1 Alex Taylor (E100)", results("both"))
     End Sub
 
     <Fact>

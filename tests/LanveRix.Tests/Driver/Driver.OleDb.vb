@@ -29,6 +29,14 @@ Partial Module Driver
         desktop.empId = "E101"
         Run(desktop, "PopulateLinkedEmployees")
         Result("back", menu.Tools(0).SharedProps.Caption)
+        ' Linked both ways round, the other one is listed once.
+        HRDataFunctions.gDataUpdate("insert into PNLEMPMSTX (VARIATION_ID, EMP_ID, LINKED_EMP_ID) values ('SELV', 'E100', 'E101')")
+        Try
+            Run(desktop, "PopulateLinkedEmployees")
+            Result("both", menu.Tools.Count & " " & menu.Tools(0).SharedProps.Caption)
+        Finally
+            HRDataFunctions.gDataUpdate("delete from PNLEMPMSTX where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
+        End Try
     End Sub
 
     ''' <summary>The open diary reminders due today in the dashboard's diary review.</summary>
