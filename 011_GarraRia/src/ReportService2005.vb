@@ -10,11 +10,8 @@ Public Class ReportService2005
 
     Private ssRS As New GarraRia.SSReportService2005.ReportingService2005
 
-    ''' <summary>
-    ''' Each call adds another handler, so after two calls one completion raises
-    ''' ListReportsCompleted twice.
-    ''' </summary>
     Public Sub ListReportsAsync(itemPath As String, recursive As Boolean) Implements IReportService.ListReportsAsync
+        RemoveHandler ssRS.ListChildrenCompleted, AddressOf Me.ListChildrenCompleted
         AddHandler ssRS.ListChildrenCompleted, AddressOf Me.ListChildrenCompleted
         ssRS.ListChildrenAsync(itemPath, recursive)
     End Sub
