@@ -126,4 +126,20 @@ Public Class DatabaseTests
         Assert.True(HRGlobalFunctions.gfncAdministrator("ADMIN"))
     End Sub
 
+    <Fact>
+    Public Sub DateVariablesResolveToTheirDates()
+        Dim datToday As Date = Date.Today
+        HRDataFunctions.gSetParameter(String.Empty, "PAY", "WEEK1START", "01/09/2025")
+        Assert.Equal(HRDataFunctions.gfncDateToDB(New Date(datToday.Year, datToday.Month, 1)), HRDiaryFunctions.gfncParseDate("MONTH_START"))
+        Assert.Equal(HRDataFunctions.gfncDateToDB(New Date(datToday.Year, datToday.Month, Date.DaysInMonth(datToday.Year, datToday.Month))), HRDiaryFunctions.gfncParseDate("MONTH_END"))
+        Assert.Equal(HRDataFunctions.gfncDateToDB(New Date(datToday.Year - 1, 1, 1)), HRDiaryFunctions.gfncParseDate("<PREV_CAL_YEAR_START>"))
+        Assert.Equal(HRDataFunctions.gfncDateToDB(New Date(datToday.Year + 1, 12, 31)), HRDiaryFunctions.gfncParseDate("NEXT_CAL_YEAR_END"))
+        Assert.Equal(HRDataFunctions.gfncDateToDB(New Date(2026, 8, 31)), HRDiaryFunctions.gfncParseDate("ACA_YEAR_END"))
+    End Sub
+
+    <Fact>
+    Public Sub PreviousPayPeriodIsTheYearAndTwoDigitPeriod()
+        Assert.Equal("202504", HRPAYFunctions.TEMPLATE_PREVIOUS_PERIOD("M1", 2025, 5))
+    End Sub
+
 End Class
