@@ -345,4 +345,25 @@ Public Class ScreenTests
         Assert.Equal("WA", Data("SELECT STATUS_ID FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 903"))
     End Sub
 
+    <Fact>
+    Public Sub CompanyDocumentEditStoresTheChosenCategory()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMDOCCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID IN ('POL', 'HB')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMDOCCAT (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'POL', 'Policies'), ('SELV', 'HB', 'Handbooks')")
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 906")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLEMPDOC (VARIATION_ID, SEQ_ID, EMP_ID, ENTITY_ID, TRN_SEQ_ID, DOCUMENT_NAME, DOCUMENT_DISPLAY_NAME, STATUS_ID, COMPANY_DOC_CAT) VALUES ('SELV', 906, '', 'COMPANY', '', '/tmp/handbook.txt', 'handbook.txt', 'ALL', 'POL')")
+
+        ' As the company's attachments list opens it for the selected row.
+        Dim frm As New frmAttachmentsEdit
+        Dim tmr As Timer = Nothing
+        OnShown(frm, Sub()
+                         Member(frm, "cboCompanyDocCat").SelectedValue = "HB"
+                         tmr = CloseMessageBoxes()
+                         Member(frm, "cmdSave").PerformClick()
+                     End Sub)
+        frm.GetArguments("906", "handbook.txt", "ALL", "COMPANY", "POL")
+        tmr.Dispose()
+
+        Assert.Equal("HB", Data("SELECT COMPANY_DOC_CAT FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 906"))
+    End Sub
+
 End Class
