@@ -53,6 +53,13 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub FEWorkforceRoleSavedAgainAmendsItsRow()
+        Dim results = Drive("FEWRoleAmend")
+        Assert.Equal("1", results("roles"))
+        Assert.Equal("2", results("subRole"))
+    End Sub
+
+    <Fact>
     Public Sub FEStaffChecksListEachEmployeesErrorsAndOpenItsStaffData()
         Dim results = Drive("FEWStaffChecks")
         Assert.Equal("frmStaffChecks", results("docked"))

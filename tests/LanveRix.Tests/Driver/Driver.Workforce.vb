@@ -143,6 +143,22 @@ Partial Module Driver
         Result("gender", Sql("select GEN_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
     End Sub
 
+    ''' <summary>E100's sub-role chosen in FE Workforce Details and saved by OK, then opened again, the next sub-role chosen and saved.</summary>
+    Private Sub FEWRoleAmend()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLFEWEMPROLMAP WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'")
+        ' The sub-role list clicked, then Down pressed: twice past its blank entry to "Subrole one", once more to "Subrole two".
+        For Each presses As Integer In {2, 1}
+            OpenHRRecordItem("E100", "GarraRia.frmPersonFewMaintenance.A",
+                             Sub(frm)
+                                 ClickOn(Member(frm, "cmbSubRole"))
+                                 PressKey(Member(frm, "cmbSubRole"), presses)
+                                 ClickOn(Member(frm, "cmdOK"))
+                             End Sub)
+        Next
+        Result("roles", Sql("select count(*) from PNLFEWEMPROLMAP where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
+        Result("subRole", Sql("select SUBROLE_ID from PNLFEWEMPROLMAP where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
+    End Sub
+
     ''' <summary>The staff checks, clicked in Personnel's Enquiries, list each FE employee's errors; a row double-clicked opens that employee's staff data.</summary>
     Private Sub FEWStaffChecks()
         ClickList("Personnel", "JSFEWorkforce.frmStaffChecks")
