@@ -21,6 +21,7 @@ Public Class ShellScreenTests
         Assert.Equal("Keys are 36 characters, please check the key value.", results("refused"))
         Assert.Equal("", results("keyAfterRefusal"))
         Assert.Equal("0f8fad5b-d9cb-469f-a165-70867728950e", results("key"))
+        Assert.Equal("OTHER-KEY", results("otherKey"))
         Assert.Equal("York - 0f8fad5b-d9cb-469f-a165-70867728950e - https://jobs.example.org/york", results("listed"))
     End Sub
 
@@ -36,8 +37,8 @@ Public Class ShellScreenTests
             Assert.Equal("False", results(screen & ".PNLCAND.closedOnLoad"))
             Assert.Equal("True", results(screen & ".NOFORM.closedOnLoad"))
         Next
-        ' The view and duplicate screens say so; the builder closes silently.
-        Assert.Equal("0", results("frmHRFormBuilder.NOFORM.messages"))
+        ' The builder and the view screen say why.
+        Assert.Equal("1", results("frmHRFormBuilder.NOFORM.messages"))
         Assert.Equal("1", results("frmHRFormEditorView.NOFORM.messages"))
         ' PNLCAND duplicated as PNLCOPY: saved with its fields, the builder shows the same groups.
         Assert.Equal("The form has been successfully duplicated.", results("duplicated"))
@@ -54,6 +55,8 @@ Public Class ShellScreenTests
     Public Sub FormBuilderSavesTheChangedHeaderAndKeepsTheFields()
         Dim results = DesktopTests.Drive("FormBuilderSave")
         Assert.Equal("Vacancy summary", results("originalName"))
+        ' A display-only form has no authorisation level.
+        Assert.Equal("R", results("originalType"))
         Assert.Equal("Vacancy overview", results("name"))
         Assert.Equal("180", results("labelWidth"))
         Assert.Equal("M_1", results("type"))
@@ -79,6 +82,7 @@ Public Class ShellScreenTests
         Assert.Contains("<WeeksAYearContractedToWork>39</WeeksAYearContractedToWork>", xml)
         Assert.Equal("0", results("filesWithoutBirthDate"))
         Assert.Equal("Unable to complete the action because an exception occurred", results("statusWithoutBirthDate"))
+        Assert.Equal("True", results("statusWithoutBirthDateCanRetry"))
     End Sub
 
     <Fact>

@@ -18,6 +18,8 @@ Partial Module Driver
     ''' <summary>The locations in use are listed; Apply stores a 36-character key and refuses a shorter one.</summary>
     Private Sub EteachSetup()
         HRDataFunctions.gDataUpdate("UPDATE PNLLOCS SET ETEACH_KEY = NULL WHERE CODE_ID = 'YORK'")
+        ' Another company's location of the same code keeps its own key.
+        HRDataFunctions.gDataUpdate("REPLACE INTO PNLLOCS (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID, ETEACH_KEY) VALUES ('OTHR', 'YORK', 'York', 'A', 'OTHER-KEY')")
         Result("shown", OpenOption("GarraRia.frmEteachSetup",
             Sub(frm)
                 Dim schools As ComboBox = FindControl(frm, "cboSchool")
@@ -27,12 +29,14 @@ Partial Module Driver
                 FindControl(frm, "txtKey").Text = "short-key"
                 Run(frm, "btnApply_Click", Nothing, EventArgs.Empty)
                 Result("refused", FindControl(frm, "lblError").Text)
-                Result("keyAfterRefusal", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where CODE_ID = 'YORK'"))
+                Result("keyAfterRefusal", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where VARIATION_ID = 'SELV' AND CODE_ID = 'YORK'"))
                 FindControl(frm, "txtKey").Text = "0f8fad5b-d9cb-469f-a165-70867728950e"
                 Run(frm, "btnApply_Click", Nothing, EventArgs.Empty)
                 Result("listed", FindControl(frm, "txtOutput").Text.Trim())
             End Sub))
-        Result("key", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where CODE_ID = 'YORK'"))
+        Result("key", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where VARIATION_ID = 'SELV' AND CODE_ID = 'YORK'"))
+        Result("otherKey", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where VARIATION_ID = 'OTHR' AND CODE_ID = 'YORK'"))
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLLOCS WHERE VARIATION_ID = 'OTHR'")
     End Sub
 
     ''' <summary>
@@ -116,6 +120,7 @@ Partial Module Driver
                                                    End Function
         Dim frm As Form = openBuilder("opened")
         Result("originalName", FindControl(frm, "txtFormName").Text)
+        Result("originalType", CType(FindControl(frm, "cboFormType"), ComboBox).SelectedValue)
         FindControl(frm, "txtFormName").Text = "Vacancy overview"
         FindControl(frm, "txtLabelWidth").Text = "180"
         CType(FindControl(frm, "cboFormType"), ComboBox).SelectedValue = "M_1"
@@ -145,6 +150,7 @@ Partial Module Driver
                                               CType(Member(frm, "ReportFolderBrowserDialog"), FolderBrowserDialog).SelectedPath = folder
                                               OnDialog(Sub() Run(frm, "cmdOK_Click", Nothing, EventArgs.Empty))
                                               Result(status, FindControl(frm, "lblReportStatus").Text & FindControl(frm, "lblError").Text)
+                                              Result(status & "CanRetry", FindControl(frm, "cmdOK").Enabled)
                                           End Sub
         Result("shown", OpenOption("GarraRia.frmFEWReportCreation", generate))
         Dim files As String() = Directory.GetFiles(folder)
