@@ -29,6 +29,7 @@ Public Class RecruitmentTests
     Public Sub VacancyIsAmendedViewedAndDeleted()
         Dim results = DesktopTests.Drive("VacancyAmendViewDelete")
         Assert.Equal("Teacher of Mathematics and Statistics", results("amended"))
+        Assert.Equal("F", results("status"))
         Assert.Equal("Teacher of Mathematics and Statistics 37.50", results("viewed"))
         Assert.Equal("0", results("deleted"))
     End Sub
@@ -39,6 +40,7 @@ Public Class RecruitmentTests
         Assert.Equal("Ben Carter", results("inserted"))
         Assert.Equal("29/02/1992", results("birthDate"))
         Assert.Equal("ben.carter@example.org 01904 123456 1992-02-29", results("amended"))
+        Assert.Equal("Not a valid start time 09:30 10:15", results("startTime"))
         Assert.Equal("Are you sure you wish to delete this candidate?", results("confirm"))
         Assert.Equal("0", results("deleted"))
     End Sub

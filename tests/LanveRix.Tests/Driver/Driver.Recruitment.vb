@@ -81,10 +81,14 @@ Partial Module Driver
 
     ''' <summary>A vacancy amended, viewed and deleted from the docked vacancy screen.</summary>
     Private Sub VacancyAmendViewDelete()
+        HRDataFunctions.gfncExecute("UPDATE PNLVACANT SET CURRENT_ID = 'F' WHERE CODE_ID = 'VAC001'", "")
         Dim frm As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
         FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Mathematics and Statistics"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Result("amended", Sql("SELECT DESCRIPTION FROM PNLVACANT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'VAC001'"))
+        ' The stored status stays through the amendment.
+        Result("status", Sql("SELECT CURRENT_ID FROM PNLVACANT WHERE CODE_ID = 'VAC001'"))
+        HRDataFunctions.gfncExecute("UPDATE PNLVACANT SET CURRENT_ID = 'V' WHERE CODE_ID = 'VAC001'", "")
 
         frm = OpenDocked("frmVacancy", "E", "VAC001")
         Result("viewed", FindControl(frm, "txtDESCRIPTION").Text & " " & FindControl(frm, "txtHOURS").Text)
@@ -127,6 +131,16 @@ Partial Module Driver
         FindControl(frm, "txtPHONE_HOME").Text = "01904 123456"
         frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
         Result("amended", Sql("SELECT CONCAT(E_MAIL, ' ', PHONE_HOME, ' ', DATE(CAN_DOB)) FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
+
+        ' An interview start time typed that is no time is refused, the stored one kept; a time is saved.
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET INT_START_TIME = '09:30' WHERE SEQ_ID = '" & seqId & "'", "")
+        frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, seqId)
+        TypeInto(FindControl(frm, "txtInt_Start_Time"), "25:00", True)
+        Dim refused As String = OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save))
+        Dim kept As String = Sql("SELECT INT_START_TIME FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'")
+        TypeInto(FindControl(frm, "txtInt_Start_Time"), "10:15", True)
+        frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save)
+        Result("startTime", refused & " " & kept & " " & Sql("SELECT INT_START_TIME FROM PNLCAND WHERE SEQ_ID = '" & seqId & "'"))
 
         frm = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.DeleteButton, seqId)
         Result("confirm", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Save), Sub(box) box.DialogResult = DialogResult.Yes))
