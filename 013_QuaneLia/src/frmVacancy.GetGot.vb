@@ -17,7 +17,10 @@ Partial Public Class frmVacancy
         ' or the progress text would not show.
         Me.Refresh()
         '
-        SaveRecord()
+        If Not SaveRecord() Then
+            lblMessages.Text = ""
+            Return
+        End If
         Dim apiConnect As New GetGotApi
         Dim jobId As String = gfncGetArgument(mstrData, "LOC_ID")
         ' LOC_NAME is added only when a LOC_ID is present. The town name is looked up from that
