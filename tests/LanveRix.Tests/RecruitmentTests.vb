@@ -92,6 +92,8 @@ Public Class RecruitmentTests
         Assert.Equal("Posted successfully to GetGot", results("message"))
         Assert.StartsWith("Teacher of Mathematics", results("job"))
         Assert.Equal("Priya,Tom", results("candidates"))
+        Assert.Equal("True", results("unsaved"))
+        Assert.Equal("1", results("unposted"))
         Assert.Equal("1/1", results("listed"))
         Assert.Equal("True", results("readable"))
         Assert.Equal("True", results("shownWhenOn"))

@@ -280,6 +280,16 @@ Partial Module Driver
             Result("candidates", fetched())
             frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close)
 
+            ' A new vacancy whose save is refused (its code is taken) is not posted.
+            frm = OpenDocked("frmVacancy", "I")
+            FindControl(frm, "txtCODE_ID").Text = "VAC001"
+            FindControl(frm, "txtDESCRIPTION").Text = "Teacher of Physics"
+            message = FindControl(frm, "lblMessages")
+            Result("unsaved", OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.mfbPostGotVacancy)) IsNot Nothing)
+            WaitFor(Function() Not message.Text.StartsWith("Uploading"))
+            Result("unposted", board.Jobs.Count)
+            OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close), Sub(box) box.DialogResult = DialogResult.Yes)
+
             Result("shownWhenOn", TreeNode("Recruitment", "QuaneLia.frmGetGotApplicants") IsNot Nothing)
             OpenNode("Recruitment", "QuaneLia.frmGetGotApplicants")
             Dim list As Form = Docked.Controls.OfType(Of Form).First()
