@@ -83,6 +83,25 @@ Public Class AdministratorScreenTests
     End Sub
 
     <Fact>
+    Public Sub AccessLevelWithNoAlternateUserIsChanged()
+        HRDataFunctions.gDataUpdate("DELETE FROM ADMACCLVL WHERE USER_ID = 'ADMIN'")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMACCLVL (USER_ID, U_VERSION, ACCESS_LEVEL, ALT_USER_ID) VALUES ('ADMIN', '!', 1, NULL), ('ADMIN', '!', 2, 'SELVOZA')")
+        ' Opened as the user's Access Levels button opens it.
+        Dim frm As New SelvoZa.frmAccessLevels
+        frm.GetArguments("ADMIN")
+        frm.Show()
+        Dim grid As Janus.Windows.GridEX.GridEX = Member(frm, "grdAccessLevels")
+        For intRow As Integer = 0 To 1
+            Dim rct As Rectangle = grid.GetCellDisplayRectangle(grid.Columns("ACCESS_LEVEL").Index, intRow, False)
+            ClickOn(grid, rct.X + 5, rct.Y + 5)
+            If intRow = 0 Then TypeKeys(grid, "4")
+        Next
+        ClickOn(Member(frm, "btnOk"))
+        frm.Close()
+        Assert.Equal("2,4", Data("SELECT GROUP_CONCAT(ACCESS_LEVEL ORDER BY ACCESS_LEVEL) FROM ADMACCLVL WHERE USER_ID = 'ADMIN'"))
+    End Sub
+
+    <Fact>
     Public Sub SecondNewCompanyHasNoFinancialCompany()
         HRDataFunctions.gDataUpdate("DELETE FROM ADMCOMP WHERE VARIATION_ID IN ('TCA', 'TCB')")
         Dim frmAdmin As SelvoZa.frmAdministrator = ShowAdministrator(0)
