@@ -55,6 +55,15 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub EmptyUserIdIsRefusedWhenNoApplicationPasswordIsSetUp()
+        GlobalEnvironment.mobjEnvironment.HREnvironment.UserCode = "NOAPPPW"
+        Dim frm As SelvoZa.frmLogin = Login("", "Selvoza#App1")
+        Answer()
+        Assert.False(Invoke(frm, "IsValidLogin"))
+        Assert.Single(Captions)
+    End Sub
+
+    <Fact>
     Public Sub NewerDataVaultUpdatesTheDatabaseWhenTheAdministratorAgrees()
         Dim strVault As String = IO.Path.Combine(IO.Path.GetTempPath(), "SelvoZaTests.DataVault.xml")
         IO.File.WriteAllText(strVault, "<DataBaseVault Version=""1.0.2""><Body>" &
