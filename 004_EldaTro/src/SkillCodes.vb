@@ -53,11 +53,12 @@ Public Class SkillCodes
 
     ''' <summary>
     ''' The Key comes from a fresh read, so the record is deleted in its current state. Returns the
-    ''' service's result.
+    ''' service's result, or False if no record has this code.
     ''' </summary>
     Public Function Delete(ByVal code As String) As Boolean
 
         Dim skillCode As SkillCodesService.SkillCodes = service.Read(code)
+        If skillCode Is Nothing Then Return False
         Return service.Delete(skillCode.Key)
 
     End Function
@@ -71,8 +72,8 @@ Public Class SkillCodes
 
     ''' <summary>
     ''' Same ADO recordset layout as Projects.GetAllAsADOXML. Rows are not truncated to the declared
-    ''' 20 and 40 character limits. If an exception occurs, the text built so far is returned
-    ''' without its closing tags.
+    ''' 20 and 40 character limits. If an exception occurs, it is written to the console and thrown
+    ''' again to the caller.
     ''' </summary>
     Public Function GetAllAsADOXML() As String
 
@@ -110,6 +111,7 @@ Public Class SkillCodes
         Catch ex As Exception
             Console.WriteLine(ex.StackTrace)
             Console.WriteLine(ex.Message)
+            Throw
         End Try
 
         Return sb.ToString

@@ -61,6 +61,14 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub FloodTemplateBackToPersonOffersThePersonItemsAgain()
+        Dim shown = Drive("FloodTemplateRecordType")("destinations").Split(","c)
+        Assert.Equal({"Person", "Contract", "Person"}, shown.Select(Function(s) s.Split(":"c)(0)))
+        Assert.NotEqual(shown(0), shown(1))
+        Assert.Equal(shown(0), shown(2))
+    End Sub
+
+    <Fact>
     Public Sub SqlNoteIsTestedAndSavedWithItsTitle()
         Dim results = Drive("SqlNote")
         Assert.Equal("5", results("tested"))
@@ -73,6 +81,11 @@ Public Class HesaTests
         Dim results = Drive("ToolkitRegistration")
         Assert.Equal("True", results("path"))
         Assert.Equal(" -v ", results("args"))
+    End Sub
+
+    <Fact>
+    Public Sub ACancelledToolkitBrowseKeepsTheRegisteredToolkit()
+        Assert.Equal("True", Drive("ToolkitBrowseCancelled")("path"))
     End Sub
 
     <Fact>
@@ -97,6 +110,11 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub CreateEmptyFromSqlAfterATemplateOffersTheSqlColumns()
+        Assert.Equal("STAFF_REF", Drive("CreateEmptyFromSqlAfterATemplate")("columns"))
+    End Sub
+
+    <Fact>
     Public Sub GlobalFloodSetsADataItemOverATemplatesEmployees()
         Dim results = Drive("GlobalFlood")
         Assert.Equal("1 employee(s) amended.", results("status"))
@@ -106,6 +124,13 @@ Public Class HesaTests
     <Fact>
     Public Sub GlobalFloodRunMapsATemplateColumnThroughTheRules()
         Dim results = Drive("GlobalFloodRun")
+        Assert.Equal("Are you sure you wish to continue?|Process Complete", results("messages"))
+        Assert.Equal("1", results("sex"))
+    End Sub
+
+    <Fact>
+    Public Sub GlobalFloodRunMapsASqlNotesColumnThroughTheRules()
+        Dim results = Drive("GlobalFloodRunFromNote")
         Assert.Equal("Are you sure you wish to continue?|Process Complete", results("messages"))
         Assert.Equal("1", results("sex"))
     End Sub
@@ -159,6 +184,11 @@ Public Class HesaTests
         Assert.Equal("Process Completed!", results("status"))
         Assert.Equal("HESA 2025 archive", results("company"))
         Assert.Equal("5,5", results("employees"))
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveCopiesTheSirParameters()
+        Assert.Equal("ARCH1=2025,SELV=2025", Drive("ArchiveData")("sir"))
     End Sub
 
     <Fact>

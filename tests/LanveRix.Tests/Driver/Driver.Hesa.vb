@@ -114,6 +114,20 @@ Partial Module Driver
         Result("deleted", Sql("select count(*) from PNLSIRTT where CODE_ID = 'FT2'") & "," & Sql("select count(*) from PNLSIRTR where TEMPLATE_ID = 'FT2'"))
     End Sub
 
+    ''' <summary>A new flood template: its record type chosen with the keyboard, Contract then Person again; the destination items offered each time.</summary>
+    Private Sub FloodTemplateRecordType()
+        Open("frmFloodTemplates", Sub(frm)
+                                      Dim recordType As ComboBox = Member(frm, "cboRECORD_ID")
+                                      Dim destinations As ComboBox = Member(frm, "cboDEST_DATA_ITEM")
+                                      Dim shown As New List(Of String)
+                                      For Each key In {Keys.None, Keys.Down, Keys.Up}
+                                          If key <> Keys.None Then PressKey(recordType, 1, key)
+                                          shown.Add(recordType.Text & ":" & destinations.Items.Count)
+                                      Next
+                                      Result("destinations", String.Join(",", shown))
+                                  End Sub, "I")
+    End Sub
+
     ''' <summary>A rule button of the flood template opens the rules screen (modeless); its values are typed and saved.</summary>
     Private Sub Rule(ByVal template As Object, ByVal button As String, ByVal source As String, ByVal dest As String)
         Handler(template, button)
@@ -157,6 +171,19 @@ Partial Module Driver
         Registered(toolkit, "-v", Sub()
                                       Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
                                       Result("args", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "PersonArgs", ""))
+                                  End Sub)
+    End Sub
+
+    ''' <summary>Set Up, Validation Toolkits with a toolkit registered: its button clicked, the file dialog cancelled, Next clicked.</summary>
+    Private Sub ToolkitBrowseCancelled()
+        Dim toolkit As String = IO.Path.Combine(IO.Path.GetTempPath(), "25025.exe")
+        IO.File.WriteAllText(toolkit, "")
+        Registered(toolkit, "-v", Sub()
+                                      Open("frmImportVTK", Sub(frm)
+                                                               OnDialog(Sub() ClickOn(Member(frm, "cmdPerson")), Sub(dialog) ClickOn(All(dialog).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Cancel")))
+                                                               ClickOn(Member(frm, "cmdNext"))
+                                                           End Sub)
+                                      Result("path", HRCryptoFunctions.DecryptSettings(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Agresso HESA\ToolKit", "Person", "")) = toolkit)
                                   End Sub)
     End Sub
 
@@ -205,6 +232,31 @@ Partial Module Driver
         Result("contracts", Sql("select group_concat(concat(EMP_ID, ':', CONTID) order by EMP_ID) from PNLEMPHESAC where VARIATION_ID = 'SELV'"))
     End Sub
 
+    ''' <summary>
+    ''' Create empty records: a template picked and Next to its columns, Back to the start, SQL chosen and a
+    ''' statement saved in the SQL screen, Next: the employee columns offered.
+    ''' </summary>
+    Private Sub CreateEmptyFromSqlAfterATemplate()
+        Open("frmCreateEmpty", Sub(frm)
+                                   ClickOn(Member(frm, "optBrowser"))
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   LookUp(frm, "HESA staff")
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   ClickOn(Member(frm, "cmdBack"))
+                                   ClickOn(Member(frm, "cmdBack"))
+                                   ClickOn(Member(frm, "optSQL"))
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   OnDialog(Sub() ClickOn(Member(frm, "cmdSQL")), Sub(dialog)
+                                                                                   TypeInto(Member(dialog, "txtSQL"), "SELECT EMP_ID AS STAFF_REF FROM PNLEMPMST")
+                                                                                   TypeInto(Member(dialog, "txtTitle"), "HESA staff refs")
+                                                                                   ClickOn(Member(dialog, "cmdSave"))
+                                                                               End Sub)
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   Result("columns", String.Join(",", CType(Member(frm, "ddlEMP_ID"), ComboBox).Items.Cast(Of Object)))
+                               End Sub)
+        Sql("delete from ADMNOTE where TITLE_TEXT = 'HESA staff refs'")
+    End Sub
+
     ''' <summary>Runs the screen's process as its Next button does, its messages answered; its status line is the result.</summary>
     Private Sub CreateEvent(ByVal frm As Object)
         Answer(Sub() Run(frm, "subCreateEvent"))
@@ -239,9 +291,21 @@ Partial Module Driver
 
     ''' <summary>Global flood run: a flood template's rules carry a template column into the HESA records.</summary>
     Private Sub GlobalFloodRun()
+        FloodRun("'101', NULL")
+    End Sub
+
+    ''' <summary>Global flood run of a flood template whose rows come from a SQL note.</summary>
+    Private Sub GlobalFloodRunFromNote()
+        Sql("delete from ADMNOTE where SEQ_ID = '9102'")
+        Sql("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9102', 'HESA sexes', 'SELECT ''E100'' AS EMP_ID, ''M'' AS SEX_ID')")
+        FloodRun("NULL, '9102'")
+    End Sub
+
+    ''' <summary>The flood template FTRUN (of the query and note given, SEX_ID mapped to SEX by its rules) ticked and run.</summary>
+    Private Sub FloodRun(ByVal queryAndNote As String)
         Sql("delete from PNLSIRTT where CODE_ID = 'FTRUN'")
         Sql("delete from PNLSIRTR where TEMPLATE_ID = 'FTRUN'")
-        Sql("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', '101', 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
+        Sql("insert into PNLSIRTT (VARIATION_ID, CODE_ID, DESCRIPTION, RECORD_ID, QUERY_ID, NOTE_ID, EMP_ID_DATA_ITEM, SOURCE_DATA_ITEM, DEST_DATA_ITEM, DEFAULT_DATA_ITEM, DIRECT_TRANSFER) values ('SELV', 'FTRUN', 'Sex', 'A', " & queryAndNote & ", 'EMP_ID', 'SEX_ID', 'SEX', '9', 0)")
         Sql("insert into PNLSIRTR (VARIATION_ID, SEQ_ID, TEMPLATE_ID, SOURCE_VALUE, DEST_VALUE) values ('SELV', 911, 'FTRUN', 'M', '1'), ('SELV', 912, 'FTRUN', 'F', '2')")
         Sql("update PNLEMPHESAP set SEX = NULL where VARIATION_ID = 'SELV' and EMP_ID = 'E100'")
         Open("frmGlobalFloodRun", Sub(frm)
@@ -385,6 +449,8 @@ Partial Module Driver
                                   Next
                               End Sub
         clear()
+        Sql("delete from ADMCNTRL where PARAM_ID = 'SIRRETURN'")
+        Sql("insert into ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) values ('P', 'SELV', 'UK', 'SIR', 'SIRRETURN', 'HESA return', 0, '', '2025', 'S')")
         Open("frmArchiveData", Sub(frm)
                                    Member(frm, "chkSystem").Checked = True
                                    Member(frm, "txtReference").Text = "ARCH1"
@@ -393,6 +459,8 @@ Partial Module Driver
                                End Sub)
         Result("company", Sql("select DESCRIPTION from ADMCOMP where VARIATION_ID = 'ARCH1'"))
         Result("employees", Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
+        Result("sir", Sql("select group_concat(concat(VARIATION_ID, '=', PARAM_VALUE) order by VARIATION_ID) from ADMCNTRL where PARAM_ID = 'SIRRETURN'"))
+        Sql("delete from ADMCNTRL where PARAM_ID = 'SIRRETURN'")
         clear()
     End Sub
 

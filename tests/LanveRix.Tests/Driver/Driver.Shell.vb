@@ -18,6 +18,8 @@ Partial Module Driver
     ''' <summary>The locations in use are listed; Apply stores a 36-character key and refuses a shorter one.</summary>
     Private Sub EteachSetup()
         HRDataFunctions.gDataUpdate("UPDATE PNLLOCS SET ETEACH_KEY = NULL WHERE CODE_ID = 'YORK'")
+        ' Another company's location of the same code keeps its own key.
+        HRDataFunctions.gDataUpdate("REPLACE INTO PNLLOCS (VARIATION_ID, CODE_ID, DESCRIPTION, USE_STATUS_ID, ETEACH_KEY) VALUES ('OTHR', 'YORK', 'York', 'A', 'OTHER-KEY')")
         Result("shown", OpenOption("GarraRia.frmEteachSetup",
             Sub(frm)
                 Dim schools As ComboBox = FindControl(frm, "cboSchool")
@@ -27,12 +29,14 @@ Partial Module Driver
                 FindControl(frm, "txtKey").Text = "short-key"
                 Run(frm, "btnApply_Click", Nothing, EventArgs.Empty)
                 Result("refused", FindControl(frm, "lblError").Text)
-                Result("keyAfterRefusal", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where CODE_ID = 'YORK'"))
+                Result("keyAfterRefusal", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where VARIATION_ID = 'SELV' AND CODE_ID = 'YORK'"))
                 FindControl(frm, "txtKey").Text = "0f8fad5b-d9cb-469f-a165-70867728950e"
                 Run(frm, "btnApply_Click", Nothing, EventArgs.Empty)
                 Result("listed", FindControl(frm, "txtOutput").Text.Trim())
             End Sub))
-        Result("key", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where CODE_ID = 'YORK'"))
+        Result("key", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where VARIATION_ID = 'SELV' AND CODE_ID = 'YORK'"))
+        Result("otherKey", HRDataFunctions.gfncGetDataItemFromSQL("select ETEACH_KEY from PNLLOCS where VARIATION_ID = 'OTHR' AND CODE_ID = 'YORK'"))
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLLOCS WHERE VARIATION_ID = 'OTHR'")
     End Sub
 
     ''' <summary>
@@ -116,6 +120,7 @@ Partial Module Driver
                                                    End Function
         Dim frm As Form = openBuilder("opened")
         Result("originalName", FindControl(frm, "txtFormName").Text)
+        Result("originalType", CType(FindControl(frm, "cboFormType"), ComboBox).SelectedValue)
         FindControl(frm, "txtFormName").Text = "Vacancy overview"
         FindControl(frm, "txtLabelWidth").Text = "180"
         CType(FindControl(frm, "cboFormType"), ComboBox).SelectedValue = "M_1"
@@ -145,6 +150,7 @@ Partial Module Driver
                                               CType(Member(frm, "ReportFolderBrowserDialog"), FolderBrowserDialog).SelectedPath = folder
                                               OnDialog(Sub() Run(frm, "cmdOK_Click", Nothing, EventArgs.Empty))
                                               Result(status, FindControl(frm, "lblReportStatus").Text & FindControl(frm, "lblError").Text)
+                                              Result(status & "CanRetry", FindControl(frm, "cmdOK").Enabled)
                                           End Sub
         Result("shown", OpenOption("GarraRia.frmFEWReportCreation", generate))
         Dim files As String() = Directory.GetFiles(folder)
@@ -191,6 +197,32 @@ Partial Module Driver
         Result("listReloadMessage", OnDialog(Sub() Run(desktop, "ReloadGrid", list)))
         Result("listRowsAfter", list.Rows.Count)
         Result("listAfter", If(list.ActiveRow Is Nothing, "", list.ActiveRow.GetCellValue("EMP_ID")))
+    End Sub
+
+    ''' <summary>
+    ''' A saved query without a key column, opened on the Queries tab and its second row clicked; that
+    ''' employee then leaves, and the grid reloaded after Advanced Options shows the one row left.
+    ''' </summary>
+    Private Sub GridReloadWithoutKey()
+        Dim code As String = HRGlobalDefinitions.GRID_ID()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE, ACCESS_BY_ALL, APPLY_ACCESS_FILTER, GROUP_CODE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST', 'Known as', 'Q', 'N', 'N', 'STD')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST.KNOWNAS', 'Y', 1, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.STATUS_ID', 'N', 2, '=', 'A')")
+        Try
+            Dim manager As Object = Member(desktop, "MainToolbarManager")
+            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+            Dim bar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+            bar.SelectedGroup = bar.Groups("STD ADMIN")
+            ClickQuery(bar, "Known as")
+            Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
+            ClickRow(grid, "KNOWNAS", "Sam Jones")
+            HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET STATUS_ID = 'L' WHERE EMP_ID = 'E101'")
+            Result("shown", OnDialog(Sub() ClickTool("Queries", "queriesAdvOptions")))
+            Result("reloaded", Listed("KNOWNAS", grid))
+        Finally
+            HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET STATUS_ID = 'A' WHERE EMP_ID = 'E101'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDD WHERE CODE_ID = '" & code & "'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMGRIDH WHERE CODE_ID = '" & code & "'")
+        End Try
     End Sub
 
     ''' <summary>
