@@ -642,24 +642,24 @@ Public Class frmHESAExport
 		strHelp = ""
 
 		Select Case mintCurrentTab
-			Case CStr(1)
+			Case 1
 				fraHelp.Text = " Submission Type "
 				strHelp = "Enter the type of submission that you require from the options provided below. The PERSON, CONTRACT and GRADE records are separate entities so a separate submission is required for each. The CONTRACT file may be created in 1 of 3 formats as shown below. Please see the submission documentation for further details."
 				subContractType()
 
-			Case CStr(2)
+			Case 2
 				fraHelp.Text = " YEAR Reference "
 				strHelp = vbNewLine & vbNewLine & "Enter the year reference of the proposed submission (1-99). " & vbNewLine & vbNewLine & "This will be included in the file type identifier at the beginning of each PERSON and CONTRACT record."
 
-			Case CStr(3)
+			Case 3
 				fraHelp.Text = " Employee "
 				strHelp = vbNewLine & vbNewLine & "If required please select an employee." & vbNewLine & vbNewLine & "If no individual employee is selected the export will include records for all employees"
 
-			Case CStr(4)
+			Case 4
 				fraHelp.Text = " Export Format "
 				strHelp = vbNewLine & "Please select the format in which you would like the export to be produced. " & vbNewLine & "CSV format will produce a comma separated format with the data in columns. This file can then be examined using tools such as a spreadsheet. " & vbNewLine & "HESA  format will produce a file in the format required by HESA for submission. This file can then be checked using HESA's validation toolkit before final submission."
 
-			Case CStr(5)
+			Case 5
 				fraHelp.Text = " Run HESA's Validation Toolkit "
 				' Without a toolkit path, the checkbox is unchecked and locked, so subCreateEvent
 				' never runs validation.
@@ -672,7 +672,7 @@ Public Class frmHESAExport
 					cbxValidate.Enabled = False
 				End If
 
-			Case CStr(6)
+			Case 6
 				fraHelp.Text = " Destination File Name "
 				strHelp = "Please enter the full directory path and file name of the destination file into which the data is to be copied." & vbCrLf & vbCrLf & "Use the browse button to select the file if it already exists. Note that the selected file will be overwritten with the new export."
 
