@@ -141,7 +141,6 @@ Public Class frmGlobalFloodRun
         Dim varSearchCriteriaItems As Object
         Dim strResultItem As String
         Dim dsDS As New DataSet
-        Dim rsOutput As New Object
         Dim rs As ADODB.Recordset = New ADODB.Recordset
         Dim strCodeID As String
         Dim strResultItemTemp As String
@@ -212,7 +211,7 @@ Public Class frmGlobalFloodRun
                     Dim objRun = Nothing
 
                     'Create MANAGE object using the class [PNLEMPHESAP]
-                    If HRGlobalFunctions.gfncOpenClass((CType("PNLEMPHESAP", Object).ToString), objRun) Then
+                    If HRGlobalFunctions.gfncOpenClass("PNLEMPHESAP", objRun) Then
 
                         '*************************************
                         'Set mouse to busy, disable all buttons etc
