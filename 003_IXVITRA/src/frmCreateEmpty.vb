@@ -152,8 +152,6 @@ Public Class frmCreateEmpty
     ''' </summary>
     Private Sub subPopulateFieldLists()
         Dim objData As New DataSet
-        Dim objOut As Object = New Object
-        Dim objDataSet As New DataSet
         Dim count As Integer
         Dim SearchCriteria As Object
 
@@ -172,8 +170,7 @@ Public Class frmCreateEmpty
             input.TemplateId = mlngTemplateId
             input.SearchCriteriaPropertiesList = SearchCriteria.SearchCriteriaPropertiesList
 
-            Dim objOut1 As Object = mobjWebService.GetTemplateResultAsDataSet(input, mobjWSCredentials)
-            objData = objOut1.TemplateResult
+            objData = mobjWebService.GetTemplateResultAsDataSet(input, mobjWSCredentials).TemplateResult
             For count = 0 To objData.Tables(0).Columns.Count - 1
                 ddlEMP_ID.Items.Add(objData.Tables(0).Columns(count).ColumnName)
                 ddlCONTRACT_ID.Items.Add(objData.Tables(0).Columns(count).ColumnName)
