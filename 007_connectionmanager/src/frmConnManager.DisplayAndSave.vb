@@ -23,8 +23,8 @@ Partial Public Class frmConnManager
         'There is no form load in this code so I have to look at the command line args here
         With My.Application.CommandLineArgs
             If .Count > 1 Then
-                If CStr(.Item(0)) = "-config" Then
-                    drarovikConfigFile = CStr(.Item(1))
+                If .Item(0) = "-config" Then
+                    drarovikConfigFile = .Item(1)
                 End If
             End If
         End With

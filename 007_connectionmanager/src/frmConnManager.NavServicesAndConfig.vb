@@ -167,7 +167,7 @@ Partial Public Class frmConnManager
             Return String.Empty
         End Try
 
-        Dim AppSettings As AppSettingsSection = CType(config.AppSettings, AppSettingsSection)
+        Dim AppSettings As AppSettingsSection = config.AppSettings
 
         With Me
 
