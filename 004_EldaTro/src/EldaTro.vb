@@ -453,7 +453,7 @@ Public Class ChartofAccounts
             End If
 
             For Each account As EldaTro.COAService.Chart_of_Accounts In accounts
-                .AppendLine(XMLAttribute(account))
+                .AppendLine(convertTOADOXML(account))
             Next
 
             .AppendLine("</rs:data>")
@@ -503,7 +503,7 @@ Public Class ChartofAccounts
         Return True
     End Function
 
-    Private Function XMLAttribute(ByVal c As EldaTro.COAService.Chart_of_Accounts) As String
+    Private Function convertTOADOXML(ByVal c As EldaTro.COAService.Chart_of_Accounts) As String
         Return "<z:row CODE_ID=""" & HtmlEncode(c.No) & """ DESC=""" & HtmlEncode(c.Name) & """ />"
     End Function
 
