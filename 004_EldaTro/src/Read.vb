@@ -72,8 +72,7 @@ Public Class Read
                 Dim codes() As COAService.Chart_of_Accounts = service.ReadMultiple(filterList.Cast(Of COAService.Chart_of_Accounts_Filter)().ToArray, Nothing, 0)
 
                 For Each code As COAService.Chart_of_Accounts In codes
-                    Dim resTemp As String = convertToXML(code)
-                    result &= resTemp & vbCrLf
+                    result &= convertToXML(code) & vbCrLf
                 Next
                 ' Each serialized record starts with this declaration, because convertToXML writes
                 ' UTF-16. With Start = 1, Replace removes every occurrence and keeps the whole text.
@@ -101,8 +100,7 @@ Public Class Read
 
 
                 For Each code As COAService.Chart_of_Accounts In codes
-                    Dim codeString As String = convertTOADOXML(code)
-                    sb.AppendLine(codeString)
+                    sb.AppendLine(convertTOADOXML(code))
                 Next
 
 
