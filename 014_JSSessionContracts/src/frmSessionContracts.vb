@@ -187,13 +187,13 @@ Public Class frmSessionContracts
     ''' </summary>
     Private Sub txtSTART_TIME_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtSTART_TIME.LostFocus
         If txtSTART_TIME.Text <> String.Empty Then
-            txtSTART_TIME.Text = CStr(gfncFormatTime(txtSTART_TIME.Text))
+            txtSTART_TIME.Text = gfncFormatTime(txtSTART_TIME.Text)
         End If
     End Sub
 
     Private Sub txtEND_TIME_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtEND_TIME.LostFocus
         If txtEND_TIME.Text <> String.Empty Then
-            txtEND_TIME.Text = CStr(gfncFormatTime(txtEND_TIME.Text))
+            txtEND_TIME.Text = gfncFormatTime(txtEND_TIME.Text)
         End If
     End Sub
 
@@ -304,7 +304,7 @@ Public Class frmSessionContracts
                                 " WHERE VARIATION_ID = '" & Replace(VARIATION_ID(), "'", "''") & "'" & _
                                 " AND SEQ_ID = '" & Replace(strSeqId, "'", "''") & "'"
 
-            Dim strNoteId As String = CStr(gfncGetDataItemFromSQL(strSQL, "", ""))
+            Dim strNoteId As String = gfncGetDataItemFromSQL(strSQL, "", "")
 
             ' With no note linked yet, a new note id is created and stored on the date row before
             ' the note screen opens.
