@@ -54,10 +54,10 @@ Public Class NotifDisplay
     Private Sub LstErrorList_DoubleClick(sender As Object, e As EventArgs) Handles LstErrorList.DoubleClick
         If LstErrorList.SelectedItems.Count < 2 Then
             Dim frmerror As New NotifDisplayDetails
-            Dim SelectedExeption As ListViewItem
-            SelectedExeption = LstErrorList.SelectedItems(0)
+            Dim selectedException As ListViewItem
+            selectedException = LstErrorList.SelectedItems(0)
 
-            frmerror.GetArguments(SelectedExeption)
+            frmerror.GetArguments(selectedException)
             HRScreenFunctions.gsubSetFormIcon(frmerror)
             frmerror.ShowDialog()
             frmerror.Dispose()
