@@ -349,9 +349,6 @@ Public Class TTConnection
             Dim strTime As Object = New Object
             Dim strSQL As String
             Dim newArgs As String = ""
-            Dim persField As String
-
-            persField = PersonnelField
 
             ' OrElse tries a reconnect only when an error message is set. EstablishNet2Client does
             ' not rebuild an existing client; it only fills Operators if it is missing and then
