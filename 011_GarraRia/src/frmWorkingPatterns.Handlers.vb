@@ -82,7 +82,7 @@ Partial Public Class frmWorkingPatterns
             End If
 
 
-            'Check for duplicate key BUG 171
+            'Check for duplicate key
             If mstrMode = "I" And gfncCodeExists(mstrEntity, txtCODE_ID.Text, strCodeDescription) = True Then
                 'DUPLICATE KEY VIOLATION
                 gsubError("002", True)
@@ -303,7 +303,6 @@ Partial Public Class frmWorkingPatterns
     End Sub
 
     Private Sub cmdAdd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdd.Click
-        'Fault 2222
         Dim strSelectedDate As String = calNWD.SelectionRange.Start.ToString
         If IsDate(strSelectedDate) = False Then
             Exit Sub
@@ -446,7 +445,7 @@ Partial Public Class frmWorkingPatterns
             ' result is then blanked.
             Hours.Text = VB6.Format(Hours.Text, "Standard")
 
-            'Fault 4891 - If hours = 0 then set the field to null.
+            'If hours = 0 then set the field to null.
             If Hours.Text = "0.00" Then Hours.Text = ""
 
 
@@ -529,7 +528,6 @@ Partial Public Class frmWorkingPatterns
     End Function
 
     Private Sub txtLENGTH_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLENGTH.Leave
-        'Debug 2222
         Dim strMsg As String
         Dim intWeekLength As Integer = 0
         Try
@@ -568,7 +566,7 @@ Partial Public Class frmWorkingPatterns
         End Try
 
 
-        'Fault 2222 before workingpattern is saved, weeks cant be changed through the week of from code field cbx.Text. therefore two nested try catch
+        'Before workingpattern is saved, weeks cant be changed through the week of from code field cbx.Text. therefore two nested try catch
         'to capture the invalid cbx.text condition
         Try
             ' A current week beyond the new length goes back to week 1; with a length of 4,
