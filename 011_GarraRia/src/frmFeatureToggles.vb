@@ -44,8 +44,8 @@ Public Class frmFeatureToggles
             If gfncEnquiryRecordSet(strSQL, rs, "") Then
                 lstToggles = GetToggleList(rs)
             End If
-            ' If the query fails, the previous list is returned. An exception is shown in the
-            ' status label and the previous list is returned.
+            ' If the query fails or throws, the previous list is returned; an exception is shown in
+            ' the status label.
             Return lstToggles
         Catch ex As System.Exception
             lblStatus.Text = ex.Message
