@@ -303,7 +303,7 @@ Partial Public Class frmVacancy
         Dim strFieldSQL As String, strNamePart As String
         Dim lngColumnIndex As Integer
         Dim SelectedItem As GridEXSelectedItem
-        Dim TestIt As RowType
+        Dim selectedRowType As RowType
 
         ActionString = String.Empty
 
@@ -345,8 +345,8 @@ Partial Public Class frmVacancy
             For Each SelectedItem In Me.gexCandidates.SelectedItems
                 strTempName = ""
                 strTempName = gexCandidates.GetRow(SelectedItem.Position).Cells(gexCandidates.RootTable.Columns(lngColumnIndex)).Value.ToString()
-                TestIt = gexCandidates.GetRow(SelectedItem.Position).RowType
-                If CInt(TestIt) = 0 Then
+                selectedRowType = gexCandidates.GetRow(SelectedItem.Position).RowType
+                If selectedRowType = RowType.Record Then
                     strTempName = Trim(strTempName)
                 End If
 
