@@ -63,8 +63,8 @@ Partial Public Class frmVacancy
                     Me.OverrideCancel = False
                     Return
                 End If
-                Dim x As New eTeachApi(eTeachServiceKey, eteachVacancyid, eteachVacancyNo)
-                x.SubmitJob(mstrData)
+                Dim eTeachClient As New eTeachApi(eTeachServiceKey, eteachVacancyid, eteachVacancyNo)
+                eTeachClient.SubmitJob(mstrData)
             Case DotNetFunctions.MaintenanceFormButtons.mfbPostGotVacancy
                 Dim getgotvacancyid = GetGetGotVacancyId(gfncGetArgument(mstrData, "CODE_ID"))
                 If getgotvacancyid <> String.Empty Then ' the vacancy has already been submitted
