@@ -31,13 +31,12 @@ Public Class frmGetGotApplicants
         Me.Controls.Add(gridApplicants)
         gridApplicants.Dock = DockStyle.Fill
 
-        Dim size As New Size(Me.ClientSize.Width, Me.ClientSize.Height)
         With gridApplicants
             .SuspendLayout()
             .BeginUpdate()
             .DataSource = dtApplicantData
             .ActiveRow = Nothing
-            .Size = size
+            .Size = Me.ClientSize
 
 
             .DisplayLayout.Bands(0).Columns(0).PerformAutoResize()
