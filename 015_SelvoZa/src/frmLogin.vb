@@ -689,7 +689,7 @@ Public Class frmLogin
         End If
         Try
 
-            Dim foo As Object = ldapUser.NativeObject
+            Dim objNative As Object = ldapUser.NativeObject
 
             Return True
         Catch e As Exception
