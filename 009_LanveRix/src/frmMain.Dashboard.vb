@@ -452,7 +452,6 @@ Partial Public Class frmMain
             ' The group is hidden when its menu tool is unchecked, but it is still loaded.
             groupItem.Visible = stateTb.Checked
 
-            ' Bug 24735
             ' Synch the expanded state of the dashboard item with the dashboardItem record.
             groupItem.Expanded = dashboardItem.Expand
         Next

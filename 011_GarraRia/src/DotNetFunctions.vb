@@ -458,7 +458,7 @@ Public Module DotNetFunctions
             End If
         Next
 
-        ' Bug 7238 VB6 forms to use the position of the window from last launched VB6 form
+        ' VB6 forms to use the position of the window from last launched VB6 form
         If gfncISVB6Form(arrFormNameParts(1)) Then
 
             Dim strPosition As String
@@ -478,7 +478,7 @@ Public Module DotNetFunctions
                 gSetParameter(HRGlobalVariables.USER_ID, "ADM", "GENSIZEPOS", strPosition)
             End If
 
-            ' Bug 7238 VB6 forms to use the position of the window from last launched VB6 form
+            ' VB6 forms to use the position of the window from last launched VB6 form
             If locking Then
                 Dim bolAlreadyOpen As Boolean = False
                 ' When the form is already open, the sub returns here. No launch happens, and the
@@ -488,8 +488,6 @@ Public Module DotNetFunctions
                     Exit Sub
                 End If
             End If
-
-            ' Bug 7238 End
 
             Select Case arrArgs.Length
                 ' gsubLaunch takes at most nine arguments and pads the rest with "". With more
@@ -764,7 +762,7 @@ Public Module DotNetFunctions
         Close = 1
         Save = 2
 
-        'Bug 7229: Toolbar icons shifting values
+        'Toolbar icons shifting values
         'TYPE conversion issues
         'C# uses the above value in a switch statement so all values have
         'to be explicit or else the switch statement fails

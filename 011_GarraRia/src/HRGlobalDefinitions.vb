@@ -18,7 +18,6 @@ Partial Public Module HRGlobalDefinitions
 
     Public Function gfncGetBusClassName(ByRef strModule As String, ByVal strReference As String) As String
 
-        '20081023 Fault 14087
         Dim strBusClassName As String = String.Empty
 
         gfncGetBusClassName = strBusClassName

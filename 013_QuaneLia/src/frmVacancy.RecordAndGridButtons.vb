@@ -376,7 +376,7 @@ Partial Public Class frmVacancy
   ''' 07/04/2008    Construct.
   ''' 17/02/2009    Set strMode = "E" if strMode = A
   ''' 03/07/2012    Added ability to browse unbooked interviews
-  ''' 14-01-2014    Removed ability to browse unbooked interviews BUG 97441
+  ''' 14-01-2014    Removed ability to browse unbooked interviews
   ''' 07/05/2014    F0083116 - Added check if required key fields has values
   ''' </Modification_History>
   Private Sub subCallForm(ByVal strFormName As String, ByVal strGrid As String, ByVal strMode As String)
