@@ -170,7 +170,7 @@ Public Class frmFloodTemplates
         mstrSQL = "SELECT * FROM " & mstrEntity _
                 & " WHERE VARIATION_ID = '" & VARIATION_ID() & "' AND CODE_ID = '" & fncSQLText(mstrCODE_ID) & "'"
 
-        If mrsPrimary IsNot Nothing AndAlso mrsPrimary.State <> ADODB.ObjectStateEnum.adStateClosed Then mrsPrimary.Close()
+        gsubCloseRecordSet(mrsPrimary)
         mrsPrimary = New ADODB.Recordset
         mrsPrimary.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 

@@ -593,7 +593,7 @@ Partial Public Class frmMain
 
         End If
 
-        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+        gsubCloseRecordSet(rs)
 
     End Sub
 

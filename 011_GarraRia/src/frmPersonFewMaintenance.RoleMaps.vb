@@ -212,9 +212,7 @@ Partial Public Class frmPersonFewMaintenance
             End If
         Catch ex As Exception
         Finally
-            If rsFEWRoleDetails IsNot Nothing AndAlso rsFEWRoleDetails.State = ADODB.ObjectStateEnum.adStateOpen Then
-                rsFEWRoleDetails.Close()
-            End If
+            gsubCloseRecordSet(rsFEWRoleDetails)
         End Try
     End Sub
 
@@ -273,9 +271,7 @@ Partial Public Class frmPersonFewMaintenance
             lstEmpDfe.ValueMember = "CodeId"
         Catch ex As Exception
         Finally
-            If rsEmpDfeDetails IsNot Nothing AndAlso rsEmpDfeDetails.State = ADODB.ObjectStateEnum.adStateOpen Then
-                rsEmpDfeDetails.Close()
-            End If
+            gsubCloseRecordSet(rsEmpDfeDetails)
         End Try
     End Sub
 

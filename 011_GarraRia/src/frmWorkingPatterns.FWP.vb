@@ -177,7 +177,7 @@ Partial Public Class frmWorkingPatterns
             Catch ex As Exception
                 ' Rows already updated before an error stay written.
                 MsgBox(ex.ToString)
-                If rsRecordSet IsNot Nothing Then gsubCloseRecordSet(rsRecordSet)
+                gsubCloseRecordSet(rsRecordSet)
             End Try
 
 
