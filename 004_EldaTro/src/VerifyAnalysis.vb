@@ -185,10 +185,10 @@ Public Class VerifyAnalysis
         Dim GLDescription As String = ""
         Dim strCheckString As String = ""
         Dim strArr() As String = strTempGLCode.Split("."c)
+        If strArr.Length > FormatData.Length Then Return "ERROR: '" + strTempGLCode + "' has more segments than the analysis mapping."
         For Each part As String In strArr
             ' Segments pair with mapping entries by position. "A" marks the account segment. Any
-            ' other entry is converted to a number that indexes Shorts. A code with more segments
-            ' than mapping entries indexes past the end of FormatData.
+            ' other entry is converted to a number that indexes Shorts.
             If FormatData(listCounter).ToString <> "A" Then
                 strCheckString = strReturnString
                 For lngCounter = 0 To Data.Count - 1

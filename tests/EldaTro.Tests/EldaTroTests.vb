@@ -230,4 +230,9 @@ Public Class EldaTroTests
         Assert.Equal("Teaching Salaries.Science Faculty.Toyota Apprenticeships", Example.DescribeGLCode("A,0,1", "4010.SCIENCE.TOYOTA"))
     End Sub
 
+    <Fact>
+    Public Sub DescribeGLCodeWithMoreSegmentsThanTheMappingGivesAnError()
+        Assert.Equal("ERROR: '4010.SCIENCE.TOYOTA' has more segments than the analysis mapping.", Example.DescribeGLCode("A,0", "4010.SCIENCE.TOYOTA"))
+    End Sub
+
 End Class
