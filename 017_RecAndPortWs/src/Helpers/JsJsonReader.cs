@@ -4,6 +4,7 @@ using System;
 using System.Diagnostics;
 using System.IO;
 using System.Reflection;
+using System.Security;
 using System.Text;
 using RecAndPortWs.Interfaces.Helpers;
 
@@ -105,9 +106,9 @@ namespace RecAndPortWs.Helpers
                                                     cName = sName.ToUpper();
                                                     cName = FormatXMLTag(cName);
                                                     if (sanitizeData)
-                                                        xml.Append(sanitizer.SanitizeHtml(reader.Value.ToString(), cName));
+                                                        xml.Append(SecurityElement.Escape(sanitizer.SanitizeHtml(reader.Value.ToString(), cName)));
                                                     else
-                                                        xml.Append(reader.Value);
+                                                        xml.Append(SecurityElement.Escape(reader.Value.ToString()));
                                                     xml.AppendLine("</" + cName + ">");
                                                     rsName = string.Empty;
                                                 }
@@ -164,9 +165,9 @@ namespace RecAndPortWs.Helpers
                                         cName = sName.ToUpper();
                                         cName = FormatXMLTag(cName);
                                         if (sanitizeData)
-                                            xml.Append(sanitizer.SanitizeHtml(reader.Value.ToString(),cName));
+                                            xml.Append(SecurityElement.Escape(sanitizer.SanitizeHtml(reader.Value.ToString(),cName)));
                                         else
-                                            xml.Append(reader.Value.ToString());
+                                            xml.Append(SecurityElement.Escape(reader.Value.ToString()));
 
                                         xml.AppendLine("</" + cName + ">");
                                     }
@@ -202,9 +203,9 @@ namespace RecAndPortWs.Helpers
                                 cName = sName.ToUpper();
                                 cName = FormatXMLTag(cName);
                                 if (sanitizeData)
-                                    xml.Append(sanitizer.SanitizeHtml(reader.Value.ToString(), cName));
+                                    xml.Append(SecurityElement.Escape(sanitizer.SanitizeHtml(reader.Value.ToString(), cName)));
                                 else
-                                    xml.Append(reader.Value.ToString());
+                                    xml.Append(SecurityElement.Escape(reader.Value.ToString()));
                                 xml.AppendLine("</" + cName + ">");
                             }
                         }
