@@ -73,6 +73,7 @@ namespace RecAndPortWs.Business
                 var xmlInput = CreateXmlRequest(xmlData, emailAddress);
                 xmlResponse = ComWrapper.StandardRequest(xmlInput, "", false);
                 Logger.Debug("Response: " + xmlResponse);
+                ErrorHandler.ThrowExceptionIfError(xmlResponse);
             }
 
             Logger.Debug("EXIT: AppointCandidate BL");
