@@ -287,5 +287,16 @@ namespace RecAndPortWs.Tests
             Assert.Equal(2, HostFixture.Scalar("SELECT NO_WEEKS FROM WEBPATTERN WHERE CODE_ID = 'PT3'"));
             Assert.Equal("W1 MON 7.5,W2 TUE 3", HostFixture.Scalar("SELECT GROUP_CONCAT(CONCAT_WS(' ', WEEK_ID, DAY_ID, HOURS) ORDER BY WEEK_ID) FROM WEBPATTERNWEEK WHERE CODE_ID = 'PT3'"));
         }
+
+        [Fact]
+        public void WorkingPatternsAndForm_KeepTextWithAngleBracketsAndAmpersands()
+        {
+            var description = "Part time (<20 hours) & term time " + Guid.NewGuid().ToString("N").Substring(0, 6);
+            Assert.Contains("<RESULT>SUCCESS</RESULT>", Ws.Post("workingpatterns", Json(("REQUEST", "UPDATE_WP"), ("CODE_ID", "PT3"), ("DESCRIPTION", description))).Body);
+            Assert.Equal(description, HostFixture.Scalar("SELECT DESCRIPTION FROM WEBPATTERN WHERE CODE_ID = 'PT3'"));
+
+            var response = Ws.Post("form", Json(("FORMREFERENCE", "DIARY_ENTRY"), ("FIELDSTORETURN", Json(("PAGE_TITLE", "Fish & chips")))));
+            Assert.Equal("Fish & chips", (string)JObject.Parse(response.Body)["PAGE_TITLE"]);
+        }
     }
 }
