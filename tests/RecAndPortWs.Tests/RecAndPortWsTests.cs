@@ -260,6 +260,14 @@ namespace RecAndPortWs.Tests
         }
 
         [Fact]
+        public void AppointCandidate_RefusesACandidateWhoHasNotApplied()
+        {
+            var response = Ws.Post("candidate/appoint/", Json(("VACANCY_ID", "V100"), ("SEQ_ID", "1"), ("EMP_ID", "E900"), ("ENTITY", "PNLCANVAC")));
+            Assert.Equal(HttpStatusCode.BadRequest, response.Status);
+            Assert.Contains("The candidate has not applied for this vacancy.", response.Body);
+        }
+
+        [Fact]
         public void WorkingPatterns_ReturnsThePatterns()
         {
             var response = Ws.Post("workingpatterns", Json(("REQUEST", "GET_WP")));
