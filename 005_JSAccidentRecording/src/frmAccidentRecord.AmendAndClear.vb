@@ -273,12 +273,12 @@ Partial Public Class frmAccidentRecord
             WitnessGridButtons.cmdEdit.Enabled = True
         Else
             ' For every other row the QLS flag decides: integrated forms disable Edit, otherwise
-            ' Edit stays enabled even in modes "E" and "D".
+            ' Edit is enabled only for a user who is not enquiry-only, outside modes "E" and "D".
             If mbolQLSIntegrated Then
                 ' Don't allow users to change information in the witness grid
                 WitnessGridButtons.cmdEdit.Enabled = False
             Else
-                WitnessGridButtons.cmdEdit.Enabled = True
+                WitnessGridButtons.cmdEdit.Enabled = mbolUserEnquiryOnly = False And Mode <> "E" And Mode <> "D"
             End If
         End If
     End Sub

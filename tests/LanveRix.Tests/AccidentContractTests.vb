@@ -41,6 +41,11 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub AViewedAccidentsEmployeeWitnessCannotBeEdited()
+        Assert.Equal("False", Drive("AccidentWitnessViewed")("edit"))
+    End Sub
+
+    <Fact>
     Public Sub TheLastBodyPartOfTheListIsRemovedAndTheAccidentSavedWithoutIt()
         Dim results = Drive("AccidentBodyPartRemoved")
         Assert.Equal("Arm", results("listed"))

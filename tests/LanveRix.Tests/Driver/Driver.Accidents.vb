@@ -193,6 +193,19 @@ Partial Module Driver
         HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
     End Sub
 
+    ''' <summary>An accident viewed (enquiry mode): a click on its employee witness's row leaves the witness grid's Edit greyed.</summary>
+    Private Sub AccidentWitnessViewed()
+        Dim seqId As String = NewAccident("Jo Hale")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPACW (VARIATION_ID, SEQ_ID, ACC_SEQ_ID, WHO_ID, NAME) VALUES ('SELV', " & seqId & ", '" & seqId & "', 'E', 'Alex Taylor')", "")
+        Dim frm As frmDrarovikMaint = AccidentForm("E", seqId)
+        Dim grid As Janus.Windows.GridEX.GridEX = FindControl(frm, "gexWitness")
+        ClickOn(grid, grid.GetCellDisplayRectangle(grid.Columns("NAME").Index, 0, False))
+        Result("edit", CType(Member(frm, "WitnessGridButtons"), DrarovikGridButtons).cmdEdit.Enabled)
+        OnDialog(Sub() frm.Ribbon_ToolClick(DotNetFunctions.MaintenanceFormButtons.Close))
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACW WHERE ACC_SEQ_ID = '" & seqId & "'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPACD WHERE SEQ_ID = '" & seqId & "'", "")
+    End Sub
+
     ''' <summary>A new accident of the current employee E100, reported by employee E101, its incident entered.</summary>
     Private Function EmployeeAccident() As frmDrarovikMaint
         HRDataFunctions.gSetParameter("ADMIN", "VAR", "EMP_ID", "E100")
