@@ -58,7 +58,7 @@ Module modEnvironment
                 strDYNConnectionString = gfncBuildConnection(connection_manager.modApp.DBType.SQL_7, mstrDYN_DB_1, mstrDYN_SERVER_1, mstrDYN_USER_1, mstrDYN_PASSWORD_1)
             End If
 
-            If Not fncTestDynamicsConnection(strDYNConnectionString) Then
+            If fncTestDynamicsConnection(strDYNConnectionString) Then
                 GarraRia.GlobalEnvironment.mobjEnvironment.ConnectionDYNAMICS(strDYNConnectionString, True)
             End If
         End If

@@ -86,6 +86,24 @@ Public Class ConnectionManagerTests
         End Try
     End Sub
 
+    ''' <summary>A second database saved with the main one's settings (keys named with its prefix and suffix) is the connection that the data functions use by its name.</summary>
+    <Theory>
+    <InlineData("Dyn", "1", "DYNAMICS")>
+    Public Sub ASecondDatabaseThatOpensIsSetInTheEnvironment(ByVal strPrefix As String, ByVal strSuffix As String, ByVal strConnection As String)
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Dim dicSettings As Dictionary(Of String, String) = Database()
+        For Each strKey As String In {"DBType", "Server", "Database", "User", "Password"}
+            dicSettings.Add(strPrefix & strKey & strSuffix, dicSettings(strKey))
+        Next
+        Try
+            LoadSaved(strFile, dicSettings)
+            Assert.Equal("Provider=sqloledb;Data Source=127.0.0.1;Initial Catalog=SELVOZA;User Id=selvoza;Password=selvoza;",
+                         GarraRia.HRDataFunctions.gfncConnectionString(strConnection))
+        Finally
+            File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
+        End Try
+    End Sub
+
     <Fact>
     Public Sub NavServicesAreListedFromTheServer()
         Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
