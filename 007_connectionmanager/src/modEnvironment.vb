@@ -74,7 +74,7 @@ Module modEnvironment
             End If
 
 
-            If Not fncTestDynamicsConnection(strQLS) Then
+            If fncTestDynamicsConnection(strQLS) Then
                 GarraRia.GlobalEnvironment.mobjEnvironment.ConnectionQLS(strQLS, True)
             End If
         End If

@@ -89,6 +89,7 @@ Public Class ConnectionManagerTests
     ''' <summary>A second database saved with the main one's settings (keys named with its prefix and suffix) is the connection that the data functions use by its name.</summary>
     <Theory>
     <InlineData("Dyn", "1", "DYNAMICS")>
+    <InlineData("QLS", "", "QLS")>
     Public Sub ASecondDatabaseThatOpensIsSetInTheEnvironment(ByVal strPrefix As String, ByVal strSuffix As String, ByVal strConnection As String)
         Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
         Dim dicSettings As Dictionary(Of String, String) = Database()
