@@ -271,7 +271,8 @@ Partial Public Class frmConnManager
             strParentNode = strNode
         End If
 
-        If Not fncItemExists(strMenuTag, strParentNode) Then
+        ' The check is on the caption, which is what ScbDisplayName holds.
+        If Not fncItemExists(strFormName, strParentNode) Then
             rsScbTemp.AddNew()
             rsScbTemp.Fields("ScbGroupType").Value = "1"
             rsScbTemp.Fields("ScbOwnerID").Value = mstrUserId
@@ -370,10 +371,15 @@ Partial Public Class frmConnManager
     Private Function fncItemExists(ByVal strMenuTag As String, ByVal strParentNode As String) As Boolean
 
         Dim strSQL As String
-        Dim rsScbTemp As New Recordset
+        Dim rsScbTemp As Recordset
+        Dim cmdScbTemp As New Command
 
         strSQL = "SELECT ScbNodeId FROM SY01990 WHERE ScbDisplayName ='" & fncSqlText(strMenuTag) & "' AND ScbParentNodeID = '" & fncSqlText(strParentNode) & "'"
-        rsScbTemp.Open(strSQL, mDynConn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        ' Node ids are per owner, so only the user's own rows are matched.
+        cmdScbTemp.ActiveConnection = mDynConn
+        cmdScbTemp.CommandText = strSQL & " AND ScbOwnerId = ?"
+        cmdScbTemp.Parameters.Append(cmdScbTemp.CreateParameter(, DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, Len(mstrUserId), mstrUserId))
+        rsScbTemp = cmdScbTemp.Execute()
 
         If rsScbTemp.EOF Then
             fncItemExists = False
