@@ -106,6 +106,26 @@ Public Class ConnectionManagerTests
     End Sub
 
     <Fact>
+    Public Sub SaveToAConfigThatCannotBeReadIsReportedAndLeavesIt()
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Dim strPath As String = Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile)
+        Try
+            Dim objForm As connection_manager.frmConnManager = LoadSaved(strFile, Database())
+            modApp.GetField("loggedIn").SetValue(Nothing, True)
+            objForm.Show()
+            Windows.Forms.Application.DoEvents()
+            File.WriteAllText(strPath, "<configuration><appSettings>")
+            Answer()
+            ClickOn(objForm.Controls.Find("cmdOK", True)(0))
+            Assert.Contains("connectionmanager", Captions)
+            Assert.Equal("<configuration><appSettings>", File.ReadAllText(strPath))
+            objForm.Close()
+        Finally
+            File.Delete(strPath)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NavServicesAreListedFromTheServer()
         Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         objPort.Start()
