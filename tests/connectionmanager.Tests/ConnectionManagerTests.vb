@@ -152,4 +152,52 @@ Public Class ConnectionManagerTests
         End Try
     End Sub
 
+    ''' <summary>A page that answers every request with HTML that is not well-formed XML, as a sign-in page does.</summary>
+    Private Class SignInPage
+        Inherits DynamicsNavServer.LocalServer
+
+        Public Sub New(ByVal intPort As Integer)
+            MyBase.New(intPort)
+        End Sub
+
+        Protected Overrides Sub Handle(ByVal ctx As Net.HttpListenerContext)
+            Reply(ctx, 200, "text/html", "<html><body>Sign in<br></body></html>")
+        End Sub
+
+        Protected Overrides Sub Failed(ByVal ctx As Net.HttpListenerContext, ByVal ex As Exception)
+        End Sub
+    End Class
+
+    Private Shared Function FreePort() As Integer
+        Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        objPort.Start()
+        FreePort = CType(objPort.LocalEndpoint, Net.IPEndPoint).Port
+        objPort.Stop()
+    End Function
+
+    <Fact>
+    Public Sub NavServicesPageThatIsNotXmlIsReported()
+        Dim intPort As Integer = FreePort()
+        Dim objServer As New SignInPage(intPort)
+        objServer.Start()
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Try
+            Dim objForm As connection_manager.frmConnManager = LoadSaved(strFile, Database())
+            modApp.GetField("loggedIn").SetValue(Nothing, True)
+            objForm.Show()
+            Dim tbc As Windows.Forms.TabControl = objForm.Controls.Find("tbcConnectionManager", True)(0)
+            Dim rctTab As Drawing.Rectangle = tbc.GetTabRect(tbc.TabPages.IndexOf(objForm.Controls.Find("tabDynamicsNAV", True)(0)))
+            ClickOn(tbc, rctTab.X + rctTab.Width \ 2, rctTab.Y + rctTab.Height \ 2)
+            TypeKeys(objForm.Controls.Find("txtNAVServicesURL", True)(0), "http://127.0.0.1:" & intPort & "/DynamicsNAV71/WS/CRONUS/Services")
+            TypeKeys(objForm.Controls.Find("txtNAVUser", True)(0), "navuser")
+            Answer()
+            ClickOn(objForm.Controls.Find("cmdNAVDiscover", True)(0))
+            Assert.Equal({"Dynamics NAV", "Dynamics NAV"}, Captions)
+            objForm.Close()
+        Finally
+            objServer.Stop()
+            File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
+        End Try
+    End Sub
+
 End Class
