@@ -51,6 +51,8 @@ Partial Public Class frmConnManager
         arrlstAllItems.Add(New EvriMex(String.Empty, String.Empty))
 
         For Each oXmlChildElement As XmlNode In oXmlElement.ChildNodes
+            ' A page that is not a service list, such as a sign-in page, holds nodes without a ref.
+            If oXmlChildElement.Attributes Is Nothing OrElse oXmlChildElement.Attributes.ItemOf("ref") Is Nothing Then Continue For
             Dim strServiceURL As String = oXmlChildElement.Attributes.ItemOf("ref").Value
             ' Display text is the part after the last "/", e.g. "a/b/Journal" shows as "Journal";
             ' a URL without "/" shows whole, since LastIndexOf gives -1 and +1 makes 0.

@@ -152,16 +152,19 @@ Public Class ConnectionManagerTests
         End Try
     End Sub
 
-    ''' <summary>A page that answers every request with HTML that is not well-formed XML, as a sign-in page does.</summary>
+    ''' <summary>A page that answers every request with the same HTML, as a sign-in page does.</summary>
     Private Class SignInPage
         Inherits DynamicsNavServer.LocalServer
 
-        Public Sub New(ByVal intPort As Integer)
+        Private ReadOnly strPage As String
+
+        Public Sub New(ByVal intPort As Integer, ByVal strPage As String)
             MyBase.New(intPort)
+            Me.strPage = strPage
         End Sub
 
         Protected Overrides Sub Handle(ByVal ctx As Net.HttpListenerContext)
-            Reply(ctx, 200, "text/html", "<html><body>Sign in<br></body></html>")
+            Reply(ctx, 200, "text/html", strPage)
         End Sub
 
         Protected Overrides Sub Failed(ByVal ctx As Net.HttpListenerContext, ByVal ex As Exception)
@@ -175,10 +178,13 @@ Public Class ConnectionManagerTests
         objPort.Stop()
     End Function
 
-    <Fact>
-    Public Sub NavServicesPageThatIsNotXmlIsReported()
+    ''' <summary>A page that does not parse is reported before "no services"; one that parses but lists no services gets that message alone.</summary>
+    <Theory>
+    <InlineData("<html><body>Sign in<br></body></html>", 2)>
+    <InlineData("<html><body>Sign in<br/></body></html>", 1)>
+    Public Sub NavServicesPageThatIsNotAServiceListIsReported(ByVal strPage As String, ByVal intMessages As Integer)
         Dim intPort As Integer = FreePort()
-        Dim objServer As New SignInPage(intPort)
+        Dim objServer As New SignInPage(intPort, strPage)
         objServer.Start()
         Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
         Try
@@ -192,7 +198,7 @@ Public Class ConnectionManagerTests
             TypeKeys(objForm.Controls.Find("txtNAVUser", True)(0), "navuser")
             Answer()
             ClickOn(objForm.Controls.Find("cmdNAVDiscover", True)(0))
-            Assert.Equal({"Dynamics NAV", "Dynamics NAV"}, Captions)
+            Assert.Equal(Enumerable.Repeat("Dynamics NAV", intMessages), Captions)
             objForm.Close()
         Finally
             objServer.Stop()
