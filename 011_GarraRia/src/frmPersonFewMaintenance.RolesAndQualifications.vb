@@ -277,24 +277,24 @@ Partial Public Class frmPersonFewMaintenance
 
             ' Keys -1 and 0 map to "". The first row lands at combo index and key 1, matching
             ' cmbHighQualMaths.
-            HighQualByIndex = New Dictionary(Of Integer, String)
+            HighQualMathsByIndex = New Dictionary(Of Integer, String)
 
             If gfncEnquiryRecordSet(strSql, rsTemp, "") Then
                 Dim Count As Integer = -1
-                HighQualByIndex.Add(Count, "")
+                HighQualMathsByIndex.Add(Count, "")
                 Count += 1
                 cmbHighQualMaths.Items.Add("")
-                HighQualByIndex.Add(Count, "")
+                HighQualMathsByIndex.Add(Count, "")
                 Count += 1
                 rsTemp.MoveFirst()
                 cmbHighQualMaths.Items.Add(gfncGetValue(rsTemp.Fields("DESCRIPTION"), "").ToString)
-                HighQualByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
+                HighQualMathsByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
                 Count += 1
                 rsTemp.MoveNext()
 
                 While Not rsTemp.EOF
                     cmbHighQualMaths.Items.Add(gfncGetValue(rsTemp.Fields("DESCRIPTION"), "").ToString)
-                    HighQualByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
+                    HighQualMathsByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
                     Count += 1
                     rsTemp.MoveNext()
                 End While
@@ -313,24 +313,24 @@ Partial Public Class frmPersonFewMaintenance
 
             ' Keys -1 and 0 map to "". The first row lands at combo index and key 1, matching
             ' cmbHighQualEnglish.
-            HighQualByIndex = New Dictionary(Of Integer, String)
+            HighQualEnglishByIndex = New Dictionary(Of Integer, String)
 
             If gfncEnquiryRecordSet(strSql, rsTemp, "") Then
                 Dim Count As Integer = -1
-                HighQualByIndex.Add(Count, "")
+                HighQualEnglishByIndex.Add(Count, "")
                 Count += 1
                 cmbHighQualEnglish.Items.Add("")
-                HighQualByIndex.Add(Count, "")
+                HighQualEnglishByIndex.Add(Count, "")
                 Count += 1
                 rsTemp.MoveFirst()
                 cmbHighQualEnglish.Items.Add(gfncGetValue(rsTemp.Fields("DESCRIPTION"), "").ToString)
-                HighQualByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
+                HighQualEnglishByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
                 Count += 1
                 rsTemp.MoveNext()
 
                 While Not rsTemp.EOF
                     cmbHighQualEnglish.Items.Add(gfncGetValue(rsTemp.Fields("DESCRIPTION"), "").ToString)
-                    HighQualByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
+                    HighQualEnglishByIndex.Add(Count, gfncGetValue(rsTemp.Fields("CODE_ID"), "").ToString)
                     Count += 1
                     rsTemp.MoveNext()
                 End While

@@ -66,15 +66,19 @@ Partial Public Class frmPersonFewMaintenance
                     End If
                 Next
 
-                For Each kvp In HighQualByIndex
+                For Each kvp In HighQualEnglishByIndex
                     If (kvp.Value = gfncGetValue(oRs.Fields(HIGHEST_QUAL_ENG)).ToString()) Then
                         cmbHighQualEnglish.SelectedIndex = kvp.Key
                     End If
+                Next
 
+                For Each kvp In HighQualMathsByIndex
                     If (kvp.Value = gfncGetValue(oRs.Fields(HIGHEST_QUAL_MATHS)).ToString()) Then
                         cmbHighQualMaths.SelectedIndex = kvp.Key
                     End If
+                Next
 
+                For Each kvp In HighQualByIndex
                     If (kvp.Value = gfncGetValue(oRs.Fields(HIGHEST_QUAL_TAUGHT)).ToString()) Then
                         cmbHighQualTaught.SelectedIndex = kvp.Key
                     End If
@@ -214,8 +218,8 @@ Partial Public Class frmPersonFewMaintenance
                 .Add(MAIN_SUBJECT_TAUGHT, GetValueByIndex(SubTaughtByIndex, cmbMainSubTaught))
                 .Add(HIGHEST_QUAL_TAUGHT, GetValueByIndex(HighQualByIndex, cmbHighQualTaught))
 
-                .Add(HIGHEST_QUAL_ENG, GetValueByIndex(HighQualByIndex, cmbHighQualEnglish))
-                .Add(HIGHEST_QUAL_MATHS, GetValueByIndex(HighQualByIndex, cmbHighQualMaths))
+                .Add(HIGHEST_QUAL_ENG, GetValueByIndex(HighQualEnglishByIndex, cmbHighQualEnglish))
+                .Add(HIGHEST_QUAL_MATHS, GetValueByIndex(HighQualMathsByIndex, cmbHighQualMaths))
                 .Add(HIGHEST_TEACHING_QUAL, GetValueByIndex(HighTeachQualByIndex, cmbHighTeachQual))
                 .Add(TEACHER_QUAL_STUDIED, GetValueByIndex(HighTeachQualByIndex, cmbTeachQualStudied))
 

@@ -208,6 +208,8 @@ Partial Public Class frmPersonFewMaintenance
 
     Private SubTaughtByIndex As Dictionary(Of Integer, String)
     Private HighQualByIndex As Dictionary(Of Integer, String)
+    Private HighQualMathsByIndex As Dictionary(Of Integer, String)
+    Private HighQualEnglishByIndex As Dictionary(Of Integer, String)
 
     Private HighTeachQualByIndex As Dictionary(Of Integer, String)
     Private QualFundByIndex As Dictionary(Of Integer, String)

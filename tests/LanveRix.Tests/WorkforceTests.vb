@@ -53,6 +53,11 @@ Partial Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub FEWorkforceQualificationTaughtIsSavedAsItsOwnCode()
+        Assert.Equal("2", Drive("FEWQualification")("taught"))
+    End Sub
+
+    <Fact>
     Public Sub FEWorkforceRoleSavedAgainAmendsItsRow()
         Dim results = Drive("FEWRoleAmend")
         Assert.Equal("1", results("roles"))

@@ -143,6 +143,25 @@ Partial Module Driver
         Result("gender", Sql("select GEN_ID from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
     End Sub
 
+    ''' <summary>E100's highest qualification taught chosen in FE Workforce Details and saved by OK, while the English list holds one qualification more.</summary>
+    Private Sub FEWQualification()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPFEW WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLFEWHIGHQUALENGLISH (VARIATION_ID, CODE_ID, DESCRIPTION) VALUES ('SELV', 'A', 'Advanced English')")
+        Try
+            OpenHRRecordItem("E100", "GarraRia.frmPersonFewMaintenance.A",
+                             Sub(frm)
+                                 ClickTab(Member(frm, "tbTeacherData"))
+                                 ' The list clicked, then Down pressed three times: past its blank entry and "Highqual one" to "Highqual two".
+                                 ClickOn(Member(frm, "cmbHighQualTaught"))
+                                 PressKey(Member(frm, "cmbHighQualTaught"), 3)
+                                 ClickOn(Member(frm, "cmdOK"))
+                             End Sub)
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM PNLFEWHIGHQUALENGLISH WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'A'")
+        End Try
+        Result("taught", Sql("select HIGHEST_QUAL_TAUGHT from PNLEMPFEW where VARIATION_ID = 'SELV' AND EMP_ID = 'E100'"))
+    End Sub
+
     ''' <summary>E100's sub-role chosen in FE Workforce Details and saved by OK, then opened again, the next sub-role chosen and saved.</summary>
     Private Sub FEWRoleAmend()
         HRDataFunctions.gDataUpdate("DELETE FROM PNLFEWEMPROLMAP WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E100'")
