@@ -91,20 +91,25 @@ Public Class frmGetGotApplicantsV1
     Private Async Sub FetchGetGotApplicantLists(ByVal dtApplicantData As DataTable)
 
         Cursor.Current = Cursors.WaitCursor
-        Dim getGotApiClient = New GetGotApi()
+        Try
+            Dim getGotApiClient = New GetGotApi()
 
-        Await getGotApiClient.DownloadJobsListAsync()
+            Await getGotApiClient.DownloadJobsListAsync()
 
-        Dim jobsList As List(Of JobProxyList) = getGotApiClient.jobsList
+            Dim jobsList As List(Of JobProxyList) = getGotApiClient.jobsList
 
-        MergeData(dtApplicantData, jobsList)
+            MergeData(dtApplicantData, jobsList)
 
-        ' Must follow MergeData, which matches on this column. Afterwards grid columns 0 to 2 are
-        ' Vacancy and the two counts.
-        dtApplicantData.Columns.Remove("GETGOT_VAC_ID")
+            ' Must follow MergeData, which matches on this column. Afterwards grid columns 0 to 2 are
+            ' Vacancy and the two counts.
+            dtApplicantData.Columns.Remove("GETGOT_VAC_ID")
 
-        pnlLoading.Visible = False
-        RenderGrid(dtApplicantData)
+            pnlLoading.Visible = False
+            RenderGrid(dtApplicantData)
+        Catch ex As Exception
+            pnlLoading.Visible = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
     End Sub

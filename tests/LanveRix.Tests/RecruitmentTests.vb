@@ -101,6 +101,11 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub FirstGetGotApplicantsScreenTellsWhenGetGotDoesNotAnswer()
+        Assert.False(String.IsNullOrEmpty(DesktopTests.Drive("GetGotApplicantsV1")("message")))
+    End Sub
+
+    <Fact>
     Public Sub ApplicantsFileIsImportedAsCandidates()
         Dim results = DesktopTests.Drive("ApplicantImport")
         Assert.Equal("True", results("opened"))

@@ -306,6 +306,20 @@ Partial Module Driver
         Result("hiddenWhenOff", TreeNode("Recruitment", "QuaneLia.frmGetGotApplicants") Is Nothing)
     End Sub
 
+    ''' <summary>The first version's GetGot Applicants screen opened while the GetGot board does not answer: the failure is told in a message.</summary>
+    Private Sub GetGotApplicantsV1()
+        StartBoard("GETGOT").Stop()
+        Try
+            Dim frm As New QuaneLia.frmGetGotApplicantsV1
+            Result("message", OnDialog(Sub()
+                                           frm.Show()
+                                           WaitFor(Function() Not CType(Member(frm, "pnlLoading"), Control).Visible)
+                                       End Sub))
+        Finally
+            HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
+        End Try
+    End Sub
+
     ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
     Private Sub Parameters()
         Recruitment()
