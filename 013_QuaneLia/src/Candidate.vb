@@ -222,6 +222,7 @@ Proc_Err:
 	Private Sub subSetInterviewDetails(ByRef rsPrimary As ADODB.Recordset)
 		
 		Dim strSQL As String
+		Dim strSQLTemplate As String
 		Dim strInt_Location_Id As String
 		Dim objLOC As Object
 		Dim strInt_Templ_ID As String
@@ -258,22 +259,22 @@ Proc_Err:
 			
 			
 			If mstrSTAGE_ID <> String.Empty Then
-				strSQL = "select <FIELD_NAME> from PNLVACINT where VARIATION_ID = '" & GarraRia.HRGlobalVariables.VARIATION_ID & "' and VACANCY_ID = '" & fncSQLText(mstrVACANCY_ID) & "' and CANDIDATE_ID = " & strInt_Templ_ID & " and STAGE_ID = '" & fncSQLText(mstrSTAGE_ID) & "'"
+				strSQLTemplate = "select <FIELD_NAME> from PNLVACINT where VARIATION_ID = '" & GarraRia.HRGlobalVariables.VARIATION_ID & "' and VACANCY_ID = '" & fncSQLText(mstrVACANCY_ID) & "' and CANDIDATE_ID = " & Val(HRDataFunctions.gfncGetValue(rsPrimary.Fields("SEQ_ID"))) & " and STAGE_ID = '" & fncSQLText(mstrSTAGE_ID) & "'"
 				
-				strSQL = Replace(strSQL, "<FIELD_NAME>", "LOCATION_ID", , , CompareMethod.Text)
+				strSQL = Replace(strSQLTemplate, "<FIELD_NAME>", "LOCATION_ID", , , CompareMethod.Text)
 				If HRDataFunctions.strDataExists(strSQL) = "Y" Then
 					strInt_Location_Id = HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
 					' The location id is upper-cased and trimmed before it is used as the CODE_ID
 					' key into PNLLOCS.
 					strInt_Location_Id = UCase(Trim(strInt_Location_Id))
 					
-					strSQL = Replace(strSQL, "<FIELD_NAME>", "IV_DATE", , , CompareMethod.Text)
+					strSQL = Replace(strSQLTemplate, "<FIELD_NAME>", "IV_DATE", , , CompareMethod.Text)
 					strInt_Date = HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
 					
-					strSQL = Replace(strSQL, "<FIELD_NAME>", "SLOT_ID", , , CompareMethod.Text)
+					strSQL = Replace(strSQLTemplate, "<FIELD_NAME>", "SLOT_ID", , , CompareMethod.Text)
 					shrSLOT_ID = HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
 					
-					strSQL = Replace(strSQL, "<FIELD_NAME>", "INTERVIEW_ID", , , CompareMethod.Text)
+					strSQL = Replace(strSQLTemplate, "<FIELD_NAME>", "INTERVIEW_ID", , , CompareMethod.Text)
 					strInt_interview_ID = HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
 					strInt_interview_ID = UCase(Trim(strInt_interview_ID))
 					strSQL = "select TEMPLATE_ID from PNLVACST where VARIATION_ID = '" & GarraRia.HRGlobalVariables.VARIATION_ID & "' and VACANCY_ID = '" & fncSQLText(mstrVACANCY_ID) & "' and STAGE_ID = '" & fncSQLText(mstrSTAGE_ID) & "'"
@@ -283,10 +284,10 @@ Proc_Err:
 					' Slot times are looked up only when the stage has an interview template. They
 					' are returned formatted as HH:MM.
 					If strInt_Templ_ID <> "" Then
-						strSQL = "select <FIELD_NAME> from PNLISLOT where VARIATION_ID = '" & GarraRia.HRGlobalVariables.VARIATION_ID & "' and TEMPLATE_ID = '" & fncSQLText(strInt_Templ_ID) & "' and SEQ_ID = " & shrSLOT_ID
-						strSQL = Replace(strSQL, "<FIELD_NAME>", "START_TIME", , , CompareMethod.Text)
+						strSQLTemplate = "select <FIELD_NAME> from PNLISLOT where VARIATION_ID = '" & GarraRia.HRGlobalVariables.VARIATION_ID & "' and TEMPLATE_ID = '" & fncSQLText(strInt_Templ_ID) & "' and SEQ_ID = " & shrSLOT_ID
+						strSQL = Replace(strSQLTemplate, "<FIELD_NAME>", "START_TIME", , , CompareMethod.Text)
 						strSlot_Start_Time = HRDataFunctions.gfncGetDataItemFromSQL(strSQL, "", "HH:MM")
-						strSQL = Replace(strSQL, "<FIELD_NAME>", "END_TIME", , , CompareMethod.Text)
+						strSQL = Replace(strSQLTemplate, "<FIELD_NAME>", "END_TIME", , , CompareMethod.Text)
 						strSlot_End_Time = HRDataFunctions.gfncGetDataItemFromSQL(strSQL, "", "HH:MM")
 					End If
 					

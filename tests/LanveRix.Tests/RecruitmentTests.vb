@@ -54,6 +54,11 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub CandidateMovedToAStageTakesTheInterviewSetForThem()
+        Assert.Equal("PANEL1 02/03/2026 09:30 10:15 York Campus YO1 9SA", DesktopTests.Drive("StageChangeInterview")("interview"))
+    End Sub
+
+    <Fact>
     Public Sub VacancyStagesAreAddedAndRemoved()
         Dim results = DesktopTests.Drive("StagesAddRemove")
         Assert.Equal("1", results("added"))

@@ -175,6 +175,24 @@ Partial Module Driver
         Result("history", Sql("SELECT CONCAT(FROM_STAGE_ID, '>', TO_STAGE_ID) FROM PNLCANDPR WHERE CAND_ID = '0000000001' ORDER BY SEQ_ID DESC"))
     End Sub
 
+    ''' <summary>The seeded candidate moved from the candidate screen to the vacancy's second stage, where an interview at York awaits them: its details come onto the candidate.</summary>
+    Private Sub StageChangeInterview()
+        SeededStages()
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET STAGE_ID = '01' WHERE SEQ_ID = '0000000001'", "")
+        HRDataFunctions.gfncExecute("UPDATE PNLVACST SET TEMPLATE_ID = 'T1' WHERE VACANCY_ID = 'VAC001' AND STAGE_ID = '02'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLISLOT WHERE TEMPLATE_ID = 'T1'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLISLOT (VARIATION_ID, TEMPLATE_ID, SEQ_ID, START_TIME, END_TIME) VALUES ('SELV', 'T1', 2, '09:30', '10:15')", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACINT WHERE VACANCY_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACINT (VARIATION_ID, SEQ_ID, VACANCY_ID, CANDIDATE_ID, STAGE_ID, SLOT_ID, LOCATION_ID, IV_DATE, INTERVIEW_ID) VALUES ('SELV', 1, 'VAC001', 1, '02', 2, 'YORK', '2026-03-02', 'PANEL1')", "")
+        HRDataFunctions.gfncExecute("DELETE FROM ADMADRES WHERE SEQ_ID = 'LOC901'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO ADMADRES (VARIATION_ID, SEQ_ID, NAME, ADD_1, POST_CODE) VALUES ('SELV', 'LOC901', 'York Campus', '1 Tower Street', 'YO1 9SA')", "")
+        HRDataFunctions.gfncExecute("UPDATE PNLLOCS SET ADD_ID = 'LOC901' WHERE CODE_ID = 'YORK'", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000001")
+        OnDialog(Sub() Run(frm, "cmdStage_Click", Nothing, EventArgs.Empty), Answer("02"))
+        Result("interview", Sql("SELECT CONCAT_WS(' ', INT_INTERVIEW_ID, DATE_FORMAT(INT_DATE, '%d/%m/%Y'), INT_START_TIME, INT_END_TIME, INT_LOC_NAME, INT_LOC_POST_CODE) FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
+    End Sub
+
     ''' <summary>A stage added to the vacancy's stages and another removed.</summary>
     Private Sub StagesAddRemove()
         SeededStages()
