@@ -214,6 +214,11 @@ Partial Public Module HRGlobalFunctions
                 Replace(USER_ID(), "'", "''") & "' AND VARIATION_ID = '" & Replace(strPreSelect, "'", "''") & "'"
 
       mstrSelectedCompany = gfncGetDataItemFromSQL(strSQL, "", "")
+      If mstrSelectedCompany = String.Empty Then
+        gsubError("No company selected", True)
+        SelectCompany = False
+        Exit Function
+      End If
 
       mobjEnvironment.CompanyCode = mstrSelectedCompany
       ' Need to set it in ConnectionString variable in dll too

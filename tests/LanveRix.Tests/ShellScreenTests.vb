@@ -118,4 +118,11 @@ Public Class ShellScreenTests
         Assert.Equal("Selvoza College", results("school"))
     End Sub
 
+    <Fact>
+    Public Sub ChangeSchoolLeftAtTheCompanyPromptAsksForACompanyAgainWhenTheOldOneIsNoLongerTheUsers()
+        Dim results = DesktopTests.Drive("ChangeSchoolCancelled")
+        Assert.Equal("frmChangeSchool|frmCompany|No company selected|frmCompany", results("shown"))
+        Assert.Equal("EAST", results("company"))
+    End Sub
+
 End Class

@@ -225,11 +225,8 @@ Partial Module Driver
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Change School from the application menu: the configurations of the common app-data folder
-    ''' are listed, a second one is chosen, and the desktop reloads on it. The files it adds go again.
-    ''' </summary>
-    Private Sub ChangeSchool()
+    ''' <summary>The two schools' configurations written to the common app-data folder where they are missing; the files it added.</summary>
+    Private Function AddSchools() As List(Of String)
         Dim folder As String = DotNetFunctions.gfncGetCommonAppDataPath()
         Dim added As New List(Of String)
         For Each school As String() In {({"SelvoZa.exe.config", "127.0.0.1"}), ({"SelvoZa.York.config", "127.0.0.1,3306"})}
@@ -240,6 +237,15 @@ Partial Module Driver
             IO.File.WriteAllText(file, "<configuration><appSettings>" & settings & "</appSettings></configuration>")
             added.Add(file)
         Next
+        Return added
+    End Function
+
+    ''' <summary>
+    ''' Change School from the application menu: the configurations of the common app-data folder
+    ''' are listed, a second one is chosen, and the desktop reloads on it. The files it adds go again.
+    ''' </summary>
+    Private Sub ChangeSchool()
+        Dim added As List(Of String) = AddSchools()
         Try
             ' The configuration the login applied.
             GlobalEnvironment.mstrConfigFile = "SelvoZa.exe.config"
@@ -256,6 +262,37 @@ Partial Module Driver
             Result("home", String.Join(",", manager.Ribbon.Tabs("Home").Groups.Cast(Of Object).Select(Function(g) g.Key)))
             Result("school", FindControl(desktop, "lblSchoolNameFullScreen").Text)
         Finally
+            added.ForEach(AddressOf IO.File.Delete)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Change School left at its company prompt (Close clicked) after the user lost access to the
+    ''' company the desktop was on: the desktop goes back to its school and asks for a company again.
+    ''' </summary>
+    Private Sub ChangeSchoolCancelled()
+        Dim added As List(Of String) = AddSchools()
+        HRDataFunctions.gfncExecute("DELETE FROM ADMUCOMP WHERE USER_ID = 'ADMIN'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO ADMUCOMP (USER_ID, VARIATION_ID, DEFAULT_YN) VALUES ('ADMIN', 'EAST', 1), ('ADMIN', 'WEST', 0)", "")
+        ' East has been defined (as the seed defines Selvoza College).
+        HRDataFunctions.gfncExecute("INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_VALUE) VALUES ('P', 'EAST', 'UK', 'PNL', 'EMPIDGEN', 'M')", "")
+        Try
+            GlobalEnvironment.mstrConfigFile = "SelvoZa.exe.config"
+            Dim manager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = Member(desktop, "MainToolbarManager")
+            Result("shown", OnDialog(Sub() Run(desktop, "mainToolBar_ToolClick", manager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(manager.Tools("ChangeSchool"))),
+                Sub(frm)
+                    Dim schools As ComboBox = FindControl(frm, "cboConfig")
+                    schools.SelectedIndex = schools.FindStringExact("SelvoZa.York.config")
+                    ClickOn(FindControl(frm, "btnOK"))
+                End Sub,
+                Sub(frm) ClickOn(FindControl(frm, "cmdCLOSE")),
+                Sub(box) box.DialogResult = DialogResult.OK,
+                Sub(frm) ClickOn(FindControl(frm, "btnLogin"))))
+            Result("company", GlobalEnvironment.mobjEnvironment.CompanyCode)
+        Finally
+            HRDataFunctions.gfncExecute("DELETE FROM ADMUCOMP WHERE USER_ID = 'ADMIN'", "")
+            HRDataFunctions.gfncExecute("INSERT INTO ADMUCOMP (USER_ID, VARIATION_ID, DEFAULT_YN) VALUES ('ADMIN', 'SELV', 1)", "")
+            HRDataFunctions.gfncExecute("DELETE FROM ADMCNTRL WHERE VARIATION_ID = 'EAST'", "")
             added.ForEach(AddressOf IO.File.Delete)
         End Try
     End Sub
