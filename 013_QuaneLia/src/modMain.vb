@@ -56,10 +56,10 @@ Module modMain
     ''' Fills a grid with the interviews (PNLVACINT) of a vacancy, of one candidate when one is given.
     ''' </summary>
     Public Function gfncInterviewGrid(ByVal strVacancyId As String, ByVal strCandidateId As String, ByVal gexGrid As GridEX) As Boolean
-        Dim strSQL As String = "SELECT SEQ_ID, CANDIDATE_ID, STAGE_ID, INT_DATE, INT_START_TIME, INT_END_TIME, INTERVIEWER_ID, INT_LOC_ID FROM PNLVACINT WHERE VARIATION_ID = '" & Replace(VARIATION_ID(), "'", "''") & "' AND VACANCY_ID = '" & Replace(strVacancyId, "'", "''") & "'"
+        Dim strSQL As String = "SELECT SEQ_ID, CANDIDATE_ID, STAGE_ID, IV_DATE, INT_START_TIME, INT_END_TIME, INTERVIEWER_ID, LOCATION_ID FROM PNLVACINT WHERE VARIATION_ID = '" & Replace(VARIATION_ID(), "'", "''") & "' AND VACANCY_ID = '" & Replace(strVacancyId, "'", "''") & "'"
         If strCandidateId <> String.Empty Then strSQL &= " AND CANDIDATE_ID = " & Val(strCandidateId)
         Dim dsData As DataSet = Nothing
-        If Not gfncEnquiryDataSet(strSQL & " ORDER BY INT_DATE, INT_START_TIME", dsData) Then Return False
+        If Not gfncEnquiryDataSet(strSQL & " ORDER BY IV_DATE, INT_START_TIME", dsData) Then Return False
         gexGrid.DataSource = dsData.Tables(0)
         gexGrid.RetrieveStructure()
         gsubPrepareGrid(gexGrid, "PNLVACINT")
