@@ -227,8 +227,10 @@ Public Class FormLauncher
         ' args(0) is the lock action and args(1) the record key, so args needs at least two
         ' items.
         gsubLocking(args(0), entity, args(1), blnCantLock)
-        LaunchVB6Form(formName, args)
-        gsubUnLock(entity)
+        If Not blnCantLock Then
+            LaunchVB6Form(formName, args)
+            gsubUnLock(entity)
+        End If
     End Sub
 
     Public Sub LaunchVB6Form(ByVal formName As String, ByVal companyId As String, Optional ByVal args As String() = Nothing)
@@ -255,8 +257,10 @@ Public Class FormLauncher
         gsubLocking(args(0), entity, employeeId, blnCantLock)
 
         formName = fncAlternateFormName(formName)
-        LaunchVB6Form(formName, args)
-        gsubUnLock(entity)
+        If Not blnCantLock Then
+            LaunchVB6Form(formName, args)
+            gsubUnLock(entity)
+        End If
 
     End Sub
 

@@ -80,6 +80,13 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub ARecordLockedByAnotherUserTellsWhoseItIsAndOpensNoScreen()
+        Dim results = Drive("EditLockedByAnotherUser")
+        Assert.Equal("This item is in use by Application password.", results("edit"))
+        Assert.Equal("This item is in use by Application password.", results("personal"))
+    End Sub
+
+    <Fact>
     Public Sub EmployeeSummaryShowsTheSelectedEmployee()
         Dim results = Drive("Summary")
         Assert.Equal("1", results("rows"))

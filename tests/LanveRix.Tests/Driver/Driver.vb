@@ -308,6 +308,25 @@ Module Driver
         Result("active", grid.ActiveRow.GetCellValue("DESCRIPTION"))
     End Sub
 
+    ''' <summary>
+    ''' Another user holds the locks on an employee's Employment History row and on the employee:
+    ''' what Edit on that row (clicked) and the employee's Personal Details each show.
+    ''' </summary>
+    Private Sub EditLockedByAnotherUser()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMLOCK (LOCK_ID, KEY_ID, USER_ID) VALUES ('PNLEMPHST', '211', 'SELVOZA'), ('PNLEMPMST', 'E211', 'SELVOZA')")
+        Try
+            ShowHRRecord()
+            desktop.SelectEmployee("E211")
+            Dim tree As UltraTree = Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0)
+            ClickNode(tree, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+            ClickRow(Member(desktop, "hrRecordGrid"), "DESCRIPTION", "Teacher")
+            Result("edit", OnDialog(Sub() ClickTool("HRRecord", "hrRecordEdit")))
+            Result("personal", OnDialog(Sub() ClickNode(tree, ".frmMPNL010.A")))
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMLOCK WHERE USER_ID = 'SELVOZA'")
+        End Try
+    End Sub
+
     ''' <summary>The custom fields of a selected record are saved; a missing mandatory one stops the save.</summary>
     Private Sub CustomFields()
         Run(desktop, "HRRecordClearUDFs")
