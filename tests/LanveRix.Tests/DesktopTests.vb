@@ -103,6 +103,13 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub ACustomFieldWarningAnsweredNoStartsNoWorkflow()
+        Dim results = Drive("CustomFieldWarningDeclined")
+        Assert.Equal("Some fields have not been set. Are you sure you want to continue?", results("warning"))
+        Assert.Equal("0", results("workflows"))
+    End Sub
+
+    <Fact>
     Public Sub SavedQueriesAreListedAndRunIntoTheGrid()
         Dim results = Drive("Queries")
         Assert.Equal("All staff", results("query"))

@@ -346,6 +346,32 @@ Module Driver
         Result("carAfterRefusal", HRUDFFunctions.gfncGetUDFData("1", "2", "E101"))
     End Sub
 
+    ''' <summary>
+    ''' Employment History given a custom field that warns when empty, and a workflow action: with
+    ''' the custom fields shown, a row clicked and its Save clicked with that field empty, the
+    ''' warning answered No; the workflows then started for the row.
+    ''' </summary>
+    Private Sub CustomFieldWarningDeclined()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMUDCAT (VARIATION_ID, CAT_SEQ_ID, ENTITY_ID, MODULE_ID, DESCRIPTION) VALUES ('SELV', 2, 'PNLEMPHST', 'PNL', 'Job extras')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMUDDEF (CAT_SEQ_ID, UD_SEQ_ID, DESCRIPTION, TYPE_ID, MANDATORY, END_RANGE, THIRD_PARTY) VALUES (2, 1, 'Room', 'S', 'W', '10', 'N')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMWFACTIONS (VARIATION_ID, CODE_ID, DESCRIPTION, AF_ID) VALUES ('SELV', 'JOBCHK', 'Job check', 'PNLEMPHST')")
+        Try
+            ShowHRRecord()
+            Dim show As ToolStripItem = ToolButton("HRRecord", "hrRecordShowUDFs")
+            If Not CType(show, ToolStripButton).Checked Then ClickItem(show)
+            desktop.SelectEmployee("E211")
+            ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+            ClickRow(Member(desktop, "hrRecordGrid"), "DESCRIPTION", "Teacher")
+            Result("warning", OnDialog(Sub() ClickItem(Member(desktop, "hrRecordUDFSave")), Sub(box) box.DialogResult = DialogResult.No))
+            Result("workflows", Sql("select count(*) from PNLEMPWFST where ACTION_ID = 'JOBCHK'"))
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPWFST WHERE ACTION_ID = 'JOBCHK'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMWFACTIONS WHERE CODE_ID = 'JOBCHK'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMUDDEF WHERE CAT_SEQ_ID = 2")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMUDCAT WHERE CAT_SEQ_ID = 2")
+        End Try
+    End Sub
+
     ''' <summary>The user's saved queries listed in the Queries bar, and one run into the grid.</summary>
     Private Sub Queries()
         Dim list As String = Xml.QueryList("ME", "Q")
