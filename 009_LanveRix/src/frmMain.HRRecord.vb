@@ -68,7 +68,9 @@ Partial Public Class frmMain
             .ParagraphFormat.Alignment = 0
         End With
 
-        ' Entries 2 to 7 of DATA_LIST are typed as the employee's address block, one per line.
+        ' Entries 2 to 7 of DATA_LIST are typed as the employee's address block, one per line. A
+        ' shorter list (such as the two entries above) leaves the lines it lacks empty.
+        ReDim Preserve dataList(7)
         oWordObj.Selection.TypeText(dataList(2) & vbCrLf & dataList(3) & vbCrLf & dataList(4) & vbCrLf & _
                              dataList(5) & vbCrLf & dataList(6) & vbCrLf & _
                              dataList(7) & vbCrLf & vbCrLf)
