@@ -84,6 +84,8 @@ Public Class DrarovikEnvironment
         mCompanyName = gfncGetDataItemFromSQL(sql, "", "")
 
         mSystemResourcesPath = DotNetFunctions.gfncGetAppSystemResourcesPath()
+        ' The module icons (module-icon.*) are kept among the system resources.
+        mModuleIconFilePath = mSystemResourcesPath
 
 
         ' Me is handed over before the constructor finishes, so the fields assigned below are
