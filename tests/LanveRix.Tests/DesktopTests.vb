@@ -80,6 +80,13 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub ARecordLockedByAnotherUserTellsWhoseItIsAndOpensNoScreen()
+        Dim results = Drive("EditLockedByAnotherUser")
+        Assert.Equal("This item is in use by Application password.", results("edit"))
+        Assert.Equal("This item is in use by Application password.", results("personal"))
+    End Sub
+
+    <Fact>
     Public Sub EmployeeSummaryShowsTheSelectedEmployee()
         Dim results = Drive("Summary")
         Assert.Equal("1", results("rows"))
@@ -93,6 +100,13 @@ Public Class DesktopTests
         Assert.Equal("YO12 ABC", results("car"))
         Assert.Equal("True", results("refused"))
         Assert.Equal("YO12 ABC", results("carAfterRefusal"))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomFieldWarningAnsweredNoStartsNoWorkflow()
+        Dim results = Drive("CustomFieldWarningDeclined")
+        Assert.Equal("Some fields have not been set. Are you sure you want to continue?", results("warning"))
+        Assert.Equal("0", results("workflows"))
     End Sub
 
     <Fact>

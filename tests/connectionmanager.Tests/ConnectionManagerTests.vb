@@ -86,6 +86,45 @@ Public Class ConnectionManagerTests
         End Try
     End Sub
 
+    ''' <summary>A second database saved with the main one's settings (keys named with its prefix and suffix) is the connection that the data functions use by its name.</summary>
+    <Theory>
+    <InlineData("Dyn", "1", "DYNAMICS")>
+    <InlineData("QLS", "", "QLS")>
+    Public Sub ASecondDatabaseThatOpensIsSetInTheEnvironment(ByVal strPrefix As String, ByVal strSuffix As String, ByVal strConnection As String)
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Dim dicSettings As Dictionary(Of String, String) = Database()
+        For Each strKey As String In {"DBType", "Server", "Database", "User", "Password"}
+            dicSettings.Add(strPrefix & strKey & strSuffix, dicSettings(strKey))
+        Next
+        Try
+            LoadSaved(strFile, dicSettings)
+            Assert.Equal("Provider=sqloledb;Data Source=127.0.0.1;Initial Catalog=SELVOZA;User Id=selvoza;Password=selvoza;",
+                         GarraRia.HRDataFunctions.gfncConnectionString(strConnection))
+        Finally
+            File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveToAConfigThatCannotBeReadIsReportedAndLeavesIt()
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Dim strPath As String = Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile)
+        Try
+            Dim objForm As connection_manager.frmConnManager = LoadSaved(strFile, Database())
+            modApp.GetField("loggedIn").SetValue(Nothing, True)
+            objForm.Show()
+            Windows.Forms.Application.DoEvents()
+            File.WriteAllText(strPath, "<configuration><appSettings>")
+            Answer()
+            ClickOn(objForm.Controls.Find("cmdOK", True)(0))
+            Assert.Contains("connectionmanager", Captions)
+            Assert.Equal("<configuration><appSettings>", File.ReadAllText(strPath))
+            objForm.Close()
+        Finally
+            File.Delete(strPath)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub NavServicesAreListedFromTheServer()
         Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -109,6 +148,60 @@ Public Class ConnectionManagerTests
         Finally
             objServer.Stop()
             File.Delete(strData)
+            File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
+        End Try
+    End Sub
+
+    ''' <summary>A page that answers every request with the same HTML, as a sign-in page does.</summary>
+    Private Class SignInPage
+        Inherits DynamicsNavServer.LocalServer
+
+        Private ReadOnly strPage As String
+
+        Public Sub New(ByVal intPort As Integer, ByVal strPage As String)
+            MyBase.New(intPort)
+            Me.strPage = strPage
+        End Sub
+
+        Protected Overrides Sub Handle(ByVal ctx As Net.HttpListenerContext)
+            Reply(ctx, 200, "text/html", strPage)
+        End Sub
+
+        Protected Overrides Sub Failed(ByVal ctx As Net.HttpListenerContext, ByVal ex As Exception)
+        End Sub
+    End Class
+
+    Private Shared Function FreePort() As Integer
+        Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        objPort.Start()
+        FreePort = CType(objPort.LocalEndpoint, Net.IPEndPoint).Port
+        objPort.Stop()
+    End Function
+
+    ''' <summary>A page that does not parse is reported before "no services"; one that parses but lists no services gets that message alone.</summary>
+    <Theory>
+    <InlineData("<html><body>Sign in<br></body></html>", 2)>
+    <InlineData("<html><body>Sign in<br/></body></html>", 1)>
+    Public Sub NavServicesPageThatIsNotAServiceListIsReported(ByVal strPage As String, ByVal intMessages As Integer)
+        Dim intPort As Integer = FreePort()
+        Dim objServer As New SignInPage(intPort, strPage)
+        objServer.Start()
+        Dim strFile As String = "cmtest_" & Guid.NewGuid.ToString("N") & ".config"
+        Try
+            Dim objForm As connection_manager.frmConnManager = LoadSaved(strFile, Database())
+            modApp.GetField("loggedIn").SetValue(Nothing, True)
+            objForm.Show()
+            Dim tbc As Windows.Forms.TabControl = objForm.Controls.Find("tbcConnectionManager", True)(0)
+            Dim rctTab As Drawing.Rectangle = tbc.GetTabRect(tbc.TabPages.IndexOf(objForm.Controls.Find("tabDynamicsNAV", True)(0)))
+            ClickOn(tbc, rctTab.X + rctTab.Width \ 2, rctTab.Y + rctTab.Height \ 2)
+            TypeKeys(objForm.Controls.Find("txtNAVServicesURL", True)(0), "http://127.0.0.1:" & intPort & "/DynamicsNAV71/WS/CRONUS/Services")
+            TypeKeys(objForm.Controls.Find("txtNAVUser", True)(0), "navuser")
+            Answer()
+            ClickOn(objForm.Controls.Find("cmdNAVDiscover", True)(0))
+            Assert.Equal(Enumerable.Repeat("Dynamics NAV", intMessages), Captions)
+            objForm.Close()
+        Finally
+            objServer.Stop()
             File.Delete(Path.Combine(GarraRia.DotNetFunctions.gfncGetCommonAppDataPath(), strFile))
         End Try
     End Sub

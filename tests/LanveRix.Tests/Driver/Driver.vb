@@ -308,6 +308,25 @@ Module Driver
         Result("active", grid.ActiveRow.GetCellValue("DESCRIPTION"))
     End Sub
 
+    ''' <summary>
+    ''' Another user holds the locks on an employee's Employment History row and on the employee:
+    ''' what Edit on that row (clicked) and the employee's Personal Details each show.
+    ''' </summary>
+    Private Sub EditLockedByAnotherUser()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMLOCK (LOCK_ID, KEY_ID, USER_ID) VALUES ('PNLEMPHST', '211', 'SELVOZA'), ('PNLEMPMST', 'E211', 'SELVOZA')")
+        Try
+            ShowHRRecord()
+            desktop.SelectEmployee("E211")
+            Dim tree As UltraTree = Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0)
+            ClickNode(tree, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+            ClickRow(Member(desktop, "hrRecordGrid"), "DESCRIPTION", "Teacher")
+            Result("edit", OnDialog(Sub() ClickTool("HRRecord", "hrRecordEdit")))
+            Result("personal", OnDialog(Sub() ClickNode(tree, ".frmMPNL010.A")))
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMLOCK WHERE USER_ID = 'SELVOZA'")
+        End Try
+    End Sub
+
     ''' <summary>The custom fields of a selected record are saved; a missing mandatory one stops the save.</summary>
     Private Sub CustomFields()
         Run(desktop, "HRRecordClearUDFs")
@@ -325,6 +344,32 @@ Module Driver
         car.Text = "CHANGED"
         Result("refused", OnDialog(Sub() Run(desktop, "btnSave_Click", Nothing, EventArgs.Empty)) IsNot Nothing)
         Result("carAfterRefusal", HRUDFFunctions.gfncGetUDFData("1", "2", "E101"))
+    End Sub
+
+    ''' <summary>
+    ''' Employment History given a custom field that warns when empty, and a workflow action: with
+    ''' the custom fields shown, a row clicked and its Save clicked with that field empty, the
+    ''' warning answered No; the workflows then started for the row.
+    ''' </summary>
+    Private Sub CustomFieldWarningDeclined()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMUDCAT (VARIATION_ID, CAT_SEQ_ID, ENTITY_ID, MODULE_ID, DESCRIPTION) VALUES ('SELV', 2, 'PNLEMPHST', 'PNL', 'Job extras')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMUDDEF (CAT_SEQ_ID, UD_SEQ_ID, DESCRIPTION, TYPE_ID, MANDATORY, END_RANGE, THIRD_PARTY) VALUES (2, 1, 'Room', 'S', 'W', '10', 'N')")
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMWFACTIONS (VARIATION_ID, CODE_ID, DESCRIPTION, AF_ID) VALUES ('SELV', 'JOBCHK', 'Job check', 'PNLEMPHST')")
+        Try
+            ShowHRRecord()
+            Dim show As ToolStripItem = ToolButton("HRRecord", "hrRecordShowUDFs")
+            If Not CType(show, ToolStripButton).Checked Then ClickItem(show)
+            desktop.SelectEmployee("E211")
+            ClickNode(Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0), "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
+            ClickRow(Member(desktop, "hrRecordGrid"), "DESCRIPTION", "Teacher")
+            Result("warning", OnDialog(Sub() ClickItem(Member(desktop, "hrRecordUDFSave")), Sub(box) box.DialogResult = DialogResult.No))
+            Result("workflows", Sql("select count(*) from PNLEMPWFST where ACTION_ID = 'JOBCHK'"))
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM PNLEMPWFST WHERE ACTION_ID = 'JOBCHK'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMWFACTIONS WHERE CODE_ID = 'JOBCHK'")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMUDDEF WHERE CAT_SEQ_ID = 2")
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMUDCAT WHERE CAT_SEQ_ID = 2")
+        End Try
     End Sub
 
     ''' <summary>The user's saved queries listed in the Queries bar, and one run into the grid.</summary>
