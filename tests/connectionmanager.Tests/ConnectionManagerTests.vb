@@ -127,10 +127,7 @@ Public Class ConnectionManagerTests
 
     <Fact>
     Public Sub NavServicesAreListedFromTheServer()
-        Dim objPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        objPort.Start()
-        Dim intPort As Integer = CType(objPort.LocalEndpoint, Net.IPEndPoint).Port
-        objPort.Stop()
+        Dim intPort As Integer = FreePort()
         Dim strData As String = Path.GetTempFileName()
         File.WriteAllText(strData, "<NavData><Page name=""ChartofAccounts"" /><Page name=""GeneralLedgerSetup"" /></NavData>")
         Dim objServer As New DynamicsNavServer.NavServer(strData, intPort)
