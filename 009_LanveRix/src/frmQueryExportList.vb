@@ -201,15 +201,13 @@ Public Class frmQueryExportList
             Call xmlEnv.QueryExportDelete(queryId, selectedExport.Key)
             lstExportList.Items.RemoveByKey(selectedExport.Key)
 
-            'If no exports exist on the list view, disable the summary buttons
+            'The deleted export was the selected one, so disable the summary buttons
             '----------------------------------------------------------
-            If lstExportList.Items.Count = 0 Then
-                selectedExport = Nothing
-                btnEdit.Enabled = False
-                btnDelete.Enabled = False
-                btnAttachment.Enabled = False
-                btnExport.Enabled = False
-            End If
+            selectedExport = Nothing
+            btnEdit.Enabled = False
+            btnDelete.Enabled = False
+            btnAttachment.Enabled = False
+            btnExport.Enabled = False
         End If
     End Sub
 
