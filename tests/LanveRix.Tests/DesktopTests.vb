@@ -141,6 +141,17 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub DeletingOneOfTwoExportsLeavesNoButtonOnTheDeletedOne()
+        Dim results = Drive("ExportDeletedWhileAnotherRemains")
+        Assert.Equal("Are you sure you want to delete the selected export 'Leavers'?", results("asked"))
+        Assert.Equal("Staff list", results("listed"))
+        Assert.Equal("Staff list", results("saved"))
+        ' No export is chosen once the chosen one is gone: Edit has nothing to open.
+        Assert.Equal("", results("enabled"))
+        Assert.Equal("", results("editing"))
+    End Sub
+
+    <Fact>
     Public Sub DashboardShowsTheChosenSavedQuery()
         Dim results = Drive("Dashboard")
         Assert.Equal("All staff", results("item"))
@@ -208,6 +219,11 @@ Public Class DesktopTests
         Assert.Equal("frmMPAY020", results(".frmMPAY020.A"))
         Assert.Equal("frmMPAY227", results(".frmMPAY227.A"))
         Assert.Equal("Lecturer", results("history"))
+    End Sub
+
+    <Fact>
+    Public Sub HRRecordItemsWithoutAGroupAreOfferedAfterOnesWhoseGroupIsOff()
+        Assert.Equal("GarraRia.frmGrid.PNLEMPDAY..frmMPNL109.A,.frmMADM010.A", Drive("HRRecordItemsAfterGroupedOnes")("offered"))
     End Sub
 
     <Fact>

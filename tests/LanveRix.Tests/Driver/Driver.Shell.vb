@@ -208,11 +208,7 @@ Partial Module Driver
         HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDH (USER_ID, CODE_ID, ENTITY_ID, DESCRIPTION, QUERY_TYPE, ACCESS_BY_ALL, APPLY_ACCESS_FILTER, GROUP_CODE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST', 'Known as', 'Q', 'N', 'N', 'STD')")
         HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '" & code & "', 'PNLEMPMST.KNOWNAS', 'Y', 1, '', ''), ('ADMIN', '" & code & "', 'PNLEMPMST.STATUS_ID', 'N', 2, '=', 'A')")
         Try
-            Dim manager As Object = Member(desktop, "MainToolbarManager")
-            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
-            Dim bar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar = Member(desktop, "queriesExplorerBar")
-            bar.SelectedGroup = bar.Groups("STD ADMIN")
-            ClickQuery(bar, "Known as")
+            OpenQuery("Known as")
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
             ClickRow(grid, "KNOWNAS", "Sam Jones")
             HRDataFunctions.gDataUpdate("UPDATE PNLEMPMST SET STATUS_ID = 'L' WHERE EMP_ID = 'E101'")

@@ -404,6 +404,16 @@ Module Driver
         ClickOn(All(bar).First(Function(c) TypeOf c Is Label AndAlso c.Text = text))
     End Sub
 
+    ''' <summary>The Queries tab selected, its STD ADMIN group shown and the query of that text clicked (ClickQuery); the Queries bar.</summary>
+    Private Function OpenQuery(ByVal text As String) As UltraExplorerBar
+        Dim manager As Object = Member(desktop, "MainToolbarManager")
+        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
+        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
+        bar.SelectedGroup = bar.Groups("STD ADMIN")
+        ClickQuery(bar, text)
+        Return bar
+    End Function
+
     ''' <summary>
     ''' On the Queries tab, by the mouse: a saved query opens with its saved descending sort shown; its
     ''' SURNAME header is dragged to the first place and clicked, and Save Grid stores that order and
@@ -420,11 +430,7 @@ Module Driver
         HRDataFunctions.gDataUpdate("INSERT INTO ADMGRIDD (USER_ID, CODE_ID, ITEM_ID, INCLUDE_YN, COLUMN_POSITION, QUERY_FUNCTION, QUERY_VALUE) VALUES ('ADMIN', '1001', 'PNLEMPMST.SURNAME', 'Y', 4, '', '')")
         HRDataFunctions.gDataUpdate("UPDATE ADMGRIDD SET COLUMN_SORTING = 'D' WHERE CODE_ID = '1001' AND ITEM_ID = 'PNLEMPMST.KNOWNAS'")
         Try
-            Dim manager As Object = Member(desktop, "MainToolbarManager")
-            manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
-            Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
-            bar.SelectedGroup = bar.Groups("STD ADMIN")
-            ClickQuery(bar, "All staff")
+            Dim bar As UltraExplorerBar = OpenQuery("All staff")
             Dim grid As Infragistics.Win.UltraWinGrid.UltraGrid = Member(desktop, "queriesGrid")
             ' The headers in their shown order, each with the sort arrow it shows.
             Dim headers As Func(Of String) = Function() String.Join(",", grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).
@@ -462,6 +468,31 @@ Module Driver
             Dim list As ListView = FindControl(frm, "lstExportList")
             Result("exports", String.Join(",", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Exports on the Queries tab for a query with two saved exports: the second clicked in the
+    ''' list, Delete clicked and answered Yes; then the list, which buttons stay on, what Edit
+    ''' (clicked) shows, and the query's exports left in the database.
+    ''' </summary>
+    Private Sub ExportDeletedWhileAnotherRemains()
+        HRDataFunctions.gDataUpdate("INSERT INTO ADMQEXPORT (QUERY_ID, EXPORT_REFERENCE, DESCRIPTION, CREATE_FILE, DOCUMENT_NAME) VALUES ('1001', 'X0002', 'Leavers', '/tmp/leavers.csv', '')")
+        Try
+            OpenQuery("All staff")
+            OnDialog(Sub() ClickTool("Queries", "queriesExports"),
+                Sub(frm)
+                    Dim list As ListView = FindControl(frm, "lstExportList")
+                    ClickOn(Member(list, "item_control"), list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Leavers").Bounds)
+                    Result("asked", OnDialog(Sub() ClickOn(FindControl(frm, "btnDelete")), Sub(box) box.DialogResult = DialogResult.Yes))
+                    Result("listed", String.Join(",", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+                    Result("enabled", String.Join(",", {"btnEdit", "btnDelete", "btnAttachment", "btnExport"}.Where(Function(b) FindControl(frm, b).Enabled)))
+                    ClickOn(FindControl(frm, "btnEdit"))
+                    Result("editing", FindControl(frm, "txtExportName").Text)
+                End Sub)
+            Result("saved", Sql("select GROUP_CONCAT(DESCRIPTION ORDER BY EXPORT_REFERENCE) from ADMQEXPORT where QUERY_ID = '1001'"))
+        Finally
+            HRDataFunctions.gDataUpdate("DELETE FROM ADMQEXPORT WHERE QUERY_ID = '1001' AND EXPORT_REFERENCE = 'X0002'")
+        End Try
     End Sub
 
     ''' <summary>A panel width saved as a preference is applied again from the saved preferences.</summary>
@@ -583,11 +614,7 @@ Module Driver
         Next
         Result("found", Listed("SURNAME", Member(desktop, "hrRecordGrid")))
 
-        Dim manager As Object = Member(desktop, "MainToolbarManager")
-        manager.Ribbon.SelectedTab = manager.Ribbon.Tabs("Queries")
-        Dim bar As UltraExplorerBar = Member(desktop, "queriesExplorerBar")
-        bar.SelectedGroup = bar.Groups("STD ADMIN")
-        ClickQuery(bar, "All staff")
+        OpenQuery("All staff")
         Result("exceptions", ToolScreen("Queries", "queriesExceptions", "queries"))
     End Sub
 
@@ -617,6 +644,30 @@ Module Driver
         Next
         ClickNode(tree, "GarraRia.frmGrid.PNLEMPHST..frmMPNL105.A")
         Result("history", Listed("DESCRIPTION", Member(desktop, "hrRecordGrid")))
+    End Sub
+
+    ''' <summary>
+    ''' With neither payroll calculation nor session contracts in use (PAY PAYROLCALC and USESESSCON
+    ''' off), and HRRecordFunctions.xml listing Diary after Pay and Notes after Session Contracts
+    ''' (both without a Group), the HR Record tab shown: which of those four items its tree offers.
+    ''' </summary>
+    Private Sub HRRecordItemsAfterGroupedOnes()
+        Dim file As String = DotNetFunctions.gfncGetAppRootPath() & "\HRRecord\Resources\HRRecordFunctions.xml"
+        Dim original As String = IO.File.ReadAllText(file)
+        Dim entry As Func(Of String, String) = Function(key) System.Text.RegularExpressions.Regex.Match(original, "  <Function>\s*<Key>" & key.Replace(".", "\.") & "</Key>[\s\S]*?</Function>\r?\n").Value
+        Dim notes As String = entry(".frmMADM010.A"), diary As String = entry("GarraRia.frmGrid.PNLEMPDAY..frmMPNL109.A")
+        IO.File.WriteAllText(file, original.Replace(notes, "").Replace(diary, "").Replace(entry(".frmMPAY020.A"), entry(".frmMPAY020.A") & diary).Replace(entry(".frmMPAY227.A"), entry(".frmMPAY227.A") & notes))
+        HRDataFunctions.gSetParameter("", "PAY", "PAYROLCALC", "NO")
+        HRDataFunctions.gSetParameter("", "PAY", "USESESSCON", "NO")
+        Try
+            ShowHRRecord()
+            Dim tree As UltraTree = Member(desktop, "hrRecordExplorerBar").Groups(0).Container.Controls(0)
+            Result("offered", String.Join(",", {".frmMPAY020.A", "GarraRia.frmGrid.PNLEMPDAY..frmMPNL109.A", ".frmMPAY227.A", ".frmMADM010.A"}.Where(Function(k) FindNode(tree.Nodes, k) IsNot Nothing)))
+        Finally
+            IO.File.WriteAllText(file, original)
+            HRDataFunctions.gSetParameter("", "PAY", "PAYROLCALC", "YES")
+            HRDataFunctions.gSetParameter("", "PAY", "USESESSCON", "YES")
+        End Try
     End Sub
 
     ''' <summary>System's Data Import Check, clicked in its tree, is shown in the screens' container.</summary>
