@@ -46,9 +46,9 @@ Public Class frmGetGotApplicantsV1
 
         parentControl.Controls.Add(uGrid)
 
-        Me.Dock = DockStyle.Fill
+        uGrid.Dock = DockStyle.Fill
 
-        Dim parentControlSize = New Size(parentControl.Width, parentControl.Height)
+        Dim parentControlSize = New Size(parentControl.ClientSize.Width, parentControl.ClientSize.Height)
 
         With uGrid
             .SuspendLayout()
