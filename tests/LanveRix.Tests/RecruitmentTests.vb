@@ -111,6 +111,11 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub FirstGetGotApplicantsScreenFillsItsWindowWithTheGrid()
+        Assert.Equal("True", DesktopTests.Drive("GetGotApplicantsV1Grid")("fits"))
+    End Sub
+
+    <Fact>
     Public Sub ApplicantsFileIsImportedAsCandidates()
         Dim results = DesktopTests.Drive("ApplicantImport")
         Assert.Equal("True", results("opened"))

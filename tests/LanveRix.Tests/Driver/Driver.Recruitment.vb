@@ -338,6 +338,21 @@ Partial Module Driver
         End Try
     End Sub
 
+    ''' <summary>The same screen with the board answering: the grid of the vacancies it shows fills the window's client area, no more.</summary>
+    Private Sub GetGotApplicantsV1Grid()
+        Dim board As JobBoardServer.JobBoard = StartBoard("GETGOT")
+        Try
+            Dim frm As New QuaneLia.frmGetGotApplicantsV1
+            frm.Show()
+            WaitFor(Function() frm.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).Any())
+            Result("fits", frm.ClientRectangle = frm.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First().Bounds)
+            frm.Close()
+        Finally
+            HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
+            board.Stop()
+        End Try
+    End Sub
+
     ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
     Private Sub Parameters()
         Recruitment()
