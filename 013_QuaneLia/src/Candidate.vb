@@ -351,7 +351,7 @@ Proc_Err:
 			HRDataFunctions.gsubSetValue(rsPrimary.Fields("INT_LOC_POST_CODE"), strLOC_Postcode)
 			
 		Catch objException As Exception
-			
+			HRGlobalFunctions.gsubError("Unable to set the interview details. " & objException.Message)
 		End Try
 		
 	End Sub
