@@ -59,6 +59,13 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub CandidateMovedToAStageWhoseInterviewCannotBeReadIsToldSo()
+        Dim results = DesktopTests.Drive("StageChangeInterviewUnread")
+        Assert.StartsWith("Stage Change: Ms Ann Walker|Unable to set the interview details.", results("told"))
+        Assert.Equal("02", results("stage"))
+    End Sub
+
+    <Fact>
     Public Sub VacancyStagesAreAddedAndRemoved()
         Dim results = DesktopTests.Drive("StagesAddRemove")
         Assert.Equal("1", results("added"))

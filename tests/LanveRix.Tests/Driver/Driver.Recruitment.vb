@@ -193,6 +193,18 @@ Partial Module Driver
         Result("interview", Sql("SELECT CONCAT_WS(' ', INT_INTERVIEW_ID, DATE_FORMAT(INT_DATE, '%d/%m/%Y'), INT_START_TIME, INT_END_TIME, INT_LOC_NAME, INT_LOC_POST_CODE) FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
     End Sub
 
+    ''' <summary>The seeded candidate moved by the candidate screen's Stage button to the second stage, whose interview has no slot to read: the user is told.</summary>
+    Private Sub StageChangeInterviewUnread()
+        SeededStages()
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET STAGE_ID = '01' WHERE SEQ_ID = '0000000001'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACINT WHERE VACANCY_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACINT (VARIATION_ID, SEQ_ID, VACANCY_ID, CANDIDATE_ID, STAGE_ID, LOCATION_ID) VALUES ('SELV', 1, 'VAC001', 1, '02', 'YORK')", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000001")
+        Result("told", OnDialog(Sub() ClickOn(FindControl(frm, "cmdStage")), Answer("02")))
+        Result("stage", Sql("SELECT STAGE_ID FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
+    End Sub
+
     ''' <summary>A stage added to the vacancy's stages and another removed.</summary>
     Private Sub StagesAddRemove()
         SeededStages()
