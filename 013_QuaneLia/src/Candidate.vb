@@ -1352,6 +1352,7 @@ Proc_Err:
 			End If
 		Loop 
 		objCandidate = Nothing
+		RENLETEC_Import = True
 		
 	End Function
 	''' <summary>
