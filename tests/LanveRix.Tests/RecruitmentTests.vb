@@ -126,6 +126,7 @@ Public Class RecruitmentTests
     Public Sub ApplicantsFileIsImportedAsCandidates()
         Dim results = DesktopTests.Drive("ApplicantImport")
         Assert.Equal("True", results("opened"))
+        Assert.Equal("True", results("result"))
         Assert.Equal("G Grace Okafor, YO1 3CC, grace@example.org, 1990-03-05", results("imported"))
     End Sub
 

@@ -380,7 +380,7 @@ Partial Module Driver
                                    "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf)
         Dim candidate As Object = Nothing
         Result("opened", HRGlobalFunctions.gfncOpenClass("PNLCAND", candidate))
-        candidate.RENLETEC_Import(file)
+        Result("result", candidate.RENLETEC_Import(file))
         Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Okafor'"))
         IO.File.Delete(file)
     End Sub
