@@ -1306,8 +1306,10 @@ Proc_Err:
 				strYear = HRGlobalFunctions.gfncGetIncomingItemNumber(strCandAppData, 19)
 				
 				' Day, month and year are joined with slashes and reformatted. With day 5, month 3
-				' and year 1980 and a day-first culture, this gives 05/03/1980.
+				' and year 1980 and a day-first culture, this gives 05/03/1980. Fields that make no date
+				' (left blank) store none.
 				strDOB_Date = VB6.Format(strDay & "/" & strMonth & "/" & strYear, "dd/MM/yyyy")
+				If Not IsDate(strDOB_Date) Then strDOB_Date = ""
 				
 				strSex_ID = HRGlobalFunctions.gfncGetIncomingItemNumber(strCandAppData, 89)
 				strSex_ID = Left(Trim(UCase(strSex_ID)), 1)
