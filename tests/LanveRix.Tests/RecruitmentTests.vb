@@ -128,6 +128,7 @@ Public Class RecruitmentTests
         Assert.Equal("True", results("opened"))
         Assert.Equal("True", results("result"))
         Assert.Equal("G Grace Okafor, YO1 3CC, grace@example.org, 1990-03-05", results("imported"))
+        Assert.Equal("Joe none", results("unborn"))
     End Sub
 
     <Fact>

@@ -372,16 +372,18 @@ Partial Module Driver
         Result("stillOpen", Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "frmParameters"))
     End Sub
 
-    ''' <summary>An applicants file (a header line, then one applicant a line) imported through the candidate class.</summary>
+    ''' <summary>An applicants file (a header line, then one applicant a line, one without a birth date) imported through the candidate class.</summary>
     Private Sub ApplicantImport()
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Okafor'", "")
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "applicants_h20.csv")
         IO.File.WriteAllText(file, "VACANCY,REF,DATE,SOURCE,TITLE,JOB,FORENAME,SURNAME,ADD1,ADD2,ADD3,ADD4,POSTCODE,EMAIL,HOME,OFFICE,DAY,MONTH,YEAR" & vbCrLf &
-                                   "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf)
+                                   "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf &
+                                   "VAC001,R2,,WEB,MR,,Joe,Okafor,4 Mill Lane,York,,,YO1 3CD,joe@example.org,01904 555001,,,," & vbCrLf)
         Dim candidate As Object = Nothing
         Result("opened", HRGlobalFunctions.gfncOpenClass("PNLCAND", candidate))
         Result("result", candidate.RENLETEC_Import(file))
-        Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Okafor'"))
+        Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_FORENAME = 'Grace' AND CAN_SURNAME = 'Okafor'"))
+        Result("unborn", Sql("SELECT CONCAT(CAN_FORENAME, ' ', IFNULL(CAN_DOB, 'none')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_FORENAME = 'Joe' AND CAN_SURNAME = 'Okafor'"))
         IO.File.Delete(file)
     End Sub
 
