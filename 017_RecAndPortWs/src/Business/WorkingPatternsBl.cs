@@ -90,6 +90,8 @@ namespace RecAndPortWs.Business
             Logger.Debug("XML data = " + xmlJSON);
             jsonResult = JsonWriter.ConvertADOXMLToJSON("PNLCAT", "", "", xmlJSON, "");
             Logger.Debug("jsonResult = " + jsonResult);
+            if (jsonResult == string.Empty)
+                ErrorHandler.ThrowNoDataException();
 
             var stringBuilder = new StringBuilder();
 
