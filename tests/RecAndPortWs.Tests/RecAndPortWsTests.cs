@@ -276,6 +276,24 @@ namespace RecAndPortWs.Tests
         }
 
         [Fact]
+        public void WorkingPatterns_NoneSetUpIsAnsweredAsNoData()
+        {
+            HostFixture.Scalar("CREATE TABLE WEBPATTERN_KEPT AS SELECT * FROM WEBPATTERN");
+            try
+            {
+                HostFixture.Scalar("DELETE FROM WEBPATTERN");
+                var response = Ws.Post("workingpatterns", Json(("REQUEST", "GET_WP")));
+                Assert.Equal(HttpStatusCode.NotFound, response.Status);
+                Assert.Contains("There are no records available to display.", response.Body);
+            }
+            finally
+            {
+                HostFixture.Scalar("INSERT INTO WEBPATTERN SELECT * FROM WEBPATTERN_KEPT");
+                HostFixture.Scalar("DROP TABLE WEBPATTERN_KEPT");
+            }
+        }
+
+        [Fact]
         public void WorkingPatterns_UpdateSavesThePatternAndItsWeeks()
         {
             var description = "Part time " + Guid.NewGuid().ToString("N").Substring(0, 6);
