@@ -83,9 +83,9 @@ namespace RecAndPortWs.Business
             var result = string.Empty;
             string jsonResult = string.Empty;
 
-            var strRole = XmlReader.GetElement(jsonXML, "ROLE");
-            var strPortalLock = XmlReader.GetElement(jsonXML, "PORTAL_LOCK");
-            var strAS_KnownAs = XmlReader.GetElement(jsonXML, "AS_KNOWNAS");
+            var strRole = XmlReader.GetElementValue(jsonXML, "ROLE");
+            var strPortalLock = XmlReader.GetElementValue(jsonXML, "PORTAL_LOCK");
+            var strAS_KnownAs = XmlReader.GetElementValue(jsonXML, "AS_KNOWNAS");
             var xmlJSON = XmlReader.GetElement(jsonXML, "XML_DATA");
             Logger.Debug("XML data = " + xmlJSON);
             jsonResult = JsonWriter.ConvertADOXMLToJSON("PNLCAT", "", "", xmlJSON, "");
