@@ -276,6 +276,15 @@ namespace RecAndPortWs.Tests
         }
 
         [Fact]
+        public void WorkingPatterns_CarryTheBackOfficesPortalLockAndKnownAs()
+        {
+            // The back office answers with the request's tags and its own, here the portal lock and
+            // the known-as name of an "AS" user.
+            var response = Ws.Post("workingpatterns", Json(("REQUEST", "GET_WP"), ("ROLE", "AS"), ("PORTAL_LOCK", "YES"), ("AS_KNOWNAS", "Jo")));
+            Assert.EndsWith("],\"PORTAL_LOCK\":\"YES\",\"AS_KNOWNAS\":\"Jo\"}", response.Body);
+        }
+
+        [Fact]
         public void WorkingPatterns_NoneSetUpIsAnsweredAsNoData()
         {
             HostFixture.Scalar("CREATE TABLE WEBPATTERN_KEPT AS SELECT * FROM WEBPATTERN");
