@@ -208,13 +208,16 @@ namespace JSBridge
                 addHandler.Invoke(type, addHandlerArgs);
             }
 
+            Exception failure = null;
+
             try
             {
-                // Failures are swallowed; the method then returns null.
+                // A failure is handed to the caller once the handler has been removed below.
                 item = RuntimeHelpers.GetObjectValue(type.InvokeMember(methodName, BindingFlags.Public | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, parametersArray));
             }
             catch(Exception ex)
             {
+                failure = ex;
                 //Window may be a JSForm with parameters. Last chance to try split.
                 if(ignoreSplit == true)
                 {
@@ -241,8 +244,10 @@ namespace JSBridge
                     try
                     {
                         item = RuntimeHelpers.GetObjectValue(type.InvokeMember(methodName, BindingFlags.Public | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, parametersArray));
+                        failure = null;
                     }
-                    catch(Exception ex2) {  }
+                    // The split call's failure is handed on when the single string did not fit the method.
+                    catch(Exception ex2) { if (failure is MissingMethodException) failure = ex2; }
                 }
             }
 
@@ -255,6 +260,9 @@ namespace JSBridge
                 removeHandler.Invoke(type, removeHandlerArgs);
             }
 
+            if (failure != null)
+                throw failure;
+
             return item;
         }
 
@@ -264,7 +272,7 @@ namespace JSBridge
         }
 
         /// <summary>
-        /// Unlike gfncDotNetProcessSplit, a load or invoke failure here propagates to the caller.
+        /// A load or invoke failure here propagates to the caller.
         /// </summary>
         public void gsubDotNetProcess(string dllFile, string className, string methodName, string parameters)
         {
