@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Reflection;
 using JSBridge;
 using JSBridgeExample;
 using Xunit;
@@ -33,6 +34,27 @@ public class LibraryLauncherTests
         launcher.gsubDotNetProcessObject(library, "Talker", "Say", "Done");
         Assert.Equal(new[] { "Found", "Saved", "Sent", "Done" }, messages);
     }
+
+    [Fact]
+    public void AFailingLibraryMethodReachesTheCallerWithSplitOnOrOff()
+    {
+        var messages = new List<string>();
+        var launcher = new LibraryLauncher();
+        launcher.MessageEvent += messages.Add;
+        string library = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JSBridge.Tests");
+
+        var thrown = Assert.Throws<TargetInvocationException>(() => launcher.gfncDotNetProcess(library, "Talker", "Refuse", "<TEXT>No access</TEXT>"));
+        Assert.Equal("No access", thrown.InnerException.Message);
+        // One argument too many for Say.
+        Assert.Throws<MissingMethodException>(() => launcher.gfncDotNetProcess(library, "Talker", "Say", "<TEXT>Sent</TEXT><TO>Sam</TO>"));
+        // Split on: the whole text fits no method, and the split call fails in the method itself.
+        thrown = Assert.Throws<TargetInvocationException>(() => launcher.gfncDotNetProcessSplit(library, "Talker", "RefuseTo", "<TEXT>No access</TEXT><TO>Sam</TO>", true));
+        Assert.Equal("No access for Sam", thrown.InnerException.Message);
+
+        // The failed calls let go of the library's event.
+        JSBridge.Tests.Talker.Say("Later");
+        Assert.Equal(new[] { "No access", "No access for Sam" }, messages);
+    }
 }
 
 namespace JSBridge.Tests
@@ -45,6 +67,17 @@ namespace JSBridge.Tests
         public static void Say(string text)
         {
             MessageEvent?.Invoke(text);
+        }
+
+        public static void Refuse(string text)
+        {
+            MessageEvent?.Invoke(text);
+            throw new InvalidOperationException(text);
+        }
+
+        public static void RefuseTo(string text, string to)
+        {
+            Refuse(text + " for " + to);
         }
     }
 }
