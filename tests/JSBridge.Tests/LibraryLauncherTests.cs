@@ -8,6 +8,16 @@ using Xunit;
 
 public class LibraryLauncherTests
 {
+    // A launcher of this test library, and the messages it passes on to its client.
+    private readonly List<string> messages = new List<string>();
+    private readonly LibraryLauncher launcher = new LibraryLauncher();
+    private readonly string library = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JSBridge.Tests");
+
+    public LibraryLauncherTests()
+    {
+        launcher.MessageEvent += messages.Add;
+    }
+
     [Fact]
     public void RunsTheLibraryMethodWithTheTaggedArgument()
     {
@@ -24,10 +34,6 @@ public class LibraryLauncherTests
     [Fact]
     public void MessagesTheLibraryRaisesDuringACallReachTheClientOnce()
     {
-        var messages = new List<string>();
-        var launcher = new LibraryLauncher();
-        launcher.MessageEvent += messages.Add;
-        string library = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JSBridge.Tests");
         launcher.GenericInvoke(library + ".dll", "JSBridge.Tests.Talker", "Say", new object[] { "Found" });
         launcher.gsubDotNetProcess(library, "Talker", "Say", "<TEXT>Saved</TEXT>");
         launcher.gfncDotNetProcess(library, "Talker", "Say", "<TEXT>Sent</TEXT>");
@@ -38,11 +44,6 @@ public class LibraryLauncherTests
     [Fact]
     public void AFailingLibraryMethodReachesTheCallerWithSplitOnOrOff()
     {
-        var messages = new List<string>();
-        var launcher = new LibraryLauncher();
-        launcher.MessageEvent += messages.Add;
-        string library = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JSBridge.Tests");
-
         var thrown = Assert.Throws<TargetInvocationException>(() => launcher.gfncDotNetProcess(library, "Talker", "Refuse", "<TEXT>No access</TEXT>"));
         Assert.Equal("No access", thrown.InnerException.Message);
         // One argument too many for Say.
