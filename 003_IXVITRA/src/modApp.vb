@@ -471,10 +471,10 @@ Module modApp
         Dim i As Int16 = 0
         For i = 0 To UBound(strArray)
             strWord = Trim$(strArray(i) & "")
-            ' The test is a substring search of the title list, so fragments such as "M", "S" or
-            ' empty words from double spaces are dropped along with whole titles. The result
-            ' starts with a space, which subSynchField trims.
-            If InStr(strHonTit, UCase(strWord), CompareMethod.Text) < 1 Then strKA = strKA & " " & strWord
+            ' Only a word that is a whole title in the list is dropped, so an initial such as "M"
+            ' or "S" is kept, as are names like "Ro"; empty words from double spaces are dropped
+            ' too. The result starts with a space, which subSynchField trims.
+            If strWord <> "" And InStr("," & strHonTit & ",", "," & UCase(strWord) & ",", CompareMethod.Text) < 1 Then strKA = strKA & " " & strWord
         Next
 
         Return strKA
@@ -490,7 +490,7 @@ Module modApp
         ' Only the first word can be a title, and it is returned as typed.
         If UBound(strArray) > -1 Then
             strWord = Trim$(strArray(0) & "")
-            If InStr(strHonTit, UCase(strWord), CompareMethod.Text) > 0 Then
+            If InStr("," & strHonTit & ",", "," & UCase(strWord) & ",", CompareMethod.Text) > 0 Then
                 strT = strWord
             End If
         End If
@@ -507,7 +507,7 @@ Module modApp
         ' Smith" gives " John Paul".
         For i = 0 To UBound(strArray) - 1
             strWord = Trim$(strArray(i) & "")
-            If InStr(strHonTit, UCase(strWord), CompareMethod.Text) < 1 Then strF = strF & " " & strWord
+            If strWord <> "" And InStr("," & strHonTit & ",", "," & UCase(strWord) & ",", CompareMethod.Text) < 1 Then strF = strF & " " & strWord
         Next
 
         Return strF
@@ -522,7 +522,7 @@ Module modApp
         ' "Mr John Paul Smith" gives "JP".
         For i = 0 To UBound(strArray) - 1
             strWord = Trim$(strArray(i) & "")
-            If InStr(strHonTit, UCase(strWord), CompareMethod.Text) < 1 Then strInitials = strInitials & Mid$(strWord, 1, 1)
+            If InStr("," & strHonTit & ",", "," & UCase(strWord) & ",", CompareMethod.Text) < 1 Then strInitials = strInitials & Mid$(strWord, 1, 1)
         Next
 
         Return strInitials
@@ -536,7 +536,7 @@ Module modApp
         ' name yields an empty surname.
         Dim i As Int16 = UBound(strArray)
         strWord = Trim$(strArray(i) & "")
-        If InStr(strHonTit, UCase(strWord), CompareMethod.Text) < 1 Then strS = strWord
+        If InStr("," & strHonTit & ",", "," & UCase(strWord) & ",", CompareMethod.Text) < 1 Then strS = strWord
 
         Return strS
     End Function
