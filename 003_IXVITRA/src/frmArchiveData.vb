@@ -13,6 +13,8 @@ Public Class frmArchiveData
 
     Dim mintTotalTabs As Integer = 0
     Dim mintCurrentTab As Integer = 0
+    ' The parameters that subArchiveParameters could not archive, each after ", ".
+    Dim mstrFailedParameters As String = ""
 
     ''' <summary>
     ''' Activated fires every time the form regains focus. mintTotalTabs stays 0 until subActivate
@@ -227,6 +229,7 @@ Public Class frmArchiveData
             ' The company row comes first. If it already exists or cannot be read back, no data or
             ' parameters are archived.
             If fncCreateArchiveCompany(txtReference.Text, txtDESCRIPTION.Text) Then
+                mstrFailedParameters = ""
                 If chkSystem.Checked = True Then
                     ' With both boxes ticked, only the first call runs subArchiveParameters before
                     ' its own tables.
@@ -235,7 +238,8 @@ Public Class frmArchiveData
                 If chkCodingManuals.Checked = True Then
                     Call subArchiveData("CODING_MANUAL", txtReference.Text, optMove.Checked)
                 End If
-                objStatusLabel.Text = "Process Completed!"
+                ' Parameters that could not be archived are named in place of the completion message.
+                objStatusLabel.Text = If(mstrFailedParameters = "", "Process Completed!", "Process failed. Parameters not archived: " & Mid(mstrFailedParameters, 3))
                 Cursor.Current = Cursors.Default
             End If
         End If
@@ -495,14 +499,15 @@ Public Class frmArchiveData
         End If
 
         Dim objList As Array
-        ' The Try wraps the whole loop, so the first failing statement skips the remaining ids in
-        ' that list. The SQL is then appended to the debug file.
+        ' gDataUpdate returns False for a statement that fails: its id is noted for subCreateEvent
+        ' and the loop goes on. Any other exception skips the remaining ids in that list, and the
+        ' SQL is then appended to the debug file.
         Try
             'do this for pgl parameters
             objList = Split("SIRHEFE,SIRSUBREF,SIRSTARTDT,SIRENDDT,SIRPRRAFTE,SIRQUAL,SIRCOLINK", ",")
             For Each objParam In objList
                 strSQL = Replace(strBaseSQL, "PARAMETER_ID", objParam.ToString)
-                gDataUpdate(strSQL, "")
+                If Not gDataUpdate(strSQL, "") Then mstrFailedParameters &= ", " & objParam.ToString
             Next
         Catch ex As Exception
             Call gsubOutputToDisk("C:\temp\archivedebug.txt", strSQL & vbNewLine, False)
@@ -513,7 +518,7 @@ Public Class frmArchiveData
             objList = Split("SIRENTRAP,SQL,EMP_QUERY,RES_FIELD,HESA_ID_FIELD,NAME_FIELD,DOB_FIELD,FROM_FIELD,TO_FIELD,DEF_CONSEQ,BR_ITEM,BR_VALUE", ",")
             For Each objParam In objList
                 strSQL = Replace(strBaseSQL, "PARAMETER_ID", objParam.ToString)
-                gDataUpdate(strSQL, "")
+                If Not gDataUpdate(strSQL, "") Then mstrFailedParameters &= ", " & objParam.ToString
             Next
         Catch ex As Exception
             Call gsubOutputToDisk("C:\temp\archivedebug.txt", strBaseSQL & vbNewLine, False)
@@ -524,7 +529,7 @@ Public Class frmArchiveData
                 ' This re-points every SIR module row still on the active variation, including any
                 ' the lists above did not name.
                 strBaseSQL = "UPDATE ADMCNTRL SET VARIATION_ID = '" & strReference & "' " & VARIATION_WHERE() & "AND MODULE_ID = 'SIR'"
-                gDataUpdate(strBaseSQL, "")
+                If Not gDataUpdate(strBaseSQL, "") Then mstrFailedParameters &= ", SIR module"
             Else
                 strBaseSQL = "SELECT * FROM admcntrl WHERE variation_id = '" & strReference & "' AND module_id = 'SIR'"
                 If strDataExists(strBaseSQL, "") = "Y" Then
@@ -533,7 +538,7 @@ Public Class frmArchiveData
                     strBaseSQL = "INSERT INTO ADMCNTRL (variation_id, control_type, language_id, module_id,param_id, param_label,local_value, param_default, param_value,param_type) " &
                         "SELECT '" & strReference & "' as variation_id, control_type, language_id, module_id,param_id, param_label,local_value, param_default, param_value,param_type " &
                         "FROM admcntrl " & VARIATION_WHERE() & " AND module_id = 'SIR'"
-                    gDataUpdate(strBaseSQL, "")
+                    If Not gDataUpdate(strBaseSQL, "") Then mstrFailedParameters &= ", SIR module"
                 End If
             End If
         Catch ex As Exception
