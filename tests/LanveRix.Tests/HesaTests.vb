@@ -165,6 +165,13 @@ Public Class HesaTests
     End Sub
 
     <Fact>
+    Public Sub SynchroniseKeepsAnInitialInTheNameAndTakesItForNoTitle()
+        Dim results = Drive("SynchroniseInitial")
+        Assert.Equal("Process completed.", results("status"))
+        Assert.Equal("|RS|R Samuel|R Samuel Jones|Jones", results("employee"))
+    End Sub
+
+    <Fact>
     Public Sub AnalyseDataRefreshesTheChecksAndExportsThem()
         Dim results = Drive("AnalyseData")
         Assert.Equal("1", results("checks"))
@@ -189,6 +196,13 @@ Public Class HesaTests
     <Fact>
     Public Sub ArchiveCopiesTheSirParameters()
         Assert.Equal("ARCH1=2025,SELV=2025", Drive("ArchiveData")("sir"))
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveNamesAParameterItCouldNotCopyInPlaceOfCompleted()
+        Dim results = Drive("ArchiveOverLeftParameters")
+        Assert.Equal("HESA archive", results("company"))
+        Assert.Equal("Process failed. Parameters not archived: SIRCOLINK", results("status"))
     End Sub
 
     <Fact>

@@ -393,18 +393,39 @@ Partial Module Driver
 
     ''' <summary>Synchronise: the employees of the synchronisation SQL note get PNLEMPMST and PNLEMPHESAP records with their fields.</summary>
     Private Sub Synchronise()
-        Sql("delete from ADMNOTE where SEQ_ID = '9101'")
-        Sql("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', 'SELECT EMP_ID AS REF, ''Dr Sam Jones'' AS NAME, ''2021-09-01'' AS STARTED FROM PNLEMPMST WHERE VARIATION_ID = ''SELV'' AND EMP_ID = ''E101''')")
         Sql("delete from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'")
+        SynchroniseNote("SELECT EMP_ID AS REF, 'Dr Sam Jones' AS NAME, '2021-09-01' AS STARTED FROM PNLEMPMST WHERE VARIATION_ID = 'SELV' AND EMP_ID = 'E101'")
+        Result("person", Sql("select date_format(DATEFHEI, '%Y-%m-%d') from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+        Result("employee", Sql("select TITLE_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'") & "," & Sql("select INITIALS from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
+    End Sub
+
+    ''' <summary>
+    ''' Synchronise of a new employee whose name starts with an initial, "R Samuel Jones": the name
+    ''' parts written to the employee (title|initials|forename|known as|surname).
+    ''' </summary>
+    Private Sub SynchroniseInitial()
+        Dim clear As Action = Sub()
+                                  For Each table In {"PNLEMPMST", "PNLEMPMSTX", "PNLEMPHESAP"}
+                                      Sql("delete from " & table & " where VARIATION_ID = 'SELV' and EMP_ID = 'E190'")
+                                  Next
+                              End Sub
+        clear()
+        SynchroniseNote("SELECT 'E190' AS REF, 'R Samuel Jones' AS NAME, '2021-09-01' AS STARTED")
+        Result("employee", Sql("select concat_ws('|', ifnull(TITLE_ID, ''), INITIALS, FORENAME, KNOWNAS, SURNAME) from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E190'"))
+        clear()
+    End Sub
+
+    ''' <summary>The synchronisation SQL note set to query (columns REF, NAME, STARTED), then Next clicked on the Synchronise screen and its question answered; its status line is the result.</summary>
+    Private Sub SynchroniseNote(ByVal query As String)
+        Sql("delete from ADMNOTE where SEQ_ID = '9101'")
+        Sql("insert into ADMNOTE (SEQ_ID, TITLE_TEXT, NOTE_TEXT) values ('9101', 'HESA staff', '" & query.Replace("'", "''") & "')")
         For Each setting In {"HESASQL_ID=9101", "RES_FIELD=REF", "NAME_FIELD=NAME", "FROM_FIELD=STARTED", "HESA_ID_FIELD=", "DOB_FIELD=", "TO_FIELD="}
             HRDataFunctions.gSetParameter("", "PNL", setting.Split("="c)(0), setting.Split("="c)(1))
         Next
         Open("frmSynchronise", Sub(frm)
-                                   Answer(Sub() Handler(frm, "cmdNext_Click"))
+                                   Answer(Sub() ClickOn(Member(frm, "cmdNext")))
                                    Result("status", Member(frm, "objStatusLabel").Text)
                                End Sub)
-        Result("person", Sql("select date_format(DATEFHEI, '%Y-%m-%d') from PNLEMPHESAP where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
-        Result("employee", Sql("select TITLE_ID from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'") & "," & Sql("select INITIALS from PNLEMPMST where VARIATION_ID = 'SELV' and EMP_ID = 'E101'"))
     End Sub
 
     ''' <summary>Analyse data: the HESA data checks refreshed into the grid, then exported to a CSV file.</summary>
@@ -443,12 +464,7 @@ Partial Module Driver
     ''' <summary>Archive data: the system data copied to a new archive company.</summary>
     Private Sub ArchiveData()
         ' The archive company's rows go before and after (linked employees too: a desktop job links E101).
-        Dim clear As Action = Sub()
-                                  For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPMSTX", "PNLEMPHESAP", "PNLEMPHESAC", "ADMCNTRL"}
-                                      Sql("delete from " & table & " where VARIATION_ID = 'ARCH1'")
-                                  Next
-                              End Sub
-        clear()
+        ClearArchive("ARCH1")
         Sql("delete from ADMCNTRL where PARAM_ID = 'SIRRETURN'")
         Sql("insert into ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) values ('P', 'SELV', 'UK', 'SIR', 'SIRRETURN', 'HESA return', 0, '', '2025', 'S')")
         Open("frmArchiveData", Sub(frm)
@@ -461,7 +477,40 @@ Partial Module Driver
         Result("employees", Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'ARCH1'") & "," & Sql("select count(*) from PNLEMPMST where VARIATION_ID = 'SELV'"))
         Result("sir", Sql("select group_concat(concat(VARIATION_ID, '=', PARAM_VALUE) order by VARIATION_ID) from ADMCNTRL where PARAM_ID = 'SIRRETURN'"))
         Sql("delete from ADMCNTRL where PARAM_ID = 'SIRRETURN'")
-        clear()
+        ClearArchive("ARCH1")
+    End Sub
+
+    ''' <summary>The rows of an archive company in the tables that archiving writes.</summary>
+    Private Sub ClearArchive(ByVal reference As String)
+        For Each table In {"ADMCOMP", "PNLEMPMST", "PNLEMPMSTX", "PNLEMPHESAP", "PNLEMPHESAC", "PNLSIRTT", "PNLSIRTR", "PNLSIRFT", "PNLSIRFR", "ADMCNTRL"}
+            Sql("delete from " & table & " where VARIATION_ID = '" & reference & "'")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The archive wizard clicked through (system data, a generated reference, Copy, Finish) where the
+    ''' company's parameter SIRCOLINK is still held under that reference, left by an archive company
+    ''' since deleted; the status line is the result.
+    ''' </summary>
+    Private Sub ArchiveOverLeftParameters()
+        Dim reference As String = ""
+        Dim insert As String = "insert into ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_ID, PARAM_LABEL, LOCAL_VALUE, PARAM_DEFAULT, PARAM_VALUE, PARAM_TYPE) values ('P', '{0}', 'UK', 'PNL', 'SIRCOLINK', 'SIRCOLINK', 0, '', '{1}', 'S')"
+        Sql("delete from ADMCNTRL where PARAM_ID = 'SIRCOLINK'")
+        Sql(String.Format(insert, "SELV", "Y"))
+        Open("frmArchiveData", Sub(frm)
+                                   ClickOn(Member(frm, "chkSystem"))
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   ClickOn(Member(frm, "cmdGenerate"))
+                                   reference = Member(frm, "txtReference").Text
+                                   Sql(String.Format(insert, reference, "N"))
+                                   TypeInto(Member(frm, "txtDESCRIPTION"), "HESA archive")
+                                   ClickOn(Member(frm, "cmdNext"))
+                                   Answer(Sub() ClickOn(Member(frm, "cmdNext")))
+                                   Result("status", Member(frm, "objStatusLabel").Text)
+                               End Sub)
+        Result("company", Sql("select DESCRIPTION from ADMCOMP where VARIATION_ID = '" & reference & "'"))
+        Sql("delete from ADMCNTRL where PARAM_ID = 'SIRCOLINK'")
+        ClearArchive(reference)
     End Sub
 
 End Module
