@@ -124,6 +124,13 @@ Public Class EldaTroTests
     End Sub
 
     <Fact>
+    Public Sub ListProjectsFromAServerThatDoesNotAnswerFails()
+        Dim projects As New EldaTro.Projects
+        projects.Initialise("http://127.0.0.1:1/DynamicsNAV71/WS/CRONUS%20International%20Ltd/Page/DimensionSetEntries", "navuser", "navpassword", "NAVDOMAIN")
+        Assert.Throws(Of Net.WebException)(Function() projects.GetAllAsADOXML("PROJECT"))
+    End Sub
+
+    <Fact>
     Public Sub ShortcutCodeByDimension()
         Assert.Equal("AREA", Example.ShortcutCode(3))
     End Sub
