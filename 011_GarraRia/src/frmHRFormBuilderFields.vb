@@ -47,23 +47,29 @@ Public Class frmHRFormBuilderFields
 
     Private Sub cmdSingleInclude_Click(sender As Object, e As EventArgs) Handles cmdSingleInclude.Click
         Dim listItem As EvriMex = CType(lstAvailableFields.SelectedItem, EvriMex)
+        If listItem Is Nothing Then Exit Sub
         ' lstSelectedFields has no DataSource, so its Items collection can be changed directly.
         lstSelectedFields.Items.Add(listItem)
+        ' lstAvailableFields is data-bound, so it is bound again to the fields left in it.
+        PopulateListBox(lstAvailableFields, lstAvailableFields.Items.Cast(Of EvriMex).Where(Function(f) f IsNot listItem).ToList())
     End Sub
 
     Private Sub cmdMultipleInclude_Click(sender As Object, e As EventArgs) Handles cmdMultipleInclude.Click
         lstSelectedFields.Items.AddRange(lstAvailableFields.Items)
 
-        lstAvailableFields.Items.Clear()
+        PopulateListBox(lstAvailableFields, New List(Of EvriMex))
     End Sub
 
     Private Sub cmdSingleRemove_Click(sender As Object, e As EventArgs) Handles cmdSingleRemove.Click
-        Dim index = lstAvailableFields.SelectedIndex
-        lstAvailableFields.Items.Add(lstSelectedFields.Items)
+        Dim index = lstSelectedFields.SelectedIndex
+        If index = -1 Then Exit Sub
+        PopulateListBox(lstAvailableFields, lstAvailableFields.Items.Cast(Of EvriMex).Concat({CType(lstSelectedFields.SelectedItem, EvriMex)}).ToList())
         lstSelectedFields.Items.RemoveAt(index)
     End Sub
 
     Private Sub cmdMultipleRemove_Click(sender As Object, e As EventArgs) Handles cmdMultipleRemove.Click
+        PopulateListBox(lstAvailableFields, lstAvailableFields.Items.Cast(Of EvriMex).Concat(lstSelectedFields.Items.Cast(Of EvriMex)).ToList())
+        lstSelectedFields.Items.Clear()
     End Sub
 
     Private Sub cmdEditFilter_Click(sender As Object, e As EventArgs) Handles cmdEditFilter.Click
