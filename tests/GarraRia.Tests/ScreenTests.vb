@@ -54,6 +54,17 @@ Public Class ScreenTests
         Return tmr
     End Function
 
+    Private Shared ReadOnly WndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+
+    ''' <summary>A left click near the left edge of the control (or of its part given, e.g. a list's row), halfway down, sent to it as the mouse sends it.</summary>
+    Private Shared Sub ClickOn(ByVal ctl As Control, Optional ByVal part As Rectangle = Nothing)
+        If part.IsEmpty Then part.Height = ctl.Height
+        Dim at As New IntPtr((part.Y + part.Height \ 2) << 16 Or (part.X + 5))
+        WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H201, New IntPtr(1), at)})
+        WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H202, IntPtr.Zero, at)})
+        Application.DoEvents()
+    End Sub
+
     Private Shared Function Data(ByVal strSQL As String) As String
         Return HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
     End Function
@@ -364,6 +375,32 @@ Public Class ScreenTests
         tmr.Dispose()
 
         Assert.Equal("HB", Data("SELECT COMPANY_DOC_CAT FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 906"))
+    End Sub
+
+    <Fact>
+    Public Sub FieldPickerMovesTheChosenFieldsBetweenItsLists()
+        Using frm As New frmHRFormBuilderFields
+            Dim available As ListBox = Member(frm, "lstAvailableFields")
+            Dim selected As ListBox = Member(frm, "lstSelectedFields")
+            Dim shown = Function() String.Join(",", available.Items.Cast(Of Object).Select(AddressOf available.GetItemText)) & "|" & String.Join(",", selected.Items.Cast(Of Object).Select(AddressOf selected.GetItemText))
+            frm.Show()
+            ' Include as the form opens, with no field chosen, moves nothing.
+            ClickOn(Member(frm, "cmdSingleInclude"))
+            Assert.Equal("Category,Description,From,To|", shown())
+            ClickOn(available, available.GetItemRectangle(1))
+            ClickOn(Member(frm, "cmdSingleInclude"))
+            Assert.Equal("Category,From,To|Description", shown())
+            ClickOn(Member(frm, "cmdMultipleInclude"))
+            Assert.Equal("|Description,Category,From,To", shown())
+            ClickOn(selected, selected.GetItemRectangle(2))
+            ClickOn(Member(frm, "cmdSingleRemove"))
+            Assert.Equal("From|Description,Category,To", shown())
+            ClickOn(Member(frm, "cmdMultipleRemove"))
+            Assert.Equal("From,Description,Category,To|", shown())
+            ' So does remove, with no field chosen.
+            ClickOn(Member(frm, "cmdSingleRemove"))
+            Assert.Equal("From,Description,Category,To|", shown())
+        End Using
     End Sub
 
 End Class
