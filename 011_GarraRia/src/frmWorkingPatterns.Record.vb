@@ -210,6 +210,11 @@ Partial Public Class frmWorkingPatterns
 				Call FWPProfile.Add(New FWP(mstrCODE_ID, intWeekNo))
 				
 			End If
+			' The weeks after this one up to the length are read in too, so that a save writes each
+			' of them back and the next week can be shown.
+			For intWeek As Integer = FWPProfile.Count + 1 To Val(txtLENGTH.Text)
+				Call FWPProfile.Add(New FWP(mstrCODE_ID, intWeek))
+			Next
 			' Converts the 1-based week number to a list index, so week 3 is written to
 			' FWPProfile(2).
 			If fNew = False Then intWeekNo = intWeekNo - 1
