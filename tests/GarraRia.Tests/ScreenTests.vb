@@ -166,6 +166,32 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub PatternMadeFlexibleKeepsEachWeekOfItsLength()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP2'")
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLCATFWP WHERE VARIATION_ID = 'SELV' AND CAT_ID = 'WP2'")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, FWP) VALUES ('SELV', 'WP2', '!', 'Two weeks', '2', 'Y', 'N')")
+        ' As frmGeneric opens it, the flexible option ticked on the pattern of two weeks saved without it.
+        Dim open = Function() As Form
+                       Dim frm As Form = Launch("frmWorkingPatterns")
+                       CObj(frm).GetArguments("A", "WP2")
+                       frm.Show()
+                       ClickOn(Member(frm, "chkFWP"))
+                       Return frm
+                   End Function
+        Using frm As Form = open()
+            ClickOn(Member(frm, "cmdWeekForwards"))
+            Assert.Equal("Week 2 of 2", Member(frm, "lblWeekOf").Text)
+            ClickOn(Member(frm, "btnClose"))
+        End Using
+        Using frm As Form = open()
+            ClickOn(Member(frm, "btnOK"))
+        End Using
+
+        Assert.Equal("Y", Data("SELECT FWP FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP2'"))
+        Assert.Equal("01,02", Data("SELECT GROUP_CONCAT(DISTINCT WEEK_ID ORDER BY WEEK_ID) FROM PNLCATFWP WHERE VARIATION_ID = 'SELV' AND CAT_ID = 'WP2'"))
+    End Sub
+
+    <Fact>
     Public Sub EmailSettingsAreKeptAsParameters()
         Dim frm As New frmEmailSettings
         OnShown(frm, Sub()
