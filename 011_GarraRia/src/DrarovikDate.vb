@@ -39,7 +39,7 @@ Public Class DrarovikDate
             If IsDate(txtMask.Text) Then
                 Dim d As Date
                 d = CDate(txtMask.Text)
-                txtMask.Text = FormatDateTime(d, DateFormat.ShortDate).ToString
+                txtMask.Text = MaskText(d)
             Else
                 txtMask.Text = ""
             End If
@@ -48,6 +48,14 @@ Public Class DrarovikDate
         End Try
         txtMask.SelectAll()
     End Sub
+
+    ''' <summary>
+    ''' The current culture's short date with a two-digit day and month, as the fixed mask
+    ''' 00/00/0000 holds it: 3/12/2024 is shown as 03/12/2024.
+    ''' </summary>
+    Private Shared Function MaskText(ByVal d As Date) As String
+        Return d.ToString(System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern.Replace("dd", "d").Replace("d", "dd").Replace("MM", "M").Replace("M", "MM"))
+    End Function
 
     ''' <summary>
     ''' Kept in a field and copied to txtMask so the borderless inner box matches the drawn frame.
@@ -105,7 +113,7 @@ Public Class DrarovikDate
             Dim selectedDate As DateTime
             ' Text that does not parse empties the box instead of raising an error.
             If Date.TryParse(value, selectedDate) Then
-                txtMask.Text = selectedDate.ToString(System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern)
+                txtMask.Text = MaskText(selectedDate)
             Else
                 txtMask.Text = String.Empty
             End If
@@ -127,7 +135,7 @@ Public Class DrarovikDate
         Set(value As DateTime)
             Dim d As DateTime = value
             ' DateTime.MinValue (as the designer sets it) is no date: the box stays empty, as Value reads it.
-            Me.txtMask.Text = If(d = DateTime.MinValue, String.Empty, CStr(d))
+            Me.txtMask.Text = If(d = DateTime.MinValue, String.Empty, MaskText(d))
             ' Raised on every assignment, even when the date is unchanged.
             RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Set
