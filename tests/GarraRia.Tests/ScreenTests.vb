@@ -59,9 +59,20 @@ Public Class ScreenTests
     ''' <summary>A left click near the left edge of the control (or of its part given, e.g. a list's row), halfway down, sent to it as the mouse sends it.</summary>
     Private Shared Sub ClickOn(ByVal ctl As Control, Optional ByVal part As Rectangle = Nothing)
         If part.IsEmpty Then part.Height = ctl.Height
-        Dim at As New IntPtr((part.Y + part.Height \ 2) << 16 Or (part.X + 5))
+        Dim at As New IntPtr((part.Y + part.Height \ 2) << 16 Or (part.X + 2))
         WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H201, New IntPtr(1), at)})
         WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H202, IntPtr.Zero, at)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Each character typed into the control as the keyboard sends it: key down, the character, key up.</summary>
+    Private Shared Sub TypeKeys(ByVal ctl As Control, ByVal strText As String)
+        For Each c As Char In strText
+            Dim key As New IntPtr(AscW(Char.ToUpper(c)))
+            WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H100, key, IntPtr.Zero)})
+            WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+            WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H101, key, IntPtr.Zero)})
+        Next
         Application.DoEvents()
     End Sub
 
@@ -189,6 +200,33 @@ Public Class ScreenTests
 
         Assert.Equal("Y", Data("SELECT FWP FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP2'"))
         Assert.Equal("01,02", Data("SELECT GROUP_CONCAT(DISTINCT WEEK_ID ORDER BY WEEK_ID) FROM PNLCATFWP WHERE VARIATION_ID = 'SELV' AND CAT_ID = 'WP2'"))
+    End Sub
+
+    <Fact>
+    Public Sub StartDateTypedUnderAMonthFirstCultureKeepsTwoDigitsInItsBox()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP3'")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, FWP) VALUES ('SELV', 'WP3', '!', 'Flexible', '1', 'Y', 'Y')")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        ' A user whose short date is M/d/yyyy: the box formats what is typed when it is left.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using frm As Form = Launch("frmWorkingPatterns")
+                CObj(frm).GetArguments("A", "WP3")
+                frm.Show()
+                Dim dtp As Object = Member(frm, "dtpSTART_DATE")
+                Dim box As Control = Member(dtp, "txtMask")
+                ' From the description into the start date, typed, and back.
+                ClickOn(Member(frm, "txtDESCRIPTION"))
+                ClickOn(box)
+                TypeKeys(box, "03122024")
+                ClickOn(Member(frm, "txtDESCRIPTION"))
+
+                Assert.Equal("03/12/2024", box.Text)
+                Assert.Equal(New Date(2024, 3, 12), dtp.Value)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
