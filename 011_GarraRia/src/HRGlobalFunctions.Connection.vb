@@ -332,13 +332,18 @@ Partial Public Module HRGlobalFunctions
 
 
         ' DynFullString overrides the built string. Without it, the DBType, DynServer1, DynUser1
-        ' and DynPassword1 keys must all be present, or the lookups below throw.
+        ' and DynPassword1 keys must all be present, or no connection is built and the Dynamics
+        ' connection already set is kept.
         If dynamicsFullstring.Length > 0 Then
           ' If it's there, use it
           dynamicsConnection = dynamicsFullstring
         Else
           ' Else, build it as before
-          dynamicsConnection = BuildConnectionString(mDictionary("DBType"), mDictionary("DynServer1"), dynamicsname, mDictionary("DynUser1"), mDictionary("DynPassword1"), dynamicsCredential)
+          Try
+            dynamicsConnection = BuildConnectionString(mDictionary("DBType"), mDictionary("DynServer1"), dynamicsname, mDictionary("DynUser1"), mDictionary("DynPassword1"), dynamicsCredential)
+          Catch ex As KeyNotFoundException
+            dynamicsConnection = String.Empty
+          End Try
 
         End If
 
