@@ -138,6 +138,30 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub CompanyIsSelectedWhenNoSettingsNameTheDynamicsServer()
+        ' The finance (Dynamics) database, set at login, maps the company to its own database;
+        ' the settings file that company selection reads is not there, so it names no Dynamics server.
+        Dim objEnvironment = GlobalEnvironment.mobjEnvironment
+        Dim strDynamics As String = objEnvironment.ConnectionString
+        Dim strConfig As String = GlobalEnvironment.mstrConfigFile
+        HRDataFunctions.gDataUpdate("CREATE TABLE IF NOT EXISTS SY01500 (CMPANYID VARCHAR(10), INTERID VARCHAR(10))")
+        HRDataFunctions.gDataUpdate("INSERT INTO SY01500 (CMPANYID, INTERID) VALUES ('1', 'SELVOZA')")
+        HRDataFunctions.gDataUpdate("UPDATE ADMCOMP SET MAP_TO_COMPANY_ID = '1' WHERE VARIATION_ID = 'SELV'")
+        objEnvironment.ConnectionDYNAMICS(strDynamics, True)
+        GlobalEnvironment.mstrConfigFile = "GarraRiaTests.NoSuch.config"
+        Try
+            Assert.True(HRGlobalFunctions.SelectCompany("SELV"))
+            Assert.Equal("SELV", objEnvironment.CompanyCode)
+            Assert.Equal(strDynamics, objEnvironment.ConnectionDYNAMICS)
+        Finally
+            objEnvironment.ConnectionDYNAMICS(String.Empty, True)
+            GlobalEnvironment.mstrConfigFile = strConfig
+            HRDataFunctions.gDataUpdate("UPDATE ADMCOMP SET MAP_TO_COMPANY_ID = '' WHERE VARIATION_ID = 'SELV'")
+            HRDataFunctions.gDataUpdate("DROP TABLE SY01500")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PreviousPayPeriodIsTheYearAndTwoDigitPeriod()
         Assert.Equal("202504", HRPAYFunctions.TEMPLATE_PREVIOUS_PERIOD("M1", 2025, 5))
     End Sub
