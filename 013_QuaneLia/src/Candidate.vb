@@ -1164,10 +1164,7 @@ Proc_Err:
 								.AddNew()
 								HRDataFunctions.gsubSetValue(.Fields("VARIATION_ID"), GarraRia.HRGlobalVariables.VARIATION_ID)
 								HRDataFunctions.gsubSetValue(.Fields("VACANCY_ID"), strToVACANCY_ID)
-								' CInt turns the sequence id read back from the insert into a
-								' plain number before it is stored as CAND_ID, so "0000000042" is
-								' stored as "42". A non-numeric value throws here.
-								HRDataFunctions.gsubSetValue(.Fields("CAND_ID"), CStr(CInt(strToSEQ_ID)))
+								HRDataFunctions.gsubSetValue(.Fields("CAND_ID"), strToSEQ_ID)
 								HRDataFunctions.gsubSetValue(.Fields("SEQ_ID"), HRDataFunctions.SEQ_ID("", "EVENT"))
 								HRDataFunctions.gsubSetValue(.Fields("U_VERSION"), "!")
 								HRDataFunctions.gsubSetValue(.Fields("TYPE_ID"), strType)
