@@ -154,6 +154,11 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub NewCandidateTakesTheCopiedCandidatesOrEmployeesQualification()
+        Assert.Equal("Ivy Chemistry,Alex Physics", DesktopTests.Drive("SelectWithQualification")("qualified"))
+    End Sub
+
+    <Fact>
     Public Sub VacanciesAndCandidatesListsOpenTheirScreensFromTheModulesRibbon()
         Dim results = DesktopTests.Drive("RecruitmentFromDesktop")
         Assert.Contains("VAC001", results("vacancies").Split(","c))

@@ -425,6 +425,23 @@ Partial Module Driver
         Result("counted", String.Join("|", shown))
     End Sub
 
+    ''' <summary>New candidates made by Select from a candidate with a qualification (copy) and from an employee with one (HR record).</summary>
+    Private Sub SelectWithQualification()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Quill' OR EXISTING_EMP_ID = 'E100'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCANQUA WHERE Q_SUBJECT IN ('Chemistry', 'Physics')", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPQUA WHERE SEQ_ID = 90906", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000906', '!', 'Ivy', 'Quill')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCANQUA (VARIATION_ID, SEQ_ID, CAND_ID, VACANCY_ID, Q_SUBJECT) VALUES ('SELV', 90906, '0000000906', 'VAC001', 'Chemistry')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPQUA (VARIATION_ID, SEQ_ID, EMP_ID, Q_SUBJECT) VALUES ('SELV', 90906, 'E100', 'Physics')", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        OnDialog(Sub() ClickOn(FindControl(CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton), "cmdSelect")),
+            Sub(box) box.DialogResult = DialogResult.Yes, Answer("0000000906 - VAC001 Ivy Quill"), Sub(box) box.DialogResult = DialogResult.Yes)
+        OnDialog(Sub() ClickOn(FindControl(CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton), "cmdSelect")),
+            Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E100 - Alex Taylor"), Answer())
+        ' Each new candidate with the qualification held under its own key, which its screen's grid reads.
+        Result("qualified", Sql("SELECT GROUP_CONCAT(CONCAT(c.CAN_FORENAME, ' ', q.Q_SUBJECT) ORDER BY c.SEQ_ID) FROM PNLCAND c JOIN PNLCANQUA q ON q.VACANCY_ID = c.VACANCY_ID AND q.CAND_ID = c.SEQ_ID WHERE c.SEQ_ID <> '0000000906' AND q.Q_SUBJECT IN ('Chemistry', 'Physics')"))
+    End Sub
+
     ''' <summary>
     ''' Recruitment's lists from the Modules tab by mouse and keyboard: Vacancies lists the vacancies; New
     ''' docks an empty vacancy, typed into, whose Save writes it and returns to the list; Edit amends one; a
