@@ -29,7 +29,7 @@ INSERT INTO ADMCNTRL (CONTROL_TYPE, VARIATION_ID, LANGUAGE_ID, MODULE_ID, PARAM_
   ('P', 'JSE',  'UK', 'JSE', 'HESAPASSWD', 'Connection manager password (selvoza, gfncEncrypt)', 0, '', '9J3VU9C55ZK1R3', 'S'),
   ('P', 'SELV', 'UK', 'ADM', 'NOTE_ID',    'Note id',            0, '', '0',               'I'),
   ('P', 'SELV', 'UK', 'ADM', 'ADRES_ID',   'Address id',         0, '', '0',               'I'),
-  ('P', 'SELV', 'UK', 'ADM', 'EVENT',      'Event',              0, '', '0',               'I'),
+  ('P', 'SELV', 'UK', 'ADM', 'EVENT',      'Event',              0, '', '1',               'I'),
   ('P', 'SELV', 'UK', 'ADM', 'UDF_ID',     'User-defined field', 0, '', '0',               'I');
 
 -- ---------------------------------------------------------------------------------------------
