@@ -6,9 +6,6 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports GarraRia
 
-' The screens and the core's tests share one session (GlobalEnvironment), so tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' GarraRia's screens, each opened as its caller opens it (by name from the GarraRia
 ''' assembly, as FormLauncher does, or with New) and checked on the seeded database.
@@ -53,28 +50,6 @@ Public Class ScreenTests
         tmr.Start()
         Return tmr
     End Function
-
-    Private Shared ReadOnly WndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
-
-    ''' <summary>A left click near the left edge of the control (or of its part given, e.g. a list's row), halfway down, sent to it as the mouse sends it.</summary>
-    Private Shared Sub ClickOn(ByVal ctl As Control, Optional ByVal part As Rectangle = Nothing)
-        If part.IsEmpty Then part.Height = ctl.Height
-        Dim at As New IntPtr((part.Y + part.Height \ 2) << 16 Or (part.X + 2))
-        WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H201, New IntPtr(1), at)})
-        WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H202, IntPtr.Zero, at)})
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Each character typed into the control as the keyboard sends it: key down, the character, key up.</summary>
-    Private Shared Sub TypeKeys(ByVal ctl As Control, ByVal strText As String)
-        For Each c As Char In strText
-            Dim key As New IntPtr(AscW(Char.ToUpper(c)))
-            WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H100, key, IntPtr.Zero)})
-            WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
-            WndProc.Invoke(ctl, {Message.Create(ctl.Handle, &H101, key, IntPtr.Zero)})
-        Next
-        Application.DoEvents()
-    End Sub
 
     Private Shared Function Data(ByVal strSQL As String) As String
         Return HRDataFunctions.gfncGetDataItemFromSQL(strSQL)
@@ -217,7 +192,7 @@ Public Class ScreenTests
                 Dim box As Control = Member(dtp, "txtMask")
                 ' From the description into the start date, typed, and back.
                 ClickOn(Member(frm, "txtDESCRIPTION"))
-                ClickOn(box)
+                ClickOn(box, 2)
                 TypeKeys(box, "03122024")
                 ClickOn(Member(frm, "txtDESCRIPTION"))
 
@@ -451,12 +426,12 @@ Public Class ScreenTests
             ' Include as the form opens, with no field chosen, moves nothing.
             ClickOn(Member(frm, "cmdSingleInclude"))
             Assert.Equal("Category,Description,From,To|", shown())
-            ClickOn(available, available.GetItemRectangle(1))
+            ClickOn(available, 2, available.GetItemRectangle(1).Y + 5)
             ClickOn(Member(frm, "cmdSingleInclude"))
             Assert.Equal("Category,From,To|Description", shown())
             ClickOn(Member(frm, "cmdMultipleInclude"))
             Assert.Equal("|Description,Category,From,To", shown())
-            ClickOn(selected, selected.GetItemRectangle(2))
+            ClickOn(selected, 2, selected.GetItemRectangle(2).Y + 5)
             ClickOn(Member(frm, "cmdSingleRemove"))
             Assert.Equal("From|Description,Category,To", shown())
             ClickOn(Member(frm, "cmdMultipleRemove"))
