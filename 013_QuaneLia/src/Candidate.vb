@@ -351,7 +351,7 @@ Proc_Err:
 			HRDataFunctions.gsubSetValue(rsPrimary.Fields("INT_LOC_POST_CODE"), strLOC_Postcode)
 			
 		Catch objException As Exception
-			
+			HRGlobalFunctions.gsubError("Unable to set the interview details. " & objException.Message)
 		End Try
 		
 	End Sub
@@ -1164,10 +1164,7 @@ Proc_Err:
 								.AddNew()
 								HRDataFunctions.gsubSetValue(.Fields("VARIATION_ID"), GarraRia.HRGlobalVariables.VARIATION_ID)
 								HRDataFunctions.gsubSetValue(.Fields("VACANCY_ID"), strToVACANCY_ID)
-								' CInt turns the sequence id read back from the insert into a
-								' plain number before it is stored as CAND_ID, so "0000000042" is
-								' stored as "42". A non-numeric value throws here.
-								HRDataFunctions.gsubSetValue(.Fields("CAND_ID"), CStr(CInt(strToSEQ_ID)))
+								HRDataFunctions.gsubSetValue(.Fields("CAND_ID"), strToSEQ_ID)
 								HRDataFunctions.gsubSetValue(.Fields("SEQ_ID"), HRDataFunctions.SEQ_ID("", "EVENT"))
 								HRDataFunctions.gsubSetValue(.Fields("U_VERSION"), "!")
 								HRDataFunctions.gsubSetValue(.Fields("TYPE_ID"), strType)
@@ -1306,8 +1303,10 @@ Proc_Err:
 				strYear = HRGlobalFunctions.gfncGetIncomingItemNumber(strCandAppData, 19)
 				
 				' Day, month and year are joined with slashes and reformatted. With day 5, month 3
-				' and year 1980 and a day-first culture, this gives 05/03/1980.
+				' and year 1980 and a day-first culture, this gives 05/03/1980. Fields that make no date
+				' (left blank) store none.
 				strDOB_Date = VB6.Format(strDay & "/" & strMonth & "/" & strYear, "dd/MM/yyyy")
+				If Not IsDate(strDOB_Date) Then strDOB_Date = ""
 				
 				strSex_ID = HRGlobalFunctions.gfncGetIncomingItemNumber(strCandAppData, 89)
 				strSex_ID = Left(Trim(UCase(strSex_ID)), 1)
@@ -1352,6 +1351,7 @@ Proc_Err:
 			End If
 		Loop 
 		objCandidate = Nothing
+		RENLETEC_Import = True
 		
 	End Function
 	''' <summary>

@@ -6,9 +6,6 @@ Imports System.Windows.Forms
 Imports Xunit
 Imports GarraRia
 
-' The screens and the core's tests share one session (GlobalEnvironment), so tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' GarraRia's screens, each opened as its caller opens it (by name from the GarraRia
 ''' assembly, as FormLauncher does, or with New) and checked on the seeded database.
@@ -152,6 +149,59 @@ Public Class ScreenTests
 
         Assert.Equal("Full time", strShown)
         Assert.Equal("Full time, amended", Data("SELECT DESCRIPTION FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = '1'"))
+    End Sub
+
+    <Fact>
+    Public Sub PatternMadeFlexibleKeepsEachWeekOfItsLength()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP2'")
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLCATFWP WHERE VARIATION_ID = 'SELV' AND CAT_ID = 'WP2'")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, FWP) VALUES ('SELV', 'WP2', '!', 'Two weeks', '2', 'Y', 'N')")
+        ' As frmGeneric opens it, the flexible option ticked on the pattern of two weeks saved without it.
+        Dim open = Function() As Form
+                       Dim frm As Form = Launch("frmWorkingPatterns")
+                       CObj(frm).GetArguments("A", "WP2")
+                       frm.Show()
+                       ClickOn(Member(frm, "chkFWP"))
+                       Return frm
+                   End Function
+        Using frm As Form = open()
+            ClickOn(Member(frm, "cmdWeekForwards"))
+            Assert.Equal("Week 2 of 2", Member(frm, "lblWeekOf").Text)
+            ClickOn(Member(frm, "btnClose"))
+        End Using
+        Using frm As Form = open()
+            ClickOn(Member(frm, "btnOK"))
+        End Using
+
+        Assert.Equal("Y", Data("SELECT FWP FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP2'"))
+        Assert.Equal("01,02", Data("SELECT GROUP_CONCAT(DISTINCT WEEK_ID ORDER BY WEEK_ID) FROM PNLCATFWP WHERE VARIATION_ID = 'SELV' AND CAT_ID = 'WP2'"))
+    End Sub
+
+    <Fact>
+    Public Sub StartDateTypedUnderAMonthFirstCultureKeepsTwoDigitsInItsBox()
+        HRDataFunctions.gDataUpdate("DELETE FROM PNLCAT WHERE VARIATION_ID = 'SELV' AND CODE_ID = 'WP3'")
+        HRDataFunctions.gDataUpdate("INSERT INTO PNLCAT (VARIATION_ID, CODE_ID, U_VERSION, DESCRIPTION, LENGTH, NWD_ID, FWP) VALUES ('SELV', 'WP3', '!', 'Flexible', '1', 'Y', 'Y')")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        ' A user whose short date is M/d/yyyy: the box formats what is typed when it is left.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using frm As Form = Launch("frmWorkingPatterns")
+                CObj(frm).GetArguments("A", "WP3")
+                frm.Show()
+                Dim dtp As Object = Member(frm, "dtpSTART_DATE")
+                Dim box As Control = Member(dtp, "txtMask")
+                ' From the description into the start date, typed, and back.
+                ClickOn(Member(frm, "txtDESCRIPTION"))
+                ClickOn(box, 2)
+                TypeKeys(box, "03122024")
+                ClickOn(Member(frm, "txtDESCRIPTION"))
+
+                Assert.Equal("03/12/2024", box.Text)
+                Assert.Equal(New Date(2024, 3, 12), dtp.Value)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
@@ -364,6 +414,32 @@ Public Class ScreenTests
         tmr.Dispose()
 
         Assert.Equal("HB", Data("SELECT COMPANY_DOC_CAT FROM PNLEMPDOC WHERE VARIATION_ID = 'SELV' AND SEQ_ID = 906"))
+    End Sub
+
+    <Fact>
+    Public Sub FieldPickerMovesTheChosenFieldsBetweenItsLists()
+        Using frm As New frmHRFormBuilderFields
+            Dim available As ListBox = Member(frm, "lstAvailableFields")
+            Dim selected As ListBox = Member(frm, "lstSelectedFields")
+            Dim shown = Function() String.Join(",", available.Items.Cast(Of Object).Select(AddressOf available.GetItemText)) & "|" & String.Join(",", selected.Items.Cast(Of Object).Select(AddressOf selected.GetItemText))
+            frm.Show()
+            ' Include as the form opens, with no field chosen, moves nothing.
+            ClickOn(Member(frm, "cmdSingleInclude"))
+            Assert.Equal("Category,Description,From,To|", shown())
+            ClickOn(available, 2, available.GetItemRectangle(1).Y + 5)
+            ClickOn(Member(frm, "cmdSingleInclude"))
+            Assert.Equal("Category,From,To|Description", shown())
+            ClickOn(Member(frm, "cmdMultipleInclude"))
+            Assert.Equal("|Description,Category,From,To", shown())
+            ClickOn(selected, 2, selected.GetItemRectangle(2).Y + 5)
+            ClickOn(Member(frm, "cmdSingleRemove"))
+            Assert.Equal("From|Description,Category,To", shown())
+            ClickOn(Member(frm, "cmdMultipleRemove"))
+            Assert.Equal("From,Description,Category,To|", shown())
+            ' So does remove, with no field chosen.
+            ClickOn(Member(frm, "cmdSingleRemove"))
+            Assert.Equal("From,Description,Category,To|", shown())
+        End Using
     End Sub
 
 End Class

@@ -59,6 +59,13 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub CandidateMovedToAStageWhoseInterviewCannotBeReadIsToldSo()
+        Dim results = DesktopTests.Drive("StageChangeInterviewUnread")
+        Assert.StartsWith("Stage Change: Ms Ann Walker|Unable to set the interview details.", results("told"))
+        Assert.Equal("02", results("stage"))
+    End Sub
+
+    <Fact>
     Public Sub VacancyStagesAreAddedAndRemoved()
         Dim results = DesktopTests.Drive("StagesAddRemove")
         Assert.Equal("1", results("added"))
@@ -111,10 +118,17 @@ Public Class RecruitmentTests
     End Sub
 
     <Fact>
+    Public Sub FirstGetGotApplicantsScreenFillsItsWindowWithTheGrid()
+        Assert.Equal("True", DesktopTests.Drive("GetGotApplicantsV1Grid")("fits"))
+    End Sub
+
+    <Fact>
     Public Sub ApplicantsFileIsImportedAsCandidates()
         Dim results = DesktopTests.Drive("ApplicantImport")
         Assert.Equal("True", results("opened"))
+        Assert.Equal("True", results("result"))
         Assert.Equal("G Grace Okafor, YO1 3CC, grace@example.org, 1990-03-05", results("imported"))
+        Assert.Equal("Joe none", results("unborn"))
     End Sub
 
     <Fact>
@@ -137,6 +151,11 @@ Public Class RecruitmentTests
         Assert.Equal(copyCandidate & "|Select a candidate|Process Type", results("moveScreens"))
         Assert.Equal("2 0 2,2 0", results("move"))
         Assert.Equal("Attachments (2), Attach (2)|Attachments (2), Attach (2)", results("counted"))
+    End Sub
+
+    <Fact>
+    Public Sub NewCandidateTakesTheCopiedCandidatesOrEmployeesQualification()
+        Assert.Equal("Ivy Chemistry,Alex Physics", DesktopTests.Drive("SelectWithQualification")("qualified"))
     End Sub
 
     <Fact>

@@ -193,6 +193,18 @@ Partial Module Driver
         Result("interview", Sql("SELECT CONCAT_WS(' ', INT_INTERVIEW_ID, DATE_FORMAT(INT_DATE, '%d/%m/%Y'), INT_START_TIME, INT_END_TIME, INT_LOC_NAME, INT_LOC_POST_CODE) FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
     End Sub
 
+    ''' <summary>The seeded candidate moved by the candidate screen's Stage button to the second stage, whose interview has no slot to read: the user is told.</summary>
+    Private Sub StageChangeInterviewUnread()
+        SeededStages()
+        HRDataFunctions.gfncExecute("UPDATE PNLCAND SET STAGE_ID = '01' WHERE SEQ_ID = '0000000001'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLVACINT WHERE VACANCY_ID = 'VAC001'", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLVACINT (VARIATION_ID, SEQ_ID, VACANCY_ID, CANDIDATE_ID, STAGE_ID, LOCATION_ID) VALUES ('SELV', 1, 'VAC001', 1, '02', 'YORK')", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        Dim frm As frmDrarovikMaint = CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.EditButton, "0000000001")
+        Result("told", OnDialog(Sub() ClickOn(FindControl(frm, "cmdStage")), Answer("02")))
+        Result("stage", Sql("SELECT STAGE_ID FROM PNLCAND WHERE SEQ_ID = '0000000001'"))
+    End Sub
+
     ''' <summary>A stage added to the vacancy's stages and another removed.</summary>
     Private Sub StagesAddRemove()
         SeededStages()
@@ -338,6 +350,21 @@ Partial Module Driver
         End Try
     End Sub
 
+    ''' <summary>The same screen with the board answering: the grid of the vacancies it shows fills the window's client area, no more.</summary>
+    Private Sub GetGotApplicantsV1Grid()
+        Dim board As JobBoardServer.JobBoard = StartBoard("GETGOT")
+        Try
+            Dim frm As New QuaneLia.frmGetGotApplicantsV1
+            frm.Show()
+            WaitFor(Function() frm.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).Any())
+            Result("fits", frm.ClientRectangle = frm.Controls.OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First().Bounds)
+            frm.Close()
+        Finally
+            HRDataFunctions.gSetParameter("", "ADM", "GETGOT", "")
+            board.Stop()
+        End Try
+    End Sub
+
     ''' <summary>The Recruitment Parameters node opens its dialog; OK gives the restart notice and closes it.</summary>
     Private Sub Parameters()
         Recruitment()
@@ -345,16 +372,18 @@ Partial Module Driver
         Result("stillOpen", Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "frmParameters"))
     End Sub
 
-    ''' <summary>An applicants file (a header line, then one applicant a line) imported through the candidate class.</summary>
+    ''' <summary>An applicants file (a header line, then one applicant a line, one without a birth date) imported through the candidate class.</summary>
     Private Sub ApplicantImport()
         HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Okafor'", "")
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "applicants_h20.csv")
         IO.File.WriteAllText(file, "VACANCY,REF,DATE,SOURCE,TITLE,JOB,FORENAME,SURNAME,ADD1,ADD2,ADD3,ADD4,POSTCODE,EMAIL,HOME,OFFICE,DAY,MONTH,YEAR" & vbCrLf &
-                                   "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf)
+                                   "VAC001,R1,,WEB,MS,,Grace,Okafor,3 Mill Lane,York,,,YO1 3CC,grace@example.org,01904 555000,,5,3,1990" & vbCrLf &
+                                   "VAC001,R2,,WEB,MR,,Joe,Okafor,4 Mill Lane,York,,,YO1 3CD,joe@example.org,01904 555001,,,," & vbCrLf)
         Dim candidate As Object = Nothing
         Result("opened", HRGlobalFunctions.gfncOpenClass("PNLCAND", candidate))
-        candidate.RENLETEC_Import(file)
-        Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_SURNAME = 'Okafor'"))
+        Result("result", candidate.RENLETEC_Import(file))
+        Result("imported", Sql("SELECT CONCAT(CAN_INITS, ' ', CAN_FORENAME, ' ', CAN_SURNAME, ', ', POST_CODE, ', ', E_MAIL, ', ', DATE_FORMAT(CAN_DOB, '%Y-%m-%d')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_FORENAME = 'Grace' AND CAN_SURNAME = 'Okafor'"))
+        Result("unborn", Sql("SELECT CONCAT(CAN_FORENAME, ' ', IFNULL(CAN_DOB, 'none')) FROM PNLCAND WHERE VACANCY_ID = 'VAC001' AND CAN_FORENAME = 'Joe' AND CAN_SURNAME = 'Okafor'"))
         IO.File.Delete(file)
     End Sub
 
@@ -394,6 +423,23 @@ Partial Module Driver
             ClickTool("Form", "formClose")
         Next
         Result("counted", String.Join("|", shown))
+    End Sub
+
+    ''' <summary>New candidates made by Select from a candidate with a qualification (copy) and from an employee with one (HR record).</summary>
+    Private Sub SelectWithQualification()
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCAND WHERE CAN_SURNAME = 'Quill' OR EXISTING_EMP_ID = 'E100'", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLCANQUA WHERE Q_SUBJECT IN ('Chemistry', 'Physics')", "")
+        HRDataFunctions.gfncExecute("DELETE FROM PNLEMPQUA WHERE SEQ_ID = 90906", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCAND (VARIATION_ID, VACANCY_ID, SEQ_ID, U_VERSION, CAN_FORENAME, CAN_SURNAME) VALUES ('SELV', 'VAC001', '0000000906', '!', 'Ivy', 'Quill')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLCANQUA (VARIATION_ID, SEQ_ID, CAND_ID, VACANCY_ID, Q_SUBJECT) VALUES ('SELV', 90906, '0000000906', 'VAC001', 'Chemistry')", "")
+        HRDataFunctions.gfncExecute("INSERT INTO PNLEMPQUA (VARIATION_ID, SEQ_ID, EMP_ID, Q_SUBJECT) VALUES ('SELV', 90906, 'E100', 'Physics')", "")
+        Dim vacancy As frmDrarovikMaint = OpenDocked("frmVacancy", "A", "VAC001")
+        OnDialog(Sub() ClickOn(FindControl(CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton), "cmdSelect")),
+            Sub(box) box.DialogResult = DialogResult.Yes, Answer("0000000906 - VAC001 Ivy Quill"), Sub(box) box.DialogResult = DialogResult.Yes)
+        OnDialog(Sub() ClickOn(FindControl(CandidateFromGrid(vacancy, DrarovikGridButtons.ButtonClicked.AddButton), "cmdSelect")),
+            Sub(box) box.DialogResult = DialogResult.No, Sub(box) box.DialogResult = DialogResult.Yes, Answer("E100 - Alex Taylor"), Answer())
+        ' Each new candidate with the qualification held under its own key, which its screen's grid reads.
+        Result("qualified", Sql("SELECT GROUP_CONCAT(CONCAT(c.CAN_FORENAME, ' ', q.Q_SUBJECT) ORDER BY c.SEQ_ID) FROM PNLCAND c JOIN PNLCANQUA q ON q.VACANCY_ID = c.VACANCY_ID AND q.CAND_ID = c.SEQ_ID WHERE c.SEQ_ID <> '0000000906' AND q.Q_SUBJECT IN ('Chemistry', 'Physics')"))
     End Sub
 
     ''' <summary>
